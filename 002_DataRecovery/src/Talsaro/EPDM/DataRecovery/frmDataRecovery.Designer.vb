@@ -1,0 +1,74 @@
+Namespace Talsaro.EPDM.DataRecovery
+Partial Class frmDataRecovery
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents swftbDataRecovery As TabControl
+    Friend WithEvents TabPage1 As TabPage
+    Friend WithEvents TabPage2 As TabPage
+    Public WithEvents swfProgress As System.Windows.Forms.ProgressBar
+    Friend WithEvents TabPage3 As TabPage
+    Friend WithEvents swftxtPasswordEpdm As TextBox
+    Friend WithEvents swftxtLoginEpdm As TextBox
+    Friend WithEvents swfcbViewsEpdm As ComboBox
+    Friend WithEvents btnOk As Button
+    Friend WithEvents lblTraitement As Label
+    Friend WithEvents tvEPDM As TreeView
+    Friend WithEvents TabPage4 As TabPage
+    Friend WithEvents btnSelectFolder As Button
+    Friend WithEvents lblSelectDataFile As Label
+    Friend WithEvents swftxtDataFile As TextBox
+    Friend WithEvents btnOpenExcelFile As Button
+    Friend WithEvents lblFillRootFolder As Label
+    Friend WithEvents swftxtRootFolderPath As TextBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents swfcbxSheetName As ComboBox
+    Friend WithEvents TabPage5 As TabPage
+    Friend WithEvents Label9 As Label
+    Friend WithEvents swftxtTemplateExcelExtract As TextBox
+    Friend WithEvents btnTemplateExcel As Button
+    Friend WithEvents Label10 As Label
+    Friend WithEvents swftxtExtractRootFolderPath As TextBox
+    Friend WithEvents btnSelectExtractFolder As Button
+    Friend WithEvents ImageList1 As ImageList
+    Friend WithEvents ImageListEPDMFolder As ImageList
+    Friend WithEvents lblInfoExtract As Label
+    Friend WithEvents lblTotalFileNumberExtract As Label
+    Friend WithEvents lblFailFileNumberExtract As Label
+    Friend WithEvents lblSuccessFileNumberExtract As Label
+    Friend WithEvents Label35 As Label
+    Friend WithEvents Label36 As Label
+    Friend WithEvents Label37 As Label
+    Friend WithEvents Label11 As Label
+    Friend WithEvents Label12 As Label
+    Friend WithEvents Label13 As Label
+    Friend WithEvents Label14 As Label
+    Friend WithEvents Label15 As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents Label17 As Label
+    Friend WithEvents Label18 As Label
+    Friend WithEvents ComboBox1 As ComboBox
+    Friend WithEvents Label19 As Label
+    Friend WithEvents TextBox3 As TextBox
+    Friend WithEvents Button3 As Button
+    Friend WithEvents Label20 As Label
+    Friend WithEvents TextBox4 As TextBox
+    Friend WithEvents Button5 As Button
+    Friend WithEvents Label21 As Label
+    Friend WithEvents Label22 As Label
+    Friend WithEvents Label23 As Label
+    Friend WithEvents Label24 As Label
+    Friend WithEvents Label25 As Label
+    Friend WithEvents Label26 As Label
+    Friend WithEvents Label27 As Label
+    Friend WithEvents Label28 As Label
+    Friend WithEvents ComboBox2 As ComboBox
+    Friend WithEvents Label29 As Label
+    Friend WithEvents TextBox5 As TextBox
+    Friend WithEvents Button6 As Button
+    Friend WithEvents Label30 As Label
+    Friend WithEvents TextBox6 As TextBox
+    Friend WithEvents Button7 As Button
+    Friend WithEvents Label31 As Label
+    Friend WithEvents swftxtDestExcelExtract As TextBox
+End Class
+End Namespace

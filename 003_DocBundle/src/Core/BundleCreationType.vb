@@ -1,0 +1,6 @@
+Namespace Core
+    Public Enum BundleCreationType
+        PDF
+        FOLDER
+    End Enum
+End Namespace

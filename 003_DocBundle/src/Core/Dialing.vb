@@ -1,0 +1,7 @@
+Namespace Core
+    Public Enum Dialing
+        Center
+        Left
+        Right
+    End Enum
+End Namespace

@@ -1,0 +1,7 @@
+Namespace Core
+    Public Enum FolderSummaryType
+        HTML
+        PDF
+        NONE
+    End Enum
+End Namespace

@@ -1,0 +1,8 @@
+Namespace Core
+    Public Enum PropertyRule
+        EQUALS
+        NOT_EQUALS
+        CONTAINS
+        NOT_CONTAINS
+    End Enum
+End Namespace

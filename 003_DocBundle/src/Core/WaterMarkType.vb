@@ -1,0 +1,6 @@
+Namespace Core
+    Public Enum WaterMarkType
+        TEXT
+        IMAGE
+    End Enum
+End Namespace

@@ -1,0 +1,5 @@
+Namespace Data
+    Public Interface IContext
+        Sub SaveChanges()
+    End Interface
+End Namespace

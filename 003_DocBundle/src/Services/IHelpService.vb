@@ -1,0 +1,5 @@
+Namespace Services
+    Public Interface IHelpService
+        Sub ShowHelp()
+    End Interface
+End Namespace

@@ -1,0 +1,8 @@
+Namespace Tools.Forms
+    Public Enum ShowMsgButtons
+        OkOnly
+        ContinueCancel
+        YesNo
+        YesNoCancel
+    End Enum
+End Namespace

@@ -1,0 +1,55 @@
+Partial Class frmDocPrintOptionSW
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents swftsToolsBarUp As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsPrinters As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsFormats As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsOptions As System.Windows.Forms.ToolStripButton
+    Friend WithEvents swffbdPathFolder As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents swfofdFiles As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents swfilIconesSW As System.Windows.Forms.ImageList
+    Friend WithEvents swfsfdFile As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents swftcScreens As System.Windows.Forms.TabControl
+    Friend WithEvents tpDefinitionPrinters As System.Windows.Forms.TabPage
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents swfbSavePrinterSettingsThis As System.Windows.Forms.Button
+    Friend WithEvents swfcbPrinterForFormat As System.Windows.Forms.ComboBox
+    Friend WithEvents swfbShowDriverThis As System.Windows.Forms.Button
+    Friend WithEvents swfcbPrinterColorThis As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbPrintersListThis As System.Windows.Forms.ComboBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents swfnudScaleThis As System.Windows.Forms.NumericUpDown
+    Friend WithEvents swfrbFitPageThis As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbCustomThis As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbAutoThis As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbVerticalThis As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbHorizontalThis As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbManyPrinters As System.Windows.Forms.RadioButton
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents swfbSavePrinterSettingsOne As System.Windows.Forms.Button
+    Friend WithEvents swfbShowDriverOne As System.Windows.Forms.Button
+    Friend WithEvents swfcbPrinterColorOne As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbPrintersListOne As System.Windows.Forms.ComboBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents swfnudScaleOne As System.Windows.Forms.NumericUpDown
+    Friend WithEvents swfrbFitPageOne As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbCustomOne As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbAutoOne As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbVerticalOne As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbHorizontalOne As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbOnlyOnePrinter As System.Windows.Forms.RadioButton
+    Friend WithEvents tpDefintionFormats As System.Windows.Forms.TabPage
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents swfbMappingWidth As System.Windows.Forms.Button
+    Friend WithEvents swfbMappingFormats As System.Windows.Forms.Button
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox18 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents swfcbFormatC3 As System.Windows.Forms.ComboBox
+    Friend WithEvents swfcbFormatC2 As System.Windows.Forms.ComboBox
+End Class

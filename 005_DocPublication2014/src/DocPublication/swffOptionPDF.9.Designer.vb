@@ -1,0 +1,69 @@
+Namespace DocPublication
+Partial Class swffOptionPDF
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TableLayoutPanel15 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents swflMaginH As System.Windows.Forms.Label
+    Friend WithEvents swflMaginB As System.Windows.Forms.Label
+    Friend WithEvents swflMaginG As System.Windows.Forms.Label
+    Friend WithEvents swflMaginD As System.Windows.Forms.Label
+    Friend WithEvents swftxtMarginD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents swftxtMarginG As System.Windows.Forms.NumericUpDown
+    Friend WithEvents swftxtMarginB As System.Windows.Forms.NumericUpDown
+    Friend WithEvents swftxtMarginH As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Warning As System.Windows.Forms.Label
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents swftvOffice As System.Windows.Forms.TreeView
+    Friend WithEvents iListOffice As System.Windows.Forms.ImageList
+    Friend WithEvents swftbOffice As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage16 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage17 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage18 As System.Windows.Forms.TabPage
+    Friend WithEvents upPPTOptions As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents swfcbPrintHiddenSlides As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbFrameSlides As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPage19 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents swfupPPTIncludeOptions As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents swfcbDocStructureTags As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbIncludeDocProperties As System.Windows.Forms.CheckBox
+    Friend WithEvents swfupPPTPDFOptions As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents swfcbBitmapMissingFonts As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbUseISO19005_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbIncludeMarkup As System.Windows.Forms.CheckBox
+    Friend WithEvents swfoFormatMiminal As System.Windows.Forms.RadioButton
+    Friend WithEvents swfoFormatStandard As System.Windows.Forms.RadioButton
+    Friend WithEvents upPublisherOptions As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents TableLayoutPanel18 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents swflSousEchant As System.Windows.Forms.Label
+    Friend WithEvents swfcbPUBColorDownsampleTarget As System.Windows.Forms.ComboBox
+    Friend WithEvents TableLayoutPanel17 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents swflPubQuality As System.Windows.Forms.Label
+    Friend WithEvents swfcbQualityPublisher As System.Windows.Forms.ComboBox
+    Friend WithEvents swfupPUBIncludeOptions As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents swfcbPUBDocStructureTags As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbPubIncludeDocProperties As System.Windows.Forms.CheckBox
+    Friend WithEvents swfupPUBPDFOptions As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents swfcbPUBBitmapMissingFonts As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbPUBUseISO19005_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents swflSousEchantIf As System.Windows.Forms.Label
+    Friend WithEvents swfcbPubColorDownsampleThreshold As System.Windows.Forms.ComboBox
+    Friend WithEvents upPubPicture As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents swfoWordFormatMiminal As System.Windows.Forms.RadioButton
+    Friend WithEvents swfoWordFormatStandard As System.Windows.Forms.RadioButton
+    Friend WithEvents swfupWordIncludeOptions As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents swfrbBookmarksWord As System.Windows.Forms.RadioButton
+    Friend WithEvents swfrbBookmarksTitle As System.Windows.Forms.RadioButton
+    Friend WithEvents swfcbWordBookmarks As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbWordDocStructureTags As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbWordIncludeDocProperties As System.Windows.Forms.CheckBox
+    Friend WithEvents swfupWordPDFOptions As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents swfcbWordBitmapMissingFonts As System.Windows.Forms.CheckBox
+    Friend WithEvents swfcbWordUseISO19005_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents upWaterMarks As System.Windows.Forms.Panel
+    Friend WithEvents TabPage13 As System.Windows.Forms.TabPage
+    Friend WithEvents upVisioOptions As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents swfVisioFormatMini As System.Windows.Forms.RadioButton
+    Friend WithEvents swfVisioFormatStandard As System.Windows.Forms.RadioButton
+End Class
+End Namespace

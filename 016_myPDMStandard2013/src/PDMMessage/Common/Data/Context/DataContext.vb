@@ -1,0 +1,5 @@
+Namespace PDMMessage.Common.Data.Context
+    Public MustInherit Class DataContext
+
+    End Class
+End Namespace

@@ -1,0 +1,199 @@
+Imports System.IO
+Imports System.IO.Ports
+Imports System.Runtime.Serialization
+Imports System.Runtime.Serialization.Formatters
+Imports System.Runtime.Serialization.Formatters.Soap
+Imports System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+Imports Microsoft.VisualBasic.FileIO
+Imports System.Security.Cryptography
+
+Namespace Talsaro.ePDMCore.Library
+    ''' <summary>
+    ''' Classe permettant de convertir des objet de n'importe quel type en chaine de caractère
+    ''' via la sérialisation binaire encodée en Base64
+    ''' </summary>
+    ''' <typeparam name="T">Type de donnée à traiter</typeparam>
+    Public Class LoadSaveConverter(Of T As {Class, New})
+
+#Region "Membres"
+
+        Protected _cdConfiguration As T
+        Protected _bIsLoaded As Boolean = False
+
+#End Region
+
+#Region "Propriétés"
+
+        ''' <summary>
+        ''' Indique si la configuration a déjà été chargée (par @p LoadConfigurationFromConfiString ou autre).
+        ''' </summary>
+        ''' <value>Etat de chargement de la configuration.</value>
+        ''' <returns><c>True</c> en cas de configuration chargée, <c>False</c> en cas de configuration non chargée.</returns>
+        Public Property IsLoaded() As Boolean
+            Get
+                Return Me._bIsLoaded
+            End Get
+            Set(ByVal value As Boolean)
+                Me._bIsLoaded = value
+            End Set
+        End Property
+
+#End Region
+
+#Region "Méthodes"
+
+        ''' <summary>
+        ''' Charger la configuration à partir d’une chaîne de caractère contenant la configuration.
+        ''' </summary>
+        ''' <param name="v_sCurrentConfig">La chaîne de caractère contenant la configuration.</param>
+        ''' <returns>La function retourne <c>True</c> en cas de réussite et <c>False</c> en cas d’échec.</returns>
+        Public Function LoadConfigurationFromConfigString(ByVal v_sCurrentConfig As String) As Boolean
+            Dim bRet As Boolean
+            Try
+                Select Case v_sCurrentConfig
+                    Case ""
+                        Me._bIsLoaded = False
+                        Return False
+                    Case Else
+                        Me._bIsLoaded = False
+                        Dim formatter As New Binary.BinaryFormatter
+                        formatter.AssemblyFormat = FormatterAssemblyStyle.Simple
+                        formatter.Binder = (New Version1ToVersion2DeserializationBinder)
+
+                        Dim buffer() As Byte = Convert.FromBase64String(v_sCurrentConfig)
+
+                        If buffer.Length > 0 Then
+                            Dim s As New MemoryStream(buffer)
+
+                            Me._cdConfiguration = CType(formatter.Deserialize(s), T)
+                            bRet = True
+                        Else
+                            bRet = False
+                        End If
+                End Select
+            Catch ex As Exception
+                bRet = False
+            End Try
+            Me._bIsLoaded = bRet
+            Return bRet
+        End Function
+
+        ''' <summary>
+        ''' Sauvegarder la configuration sous forme d’une chaîne de caractère.
+        ''' </summary>
+        ''' <param name="r_sCurrentConfig">La chaîne de caractère devant contenir la configuration.</param>
+        ''' <returns>La function retourne <c>True</c> en cas de réussite et <c>False</c> en cas d’échec.</returns>
+        Public Function SaveConfigurationToConfigString(ByRef r_sCurrentConfig As String) As Boolean
+            Dim bRet As Boolean = False
+            Try
+                Dim sConfig As String = Nothing
+                Dim formatter As New Binary.BinaryFormatter
+                formatter.AssemblyFormat = FormatterAssemblyStyle.Simple
+                Dim s As New MemoryStream()
+                formatter.Serialize(s, Me._cdConfiguration)
+                sConfig = Convert.ToBase64String(s.GetBuffer())
+
+                If sConfig <> "" Then
+                    r_sCurrentConfig = sConfig
+                    bRet = True
+                Else
+                    r_sCurrentConfig = ""
+                    bRet = False
+                End If
+            Catch ex As Exception
+                bRet = False
+            End Try
+            Return bRet
+        End Function
+
+#End Region
+
+    End Class
+
+
+    Public NotInheritable Class Version1ToVersion2DeserializationBinder
+        Inherits SerializationBinder
+
+        Public Overrides Function BindToType(ByVal assemblyName As [String], ByVal typeName As [String]) As Type
+            Try
+                Dim typeToDeserialize As Type = Nothing
+
+                Dim firstTypeName = typeName
+
+                If typeName.Contains("DocPublication") Or typeName.Contains("TaskListDocPublication") Then
+                    typeName = typeName.Replace("DocPublication, Version=2015.15.3.0, Culture=neutral, PublicKeyToken=d3975381818299f2", "DocPublication, Version=2019.19.2.0, Culture=neutral, PublicKeyToken=2284a76ad9bd98c0")
+
+
+                    typeName = typeName.Replace("DocPublication, Version=2015.15.6.0, Culture=neutral, PublicKeyToken=dda52df9b16c5c2b", "DocPublication, Version=2019.19.2.0, Culture=neutral, PublicKeyToken=2284a76ad9bd98c0")
+
+
+                    typeName = typeName.Replace("DocPublication, Version=2015.15.6.0", "DocPublication, Version=2019.19.2.0")
+
+
+                End If
+
+
+                If typeName.Contains("myPDMStandard") Then
+
+                    typeName = typeName.Replace("2014", "")
+
+
+                    typeName = typeName.Replace("myPDMStandard, Version=2015.15.3.0, Culture=neutral, PublicKeyToken=d3975381818299f2", "myPDMStandard, Version=2019.19.2.0, Culture=neutral, PublicKeyToken=2284a76ad9bd98c0")
+
+                End If
+
+
+                If assemblyName.Contains("2014") Then
+
+                    assemblyName = assemblyName.Replace("2014", "")
+
+
+                End If
+
+
+                If typeName.Contains("RevisionTable") Then
+
+                    assemblyName = "RevisionTable, Version=2019.19.2.0, Culture=neutral, PublicKeyToken=2284a76ad9bd98c0"
+
+                End If
+
+
+                If typeName.Contains("TaskProperties") Then
+
+                    typeName = typeName.Replace("Version=2017.17.3.0", "Version=2019.19.2.0")
+
+                End If
+
+
+                If assemblyName.Contains("myPDMtools") Then
+                    assemblyName = "myPDMtools, Version=2019.19.2.0, Culture=neutral, PublicKeyToken=2284a76ad9bd98c0"
+
+                End If
+
+                If assemblyName.Contains("myPDMStandard") Then
+                    assemblyName = "myPDMStandard, Version=2019.19.2.0, Culture=neutral, PublicKeyToken=2284a76ad9bd98c0"
+
+                End If
+
+
+                If assemblyName.Contains("DocPublication") Then
+                    assemblyName = "DocPublication, Version=2019.19.2.0, Culture=neutral, PublicKeyToken=2284a76ad9bd98c0"
+
+                End If
+
+                typeToDeserialize = Type.GetType(String.Format("{0}, {1}", typeName, assemblyName))
+
+
+                If typeToDeserialize Is Nothing Then
+
+                    typeToDeserialize = Type.GetType(String.Format("{0}, {1}", firstTypeName, assemblyName))
+                End If
+
+                Return typeToDeserialize
+            Catch ex As Exception
+            End Try
+
+            Return Nothing
+        End Function
+    End Class
+End Namespace

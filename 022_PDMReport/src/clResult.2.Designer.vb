@@ -1,0 +1,56 @@
+Partial Class clResult
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TPAllOp As System.Windows.Forms.TabPage
+    Friend WithEvents TPCheckout As System.Windows.Forms.TabPage
+    Friend WithEvents swfbClose As System.Windows.Forms.Button
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents swfsbAllExportExcel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents swfsbAllExportCSV As System.Windows.Forms.ToolStripButton
+    Friend WithEvents swflvCheckout As System.Windows.Forms.ListView
+    Friend WithEvents swftlvAllOperations As myPDMStandard2013.myPDMTreeListView.TreeListView
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tsmiOpenPDMViewer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OuvrirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents swtsmOpenWith As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AllerÀToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents swfpbProgress As System.Windows.Forms.ProgressBar
+    Friend WithEvents swflComment As System.Windows.Forms.Label
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents TPRebuild As System.Windows.Forms.TabPage
+    Friend WithEvents TPMapping As System.Windows.Forms.TabPage
+    Friend WithEvents TPRollBack As System.Windows.Forms.TabPage
+    Friend WithEvents TPDuplicate As System.Windows.Forms.TabPage
+    Friend WithEvents TPDelete As System.Windows.Forms.TabPage
+    Friend WithEvents TPTask As System.Windows.Forms.TabPage
+    Friend WithEvents swflvRebuild As System.Windows.Forms.ListView
+    Friend WithEvents swflvMapping As System.Windows.Forms.ListView
+    Friend WithEvents swflvRollBack As System.Windows.Forms.ListView
+    Friend WithEvents swflvDuplicate As System.Windows.Forms.ListView
+    Friend WithEvents swflvDelete As System.Windows.Forms.ListView
+    Friend WithEvents swflvUsedVar As System.Windows.Forms.ListView
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStrip5 As System.Windows.Forms.ToolStrip
+    Friend WithEvents swftsbDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents swflAllopp As System.Windows.Forms.Label
+    Friend WithEvents swflCheckout As System.Windows.Forms.Label
+    Friend WithEvents swftsbCheckout As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents TPRevisions As System.Windows.Forms.TabPage
+    Friend WithEvents ToolStrip6 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents swflvRevisions As System.Windows.Forms.ListView
+    Friend WithEvents swflDelete As System.Windows.Forms.Label
+    Friend WithEvents swflRev As System.Windows.Forms.Label
+    Friend WithEvents TPState As System.Windows.Forms.TabPage
+    Friend WithEvents ToolStrip7 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents swflvWasIn As System.Windows.Forms.ListView
+    Friend WithEvents TPSysHistory As System.Windows.Forms.TabPage
+    Friend WithEvents swflvSysHistory As System.Windows.Forms.ListView
+    Friend WithEvents DeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
