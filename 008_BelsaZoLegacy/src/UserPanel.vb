@@ -30,11 +30,16 @@ Public Class UserPanel
         AsTitle                  'bordure à la couleur du titre
         SingleBorder
         BorderNoneTitle
+        Rounded = BorderDefault
+        Title = AsTitle
+        TitleOnly = BorderNoneTitle
     End Enum
 
     Public Enum inColorStyle
         Custom = -1
         Classic = 0
+        [Default] = Classic
+        Standard = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

@@ -22,7 +22,7 @@ Public Class LicenseWindow
             parentForm = _Window
             EncryptedLicense = _Encryptedlicense
             ' The language table must be loaded before any Translate call below.
-            Library.LoadNLS(My.Resources.DefaultNLS)
+            Library.LoadNLS(NLS_RESSOURCE)
             swtbComment.Text = stCommentLicence
             Dim _Edition As String = Library.ReadEncryptedLicense(EncryptedLicense, CodeElement.VersionTools)
             If _Edition = "N/A" Or _Edition = "NA" Then

@@ -1768,7 +1768,7 @@ Namespace Registrations
             End If
 
             Dim myShell As New Process()
-            Shell(String.Format(StringTable.LoadString81(), path), AppWinStyle.NormalFocus, True)
+            Interaction.Shell(String.Format(StringTable.LoadString81(), path), AppWinStyle.NormalFocus, True)
         End Sub
 
         ''' <summary>

@@ -69,6 +69,7 @@ Namespace Registrations
             NoEvaluate
             EvaluationButOldCustomer
             BlackList
+            LicenseOK = Valid
         End Enum
 
         Public Property ShowFormLicenceInCheck As Boolean
@@ -1507,6 +1508,28 @@ Namespace Registrations
         End Function
 
 
+        ''' <summary>
+        ''' The installed program whose install folder holds the given tool: its name, version,
+        ''' publisher and product code, or an empty list when none is registered.
+        ''' </summary>
+        Friend Function GetClient(ByVal _Path As String) As List(Of String)
+            Dim oClient As New List(Of String)
+            Try
+                Dim regkey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall", False)
+                If regkey Is Nothing Then Return oClient
+                For Each stProduct As String In regkey.GetSubKeyNames()
+                    Dim oProduct As RegistryKey = regkey.OpenSubKey(stProduct, False)
+                    Dim stFolder As String = CStr(oProduct.GetValue("InstallLocation", String.Empty))
+                    If stFolder <> String.Empty AndAlso _Path.StartsWith(stFolder, StringComparison.OrdinalIgnoreCase) Then
+                        oClient.AddRange({CStr(oProduct.GetValue("DisplayName", String.Empty)), CStr(oProduct.GetValue("DisplayVersion", String.Empty)), CStr(oProduct.GetValue("Publisher", String.Empty)), stProduct})
+                        Exit For
+                    End If
+                Next
+            Catch ex As System.Exception
+            End Try
+            Return oClient
+        End Function
+
         Public Shared Function CheckFile(_PathRegistration As String) As Boolean
             Dim ff As New System.IO.FileInfo(_PathRegistration)
             If ff Is Nothing Then Return False
@@ -1545,8 +1568,8 @@ Namespace Registrations
                 ' When connected, the stored setting must appear in the downloaded list; otherwise
                 ' the current SolidWorks serial is looked up in the same list.
                 If RG_GLOBAL.Library.IsConnected Then
-                    If String.IsNullOrEmpty(RG_GLOBAL.Functions.ReadSetting(StringTable.LoadString7()).Trim) Then Return False
-                    If CheckOnInternet().Contains(RG_GLOBAL.Functions.ReadSetting(StringTable.LoadString7())) Then Return True
+                    If String.IsNullOrEmpty(RG_GLOBAL.Functions.GetSettingByToolName(StringTable.LoadString7()).Trim) Then Return False
+                    If CheckOnInternet().Contains(RG_GLOBAL.Functions.GetSettingByToolName(StringTable.LoadString7())) Then Return True
                 Else
                     If Not String.IsNullOrEmpty(RG_GLOBAL.Library.GetSolidWorksSerial(False)) Then
                         If CheckOnInternet().Contains(RG_GLOBAL.Library.GetSolidWorksSerial(False)) Then Return True

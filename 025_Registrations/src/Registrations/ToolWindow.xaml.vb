@@ -13,7 +13,7 @@ Public Class ToolWindow
 
             ' This call is required by the designer.
             InitializeComponent()
-            RG_GLOBAL.Library.LoadNLS(Strings.Language)
+            RG_GLOBAL.Library.LoadNLS(RG_GLOBAL.NLS_RESSOURCE)
             ' Add any initialization after the InitializeComponent() call.
             Dim lnchName = Path.GetFileNameWithoutExtension(_Path)
             ' Stored before the existence check so the uninstall lookup still has a path for a
@@ -148,7 +148,7 @@ Public Class ToolWindow
                 ' Shell starts the uninstaller without waiting for it. End then stops this whole
                 ' process at once, so the application quits while the uninstaller keeps running on
                 ' its own.
-                Shell(String.Format(Strings.UninstallCommand, si), AppWinStyle.NormalFocus, False, -1)
+                Interaction.Shell(String.Format(Strings.UninstallCommand, si), AppWinStyle.NormalFocus, False, -1)
                 End
             End If
         Catch ex As Exception

@@ -19,7 +19,7 @@ Public Class WarningWindows
                 Me.Close()
             End If
 
-            RG_GLOBAL.Library.LoadNLS(ConstWarning)
+            RG_GLOBAL.Library.LoadNLS(RG_GLOBAL.NLS_RESSOURCE)
             ' Any count of 1 or less uses the single-day text.
             If _LeftDays > 1 Then
                 swtbWarning.Text = String.Format(prefix_Warning_Windows_TB + RG_GLOBAL.Library.Translate(nb_days_left_for_suite, Nothing), _LeftDays.ToString, _suite)

@@ -15,5 +15,17 @@ Public Enum ErrorCode
     ERR_INTERNET_DISCONNECTED = 651
     ERR403 = 403
     ERR404 = 404
+    MachineNotValidated
+    AlreadyActivatedWithThisMachine
+    RequestLimitAchieved
+    BlackListed
+    BlackListedInPardot
+    ToolNotKnown
+    ServerError
+    ServerUnavailable
+    validationMail
+    validationMailWeb
+    NotFound
+    PleaseActivateProductFirst
 End Enum
 End Namespace

@@ -5,5 +5,7 @@ Namespace Registrations.Net
 Public Enum SendMailMode
     MANUAL = 0
     AUTO = 1
+    Standard
+    SaveRequest
 End Enum
 End Namespace
