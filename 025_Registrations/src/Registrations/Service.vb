@@ -862,7 +862,7 @@ Namespace Registrations
             Return False
         End Function
 
-        Friend Function GetArgument(ByVal _Argument As Args, Optional _MainWindow As MainWindow = Nothing) As String
+        Friend Function GetArgument(ByVal _Argument As Args, Optional _MainWindow As Object = Nothing) As String
             ' The first command-line entry is the program itself, so a length of 1 means there are
             ' no arguments to parse.
             Dim commandLineArgs As String() = System.Environment.GetCommandLineArgs
@@ -1165,14 +1165,7 @@ Namespace Registrations
                 ' After the licence window closes, the check runs again without blShowDialog, so
                 ' the dialog appears at most once per call.
                 If blShowDialog AndAlso ReturnValue = ValidityType.Failure Then
-                    Dim _mainWindow As New MainWindow(Me, True)
-                    _mainWindow.Editor = Editor
-                    _mainWindow.NameTools = ToolName
-                    _mainWindow.VersionTools = Version
-                    _mainWindow.MacAddressEPDM = _LocalePDMID
-                    _mainWindow.EPDMTools = True
-                    RG_GLOBAL.Library.LoadNLS(StringTable.LoadString131())
-                    _mainWindow.ShowDialog()
+                    ShowLicenseWindowPDM(Editor, ToolName, Version)
                     ShowFormLicenceInCheck = True
                     ' The retry's result is returned directly; the ShowFormLicenceInCheck flag
                     ' tells callers the window was shown.
@@ -1183,6 +1176,22 @@ Namespace Registrations
             End Try
             Return ReturnValue
         End Function
+
+        ''' <summary>
+        ''' The licence window of a PDM tool, shown modal. Kept apart from CheckToolPDM so that the
+        ''' check itself names no window type: where windows cannot be loaded, the failure to open
+        ''' one stays inside the check, which then refuses.
+        ''' </summary>
+        Private Sub ShowLicenseWindowPDM(ByVal Editor As String, ByVal ToolName As String, ByVal Version As String)
+            Dim _mainWindow As New MainWindow(Me, True)
+            _mainWindow.Editor = Editor
+            _mainWindow.NameTools = ToolName
+            _mainWindow.VersionTools = Version
+            _mainWindow.MacAddressEPDM = _LocalePDMID
+            _mainWindow.EPDMTools = True
+            RG_GLOBAL.Library.LoadNLS(StringTable.LoadString131())
+            _mainWindow.ShowDialog()
+        End Sub
 
         Friend Function GetSettingByToolName(_ToolName As String) As String
 
