@@ -69,7 +69,6 @@ Namespace Registrations
             NoEvaluate
             EvaluationButOldCustomer
             BlackList
-            LicenseOK = Valid
         End Enum
 
         Public Property ShowFormLicenceInCheck As Boolean

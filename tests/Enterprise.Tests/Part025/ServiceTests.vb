@@ -17,7 +17,7 @@ Namespace Part025
             Assert.Empty(oService.GetEncryptedLicensesPDM())
 
             Dim status = oService.CheckToolPDM("solteMex", "PDMCheck", "2025", days, "Vault", "0123456789AB", False)
-            Assert.NotEqual(Service.ValidityType.LicenseOK, status)
+            Assert.Equal(Service.ValidityType.Failure, status)
             Assert.False(oService.ShowFormLicenceInCheck)
 
             ' Asked to show the licence window, which cannot open here: still refused.
