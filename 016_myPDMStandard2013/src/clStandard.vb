@@ -251,6 +251,12 @@ Public MustInherit Class StandardShared
         Catch
         End Try
     End Sub
+    Public Function ralreTia_WriteInLog(ByVal stValue As String, Optional ByVal OnSameLine As Boolean = False, Optional ByVal _pLogFile As IO.StreamWriter = Nothing) As Boolean
+        Return myCAD_WriteInLog(stValue, OnSameLine, _pLogFile)
+    End Function
+    Public Sub ralreTia_WriteErrInLog(ByVal ex As Exception, ByVal oErr As ErrObject, Optional ByVal _Olog As System.IO.StreamWriter = Nothing)
+        myCAD_WriteErrInLog(ex, oErr, _Olog)
+    End Sub
     ''' <summary>
     ''' Création du fichier de Log
     ''' </summary>

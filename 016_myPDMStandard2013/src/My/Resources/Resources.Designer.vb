@@ -135,5 +135,13 @@ Namespace My.Resources
                 Return ResourceManager.GetString("XXXXX", resourceCulture)
             End Get
         End Property
+        '''<summary>
+        '''  Looks up a localized string similar to the XMLVersion.xml file (links and versions offered).
+        '''</summary>
+        Friend ReadOnly Property XMLVersion() As String
+            Get
+                Return ResourceManager.GetString("XMLVersion", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace
