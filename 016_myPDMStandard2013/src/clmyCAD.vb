@@ -503,8 +503,8 @@ Public Class clmyCAD
 
 #Region "Registrations PDM"
     ''' <summary>
-    ''' Returns True when the licence status is not LicenseOK or the form was forced with
-    ''' AlwaysShow, and False when the licence is OK or an error occurs.
+    ''' Returns True when the tool may run (any licence status but Failure) or the form was forced
+    ''' with AlwaysShow, and False when the licence fails or an error occurs.
     ''' </summary>
     Public Function RegistrationsPDM(ByVal stEditor As String, ByVal stToolsName As String, ByVal stVersion As String, ByVal stVaultname As String, ByVal ePDMVault As EPDM.Interop.epdm.IEdmVault11, ByVal eShow As enmShowRegistration, Optional ByRef blWarningFinaly As Boolean = False) As Boolean
         Dim iCheckValue As Integer
@@ -575,7 +575,7 @@ Public Class clmyCAD
             ' Status 3 sets the caller's warning flag, and status 2 sets Standard.IsFreeLicence.
             If iStatus = 3 Then blWarningFinaly = True
             If iStatus = 2 Then Standard.IsFreeLicence = True
-            If iStatus <> Service.ValidityType.LicenseOK Or eShow = enmShowRegistration.AlwaysShow Then
+            If iStatus <> Service.ValidityType.Failure Or eShow = enmShowRegistration.AlwaysShow Then
                 If oRegistrations.ShowFormLicenceInCheck Then
                     Dim stList As List(Of String) = oRegistrations.GetEncryptedLicensesPDM
                     Dim stLicences As String = ""
@@ -1081,7 +1081,7 @@ Public Class clmyCAD
     End Function
 
 
-    Public Sub TraductionsForm(ByVal oControlParent As Control, ByVal oForm As Control, ByVal oToolTip As ToolTip)
+    Public Sub TraductionsForm(ByVal oControlParent As Control, ByVal oForm As Control, Optional ByVal oToolTip As ToolTip = Nothing)
         Try
             Dim stFormName As String = oForm.Name
             If oControlParent.GetType.BaseType.Name = "Form" Then
