@@ -133,6 +133,17 @@ Public Class clmyCAD
         no = 0
         ShowIfNoLicence = 1
         AlwaysShow = 2
+        ' Names the tools use: hidden, shown when no licence is found, shown on request.
+        Hidden = no
+        Show = ShowIfNoLicence
+        msgOnf = ShowIfNoLicence
+        enmShow = ShowIfNoLicence
+        InLaunch = ShowIfNoLicence
+        ShowIfNotRegistered = ShowIfNoLicence
+        ShowNoRegistered = ShowIfNoLicence
+        OnError = AlwaysShow
+        OnlyExpired = AlwaysShow
+        WithOK = AlwaysShow
     End Enum
 #End Region
 
