@@ -1,0 +1,241 @@
+' Stand-in for the PDM vault's database: one XML data file at the root of the vault folder
+' (vault.pdm.xml) holds the ids of the folders and files on disk, versions, check-outs,
+' variable values per file/configuration/version, workflows and states, users and groups,
+' dictionaries, references, cards, tasks and messages. Every change is written back at once.
+Imports System.Xml
+
+Namespace EPDM.Interop.epdm
+
+    Friend NotInheritable Class VaultStore
+        Public Const DataFileName As String = "vault.pdm.xml"
+        Private Shared ReadOnly _stores As New Dictionary(Of String, VaultStore)(StringComparer.OrdinalIgnoreCase)
+
+        Public ReadOnly Root As String
+        Public Doc As XDocument
+        Private _stamp As DateTime
+
+        Private Sub New(root As String)
+            Me.Root = root
+        End Sub
+
+        ''' <summary>The store of the vault whose root is this folder, created with its data file when missing.</summary>
+        Public Shared Function Open(root As String) As VaultStore
+            root = NormalizePath(root)
+            SyncLock _stores
+                Dim st As VaultStore = Nothing
+                If Not _stores.TryGetValue(root, st) Then
+                    st = New VaultStore(root)
+                    st.Load()
+                    _stores(root) = st
+                Else
+                    st.ReloadIfChanged()
+                End If
+                Return st
+            End SyncLock
+        End Function
+
+        Public Shared Function NormalizePath(p As String) As String
+            If p Is Nothing Then Return ""
+            p = p.Replace("\"c, IO.Path.DirectorySeparatorChar).Replace("/"c, IO.Path.DirectorySeparatorChar)
+            p = IO.Path.GetFullPath(p)
+            Return p.TrimEnd(IO.Path.DirectorySeparatorChar)
+        End Function
+
+        ''' <summary>The vault root that holds this path (a folder with the data file), or Nothing.</summary>
+        Public Shared Function FindRoot(path As String) As String
+            If String.IsNullOrEmpty(path) Then Return Nothing
+            Dim p As String = NormalizePath(path)
+            While Not String.IsNullOrEmpty(p)
+                If IO.File.Exists(IO.Path.Combine(p, DataFileName)) Then Return p
+                p = IO.Path.GetDirectoryName(p)
+            End While
+            Return Nothing
+        End Function
+
+        Public ReadOnly Property DataFile As String
+            Get
+                Return IO.Path.Combine(Root, DataFileName)
+            End Get
+        End Property
+
+        Public ReadOnly Property VaultEl As XElement
+            Get
+                Return Doc.Root
+            End Get
+        End Property
+
+        Private Sub Load()
+            If Not IO.Directory.Exists(Root) Then IO.Directory.CreateDirectory(Root)
+            If IO.File.Exists(DataFile) Then
+                Doc = XDocument.Load(DataFile)
+                _stamp = IO.File.GetLastWriteTimeUtc(DataFile)
+            Else
+                Doc = NewVaultData(IO.Path.GetFileName(Root))
+                Save()
+            End If
+            Sync()
+        End Sub
+
+        Public Sub ReloadIfChanged()
+            If IO.File.Exists(DataFile) AndAlso IO.File.GetLastWriteTimeUtc(DataFile) <> _stamp Then
+                Doc = XDocument.Load(DataFile)
+                _stamp = IO.File.GetLastWriteTimeUtc(DataFile)
+            End If
+        End Sub
+
+        Public Sub Save()
+            Doc.Save(DataFile)
+            _stamp = IO.File.GetLastWriteTimeUtc(DataFile)
+        End Sub
+
+        ''' <summary>The data of a new vault: the user Admin, one workflow with two states, no licence.</summary>
+        Private Shared Function NewVaultData(name As String) As XDocument
+            Return New XDocument(
+                New XElement("vault", New XAttribute("name", name), New XAttribute("nextId", 10), New XAttribute("defaultUser", "Admin"),
+                    New XElement("users", New XElement("user", New XAttribute("id", 1), New XAttribute("name", "Admin"), New XAttribute("fullName", "Administrator"), New XAttribute("initials", "AD"), New XAttribute("email", ""), New XAttribute("password", ""))),
+                    New XElement("groups", New XElement("group", New XAttribute("id", 2), New XAttribute("name", "Admins"), New XElement("member", New XAttribute("id", 1)))),
+                    New XElement("workflows",
+                        New XElement("workflow", New XAttribute("id", 3), New XAttribute("name", "Default Workflow"),
+                            New XElement("state", New XAttribute("id", 4), New XAttribute("name", "Work in progress")),
+                            New XElement("state", New XAttribute("id", 5), New XAttribute("name", "Approved")),
+                            New XElement("transition", New XAttribute("id", 6), New XAttribute("name", "Approve"), New XAttribute("from", 4), New XAttribute("to", 5)),
+                            New XElement("transition", New XAttribute("id", 7), New XAttribute("name", "Change"), New XAttribute("from", 5), New XAttribute("to", 4)))),
+                    New XElement("variables"),
+                    New XElement("cards"),
+                    New XElement("folders", New XElement("folder", New XAttribute("id", 1), New XAttribute("path", ""))),
+                    New XElement("files"),
+                    New XElement("dictionaries"),
+                    New XElement("tasks"),
+                    New XElement("messages")))
+        End Function
+
+        Public Function Section(name As String) As XElement
+            Dim s As XElement = VaultEl.Element(name)
+            If s Is Nothing Then
+                s = New XElement(name)
+                VaultEl.Add(s)
+            End If
+            Return s
+        End Function
+
+        Public Function NextId() As Integer
+            Dim n As Integer = CInt(VaultEl.Attribute("nextId"))
+            VaultEl.SetAttributeValue("nextId", n + 1)
+            Return n
+        End Function
+
+        '------------------------------------------------------------ folders and files on disk
+        Public Function RelPath(fullPath As String) As String
+            Dim p As String = NormalizePath(fullPath)
+            If String.Equals(p, Root, StringComparison.OrdinalIgnoreCase) Then Return ""
+            If p.StartsWith(Root & IO.Path.DirectorySeparatorChar, StringComparison.OrdinalIgnoreCase) Then Return p.Substring(Root.Length + 1).Replace(IO.Path.DirectorySeparatorChar, "\"c)
+            Return Nothing
+        End Function
+
+        Public Function FullPath(rel As String) As String
+            If String.IsNullOrEmpty(rel) Then Return Root
+            Return IO.Path.Combine(Root, rel.Replace("\"c, IO.Path.DirectorySeparatorChar))
+        End Function
+
+        Public Function FolderEl(id As Integer) As XElement
+            Return Section("folders").Elements("folder").FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+        End Function
+
+        Public Function FolderElByRel(rel As String) As XElement
+            Return Section("folders").Elements("folder").FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("path")), rel, StringComparison.OrdinalIgnoreCase))
+        End Function
+
+        Public Function FileEl(id As Integer) As XElement
+            Return Section("files").Elements("file").FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+        End Function
+
+        ''' <summary>The file of this name in this folder (a file may stand in several folders).</summary>
+        Public Function FileElIn(folderId As Integer, name As String) As XElement
+            Return Section("files").Elements("file").FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("name")), name, StringComparison.OrdinalIgnoreCase) AndAlso FileFolders(e).Contains(folderId))
+        End Function
+
+        Public Shared Function FileFolders(fileEl As XElement) As List(Of Integer)
+            Return fileEl.Elements("in").Select(Function(x) CInt(x.Attribute("folder"))).ToList()
+        End Function
+
+        Public Function AddFolderRecord(rel As String) As XElement
+            Dim e As XElement = FolderElByRel(rel)
+            If e IsNot Nothing Then Return e
+            e = New XElement("folder", New XAttribute("id", NextId()), New XAttribute("path", rel))
+            Section("folders").Add(e)
+            Return e
+        End Function
+
+        Public Function AddFileRecord(folderId As Integer, name As String, user As XElement) As XElement
+            Dim e As XElement = FileElIn(folderId, name)
+            If e IsNot Nothing Then Return e
+            Dim wf As XElement = Section("workflows").Elements("workflow").FirstOrDefault()
+            Dim firstState As XElement = If(wf Is Nothing, Nothing, wf.Elements("state").FirstOrDefault())
+            e = New XElement("file", New XAttribute("id", NextId()), New XAttribute("name", name),
+                             New XAttribute("state", If(firstState Is Nothing, 0, CInt(firstState.Attribute("id")))),
+                             New XAttribute("version", 1), New XAttribute("revision", ""),
+                             New XElement("in", New XAttribute("folder", folderId)),
+                             New XElement("version", New XAttribute("no", 1), New XAttribute("user", If(user Is Nothing, "", CStr(user.Attribute("name")))),
+                                          New XAttribute("date", DateTime.Now.ToString("s")), New XAttribute("comment", "")))
+            Section("files").Add(e)
+            Return e
+        End Function
+
+        ''' <summary>Brings folders and files that are on disk but not in the data into it (a plain folder becomes a vault).</summary>
+        Public Sub Sync()
+            Dim changed As Boolean = False
+            If FolderElByRel("") Is Nothing Then Section("folders").Add(New XElement("folder", New XAttribute("id", NextId()), New XAttribute("path", ""))) : changed = True
+            For Each d As String In IO.Directory.GetDirectories(Root, "*", IO.SearchOption.AllDirectories)
+                Dim rel As String = RelPath(d)
+                If FolderElByRel(rel) Is Nothing Then AddFolderRecord(rel) : changed = True
+            Next
+            For Each f As String In IO.Directory.GetFiles(Root, "*", IO.SearchOption.AllDirectories)
+                If IO.Path.GetFileName(f).Equals(DataFileName, StringComparison.OrdinalIgnoreCase) Then Continue For
+                Dim folder As XElement = FolderElByRel(RelPath(IO.Path.GetDirectoryName(f)))
+                If folder Is Nothing Then Continue For
+                If FileElIn(CInt(folder.Attribute("id")), IO.Path.GetFileName(f)) Is Nothing Then
+                    AddFileRecord(CInt(folder.Attribute("id")), IO.Path.GetFileName(f), Nothing) : changed = True
+                End If
+            Next
+            If changed Then Save()
+        End Sub
+
+        '------------------------------------------------------------ users
+        Public Function UserEl(id As Integer) As XElement
+            Return Section("users").Elements("user").FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+        End Function
+
+        Public Function UserElByName(name As String) As XElement
+            Return Section("users").Elements("user").FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("name")), name, StringComparison.OrdinalIgnoreCase))
+        End Function
+
+        Public Function GroupEl(id As Integer) As XElement
+            Return Section("groups").Elements("group").FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+        End Function
+
+        Public Function StateEl(id As Integer) As XElement
+            Return Section("workflows").Descendants("state").FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+        End Function
+
+        Public Function VariableEl(nameOrId As Object) As XElement
+            Dim vars As IEnumerable(Of XElement) = Section("variables").Elements("variable")
+            If TypeOf nameOrId Is String Then
+                Dim n As String = CStr(nameOrId)
+                Return vars.FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("name")), n, StringComparison.OrdinalIgnoreCase))
+            End If
+            Dim id As Integer = CInt(nameOrId)
+            Return vars.FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+        End Function
+
+        ''' <summary>The variable of this name, defined as text when the vault does not know it yet.</summary>
+        Public Function VariableElOrNew(name As String) As XElement
+            Dim e As XElement = VariableEl(name)
+            If e Is Nothing Then
+                e = New XElement("variable", New XAttribute("id", NextId()), New XAttribute("name", name), New XAttribute("type", CInt(EdmVariableType.EdmVarType_Text)), New XAttribute("flags", 0))
+                Section("variables").Add(e)
+            End If
+            Return e
+        End Function
+    End Class
+
+End Namespace
