@@ -1,9 +1,9 @@
 ' Stand-in for the PDM vault's data cards (IEdmCard5..6, IEdmCardControl5), defined in the
-' vault's data file, and for the host's card view (IEdmCardView5/63), a plain stand-in with no
-' window of its own: saving it hands the file's values of the card's controls to the callback.
+' vault's data file, and for the host's card view (IEdmCardView5/63), a plain WinForms
+' placeholder: saving it hands the values of the card's controls to the callback.
 Namespace EPDM.Interop.epdm
 
-    Friend Class EdmCard
+    Partial Friend Class EdmCard
         Inherits EdmDataObject
         Implements IEdmCard6
 
@@ -38,7 +38,7 @@ Namespace EPDM.Interop.epdm
         End Function
     End Class
 
-    Friend Class EdmCardControl
+    Partial Friend Class EdmCardControl
         Implements IEdmCardControl5
 
         Private ReadOnly _vault As EdmVault5
@@ -95,13 +95,20 @@ Namespace EPDM.Interop.epdm
         End Property
     End Class
 
-    Friend Class EdmCardView
+    ''' <summary>
+    ''' The host's card, as a plain WinForms panel: one label and text box a control, filled with
+    ''' the file's values and shown in the parent window when that is a WinForms control.
+    ''' </summary>
+    Partial Friend Class EdmCardView
         Implements IEdmCardView63
 
+        Private Const RowHeight As Integer = 25
         Private ReadOnly _vault As EdmVault5
         Private ReadOnly _params As EdmCardViewParams
         Private ReadOnly _callback As IEdmCardViewCallback6
         Private ReadOnly _card As EdmCard
+        Private ReadOnly _boxes As New Dictionary(Of Integer, TextBox)
+        Private _panel As Panel
 
         Public Sub New(vault As EdmVault5, params As EdmCardViewParams, callback As IEdmCardViewCallback6)
             _vault = vault
@@ -114,23 +121,45 @@ Namespace EPDM.Interop.epdm
                 cardId = New EdmFolder(vault, params.mlFolderID).GetCardID(".")
             End If
             _card = New EdmCard(vault, cardId)
+            Dim parent As Control = If(params.mhParentWindow = 0, Nothing, Control.FromHandle(New IntPtr(params.mhParentWindow)))
+            If parent Is Nothing Then Return
+            Dim fileEl As XElement = If(params.mlFileID = 0, Nothing, vault.Store.FileEl(params.mlFileID))
+            _panel = New Panel With {.Left = params.mlX, .Top = params.mlY, .Width = 300, .Height = RowHeight * _card.Controls().Count}
+            Dim row As Integer = 0
+            For Each c As EdmCardControl In _card.Controls()
+                Dim v As XElement = If(fileEl Is Nothing OrElse c.VariableName = "", Nothing, VarValues.Read(fileEl, c.VariableName, "@", 0))
+                _panel.Controls.Add(New Label With {.Text = c.Name, .Left = 0, .Top = row * RowHeight, .Width = 120})
+                Dim box As New TextBox With {.Text = If(v Is Nothing, "", v.Value), .Left = 125, .Top = row * RowHeight, .Width = 170, .Enabled = c.VariableName <> ""}
+                _panel.Controls.Add(box)
+                _boxes(c.ID) = box
+                row += 1
+            Next
+            parent.Controls.Add(_panel)
         End Sub
 
         Public Sub ShowWindow(bShow As Boolean) Implements IEdmCardView5.ShowWindow
+            If _panel IsNot Nothing Then _panel.Visible = bShow
         End Sub
 
         ''' <summary>One row of 25 pixels a control, 300 wide.</summary>
         Public Sub GetCardSize(<Out> ByRef plWidth As Integer, <Out> ByRef plHeight As Integer) Implements IEdmCardView5.GetCardSize
             plWidth = 300
-            plHeight = 25 * _card.Controls().Count
+            plHeight = RowHeight * _card.Controls().Count
         End Sub
 
+        ''' <summary>Hands each variable control's value (as typed, else the file's) to the callback.</summary>
         Public Function SaveData() As Integer Implements IEdmCardView5.SaveData
             Dim fileEl As XElement = If(_params.mlFileID = 0, Nothing, _vault.Store.FileEl(_params.mlFileID))
             For Each c As EdmCardControl In _card.Controls()
                 If c.VariableName = "" Then Continue For
-                Dim v As XElement = If(fileEl Is Nothing, Nothing, VarValues.Read(fileEl, c.VariableName, "@", 0))
-                Dim value As Object = If(v Is Nothing, Nothing, CObj(v.Value))
+                Dim value As Object
+                Dim box As TextBox = Nothing
+                If _boxes.TryGetValue(c.ID, box) Then
+                    value = box.Text
+                Else
+                    Dim v As XElement = If(fileEl Is Nothing, Nothing, VarValues.Read(fileEl, c.VariableName, "@", 0))
+                    value = If(v Is Nothing, Nothing, CObj(v.Value))
+                End If
                 If _callback IsNot Nothing Then _callback.SetCtrlData(_params.mhParentWindow, _card.ID, c.ID, c.VariableID, c.VariableName, Me, value)
             Next
             Return 0

@@ -3,7 +3,7 @@
 ' Check-out and check-in change that data only; the file on disk stays as it is.
 Namespace EPDM.Interop.epdm
 
-    Friend Class EdmFile
+    Partial Friend Class EdmFile
         Implements IEdmFile11, IEdmEnumeratorVersion5, IEdmEnumeratorCustomReference6
 
         Private ReadOnly _vault As EdmVault5
@@ -356,7 +356,7 @@ Namespace EPDM.Interop.epdm
         End Function
     End Class
 
-    Friend Class EdmVersion
+    Partial Friend Class EdmVersion
         Implements IEdmVersion5
 
         Private ReadOnly _file As EdmFile

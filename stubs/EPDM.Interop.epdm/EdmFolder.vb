@@ -3,7 +3,7 @@
 ' the data together.
 Namespace EPDM.Interop.epdm
 
-    Friend Class EdmFolder
+    Partial Friend Class EdmFolder
         Implements IEdmFolder10
 
         Private ReadOnly _vault As EdmVault5

@@ -4,7 +4,7 @@
 ' that the callers ask for. Dialogs of the host (browse for file/folder) are plain WinForms dialogs.
 Namespace EPDM.Interop.epdm
 
-    Public Class EdmVault5
+    Partial Public Class EdmVault5
         Implements IEdmVault15, IEdmUserMgr7, IEdmVariableMgr7, IEdmWorkflowMgr6, IEdmTemplateMgr5
 
         Friend Store As VaultStore
@@ -425,7 +425,7 @@ Namespace EPDM.Interop.epdm
     End Class
 
     ''' <summary>The creatable class of the vault object.</summary>
-    Public Class EdmVault5Class
+    Partial Public Class EdmVault5Class
         Inherits EdmVault5
     End Class
 

@@ -63,12 +63,12 @@ Namespace EPDM.Interop.epdm
 
     Public Enum EdmTaskStatus
         EdmTaskStat_Unknown = 0
-        EdmTaskStat_Running = 3
-        EdmTaskStat_CancelPending = 4
-        EdmTaskStat_DoneOK = 5
-        EdmTaskStat_DoneCancelled = 6
-        EdmTaskStat_DoneFailed = 7
-        EdmTaskStat_Failed = 7
+        EdmTaskStat_Running = 4
+        EdmTaskStat_CancelPending = 6
+        EdmTaskStat_DoneOK = 7
+        EdmTaskStat_DoneFailed = 8
+        EdmTaskStat_Failed = 8
+        EdmTaskStat_DoneCancelled = 9
     End Enum
 
     <Flags>
@@ -153,9 +153,9 @@ Namespace EPDM.Interop.epdm
     End Enum
 
     Public Enum EdmSearchToken
-        Edmstok_Name = 1
-        Edmstok_FindFiles = 2
-        Edmstok_FindFolders = 3
+        Edmstok_FindFiles = 1
+        Edmstok_FindFolders = 2
+        Edmstok_Name = 3
         Edmstok_Recursive = 31
     End Enum
 

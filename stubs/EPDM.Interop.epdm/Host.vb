@@ -5,7 +5,7 @@
 Namespace EPDM.Interop.epdm
 
     ''' <summary>A menu command an add-in registered.</summary>
-    Public Class EdmRegisteredCmd
+    Partial Public Class EdmRegisteredCmd
         Public Property CmdID As Integer
         Public Property MenuString As String
         Public Property Flags As Integer
@@ -14,7 +14,7 @@ Namespace EPDM.Interop.epdm
     End Class
 
     ''' <summary>Collects the commands and hooks an add-in registers in GetAddInInfo.</summary>
-    Public Class EdmCmdMgr
+    Partial Public Class EdmCmdMgr
         Implements IEdmCmdMgr5
 
         Public ReadOnly Property Commands As New List(Of EdmRegisteredCmd)
@@ -29,7 +29,7 @@ Namespace EPDM.Interop.epdm
         End Sub
     End Class
 
-    Friend Class EdmTaskMgr
+    Partial Friend Class EdmTaskMgr
         Implements IEdmTaskMgr
 
         Private ReadOnly _vault As EdmVault5
@@ -62,7 +62,7 @@ Namespace EPDM.Interop.epdm
     End Class
 
     ''' <summary>A task (its settings) or one run of it, as the host hands it to the add-in in OnCmd.</summary>
-    Public Class EdmTaskInstance
+    Partial Public Class EdmTaskInstance
         Implements IEdmTaskInstance
 
         Private ReadOnly _vault As EdmVault5

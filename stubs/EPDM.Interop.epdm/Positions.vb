@@ -2,7 +2,7 @@
 Namespace EPDM.Interop.epdm
 
     ''' <summary>A position in a list taken when the enumeration starts; IsNull once it is past the end.</summary>
-    Friend Class EdmPos
+    Partial Friend Class EdmPos
         Implements IEdmPos5
 
         Private ReadOnly _items As List(Of Object)
@@ -25,7 +25,7 @@ Namespace EPDM.Interop.epdm
         End Function
     End Class
 
-    Friend Class EdmStrList
+    Partial Friend Class EdmStrList
         Implements EdmStrLst5
 
         Private ReadOnly _items As New List(Of String)

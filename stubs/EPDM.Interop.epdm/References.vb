@@ -3,7 +3,7 @@
 ' is the other way round over the same data.
 Namespace EPDM.Interop.epdm
 
-    Friend Class EdmReference
+    Partial Friend Class EdmReference
         Implements IEdmReference10
 
         Private ReadOnly _vault As EdmVault5

@@ -5,7 +5,7 @@ Imports System.Text.RegularExpressions
 
 Namespace EPDM.Interop.epdm
 
-    Friend Class EdmSearch
+    Partial Friend Class EdmSearch
         Implements IEdmSearch8
 
         Private ReadOnly _vault As EdmVault5
@@ -121,7 +121,7 @@ Namespace EPDM.Interop.epdm
         End Function
     End Class
 
-    Friend Class EdmSearchResult
+    Partial Friend Class EdmSearchResult
         Implements IEdmSearchResult5
 
         Private ReadOnly _vault As EdmVault5

@@ -3,7 +3,7 @@
 Namespace EPDM.Interop.epdm
 
     ''' <summary>What an add-in tells the host about itself in GetAddInInfo.</summary>
-    Public Structure EdmAddInInfo
+    Partial Public Structure EdmAddInInfo
         Public mbsAddInName As String
         Public mbsCompany As String
         Public mbsDescription As String
@@ -13,7 +13,7 @@ Namespace EPDM.Interop.epdm
     End Structure
 
     ''' <summary>The command the host runs through an add-in's OnCmd.</summary>
-    Public Structure EdmCmd
+    Partial Public Structure EdmCmd
         Public meCmdType As EdmCmdType
         Public mlCmdID As Integer
         Public mpoVault As Object
@@ -26,7 +26,7 @@ Namespace EPDM.Interop.epdm
     End Structure
 
     ''' <summary>One selected or affected item of a command.</summary>
-    Public Structure EdmCmdData
+    Partial Public Structure EdmCmdData
         Public mlObjectID1 As Integer
         Public mlObjectID2 As Integer
         Public mlObjectID3 As Integer
@@ -38,19 +38,19 @@ Namespace EPDM.Interop.epdm
         Public mpoExtra As Object
     End Structure
 
-    Public Structure EdmSelItem
+    Partial Public Structure EdmSelItem
         Public mlDocID As Integer
         Public mlProjID As Integer
     End Structure
 
-    Public Structure EdmSelItem2
+    Partial Public Structure EdmSelItem2
         Public meType As EdmObjectType
         Public mlID As Integer
         Public mlParentID As Integer
         Public mlVersion As Integer
     End Structure
 
-    Public Structure EdmFileInfo
+    Partial Public Structure EdmFileInfo
         Public mlArg As Integer
         Public mlFileID As Integer
         Public mlFolderID As Integer
@@ -59,7 +59,7 @@ Namespace EPDM.Interop.epdm
         Public mpoObject As IEdmObject5
     End Structure
 
-    Public Structure EdmAddFileInfo
+    Partial Public Structure EdmAddFileInfo
         Public mbsPath As String
         Public mbsNewName As String
         Public mlEdmAddFlags As Integer
@@ -68,53 +68,53 @@ Namespace EPDM.Interop.epdm
         Public mlSrcProjectID As Integer
     End Structure
 
-    Public Structure EdmBatchError2
+    Partial Public Structure EdmBatchError2
         Public mlErrorCode As Integer
         Public mlFileID As Integer
         Public mlFolderID As Integer
         Public mlVariableID As Integer
     End Structure
 
-    Public Structure EdmBatchDelErrInfo
+    Partial Public Structure EdmBatchDelErrInfo
         Public mlErrorCode As Integer
         Public mlFileID As Integer
         Public mlFolderID As Integer
         Public mbsPath As String
     End Structure
 
-    Public Structure EdmBomColumn
+    Partial Public Structure EdmBomColumn
         Public mbsCaption As String
         Public mlVariableID As Integer
         Public meType As EdmBomColumnType
     End Structure
 
-    Public Structure EdmBomLayout
+    Partial Public Structure EdmBomLayout
         Public mbsLayoutName As String
         Public mlLayoutID As Integer
     End Structure
 
-    Public Structure EdmChangeStateTransitionInfo
+    Partial Public Structure EdmChangeStateTransitionInfo
         Public moName As String
         Public mlTransitionID As Integer
     End Structure
 
-    Public Structure EdmFolderData
+    Partial Public Structure EdmFolderData
         Public mlEdmFolderFlags As Integer
     End Structure
 
-    Public Structure EdmFolderPermission
+    Partial Public Structure EdmFolderPermission
         Public mlFolderID As Integer
         Public mlOwnerID As Integer
         Public meOwnerType As EdmObjectType
         Public mlPermissions As Integer
     End Structure
 
-    Public Structure EdmGetVarData
+    Partial Public Structure EdmGetVarData
         Public mlVersion As Integer
         Public mbsConfiguration As String
     End Structure
 
-    Public Structure EdmHistoryItem
+    Partial Public Structure EdmHistoryItem
         Public meType As Integer
         Public mbsUserName As String
         Public moDate As Date
@@ -122,59 +122,59 @@ Namespace EPDM.Interop.epdm
         Public moData As EdmCmdData
     End Structure
 
-    Public Structure EdmObjectInfo
+    Partial Public Structure EdmObjectInfo
         Public meType As EdmObjectType
         Public moObjectID As Object
         Public mpoObject As IEdmObject5
     End Structure
 
-    Public Structure EdmRevComponent2
+    Partial Public Structure EdmRevComponent2
         Public mlComponentID As Integer
         Public mbsComponentName As String
         Public mbsData As String
         Public mlEdmRevComponentFlags As Integer
     End Structure
 
-    Public Structure EdmRevCounter
+    Partial Public Structure EdmRevCounter
         Public mlComponentID As Integer
         Public mlCounter As Integer
     End Structure
 
-    Public Structure EdmRevNo
+    Partial Public Structure EdmRevNo
         Public mlRevNoID As Integer
         Public mbsName As String
         Public mbsData As String
     End Structure
 
-    Public Structure EdmRevError
+    Partial Public Structure EdmRevError
         Public mlFileID As Integer
         Public mhError As Integer
     End Structure
 
-    Public Structure EdmTaskInfo
+    Partial Public Structure EdmTaskInfo
         Public mlTaskID As Integer
         Public mbsTaskName As String
     End Structure
 
-    Public Structure EdmTaskMenuCmd
+    Partial Public Structure EdmTaskMenuCmd
         Public mlCmdID As Integer
         Public mbsMenuString As String
         Public mbsStatusBarHelp As String
         Public mlEdmMenuFlags As Integer
     End Structure
 
-    Public Structure EdmTaskSetupPage
+    Partial Public Structure EdmTaskSetupPage
         Public mbsPageName As String
         Public mlPageHwnd As Integer
         Public mpoPageImpl As Object
     End Structure
 
-    Public Structure EdmViewInfo
+    Partial Public Structure EdmViewInfo
         Public mbsVaultName As String
         Public mbsPath As String
     End Structure
 
-    Public Structure EdmCardViewParams
+    Partial Public Structure EdmCardViewParams
         Public mlFileID As Integer
         Public mlFolderID As Integer
         Public mlCardID As Integer

@@ -4,7 +4,7 @@
 Namespace EPDM.Interop.epdm
 
     ''' <summary>What every object read from one element of the data file shares.</summary>
-    Friend MustInherit Class EdmDataObject
+    Partial Friend MustInherit Class EdmDataObject
         Implements IEdmObject5
 
         Protected ReadOnly _vault As EdmVault5
@@ -54,7 +54,7 @@ Namespace EPDM.Interop.epdm
         End Function
     End Class
 
-    Friend Class EdmUser
+    Partial Friend Class EdmUser
         Inherits EdmDataObject
         Implements IEdmUser10
 
@@ -114,7 +114,7 @@ Namespace EPDM.Interop.epdm
         End Sub
     End Class
 
-    Friend Class EdmUserGroup
+    Partial Friend Class EdmUserGroup
         Inherits EdmDataObject
         Implements IEdmUserGroup7
 
@@ -143,7 +143,7 @@ Namespace EPDM.Interop.epdm
         End Function
     End Class
 
-    Friend Class EdmState
+    Partial Friend Class EdmState
         Inherits EdmDataObject
         Implements IEdmState6
 
@@ -171,7 +171,7 @@ Namespace EPDM.Interop.epdm
         End Property
     End Class
 
-    Friend Class EdmWorkflow
+    Partial Friend Class EdmWorkflow
         Inherits EdmDataObject
         Implements IEdmWorkflow6
 
@@ -201,7 +201,7 @@ Namespace EPDM.Interop.epdm
     End Class
 
     ''' <summary>A named list of string pairs that the add-ins keep their settings in.</summary>
-    Friend Class EdmDictionary
+    Partial Friend Class EdmDictionary
         Inherits EdmDataObject
         Implements IEdmDictionary5
 
@@ -261,6 +261,11 @@ Namespace EPDM.Interop.epdm
         Public Function StringGetFirstPosition() As IEdmPos5 Implements IEdmDictionary5.StringGetFirstPosition
             Return New EdmPos(El.Elements("entry").Select(Function(x) CObj(New KeyValuePair(Of String, String)(CStr(x.Attribute("key")), x.Value))))
         End Function
+
+        ''' <summary>Reads the dictionary again from the data file, as another process may have changed it.</summary>
+        Public Sub Refresh() Implements IEdmDictionary5.Refresh
+            _vault.Store.ReloadIfChanged()
+        End Sub
 
         Public Sub StringGetNextAssoc(poPos As IEdmPos5, ByRef pbsKey As String, ByRef pbsValue As String) Implements IEdmDictionary5.StringGetNextAssoc
             Dim kv As KeyValuePair(Of String, String) = CType(CType(poPos, EdmPos).NextItem(), KeyValuePair(Of String, String))

@@ -3,7 +3,7 @@
 ' vault's data file and the files in the vault folder.
 Namespace EPDM.Interop.epdm
 
-    Friend Class EdmBatchGet
+    Partial Friend Class EdmBatchGet
         Implements IEdmBatchGet
 
         Private ReadOnly _vault As EdmVault5
@@ -44,7 +44,7 @@ Namespace EPDM.Interop.epdm
         End Sub
     End Class
 
-    Friend Class EdmBatchUnlock
+    Partial Friend Class EdmBatchUnlock
         Implements IEdmBatchUnlock
 
         Private ReadOnly _vault As EdmVault5
@@ -74,7 +74,7 @@ Namespace EPDM.Interop.epdm
         End Sub
     End Class
 
-    Friend Class EdmBatchAdd
+    Partial Friend Class EdmBatchAdd
         Implements IEdmBatchAdd
 
         Private ReadOnly _vault As EdmVault5
@@ -108,7 +108,7 @@ Namespace EPDM.Interop.epdm
         End Function
     End Class
 
-    Friend Class EdmBatchChangeState
+    Partial Friend Class EdmBatchChangeState
         Implements IEdmBatchChangeState4
 
         Private ReadOnly _vault As EdmVault5
@@ -151,7 +151,7 @@ Namespace EPDM.Interop.epdm
     End Class
 
     ''' <summary>The vault folder is the only local copy here, so clearing the cache keeps every file.</summary>
-    Friend Class EdmClearLocalCache
+    Partial Friend Class EdmClearLocalCache
         Implements IEdmClearLocalCache3
 
         Private ReadOnly _vault As EdmVault5
@@ -176,7 +176,7 @@ Namespace EPDM.Interop.epdm
         End Sub
     End Class
 
-    Friend Class EdmHistory
+    Partial Friend Class EdmHistory
         Implements IEdmHistory
 
         Private ReadOnly _vault As EdmVault5
@@ -213,7 +213,7 @@ Namespace EPDM.Interop.epdm
     End Class
 
     ''' <summary>Revision numbers: schemes in the data file, each with a format ("%1" etc.) and counters.</summary>
-    Friend Class EdmRevisionMgr
+    Partial Friend Class EdmRevisionMgr
         Implements IEdmRevisionMgr2
 
         Private ReadOnly _vault As EdmVault5
@@ -274,7 +274,7 @@ Namespace EPDM.Interop.epdm
         End Sub
     End Class
 
-    Friend Class EdmBomMgr
+    Partial Friend Class EdmBomMgr
         Implements IEdmBomMgr
 
         Private ReadOnly _vault As EdmVault5
@@ -289,7 +289,7 @@ Namespace EPDM.Interop.epdm
     End Class
 
     ''' <summary>A computed BOM: one row per file the file references, one column per layout column.</summary>
-    Friend Class EdmBom
+    Partial Friend Class EdmBom
         Implements EdmBomView
 
         Private ReadOnly _vault As EdmVault5
@@ -318,7 +318,7 @@ Namespace EPDM.Interop.epdm
         End Sub
     End Class
 
-    Friend Class EdmBomRow
+    Partial Friend Class EdmBomRow
         Implements EdmBomCell
 
         Private ReadOnly _vault As EdmVault5
@@ -355,7 +355,7 @@ Namespace EPDM.Interop.epdm
     End Class
 
     ''' <summary>A file template: running it creates the folders it lists in the current folder.</summary>
-    Friend Class EdmTemplate
+    Partial Friend Class EdmTemplate
         Implements IEdmTemplate53
 
         Private ReadOnly _vault As EdmVault5
@@ -382,7 +382,7 @@ Namespace EPDM.Interop.epdm
         End Function
     End Class
 
-    Friend Class EdmTemplateOutput
+    Partial Friend Class EdmTemplateOutput
         Implements EdmData
 
         Private ReadOnly _type As EdmDataType

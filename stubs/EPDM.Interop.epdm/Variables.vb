@@ -3,7 +3,7 @@
 ' update (IEdmBatchUpdate2), all kept in the vault's data file. "" and "@" both name the file itself.
 Namespace EPDM.Interop.epdm
 
-    Friend Class EdmVariable
+    Partial Friend Class EdmVariable
         Implements IEdmVariable5
 
         Private ReadOnly _vault As EdmVault5
@@ -123,7 +123,7 @@ Namespace EPDM.Interop.epdm
     End Module
 
     ''' <summary>The variables of one file; values set are kept until Flush writes them.</summary>
-    Friend Class EdmEnumeratorVariable
+    Partial Friend Class EdmEnumeratorVariable
         Implements IEdmEnumeratorVariable10
 
         Private ReadOnly _vault As EdmVault5
@@ -194,7 +194,7 @@ Namespace EPDM.Interop.epdm
         End Sub
     End Class
 
-    Friend Class EdmVariableValue
+    Partial Friend Class EdmVariableValue
         Implements IEdmVariableValue6
 
         Private ReadOnly _vault As EdmVault5
@@ -229,7 +229,7 @@ Namespace EPDM.Interop.epdm
     End Class
 
     ''' <summary>Variable values for many files, written together by CommitUpdate.</summary>
-    Friend Class EdmBatchUpdate
+    Partial Friend Class EdmBatchUpdate
         Implements IEdmBatchUpdate2
 
         Private ReadOnly _vault As EdmVault5

@@ -6,7 +6,7 @@ Imports System.Xml
 
 Namespace EPDM.Interop.epdm
 
-    Friend NotInheritable Class VaultStore
+    Partial Friend NotInheritable Class VaultStore
         Public Const DataFileName As String = "vault.pdm.xml"
         Private Shared ReadOnly _stores As New Dictionary(Of String, VaultStore)(StringComparer.OrdinalIgnoreCase)
 
