@@ -13,7 +13,7 @@ namespace EModelView
 [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
 [ClassInterface(ClassInterfaceType.None)]
 [ComSourceInterfaces("EModelView._IEModelViewControlEvents\0\0")]
-public class EModelNonVersionSpecificViewControlClass : IEModelViewControl, EModelNonVersionSpecificViewControl, _IEModelViewControlEvents_Event
+public partial class EModelNonVersionSpecificViewControlClass : IEModelViewControl, EModelNonVersionSpecificViewControl, _IEModelViewControlEvents_Event
 {
     /// <summary>
     /// Strings cross as BSTRs. A null managed string is sent as a null BSTR, and a returned BSTR is

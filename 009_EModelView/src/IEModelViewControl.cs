@@ -37,7 +37,7 @@ namespace EModelView
       void LoadXMLBuffer([In, MarshalAs(UnmanagedType.IDispatch)] object XMLDoc);
       [MethodImpl(MethodImplOptions.InternalCall)]
       [DispId(18)]
-      void Save([In, MarshalAs(UnmanagedType.BStr)] string SaveName, [In] bool SaveAs, [In, MarshalAs(UnmanagedType.BStr)] string CommandString);
+      void Save([In, MarshalAs(UnmanagedType.BStr)] string SaveName, [In] bool SaveAs, [In, MarshalAs(UnmanagedType.BStr)] string CommandString = "");
       [MethodImpl(MethodImplOptions.InternalCall)]
       [DispId(19)]
       [TypeLibFunc(64)]

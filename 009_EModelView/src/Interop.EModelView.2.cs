@@ -17,7 +17,7 @@ namespace EModelView
     [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.Guid("0DD2B893-45A4-473B-A464-82B578AAF383")]
     [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate | System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
-    public class EModelViewControlClass : 
+    public partial class EModelViewControlClass : 
         IEModelViewControl,
         EModelViewControl,
         _IEModelViewControlEvents_Event
