@@ -187,6 +187,38 @@ Namespace SolidWorks.Interop.sldworks
             End Get
         End Property
 
+        ''' <summary>True when the shown model's file was written after the drawing's.</summary>
+        Public Function IsModelOutOfDate() As Boolean
+            Dim name = GetReferencedModelName()
+            If name = "" OrElse Not IO.File.Exists(name) OrElse Not IO.File.Exists(drawing.File.Path) Then Return False
+            Return IO.File.GetLastWriteTimeUtc(name) > IO.File.GetLastWriteTimeUtc(drawing.File.Path)
+        End Function
+
+        Private Function Setting(name As String) As Integer
+            Return CInt(CadDocumentFile.Number(element, name))
+        End Function
+
+        Public Function GetDisplayMode2() As Integer
+            Return Setting("displayMode")
+        End Function
+
+        Public Function GetFacettedHlrDisplay() As Boolean
+            Return Setting("facetted") <> 0
+        End Function
+
+        Public Function GetDisplayEdgesInShadedMode() As Boolean
+            Return Setting("shadedEdges") <> 0
+        End Function
+
+        ''' <summary>Sets the view's display mode, facetted hidden-line display and shaded edges.</summary>
+        Public Function SetDisplayMode3(UseParent As Boolean, Mode As Integer, Facetted As Boolean, Edges As Boolean) As Boolean
+            If element Is Nothing Then Return False
+            element.SetAttributeValue("displayMode", Mode)
+            element.SetAttributeValue("facetted", If(Facetted, 1, 0))
+            element.SetAttributeValue("shadedEdges", If(Edges, 1, 0))
+            Return True
+        End Function
+
         ''' <summary>Tables placed in this view (the sheet's own view holds the sheet's tables);
         ''' Nothing when there are none.</summary>
         Public Function GetTableAnnotations() As Object

@@ -255,6 +255,19 @@ Namespace SolidWorks.Interop.sldworks
 
     Public Class AssemblyDoc
         Inherits ModelDoc2
+
+        ''' <summary>The components of the assembly (with TopOnly False, theirs too).</summary>
+        Public Function GetComponents(TopOnly As Boolean) As Object
+            Dim result As New List(Of Object)
+            Dim level = CType(CType(GetActiveConfiguration(), Configuration)?.GetRootComponent().GetChildren(), Object())
+            If level Is Nothing Then level = CType(New Component2(App, File.Path, Nothing, Nothing, File).GetChildren(), Object())
+            While level.Length > 0
+                result.AddRange(level)
+                If TopOnly Then Exit While
+                level = level.SelectMany(Function(c) CType(CType(c, Component2).GetChildren(), Object())).ToArray()
+            End While
+            Return result.ToArray()
+        End Function
     End Class
 
     Public Class ModelView
@@ -511,7 +524,7 @@ Namespace SolidWorks.Interop.sldworks
 
         ''' <summary>Packs the document and every document it references into the archive set by
         ''' SetSaveToName; one status per document (0 saved, 1 missing).</summary>
-        Public Function SavePackAndGo(PackAndGo As PackAndGo) As Object
+        Public Function SavePackAndGo(PackAndGo As PackAndGo) As Integer()
             Dim files As New List(Of String) From {doc.GetPathName()}
             files.AddRange(doc.File.AllReferences(True))
             Dim status(files.Count - 1) As Integer

@@ -190,6 +190,19 @@ Namespace SolidWorks.Interop.sldworks
             Return True
         End Function
 
+        Private ReadOnly stringLists As New Dictionary(Of Integer, String)
+
+        Public Function GetUserPreferenceStringListValue(UserPreferenceValue As Integer) As Object
+            Dim v As String = Nothing
+            If Not stringLists.TryGetValue(UserPreferenceValue, v) Then v = ""
+            Return v
+        End Function
+
+        Public Function SetUserPreferenceStringListValue(UserPreferenceValue As Integer, Value As Object) As Boolean
+            stringLists(UserPreferenceValue) = CStr(Value)
+            Return True
+        End Function
+
         Public Function GetUserPreferenceStringValue(UserPreferenceValue As Integer) As String
             Dim v As String = Nothing
             If Not strings.TryGetValue(UserPreferenceValue, v) Then v = ""

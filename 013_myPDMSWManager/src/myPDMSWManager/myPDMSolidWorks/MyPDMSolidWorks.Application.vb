@@ -12,7 +12,7 @@ Namespace myPDMSWManager.myPDMSolidWorks
 ''' documents, turning result codes into text, filling property lists and ending processes. The only
 ''' instance state is lstPIDOpen.
 ''' </summary>
-Class Application
+Public Class Application
 
 #Region "Properties"
 
