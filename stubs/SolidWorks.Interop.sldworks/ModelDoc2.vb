@@ -446,9 +446,9 @@ Namespace SolidWorks.Interop.sldworks
             Return doc.SetUserPreferenceToggle(UserPreferenceValue, Value)
         End Function
 
-        ''' <summary>Current value and its range (the stand-in has none: both bounds are the
-        ''' value); returns the value's unit option, 0.</summary>
-        Public Function GetUserPreferenceDoubleValueRange(UserPreferenceValue As Integer, ByRef CurrentValue As Double, ByRef MinValue As Double, ByRef MaxValue As Double) As Integer
+        ''' <summary>The lowest value, the current value and the highest value (the stand-in has
+        ''' no range: all three are the value); returns the option to set it back with, 0.</summary>
+        Public Function GetUserPreferenceDoubleValueRange(UserPreferenceValue As Integer, ByRef MinValue As Double, ByRef CurrentValue As Double, ByRef MaxValue As Double) As Integer
             CurrentValue = doc.DoubleValue(UserPreferenceValue)
             MinValue = CurrentValue
             MaxValue = CurrentValue
