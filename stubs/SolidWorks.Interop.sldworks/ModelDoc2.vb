@@ -5,7 +5,12 @@ Imports SolidWorks.Interop.swconst
 
 Namespace SolidWorks.Interop.sldworks
 
+    ''' <summary>The document's earlier interface; a ModelDoc2 is one.</summary>
+    Public MustInherit Class ModelDoc
+    End Class
+
     Public Class ModelDoc2
+        Inherits ModelDoc
 
         Friend App As SldWorks
         Friend File As CadDocumentFile
@@ -68,6 +73,20 @@ Namespace SolidWorks.Interop.sldworks
             Get
                 Return sketches
             End Get
+        End Property
+
+        Private Shared ReadOnly SummaryFields As String() = {"Title", "Subject", "Author", "Keywords", "Comments", "SavedBy", "CreateDate", "SaveDate", "CreateDate", "SaveDate"}
+
+        ''' <summary>Summary information by field: 0 title, 1 subject, 2 author, 3 keywords,
+        ''' 4 comments, 5 saved by, 6 and 8 creation date, 7 and 9 date saved.</summary>
+        Default Public Property SummaryInfo(FieldId As Integer) As String
+            Get
+                If FieldId < 0 OrElse FieldId >= SummaryFields.Length Then Return ""
+                Return File.SummaryValue(SummaryFields(FieldId))
+            End Get
+            Set(value As String)
+                If FieldId >= 0 AndAlso FieldId < 5 Then File.Summary.SetAttributeValue(SummaryFields(FieldId), value)
+            End Set
         End Property
 
         ' ---- custom properties; configuration "" is the file's own ----
