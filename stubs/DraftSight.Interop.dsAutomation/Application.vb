@@ -69,7 +69,7 @@ Namespace DraftSight.Interop.dsAutomation
 
         ''' <summary>Closes the document, saving it when asked.</summary>
         Public Sub CloseDocument(FileName As String, SaveChanges As Boolean)
-            Dim doc = documents.FirstOrDefault(Function(d) String.Equals(d.File.Path, IO.Path.GetFullPath(FileName), StringComparison.OrdinalIgnoreCase))
+            Dim doc = documents.FirstOrDefault(Function(d) String.Equals(d.File.Path, FileName, StringComparison.OrdinalIgnoreCase))
             If doc Is Nothing Then Return
             If SaveChanges Then doc.File.Save()
             documents.Remove(doc)
@@ -359,7 +359,7 @@ Namespace DraftSight.Interop.dsAutomation
             Dim notes = doc.SheetElements().Where(Function(s) names.Contains(CStr(s.Attribute("name")), StringComparer.OrdinalIgnoreCase)) _
                            .SelectMany(Function(s) s.Elements("Entity")).Select(Function(e) CStr(e.Attribute("text"))).Where(Function(t) Not String.IsNullOrEmpty(t))
             Try
-                CadPdf.WritePages(fileName, IO.Path.GetFileName(doc.File.Path), names, width, height, notes.ToList())
+                CadPdf.WritePages(fileName, CadDocumentFile.FileNameOf(doc.File.Path), names, width, height, notes.ToList())
                 Return True
             Catch ex As Exception
                 Return False

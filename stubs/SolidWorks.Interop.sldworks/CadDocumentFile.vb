@@ -40,11 +40,11 @@ Friend NotInheritable Class CadDocumentFile
         Catch ex As Exception
         End Try
         If root Is Nothing Then root = NewRoot()
-        Return New CadDocumentFile(System.IO.Path.GetFullPath(path), root)
+        Return New CadDocumentFile(path, root)
     End Function
 
     Public Shared Function Create(path As String) As CadDocumentFile
-        Return New CadDocumentFile(System.IO.Path.GetFullPath(path), NewRoot())
+        Return New CadDocumentFile(path, NewRoot())
     End Function
 
     Private Shared Function NewRoot() As XElement
@@ -60,9 +60,25 @@ Friend NotInheritable Class CadDocumentFile
         Summary.SetAttributeValue("SaveDate", DateTime.Now.ToString("s"))
         Summary.SetAttributeValue("SavedBy", Environment.UserName)
         If Summary.Attribute("CreateDate") Is Nothing Then Summary.SetAttributeValue("CreateDate", DateTime.Now.ToString("s"))
-        Dim dir = System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(target))
-        If Not Directory.Exists(dir) Then Directory.CreateDirectory(dir)
+        EnsureFolder(target)
         Root.Save(target)
+    End Sub
+
+    ''' <summary>The folder part of a path, written with '\' or '/' as the path is.</summary>
+    Public Shared Function Folder(path As String) As String
+        Dim i = path.LastIndexOfAny({"\"c, "/"c})
+        Return If(i < 0, "", path.Substring(0, i))
+    End Function
+
+    ''' <summary>The file name of a path written with '\' or '/'.</summary>
+    Public Shared Function FileNameOf(path As String) As String
+        Dim i = If(path, "").LastIndexOfAny({"\"c, "/"c})
+        Return If(path, "").Substring(i + 1)
+    End Function
+
+    Public Shared Sub EnsureFolder(target As String)
+        Dim dir = Folder(target)
+        If dir <> "" AndAlso Not Directory.Exists(dir) Then Directory.CreateDirectory(dir)
     End Sub
 
     ''' <summary>1 part, 2 assembly, 3 drawing, 0 unknown, by the file's extension.</summary>
@@ -203,15 +219,18 @@ Friend NotInheritable Class CadDocumentFile
 
     ' ---- references ----
     ''' <summary>Full paths of the referenced documents; a relative path is taken from this
-    ''' document's folder.</summary>
+    ''' document's folder, written with the separator of this document's path.</summary>
     Public Function References() As String()
         Return Root.Elements("Reference").Select(Function(e) FullReference(CStr(e.Attribute("path")))).ToArray()
     End Function
 
     Public Function FullReference(reference As String) As String
         If String.IsNullOrEmpty(reference) Then Return ""
-        If System.IO.Path.IsPathRooted(reference) Then Return reference
-        Return System.IO.Path.GetFullPath(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Path), reference))
+        If reference.StartsWith("/") OrElse reference.StartsWith("\") OrElse reference.Contains(":") Then Return reference
+        Dim dir = Folder(Path)
+        If dir = "" Then Return reference
+        Dim separator = If(Path.Contains("\"), "\", "/")
+        Return dir & separator & reference.Replace(If(separator = "\", "/", "\"), separator)
     End Function
 
     ''' <summary>Points the references whose file name or path is oldReference at newReference.</summary>
@@ -221,7 +240,7 @@ Friend NotInheritable Class CadDocumentFile
             Dim p = CStr(r.Attribute("path"))
             If String.Equals(p, oldReference, StringComparison.OrdinalIgnoreCase) OrElse
                String.Equals(FullReference(p), oldReference, StringComparison.OrdinalIgnoreCase) OrElse
-               String.Equals(System.IO.Path.GetFileName(p), System.IO.Path.GetFileName(oldReference), StringComparison.OrdinalIgnoreCase) Then
+               String.Equals(FileNameOf(p), FileNameOf(oldReference), StringComparison.OrdinalIgnoreCase) Then
                 r.SetAttributeValue("path", newReference)
                 done = True
             End If

@@ -43,8 +43,7 @@ Friend NotInheritable Class CadPdf
                     End If
                 End Using
             Next
-            Dim dir = System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(target))
-            If Not System.IO.Directory.Exists(dir) Then System.IO.Directory.CreateDirectory(dir)
+            CadDocumentFile.EnsureFolder(target)
             pdf.Save(target)
         End Using
     End Sub

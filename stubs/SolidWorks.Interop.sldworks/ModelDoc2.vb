@@ -42,7 +42,7 @@ Namespace SolidWorks.Interop.sldworks
         End Function
 
         Public Function GetTitle() As String
-            Return IO.Path.GetFileName(File.Path)
+            Return CadDocumentFile.FileNameOf(File.Path)
         End Function
 
         ''' <summary>swDocPART, swDocASSEMBLY or swDocDRAWING.</summary>
@@ -551,7 +551,7 @@ Namespace SolidWorks.Interop.sldworks
             Using zip = ZipFile.Open(PackAndGo.SaveToName, ZipArchiveMode.Create)
                 For i = 0 To files.Count - 1
                     If IO.File.Exists(files(i)) Then
-                        zip.CreateEntryFromFile(files(i), If(PackAndGo.FlattenToSingleFolder, IO.Path.GetFileName(files(i)), files(i).TrimStart("\"c, "/"c).Replace(":", "")))
+                        zip.CreateEntryFromFile(files(i), If(PackAndGo.FlattenToSingleFolder, CadDocumentFile.FileNameOf(files(i)), files(i).TrimStart("\"c, "/"c).Replace(":", "")))
                     Else
                         status(i) = 1
                     End If

@@ -55,8 +55,7 @@ Namespace SolidWorks.Interop.sldworks
         Friend Function Find(name As String) As ModelDoc2
             If String.IsNullOrEmpty(name) Then Return Nothing
             Return Documents.FirstOrDefault(Function(d) String.Equals(d.GetPathName(), name, StringComparison.OrdinalIgnoreCase) OrElse
-                                                        String.Equals(d.GetTitle(), name, StringComparison.OrdinalIgnoreCase) OrElse
-                                                        String.Equals(d.GetPathName(), IO.Path.GetFullPath(name), StringComparison.OrdinalIgnoreCase))
+                                                        String.Equals(d.GetTitle(), name, StringComparison.OrdinalIgnoreCase))
         End Function
 
         ''' <summary>Opens the document (or returns it when already open) and makes it active.
@@ -134,7 +133,7 @@ Namespace SolidWorks.Interop.sldworks
             If file Is Nothing Then Return Nothing
             Dim result As New List(Of String)
             For Each r In file.AllReferences(Traverseflag)
-                result.Add(IO.Path.GetFileName(r))
+                result.Add(CadDocumentFile.FileNameOf(r))
                 result.Add(r)
             Next
             Return result.ToArray()

@@ -159,7 +159,7 @@ Namespace SolidWorks.Interop.swdocumentmgr
         Friend Function Resolve(reference As String) As String
             If IO.File.Exists(reference) Then Return reference
             For Each p In Paths
-                Dim candidate = IO.Path.Combine(p, IO.Path.GetFileName(reference))
+                Dim candidate = IO.Path.Combine(p, CadDocumentFile.FileNameOf(reference))
                 If IO.File.Exists(candidate) Then Return candidate
             Next
             Return Nothing
@@ -422,11 +422,11 @@ Namespace SolidWorks.Interop.swdocumentmgr
             Dim result As New List(Of String)
             For Each folder In pSrcOption.Paths.Where(AddressOf IO.Directory.Exists)
                 For Each candidate In IO.Directory.GetFiles(folder)
-                    If CadDocumentFile.TypeOfName(candidate) = 0 OrElse String.Equals(IO.Path.GetFullPath(candidate), FullName, StringComparison.OrdinalIgnoreCase) Then Continue For
+                    If CadDocumentFile.TypeOfName(candidate) = 0 OrElse String.Equals(candidate, FullName, StringComparison.OrdinalIgnoreCase) Then Continue For
                     Dim other = CadDocumentFile.Load(candidate)
                     If other.References().Any(Function(r) String.Equals(r, FullName, StringComparison.OrdinalIgnoreCase) OrElse
-                                                          String.Equals(IO.Path.GetFileName(r), IO.Path.GetFileName(FullName), StringComparison.OrdinalIgnoreCase)) Then
-                        result.Add(IO.Path.GetFullPath(candidate))
+                                                          String.Equals(CadDocumentFile.FileNameOf(r), CadDocumentFile.FileNameOf(FullName), StringComparison.OrdinalIgnoreCase)) Then
+                        result.Add(candidate)
                     End If
                 Next
             Next
