@@ -861,7 +861,7 @@ Namespace Registrations
             Return False
         End Function
 
-        Friend Function GetArgument(ByVal _Argument As Args, Optional _MainWindow As MainWindow = Nothing) As String
+        Friend Function GetArgument(ByVal _Argument As Args, Optional _MainWindow As Object = Nothing) As String
             ' The first command-line entry is the program itself, so a length of 1 means there are
             ' no arguments to parse.
             Dim commandLineArgs As String() = System.Environment.GetCommandLineArgs
@@ -1164,14 +1164,7 @@ Namespace Registrations
                 ' After the licence window closes, the check runs again without blShowDialog, so
                 ' the dialog appears at most once per call.
                 If blShowDialog AndAlso ReturnValue = ValidityType.Failure Then
-                    Dim _mainWindow As New MainWindow(Me, True)
-                    _mainWindow.Editor = Editor
-                    _mainWindow.NameTools = ToolName
-                    _mainWindow.VersionTools = Version
-                    _mainWindow.MacAddressEPDM = _LocalePDMID
-                    _mainWindow.EPDMTools = True
-                    RG_GLOBAL.Library.LoadNLS(StringTable.LoadString131())
-                    _mainWindow.ShowDialog()
+                    ShowLicenseWindowPDM(Editor, ToolName, Version)
                     ShowFormLicenceInCheck = True
                     ' The retry's result is returned directly; the ShowFormLicenceInCheck flag
                     ' tells callers the window was shown.
@@ -1182,6 +1175,22 @@ Namespace Registrations
             End Try
             Return ReturnValue
         End Function
+
+        ''' <summary>
+        ''' The licence window of a PDM tool, shown modal. Kept apart from CheckToolPDM so that the
+        ''' check itself names no window type: where windows cannot be loaded, the failure to open
+        ''' one stays inside the check, which then refuses.
+        ''' </summary>
+        Private Sub ShowLicenseWindowPDM(ByVal Editor As String, ByVal ToolName As String, ByVal Version As String)
+            Dim _mainWindow As New MainWindow(Me, True)
+            _mainWindow.Editor = Editor
+            _mainWindow.NameTools = ToolName
+            _mainWindow.VersionTools = Version
+            _mainWindow.MacAddressEPDM = _LocalePDMID
+            _mainWindow.EPDMTools = True
+            RG_GLOBAL.Library.LoadNLS(StringTable.LoadString131())
+            _mainWindow.ShowDialog()
+        End Sub
 
         Friend Function GetSettingByToolName(_ToolName As String) As String
 
@@ -1507,6 +1516,28 @@ Namespace Registrations
         End Function
 
 
+        ''' <summary>
+        ''' The installed program whose install folder holds the given tool: its name, version,
+        ''' publisher and product code, or an empty list when none is registered.
+        ''' </summary>
+        Friend Function GetClient(ByVal _Path As String) As List(Of String)
+            Dim oClient As New List(Of String)
+            Try
+                Dim regkey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall", False)
+                If regkey Is Nothing Then Return oClient
+                For Each stProduct As String In regkey.GetSubKeyNames()
+                    Dim oProduct As RegistryKey = regkey.OpenSubKey(stProduct, False)
+                    Dim stFolder As String = CStr(oProduct.GetValue("InstallLocation", String.Empty))
+                    If stFolder <> String.Empty AndAlso _Path.StartsWith(stFolder, StringComparison.OrdinalIgnoreCase) Then
+                        oClient.AddRange({CStr(oProduct.GetValue("DisplayName", String.Empty)), CStr(oProduct.GetValue("DisplayVersion", String.Empty)), CStr(oProduct.GetValue("Publisher", String.Empty)), stProduct})
+                        Exit For
+                    End If
+                Next
+            Catch ex As System.Exception
+            End Try
+            Return oClient
+        End Function
+
         Public Shared Function CheckFile(_PathRegistration As String) As Boolean
             Dim ff As New System.IO.FileInfo(_PathRegistration)
             If ff Is Nothing Then Return False
@@ -1545,8 +1576,8 @@ Namespace Registrations
                 ' When connected, the stored setting must appear in the downloaded list; otherwise
                 ' the current SolidWorks serial is looked up in the same list.
                 If RG_GLOBAL.Library.IsConnected Then
-                    If String.IsNullOrEmpty(RG_GLOBAL.Functions.ReadSetting(StringTable.LoadString7()).Trim) Then Return False
-                    If CheckOnInternet().Contains(RG_GLOBAL.Functions.ReadSetting(StringTable.LoadString7())) Then Return True
+                    If String.IsNullOrEmpty(RG_GLOBAL.Functions.GetSettingByToolName(StringTable.LoadString7()).Trim) Then Return False
+                    If CheckOnInternet().Contains(RG_GLOBAL.Functions.GetSettingByToolName(StringTable.LoadString7())) Then Return True
                 Else
                     If Not String.IsNullOrEmpty(RG_GLOBAL.Library.GetSolidWorksSerial(False)) Then
                         If CheckOnInternet().Contains(RG_GLOBAL.Library.GetSolidWorksSerial(False)) Then Return True
