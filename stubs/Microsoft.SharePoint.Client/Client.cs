@@ -347,9 +347,10 @@ namespace Microsoft.SharePoint.Client
             return file;
         }
 
-        internal override void Refresh()
+        internal override void Refresh() => _folder.Refresh();
+
+        internal void Fill()
         {
-            _folder.Refresh();
             _files = Directory.GetFiles(Context.LocalPath(_folder.ServerRelativeUrl)).Where(f => !Path.GetFileName(f).StartsWith("."))
                 .Select(f => new File(Context, _folder.ServerRelativeUrl.TrimEnd('/') + "/" + Path.GetFileName(f))).ToList();
         }
@@ -381,9 +382,10 @@ namespace Microsoft.SharePoint.Client
             return f;
         }
 
-        internal override void Refresh()
+        internal override void Refresh() => _folder.Refresh();
+
+        internal void Fill()
         {
-            _folder.Refresh();
             _folders = Directory.GetDirectories(Context.LocalPath(_folder.ServerRelativeUrl)).Where(d => !Path.GetFileName(d).StartsWith("."))
                 .Select(d => new Folder(Context, _folder.ServerRelativeUrl.TrimEnd('/') + "/" + Path.GetFileName(d))).ToList();
         }
@@ -408,9 +410,12 @@ namespace Microsoft.SharePoint.Client
         public FolderCollection Folders { get; }
         public FileCollection Files { get; }
 
+        /// <summary>Reads the folder with its subfolders and files.</summary>
         internal override void Refresh()
         {
             if (!Exists) throw new ServerException("File Not Found.");
+            Folders.Fill();
+            Files.Fill();
         }
     }
 }
