@@ -33,7 +33,7 @@ Namespace EPDM.Interop.epdm
 
         Private Shared Sub RegisterView(name As String, root As String)
             Dim list As List(Of EdmViewInfo) = ReadViews()
-            list.RemoveAll(Function(v) String.Equals(v.mbsVaultName, name, StringComparison.OrdinalIgnoreCase))
+            list.RemoveAll(Function(v) String.Equals(v.mbsVaultName, name, StringComparison.OrdinalIgnoreCase) OrElse Not IO.Directory.Exists(v.mbsPath))
             list.Add(New EdmViewInfo With {.mbsVaultName = name, .mbsPath = root})
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(ViewsFile))
             IO.File.WriteAllLines(ViewsFile, list.Select(Function(v) v.mbsVaultName & "|" & v.mbsPath).ToArray())

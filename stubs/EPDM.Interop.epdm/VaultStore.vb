@@ -27,6 +27,8 @@ Namespace EPDM.Interop.epdm
                     st = New VaultStore(root)
                     st.Load()
                     _stores(root) = st
+                ElseIf Not IO.File.Exists(st.DataFile) Then
+                    st.Load()
                 Else
                     st.ReloadIfChanged()
                 End If
