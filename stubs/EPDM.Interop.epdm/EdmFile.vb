@@ -194,6 +194,7 @@ Namespace EPDM.Interop.epdm
                 e.SetAttributeValue("version", n)
                 e.Add(New XElement("version", New XAttribute("no", n), New XAttribute("user", user), New XAttribute("date", DateTime.Now.ToString("s")), New XAttribute("comment", If(bsComment, ""))))
             End If
+            If IO.File.Exists(path) Then Store.ReadCadData(e, path)
             ClearLock(e)
             Store.Save()
         End Sub

@@ -134,6 +134,7 @@ Namespace EPDM.Interop.epdm
             e.SetAttributeValue("lockedOn", Environment.MachineName)
             e.SetAttributeValue("stamp", IO.File.GetLastWriteTimeUtc(dest).Ticks)
             e.SetAttributeValue("added", "1")
+            Store.ReadCadData(e, dest)
             Store.Save()
             Return CInt(e.Attribute("id"))
         End Function

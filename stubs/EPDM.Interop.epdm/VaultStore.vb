@@ -183,9 +183,47 @@ Namespace EPDM.Interop.epdm
             Return e
         End Function
 
+        ''' <summary>
+        ''' Reads what the vault keeps of a CAD document when it is added or checked in: its
+        ''' configurations and the files of the vault it references (the CAD stand-in's XML file).
+        ''' User-defined references stay. Other files are left as they are.
+        ''' </summary>
+        Public Sub ReadCadData(fileEl As XElement, fullPath As String)
+            Select Case IO.Path.GetExtension(fullPath).ToLowerInvariant()
+                Case ".sldprt", ".sldasm", ".slddrw", ".dwg", ".dxf"
+                Case Else
+                    Return
+            End Select
+            Dim doc As XDocument
+            Try
+                doc = XDocument.Load(fullPath)
+            Catch ex As Exception
+                Return
+            End Try
+            If doc.Root Is Nothing OrElse doc.Root.Name.LocalName <> "CadDocument" Then Return
+            fileEl.Elements("configuration").Remove()
+            For Each c As XElement In doc.Root.Elements("Configuration")
+                fileEl.Add(New XElement("configuration", New XAttribute("name", If(CStr(c.Attribute("name")), ""))))
+            Next
+            fileEl.Elements("ref").Where(Function(r) r.Attribute("custom") Is Nothing).Remove()
+            Dim dir As String = IO.Path.GetDirectoryName(fullPath)
+            For Each r As XElement In doc.Root.Elements("Reference")
+                Dim p As String = If(CStr(r.Attribute("path")), "").Replace("\"c, IO.Path.DirectorySeparatorChar).Replace("/"c, IO.Path.DirectorySeparatorChar)
+                If p = "" Then Continue For
+                If Not IO.Path.IsPathRooted(p) Then p = IO.Path.Combine(dir, p)
+                Dim rel As String = RelPath(IO.Path.GetDirectoryName(p))
+                Dim folder As XElement = If(rel Is Nothing, Nothing, FolderElByRel(rel))
+                If folder Is Nothing Then Continue For
+                Dim child As XElement = FileElIn(CInt(folder.Attribute("id")), IO.Path.GetFileName(p))
+                If child Is Nothing Then Continue For
+                fileEl.Add(New XElement("ref", New XAttribute("file", CInt(child.Attribute("id"))), New XAttribute("folder", CInt(folder.Attribute("id"))), New XAttribute("cfg", If(CStr(r.Attribute("configuration")), ""))))
+            Next
+        End Sub
+
         ''' <summary>Brings folders and files that are on disk but not in the data into it (a plain folder becomes a vault).</summary>
         Public Sub Sync()
             Dim changed As Boolean = False
+            Dim added As New List(Of KeyValuePair(Of XElement, String))
             If FolderElByRel("") Is Nothing Then Section("folders").Add(New XElement("folder", New XAttribute("id", NextId()), New XAttribute("path", ""))) : changed = True
             For Each d As String In IO.Directory.GetDirectories(Root, "*", IO.SearchOption.AllDirectories)
                 Dim rel As String = RelPath(d)
@@ -196,8 +234,12 @@ Namespace EPDM.Interop.epdm
                 Dim folder As XElement = FolderElByRel(RelPath(IO.Path.GetDirectoryName(f)))
                 If folder Is Nothing Then Continue For
                 If FileElIn(CInt(folder.Attribute("id")), IO.Path.GetFileName(f)) Is Nothing Then
-                    AddFileRecord(CInt(folder.Attribute("id")), IO.Path.GetFileName(f), Nothing) : changed = True
+                    added.Add(New KeyValuePair(Of XElement, String)(AddFileRecord(CInt(folder.Attribute("id")), IO.Path.GetFileName(f), Nothing), f))
+                    changed = True
                 End If
+            Next
+            For Each a As KeyValuePair(Of XElement, String) In added
+                ReadCadData(a.Key, a.Value)
             Next
             If changed Then Save()
         End Sub
