@@ -185,7 +185,8 @@ Namespace EPDM.Interop.epdm
 
         ''' <summary>
         ''' Reads what the vault keeps of a CAD document when it is added or checked in: its
-        ''' configurations and the files of the vault it references (the CAD stand-in's XML file).
+        ''' configurations, the files of the vault it references and the values of its mapped
+        ''' custom properties (the CAD stand-in's XML file).
         ''' User-defined references stay. Other files are left as they are.
         ''' </summary>
         Public Sub ReadCadData(fileEl As XElement, fullPath As String)
@@ -204,7 +205,9 @@ Namespace EPDM.Interop.epdm
             fileEl.Elements("configuration").Remove()
             For Each c As XElement In doc.Root.Elements("Configuration")
                 fileEl.Add(New XElement("configuration", New XAttribute("name", If(CStr(c.Attribute("name")), ""))))
+                ReadProperties(fileEl, c, CStr(c.Attribute("name")))
             Next
+            ReadProperties(fileEl, doc.Root.Element("Properties"), "@")
             fileEl.Elements("ref").Where(Function(r) r.Attribute("custom") Is Nothing).Remove()
             Dim dir As String = IO.Path.GetDirectoryName(fullPath)
             For Each r As XElement In doc.Root.Elements("Reference")
@@ -217,6 +220,19 @@ Namespace EPDM.Interop.epdm
                 Dim child As XElement = FileElIn(CInt(folder.Attribute("id")), IO.Path.GetFileName(p))
                 If child Is Nothing Then Continue For
                 fileEl.Add(New XElement("ref", New XAttribute("file", CInt(child.Attribute("id"))), New XAttribute("folder", CInt(folder.Attribute("id"))), New XAttribute("cfg", If(CStr(r.Attribute("configuration")), ""))))
+            Next
+        End Sub
+
+        ''' <summary>A custom property whose name is a variable of the vault sets that variable (the vault's mapping).</summary>
+        Private Sub ReadProperties(fileEl As XElement, holder As XElement, cfg As String)
+            If holder Is Nothing Then Return
+            For Each prop As XElement In holder.Elements("Property")
+                Dim name As String = CStr(prop.Attribute("name"))
+                If String.IsNullOrEmpty(name) OrElse VariableEl(name) Is Nothing Then Continue For
+                Try
+                    VarValues.Write(Me, fileEl, name, cfg, If(CStr(prop.Attribute("value")), ""))
+                Catch ex As COMException
+                End Try
             Next
         End Sub
 
