@@ -307,7 +307,8 @@ Namespace EPDM.Interop.epdm
             Else
                 path = Store.Root
             End If
-            Process.Start(If(IO.Directory.Exists(path), path, IO.Path.GetDirectoryName(path)))
+            ' The host's file explorer is not rebuilt: the folder is only checked.
+            If Not IO.Directory.Exists(If(IO.Directory.Exists(path), path, IO.Path.GetDirectoryName(path))) Then Throw New COMException("The folder of '" & path & "' does not exist.", &H80040000 Or 17)
         End Sub
 
         Public Function CreateCardViewEx2(ByRef poParams As EdmCardViewParams, poCallback As IEdmCardViewCallback6) As IEdmCardView63 Implements IEdmVault5.CreateCardViewEx2

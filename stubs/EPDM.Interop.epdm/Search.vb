@@ -72,7 +72,9 @@ Namespace EPDM.Interop.epdm
             _vault.CheckLoggedIn()
             Dim st As VaultStore = _vault.Store
             Dim startId As Integer = If(StartFolderID = 0, _vault.RootFolderID, StartFolderID)
-            Dim startRel As String = CStr(st.FolderEl(startId).Attribute("path"))
+            Dim startEl As XElement = st.FolderEl(startId)
+            If startEl Is Nothing Then Throw EdmVault5.NotFound("folder", startId)
+            Dim startRel As String = CStr(startEl.Attribute("path"))
             Dim folders As List(Of XElement) = st.Section("folders").Elements("folder").Where(Function(f)
                                                                                                   Dim p As String = CStr(f.Attribute("path"))
                                                                                                   If CInt(f.Attribute("id")) = startId Then Return True
