@@ -66,103 +66,119 @@ Namespace EPDM.Interop.epdm
         Implements IEdmTaskInstance
 
         Private ReadOnly _vault As EdmVault5
-        Private ReadOnly _task As XElement
-        Private ReadOnly _run As XElement
+        Private ReadOnly _taskId As Integer
+        Private ReadOnly _runId As Integer
 
-        ''' <summary>The task of this name in the vault (created when missing) and a new run of it.</summary>
-        Public Sub New(vault As IEdmVault5, taskName As String)
+        ''' <summary>The task of this name in the vault (created when missing) and a new run of it; without a run, the task's settings.</summary>
+        Public Sub New(vault As IEdmVault5, taskName As String, Optional newRun As Boolean = True)
             _vault = CType(vault, EdmVault5)
             _vault.CheckLoggedIn()
             Dim st As VaultStore = _vault.Store
-            _task = st.Section("tasks").Elements("task").FirstOrDefault(Function(t) String.Equals(CStr(t.Attribute("name")), taskName, StringComparison.OrdinalIgnoreCase))
-            If _task Is Nothing Then
-                _task = New XElement("task", New XAttribute("id", st.NextId()), New XAttribute("name", taskName), New XAttribute("flags", 0))
-                st.Section("tasks").Add(_task)
+            Dim task As XElement = st.Section("tasks").Elements("task").FirstOrDefault(Function(t) String.Equals(CStr(t.Attribute("name")), taskName, StringComparison.OrdinalIgnoreCase))
+            If task Is Nothing Then
+                task = New XElement("task", New XAttribute("id", st.NextId()), New XAttribute("name", taskName), New XAttribute("flags", 0))
+                st.Section("tasks").Add(task)
             End If
-            _run = New XElement("run", New XAttribute("id", st.NextId()), New XAttribute("status", CInt(EdmTaskStatus.EdmTaskStat_Running)), New XAttribute("user", _vault.UserId))
-            _task.Add(_run)
+            _taskId = CInt(task.Attribute("id"))
+            If newRun Then
+                _runId = st.NextId()
+                task.Add(New XElement("run", New XAttribute("id", _runId), New XAttribute("status", CInt(EdmTaskStatus.EdmTaskStat_Running)), New XAttribute("user", _vault.UserId)))
+            End If
             st.Save()
         End Sub
 
-        ''' <summary>The files of the run, queued by RunTask or given by the host.</summary>
-        Public ReadOnly Property RunElement As XElement
+        ''' <summary>The task and its run, found again in the data each time (another process may have saved it).</summary>
+        Private ReadOnly Property TaskEl As XElement
             Get
-                Return _run
+                _vault.Store.ReloadIfChanged()
+                Return _vault.Store.Section("tasks").Elements("task").First(Function(t) CInt(t.Attribute("id")) = _taskId)
+            End Get
+        End Property
+
+        Private ReadOnly Property RunEl As XElement
+            Get
+                If _runId = 0 Then Return Nothing
+                Return TaskEl.Elements("run").FirstOrDefault(Function(r) CInt(r.Attribute("id")) = _runId)
             End Get
         End Property
 
         Public Property TaskName As String Implements IEdmTaskProperties.TaskName
             Get
-                Return CStr(_task.Attribute("name"))
+                Return CStr(TaskEl.Attribute("name"))
             End Get
             Set(value As String)
-                _task.SetAttributeValue("name", value)
+                TaskEl.SetAttributeValue("name", value)
                 _vault.Store.Save()
             End Set
         End Property
 
         Public Property TaskFlags As Integer Implements IEdmTaskProperties.TaskFlags
             Get
-                Return CInt(_task.Attribute("flags"))
+                Return CInt(TaskEl.Attribute("flags"))
             End Get
             Set(value As Integer)
-                _task.SetAttributeValue("flags", value)
+                TaskEl.SetAttributeValue("flags", value)
                 _vault.Store.Save()
             End Set
         End Property
 
         ''' <summary>A value of this run, else the task's setting of that name.</summary>
         Public Function GetValEx(bsValName As String) As Object Implements IEdmTaskProperties.GetValEx
-            Dim v As XElement = _run.Elements("val").FirstOrDefault(Function(x) CStr(x.Attribute("name")) = bsValName)
-            If v Is Nothing Then v = _task.Elements("val").FirstOrDefault(Function(x) CStr(x.Attribute("name")) = bsValName)
+            Dim v As XElement = If(RunEl Is Nothing, Nothing, RunEl.Elements("val").FirstOrDefault(Function(x) CStr(x.Attribute("name")) = bsValName))
+            If v Is Nothing Then v = TaskEl.Elements("val").FirstOrDefault(Function(x) CStr(x.Attribute("name")) = bsValName)
             Return If(v Is Nothing, Nothing, CObj(v.Value))
         End Function
 
+        ''' <summary>A value of this run, or a setting of the task when there is no run.</summary>
         Public Sub SetValEx(bsValName As String, oValue As Object) Implements IEdmTaskProperties.SetValEx
-            Dim v As XElement = _run.Elements("val").FirstOrDefault(Function(x) CStr(x.Attribute("name")) = bsValName)
+            Dim holder As XElement = If(RunEl, TaskEl)
+            Dim v As XElement = holder.Elements("val").FirstOrDefault(Function(x) CStr(x.Attribute("name")) = bsValName)
             If v Is Nothing Then
                 v = New XElement("val", New XAttribute("name", bsValName))
-                _run.Add(v)
+                holder.Add(v)
             End If
             v.Value = If(oValue Is Nothing, "", CStr(oValue))
             _vault.Store.Save()
         End Sub
 
         Public Sub SetMenuCmds(ByRef ppoCmds() As EdmTaskMenuCmd) Implements IEdmTaskProperties.SetMenuCmds
-            _task.Elements("menu").Remove()
+            TaskEl.Elements("menu").Remove()
             If ppoCmds IsNot Nothing Then
                 For Each c As EdmTaskMenuCmd In ppoCmds
-                    _task.Add(New XElement("menu", New XAttribute("id", c.mlCmdID), New XAttribute("text", If(c.mbsMenuString, "")), New XAttribute("flags", c.mlEdmMenuFlags)))
+                    TaskEl.Add(New XElement("menu", New XAttribute("id", c.mlCmdID), New XAttribute("text", If(c.mbsMenuString, "")), New XAttribute("flags", c.mlEdmMenuFlags)))
                 Next
             End If
             _vault.Store.Save()
         End Sub
 
         Public Sub SetSetupPages(ByRef ppoPages() As EdmTaskSetupPage) Implements IEdmTaskProperties.SetSetupPages
-            _task.SetAttributeValue("pages", If(ppoPages Is Nothing, 0, ppoPages.Length))
+            TaskEl.SetAttributeValue("pages", If(ppoPages Is Nothing, 0, ppoPages.Length))
             _vault.Store.Save()
         End Sub
 
         Public Function GetStatus() As EdmTaskStatus Implements IEdmTaskInstance.GetStatus
-            _vault.Store.ReloadIfChanged()
-            Return CType(CInt(_run.Attribute("status")), EdmTaskStatus)
+            If RunEl Is Nothing Then Return EdmTaskStatus.EdmTaskStat_Unknown
+            Return CType(CInt(RunEl.Attribute("status")), EdmTaskStatus)
         End Function
 
         Public Sub SetStatus(eStatus As EdmTaskStatus, Optional hRes As Integer = 0, Optional bsCustomMsg As String = "", Optional oNotificationAttachments As Object = Nothing, Optional bsExtraNotificationMsg As String = "") Implements IEdmTaskInstance.SetStatus
-            _run.SetAttributeValue("status", CInt(eStatus))
-            _run.SetAttributeValue("result", hRes)
-            _run.SetAttributeValue("message", If(bsCustomMsg, ""))
+            If RunEl Is Nothing Then Throw New COMException("The task '" & TaskName & "' is not running.", &H80040000 Or 18)
+            RunEl.SetAttributeValue("status", CInt(eStatus))
+            RunEl.SetAttributeValue("result", hRes)
+            RunEl.SetAttributeValue("message", If(bsCustomMsg, ""))
             _vault.Store.Save()
         End Sub
 
         Public Sub SetProgressRange(lMax As Integer, lPos As Integer, bsDocStr As String) Implements IEdmTaskInstance.SetProgressRange
-            _run.SetAttributeValue("progressMax", lMax)
+            If RunEl Is Nothing Then Throw New COMException("The task '" & TaskName & "' is not running.", &H80040000 Or 18)
+            RunEl.SetAttributeValue("progressMax", lMax)
             SetProgressPos(lPos, bsDocStr)
         End Sub
 
         Public Sub SetProgressPos(lPos As Integer, bsDocStr As String) Implements IEdmTaskInstance.SetProgressPos
-            _run.SetAttributeValue("progress", lPos)
-            _run.SetAttributeValue("progressText", If(bsDocStr, ""))
+            If RunEl Is Nothing Then Throw New COMException("The task '" & TaskName & "' is not running.", &H80040000 Or 18)
+            RunEl.SetAttributeValue("progress", lPos)
+            RunEl.SetAttributeValue("progressText", If(bsDocStr, ""))
             _vault.Store.Save()
         End Sub
     End Class

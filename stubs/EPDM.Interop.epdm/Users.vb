@@ -228,7 +228,7 @@ Namespace EPDM.Interop.epdm
 
         Public Function StringGetAt(bsKey As String, <Out> ByRef pbsRetValue As String) As Boolean Implements IEdmDictionary5.StringGetAt
             Dim x As XElement = Entry(El, bsKey)
-            pbsRetValue = If(x Is Nothing, Nothing, x.Value)
+            pbsRetValue = If(x Is Nothing, "", x.Value)
             Return x IsNot Nothing
         End Function
 
