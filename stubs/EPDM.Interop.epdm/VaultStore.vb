@@ -2,6 +2,25 @@
 ' (vault.pdm.xml) holds the ids of the folders and files on disk, versions, check-outs,
 ' variable values per file/configuration/version, workflows and states, users and groups,
 ' dictionaries, references, cards, tasks and messages. Every change is written back at once.
+'
+' <vault name="" nextId="" defaultUser="Admin" [language="9"]>
+'   <users><user id name fullName initials email password [data]/></users>
+'   <groups><group id name><member id/></group></groups>
+'   <workflows><workflow id name><state id name/><transition id name from to/></workflow></workflows>
+'   <variables><variable id name type="1 text|2 int|3 float|4 date" flags/></variables>
+'   <cards><card id name extensions="txt;sldprt|.|*"><control id name type variable/></card></cards>
+'   <folders><folder id path="sub\folder"/></folders>
+'   <files><file id name state version revision [lockedBy lockedIn lockedOn] [deleted]>
+'     <in folder/> <version no user date comment/> <event type="state" .../>
+'     <var name cfg="@|configuration" ver>value</var> <ref file folder cfg [custom]/> <configuration name/>
+'   </file></files>
+'   <dictionaries><dictionary id name><entry key>value</entry></dictionary></dictionaries>
+'   <tasks><task id name flags><val name>..</val><menu/><run id status user>..</run></task></tasks>
+'   <messages/> <permissions><permission owner folder rights/></permissions>
+'   <revisions><scheme id name format="%1"><component id name data flags/></scheme></revisions>
+'   <boms><layout id name><column caption variable type/></layout></boms>
+'   <templates><template name><folder path/></template></templates>
+' </vault>
 Imports System.Xml
 
 Namespace EPDM.Interop.epdm
