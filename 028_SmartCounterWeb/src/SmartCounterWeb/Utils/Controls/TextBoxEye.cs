@@ -23,6 +23,13 @@ namespace SmartCounterWeb.Utils.Controls
             set { maskChar = value; base.PasswordChar = showPassword ? '\0' : value; }
         }
 
+        /// <summary>False hides the eye button, so the text stays as ShowPassword leaves it.</summary>
+        public bool ToggleEnabled
+        {
+            get => eye.Visible;
+            set => eye.Visible = value;
+        }
+
         public bool ShowPassword
         {
             get => showPassword;
