@@ -20,10 +20,10 @@ Public Class WinFormPDMMessageNotificationService
                 Exit Sub
             End If
             AddHandler service.ShowPopupMail, AddressOf OnShowPopupMail
-            Dim options As PDMMessageOptions = service.GetOptions()
+            Dim options As Options = service.GetOptions()
             Dim popMessage As String = ""
             Select Case options.NotificationType
-                Case NotificationType.EPDM
+                Case NotificationType.PDM
                     service.SendPdmNotification(msgModelId, fps, sendMode, edmUsers, edmGroups, popMessage)
                 Case NotificationType.EMAIL
                     service.SendEmailNotification(msgModelId, fps, sendMode, recipients, edmUsers, edmGroups, popMessage, lstAttachments)
