@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 Imports System.Runtime.InteropServices.ComTypes
 
-Module mldGetSW
+Public Module mldGetSW
 
     <DllImport("ole32.dll")>
     Public Function CreateItemMoniker(<MarshalAs(UnmanagedType.LPWStr)> ByVal lpszDelim As String, <MarshalAs(UnmanagedType.LPWStr)> ByVal lpszItem As String, ByRef ppmk As IMoniker) As Integer
@@ -16,7 +16,7 @@ Module mldGetSW
     ''' <param name="oProcessSW"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Friend Function GetSWSession(ByRef oProcessSW As Process) As Object
+    Public Function GetSWSession(ByRef oProcessSW As Process) As Object
         Try
             Dim lpszDelim As String = Nothing
             ' The session is looked up in the running object table under this name; process id

@@ -10,7 +10,7 @@ Public Class Drawing
     ''' Makes the first sheet in GetSheetNames order the active one. If the drawing has no sheet
     ''' names, index 0 fails, the error is logged and the active sheet stays as it was.
     ''' </summary>
-    Public Sub ActivateFirstSheet(ByRef swDraw As SolidWorks.Interop.sldworks.DrawingDoc)
+    Public Sub ActivateFirstSheet(ByRef swDraw As Global.SolidWorks.Interop.sldworks.DrawingDoc)
 
         Try
 
@@ -28,7 +28,7 @@ Public Class Drawing
     ''' above the count returns Nothing and leaves the active sheet unchanged. Zero or a negative
     ''' number fails on the array index and also returns Nothing.
     ''' </summary>
-    Public Function ActivateSheet(ByRef swDraw As SolidWorks.Interop.sldworks.DrawingDoc, ByRef inCpte As Integer) As SolidWorks.Interop.sldworks.Sheet
+    Public Function ActivateSheet(ByRef swDraw As Global.SolidWorks.Interop.sldworks.DrawingDoc, ByRef inCpte As Integer) As Global.SolidWorks.Interop.sldworks.Sheet
 
         Try
 
@@ -40,7 +40,7 @@ Public Class Drawing
 
             Dim actSht As String = CStr(myListSheets(inCpte - 1))
             swDraw.ActivateSheet(actSht)
-            Return CType(swDraw.GetCurrentSheet(), SolidWorks.Interop.sldworks.Sheet)
+            Return CType(swDraw.GetCurrentSheet(), Global.SolidWorks.Interop.sldworks.Sheet)
         Catch ex As Exception
             rd_Global.GetRDStandard.myCAD_WriteErrInLog(ex, Err)
             Return Nothing
@@ -52,12 +52,12 @@ Public Class Drawing
     ''' Advances the active sheet and returns it, or returns Nothing once there is no further sheet.
     ''' The caller sees the change of active sheet as a side effect.
     ''' </summary>
-    Public Function GetNextSheet(ByRef swDraw As SolidWorks.Interop.sldworks.DrawingDoc) As SolidWorks.Interop.sldworks.Sheet
+    Public Function GetNextSheet(ByRef swDraw As Global.SolidWorks.Interop.sldworks.DrawingDoc) As Global.SolidWorks.Interop.sldworks.Sheet
 
         Try
 
-            Dim nextSheet As SolidWorks.Interop.sldworks.Sheet
-            Dim actSheetName As String = CType(swDraw.GetCurrentSheet, SolidWorks.Interop.sldworks.Sheet).GetName
+            Dim nextSheet As Global.SolidWorks.Interop.sldworks.Sheet
+            Dim actSheetName As String = CType(swDraw.GetCurrentSheet, Global.SolidWorks.Interop.sldworks.Sheet).GetName
             swDraw.SheetNext()
             nextSheet = swDraw.GetCurrentSheet
             ' If SheetNext cannot move past the last sheet, the current sheet keeps its name, and
@@ -75,11 +75,11 @@ Public Class Drawing
     ''' opened silently if it is not loaded; the open status and warnings are read into locals and
     ''' not checked.
     ''' </summary>
-    Public Function GetReferencedViewDocument(ByVal g_swApp As SolidWorks.Interop.sldworks.SldWorks, ByVal swView As SolidWorks.Interop.sldworks.View) As SolidWorks.Interop.sldworks.ModelDoc2
+    Public Function GetReferencedViewDocument(ByVal g_swApp As Global.SolidWorks.Interop.sldworks.SldWorks, ByVal swView As Global.SolidWorks.Interop.sldworks.View) As Global.SolidWorks.Interop.sldworks.ModelDoc2
 
         Try
 
-            Dim swDocLoc As SolidWorks.Interop.sldworks.ModelDoc2 = swView.ReferencedDocument
+            Dim swDocLoc As Global.SolidWorks.Interop.sldworks.ModelDoc2 = swView.ReferencedDocument
             Dim stConfiguration As String = swView.ReferencedConfiguration
             If (swDocLoc Is Nothing) Then
 
@@ -94,9 +94,9 @@ Public Class Drawing
                 Dim longstatus As Integer = -1, longwarnings As Integer = -1
                 Select Case stExt
                     Case "PRT"
-                        swDocLoc = g_swApp.OpenDoc6(stFileName, SolidWorks.Interop.swconst.swDocumentTypes_e.swDocPART, SolidWorks.Interop.swconst.swOpenDocOptions_e.swOpenDocOptions_Silent, stConfiguration, longstatus, longwarnings)
+                        swDocLoc = g_swApp.OpenDoc6(stFileName, Global.SolidWorks.Interop.swconst.swDocumentTypes_e.swDocPART, Global.SolidWorks.Interop.swconst.swOpenDocOptions_e.swOpenDocOptions_Silent, stConfiguration, longstatus, longwarnings)
                     Case "ASM"
-                        swDocLoc = g_swApp.OpenDoc6(stFileName, SolidWorks.Interop.swconst.swDocumentTypes_e.swDocASSEMBLY, SolidWorks.Interop.swconst.swOpenDocOptions_e.swOpenDocOptions_Silent, stConfiguration, longstatus, longwarnings)
+                        swDocLoc = g_swApp.OpenDoc6(stFileName, Global.SolidWorks.Interop.swconst.swDocumentTypes_e.swDocASSEMBLY, Global.SolidWorks.Interop.swconst.swOpenDocOptions_e.swOpenDocOptions_Silent, stConfiguration, longstatus, longwarnings)
                 End Select
 
 
@@ -118,12 +118,12 @@ Public Class Drawing
     ''' Returns the model of the first drawing view on the active sheet and writes its configuration
     ''' to stConfiguration. When Nothing is returned, stConfiguration is left untouched.
     ''' </summary>
-    Public Function GetReferencedDrawDocument(ByVal g_swApp As SolidWorks.Interop.sldworks.SldWorks, ByVal swDraw As SolidWorks.Interop.sldworks.DrawingDoc, ByRef stConfiguration As String) As SolidWorks.Interop.sldworks.ModelDoc2
-        Dim swDocLoc As SolidWorks.Interop.sldworks.ModelDoc2
+    Public Function GetReferencedDrawDocument(ByVal g_swApp As Global.SolidWorks.Interop.sldworks.SldWorks, ByVal swDraw As Global.SolidWorks.Interop.sldworks.DrawingDoc, ByRef stConfiguration As String) As Global.SolidWorks.Interop.sldworks.ModelDoc2
+        Dim swDocLoc As Global.SolidWorks.Interop.sldworks.ModelDoc2
 
         Try
 
-            Dim firstView As SolidWorks.Interop.sldworks.View = swDraw.GetFirstView
+            Dim firstView As Global.SolidWorks.Interop.sldworks.View = swDraw.GetFirstView
             ' GetFirstView yields the sheet itself, so the model views start at the next one. A
             ' sheet without views returns Nothing.
             firstView = firstView.GetNextView
@@ -151,28 +151,28 @@ Public Class Drawing
     ''' full path, so a model shown in several views is added only once. Models that are not loaded
     ''' are opened along the way.
     ''' </summary>
-    Public Function GetAllReferencedDrawDocument(ByVal g_swApp As SolidWorks.Interop.sldworks.SldWorks, ByVal swDraw As SolidWorks.Interop.sldworks.DrawingDoc) As Collection
+    Public Function GetAllReferencedDrawDocument(ByVal g_swApp As Global.SolidWorks.Interop.sldworks.SldWorks, ByVal swDraw As Global.SolidWorks.Interop.sldworks.DrawingDoc) As Collection
 
         Dim modelCollection As New Collection
         Try
 
             ' Save actual sheet
-            Dim actSheetName As String = CType(swDraw.GetCurrentSheet, SolidWorks.Interop.sldworks.Sheet).GetName
+            Dim actSheetName As String = CType(swDraw.GetCurrentSheet, Global.SolidWorks.Interop.sldworks.Sheet).GetName
             ' Walking the sheets changes the active sheet, which is why its name was saved first.
             ' An exception skips the restore below and leaves whichever sheet was reached active.
             ActivateFirstSheet(swDraw)
 
-            Dim nextSheet, actSheet As SolidWorks.Interop.sldworks.Sheet
+            Dim nextSheet, actSheet As Global.SolidWorks.Interop.sldworks.Sheet
             actSheet = swDraw.GetCurrentSheet
 
             Do
-                Dim firstView As SolidWorks.Interop.sldworks.View
+                Dim firstView As Global.SolidWorks.Interop.sldworks.View
                 firstView = swDraw.GetFirstView
 
                 Do
                     If (Not firstView Is Nothing) Then
 
-                        Dim currDoc As SolidWorks.Interop.sldworks.ModelDoc2
+                        Dim currDoc As Global.SolidWorks.Interop.sldworks.ModelDoc2
                         currDoc = GetReferencedViewDocument(g_swApp, firstView)
 
 
@@ -211,7 +211,7 @@ Public Class Drawing
     ''' other code is matched by width and height, each allowed stPrec either side of a nominal
     ''' figure.
     ''' </summary>
-    Public Function GetFormat(ByVal swSheet As SolidWorks.Interop.sldworks.Sheet) As SolidWorks.Interop.swconst.swDwgPaperSizes_e
+    Public Function GetFormat(ByVal swSheet As Global.SolidWorks.Interop.sldworks.Sheet) As Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e
         Dim iFormat As Double
 
         Try
@@ -232,17 +232,17 @@ Public Class Drawing
 
             Select Case formatsize
                 Case 6
-                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA4size
+                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA4size
                 Case 7
-                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA4sizeVertical
+                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA4sizeVertical
                 Case 8
-                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA3size
+                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA3size
                 Case 9
-                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA2size
+                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA2size
                 Case 10
-                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA1size
+                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA1size
                 Case 11
-                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA0size
+                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA0size
                 Case Else
 
                     ' Width is tested first. Width 296.5 with height 421 falls in the 297 and 420
@@ -251,17 +251,17 @@ Public Class Drawing
                     ' user-defined.
                     Select Case widthSize
                         Case 210 - stPrec To 210 + stPrec
-                            iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA4sizeVertical
+                            iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA4sizeVertical
 
                         Case 297 - stPrec To 297 + stPrec
 
                             Select Case heightSize
 
                                 Case 210 - stPrec To 210 + stPrec
-                                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA4size
+                                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA4size
 
                                 Case 420 - stPrec To 420 + stPrec
-                                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA3size
+                                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA3size
 
                             End Select
 
@@ -270,10 +270,10 @@ Public Class Drawing
                             Select Case heightSize
 
                                 Case 297 - stPrec To 297 + stPrec
-                                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA3size
+                                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA3size
 
                                 Case 594 - stPrec To 594 + stPrec
-                                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA2size
+                                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA2size
 
                             End Select
 
@@ -282,10 +282,10 @@ Public Class Drawing
                             Select Case heightSize
 
                                 Case 420 - stPrec To 420 + stPrec
-                                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA2size
+                                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA2size
 
                                 Case 840 - stPrec To 840 + stPrec
-                                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA1size
+                                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA1size
 
                             End Select
 
@@ -294,19 +294,19 @@ Public Class Drawing
                             Select Case heightSize
 
                                 Case 594 - stPrec To 594 + stPrec
-                                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA1size
+                                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA1size
 
                                 Case 1188 - stPrec To 1188 + stPrec
-                                    iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA0size
+                                    iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA0size
 
                             End Select
 
                         Case 1188 - stPrec To 1188 + stPrec
 
-                            iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA0size
+                            iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPaperA0size
 
                         Case Else
-                            iFormat = SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPapersUserDefined
+                            iFormat = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPapersUserDefined
                     End Select
             End Select
 
@@ -322,11 +322,11 @@ Public Class Drawing
     ''' Returns the last view in GetNextView order. The walk starts at the sheet itself, so a sheet
     ''' with no views returns that sheet view.
     ''' </summary>
-    Public Function GetLastView(ByVal swDraw As SolidWorks.Interop.sldworks.DrawingDoc) As SolidWorks.Interop.sldworks.View
+    Public Function GetLastView(ByVal swDraw As Global.SolidWorks.Interop.sldworks.DrawingDoc) As Global.SolidWorks.Interop.sldworks.View
 
-        Dim swLastView As SolidWorks.Interop.sldworks.View = Nothing
+        Dim swLastView As Global.SolidWorks.Interop.sldworks.View = Nothing
         Try
-            Dim swView As SolidWorks.Interop.sldworks.View
+            Dim swView As Global.SolidWorks.Interop.sldworks.View
             swView = swDraw.GetFirstView()
 
             Do
@@ -353,7 +353,7 @@ Public Class Drawing
     ''' Returns {width, height}, width first. A table with no rows or columns gives 0 for that
     ''' entry. For example, rows 0.004 and 0.006 high give a height of 0.01.
     ''' </summary>
-    Public Function GetTableAnnotationSize(ByRef swTable As SolidWorks.Interop.sldworks.TableAnnotation) As Double()
+    Public Function GetTableAnnotationSize(ByRef swTable As Global.SolidWorks.Interop.sldworks.TableAnnotation) As Double()
 
 
         Try
@@ -383,13 +383,13 @@ Public Class Drawing
     ''' Finds the drawing view whose outline contains the last pick point. swdoc must be a drawing;
     ''' any other document type fails the conversion and returns Nothing.
     ''' </summary>
-    Public Function Drawing_View_GetActiveViewByPickPoint(ByVal swdoc As SolidWorks.Interop.sldworks.ModelDoc2) As SolidWorks.Interop.sldworks.View
+    Public Function Drawing_View_GetActiveViewByPickPoint(ByVal swdoc As Global.SolidWorks.Interop.sldworks.ModelDoc2) As Global.SolidWorks.Interop.sldworks.View
         Try
             If (swdoc Is Nothing) Then Return Nothing
-            Dim swDraw As SolidWorks.Interop.sldworks.DrawingDoc = swdoc
+            Dim swDraw As Global.SolidWorks.Interop.sldworks.DrawingDoc = swdoc
             Dim vPickPt As Object = swDraw.GetInsertionPoint()
             Dim dPickPt As Double() = CType(vPickPt, Double())
-            Dim firstView As SolidWorks.Interop.sldworks.View = swDraw.GetFirstView()
+            Dim firstView As Global.SolidWorks.Interop.sldworks.View = swDraw.GetFirstView()
             Dim vOutline As Object
             Dim dOutline As Double()
 
@@ -423,21 +423,21 @@ Public Class Drawing
     ''' selected sheet. With stNewName empty, the method returns the sheet that was copied, not the
     ''' pasted copy.
     ''' </summary>
-    Public Function DuplicateSheet(ByVal swDraw As SolidWorks.Interop.sldworks.DrawingDoc, Optional swSheet As SolidWorks.Interop.sldworks.Sheet = Nothing, Optional stNewName As String = "") As SolidWorks.Interop.sldworks.Sheet
+    Public Function DuplicateSheet(ByVal swDraw As Global.SolidWorks.Interop.sldworks.DrawingDoc, Optional swSheet As Global.SolidWorks.Interop.sldworks.Sheet = Nothing, Optional stNewName As String = "") As Global.SolidWorks.Interop.sldworks.Sheet
 
         Try
             If (swSheet Is Nothing) Then
                 swSheet = swDraw.GetCurrentSheet
             End If
 
-            Dim swDoc As SolidWorks.Interop.sldworks.ModelDoc2 = swDraw
+            Dim swDoc As Global.SolidWorks.Interop.sldworks.ModelDoc2 = swDraw
 
             ' Clearing first leaves the sheet as the only selection, so EditCopy copies just that
             ' sheet and the paste position refers to it.
             swDoc.ClearSelection2(True)
             swDoc.Extension.SelectByID2(swSheet.GetName(), "SHEET", 0, 0, 0, False, 0, Nothing, 0)
             swDoc.EditCopy()
-            swDraw.PasteSheet(SolidWorks.Interop.swconst.swInsertOptions_e.swInsertOption_BeforeSelectedSheet, SolidWorks.Interop.swconst.swRenameOptions_e.swRenameOption_No)
+            swDraw.PasteSheet(Global.SolidWorks.Interop.swconst.swInsertOptions_e.swInsertOption_BeforeSelectedSheet, Global.SolidWorks.Interop.swconst.swRenameOptions_e.swRenameOption_No)
 
             If (stNewName <> "") Then
                 ' Relies on the pasted sheet being the active one after PasteSheet.
@@ -459,18 +459,18 @@ Public Class Drawing
     ''' Returns the number of tables passed to SaveAsText, or the count reached so far if an
     ''' exception occurs. The last sheet stays active afterwards.
     ''' </summary>
-    Public Function ExportBomTable(ByVal swDraw As SolidWorks.Interop.sldworks.DrawingDoc, ByVal stFolderName As String) As Integer
+    Public Function ExportBomTable(ByVal swDraw As Global.SolidWorks.Interop.sldworks.DrawingDoc, ByVal stFolderName As String) As Integer
         '
         ' This function allows to export BOM tables to .csv files by sheet
         '
         Dim iExportCount As Integer = 0
         Try
 
-            Dim swSheet As SolidWorks.Interop.sldworks.Sheet = Nothing
-            Dim swView As SolidWorks.Interop.sldworks.View = Nothing
+            Dim swSheet As Global.SolidWorks.Interop.sldworks.Sheet = Nothing
+            Dim swView As Global.SolidWorks.Interop.sldworks.View = Nothing
             Dim BOMTableNumber As Array
             Dim imageFilePath As String
-            Dim stDrawFileName As String = IO.Path.GetFileNameWithoutExtension(CType(swDraw, SolidWorks.Interop.sldworks.ModelDoc2).GetPathName())
+            Dim stDrawFileName As String = IO.Path.GetFileNameWithoutExtension(CType(swDraw, Global.SolidWorks.Interop.sldworks.ModelDoc2).GetPathName())
 
 
             For m As Integer = 1 To swDraw.GetSheetCount
@@ -489,7 +489,7 @@ Public Class Drawing
                     BOMTableNumber = swView.GetTableAnnotations()
 
                     If Not BOMTableNumber Is Nothing Then
-                        For Each swTable As SolidWorks.Interop.sldworks.TableAnnotation In BOMTableNumber
+                        For Each swTable As Global.SolidWorks.Interop.sldworks.TableAnnotation In BOMTableNumber
                             swTable.SaveAsText(String.Concat(imageFilePath, iCpt, ".csv"), ";")
                             iCpt += 1
                             iExportCount += 1
@@ -516,18 +516,18 @@ Public Class Drawing
     ''' Same export as ExportBomTable, but also appends each written CSV path to stCSVPathNames. The
     ''' caller must create that list beforehand; any entries already in it are kept.
     ''' </summary>
-    Public Function ExportBomTable2(ByVal swDraw As SolidWorks.Interop.sldworks.DrawingDoc, ByVal stFolderName As String, ByRef stCSVPathNames As ArrayList) As Integer
+    Public Function ExportBomTable2(ByVal swDraw As Global.SolidWorks.Interop.sldworks.DrawingDoc, ByVal stFolderName As String, ByRef stCSVPathNames As ArrayList) As Integer
         '
         ' This function allows to export BOM tables to .csv files by sheet
         ' stCSVPathNames receives the paths of the exported csv files
         Dim iExportCount As Integer = 0
         Try
 
-            Dim swSheet As SolidWorks.Interop.sldworks.Sheet = Nothing
-            Dim swView As SolidWorks.Interop.sldworks.View = Nothing
+            Dim swSheet As Global.SolidWorks.Interop.sldworks.Sheet = Nothing
+            Dim swView As Global.SolidWorks.Interop.sldworks.View = Nothing
             Dim BOMTableNumber As Array
             Dim imageFilePath As String
-            Dim stDrawFileName As String = IO.Path.GetFileNameWithoutExtension(CType(swDraw, SolidWorks.Interop.sldworks.ModelDoc2).GetPathName())
+            Dim stDrawFileName As String = IO.Path.GetFileNameWithoutExtension(CType(swDraw, Global.SolidWorks.Interop.sldworks.ModelDoc2).GetPathName())
 
             For m As Integer = 1 To swDraw.GetSheetCount
 
@@ -542,7 +542,7 @@ Public Class Drawing
                     BOMTableNumber = swView.GetTableAnnotations()
 
                     If Not BOMTableNumber Is Nothing Then
-                        For Each swTable As SolidWorks.Interop.sldworks.TableAnnotation In BOMTableNumber
+                        For Each swTable As Global.SolidWorks.Interop.sldworks.TableAnnotation In BOMTableNumber
                             Dim stCSVPath As String = String.Concat(imageFilePath, iCpt, ".csv")
                             swTable.SaveAsText(stCSVPath, ";")
                             ' Only files that exist after SaveAsText are listed, but every table

@@ -11,9 +11,9 @@ Public Class Feature
     ''' With several matches, the one nearest the end wins. An empty tree or no match returns
     ''' Nothing.
     ''' </summary>
-    Public Function GetFeatureByType(ByVal swDocLoc As SolidWorks.Interop.sldworks.ModelDoc2, ByVal strType As String) As SolidWorks.Interop.sldworks.Feature
+    Public Function GetFeatureByType(ByVal swDocLoc As Global.SolidWorks.Interop.sldworks.ModelDoc2, ByVal strType As String) As Global.SolidWorks.Interop.sldworks.Feature
 
-        Dim swFeat As SolidWorks.Interop.sldworks.Feature, iLoop As Integer
+        Dim swFeat As Global.SolidWorks.Interop.sldworks.Feature, iLoop As Integer
         Try
 
             For iLoop = 0 To swDocLoc.GetFeatureCount - 1
@@ -40,9 +40,9 @@ Public Class Feature
     ''' Returns a feature whose Name equals stName, scanning in reverse position order as
     ''' GetFeatureByType does. If no feature matches, it returns Nothing.
     ''' </summary>
-    Public Function GetFeatureByName(ByVal swDocLoc As SolidWorks.Interop.sldworks.ModelDoc2, ByVal stName As String) As SolidWorks.Interop.sldworks.Feature
+    Public Function GetFeatureByName(ByVal swDocLoc As Global.SolidWorks.Interop.sldworks.ModelDoc2, ByVal stName As String) As Global.SolidWorks.Interop.sldworks.Feature
 
-        Dim swFeat As SolidWorks.Interop.sldworks.Feature, iLoop As Integer
+        Dim swFeat As Global.SolidWorks.Interop.sldworks.Feature, iLoop As Integer
         Try
             For iLoop = 0 To swDocLoc.GetFeatureCount - 4
                 swFeat = swDocLoc.FeatureByPositionReverse(iLoop)
@@ -59,104 +59,104 @@ Public Class Feature
     ''' Turns a feature error code into a fixed English message. Any code without a case below gives
     ''' "Feature Error Unknown", and the method never throws.
     ''' </summary>
-    Public Function GetErrorFeature(ByVal inFeatureError As SolidWorks.Interop.swconst.swFeatureError_e, Optional stLanguage As String = "en") As String
+    Public Function GetErrorFeature(ByVal inFeatureError As Global.SolidWorks.Interop.swconst.swFeatureError_e, Optional stLanguage As String = "en") As String
 
 
         Select Case inFeatureError
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionBadGeometricConditions
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionBadGeometricConditions
                 Return "Feature Error Extrusion Bad Geometric Conditions"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionBossContourInvalid
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionBossContourInvalid
                 Return "Feature Error Extrusion Boss Contour Invalid"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionBossContourOpenAndClosed
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionBossContourOpenAndClosed
                 Return "Feature Error Extrusion Boss Contour Open And Closed"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionCutContourInvalid
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionCutContourInvalid
                 Return "Feature Error Extrusion Cut Contour Invalid"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionCutContourOpenAndClosed
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionCutContourOpenAndClosed
                 Return "Feature Error Extrusion Cut Contour Open And Closed"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionDisjoint
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionDisjoint
                 Return "Feature Error Extrusion Disjoint"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionNoEndFound
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionNoEndFound
                 Return "Feature Error Extrusion No End Found"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionOpenCutContourInvalid
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorExtrusionOpenCutContourInvalid
                 Return "Feature Error Extrusion Open Cut Contour Invalid"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFeatureDeprecated
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFeatureDeprecated
                 Return "Feature Error Feature Deprecated"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFeatureObsolete
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFeatureObsolete
                 Return "Feature Error Feature Obsolete"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletCannotExtend
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletCannotExtend
                 Return "Feature Error Fillet Cannot Extend"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletInvalidRadius
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletInvalidRadius
                 Return "Feature eError Fillet Invalid Radius"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletModelGeometry
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletModelGeometry
                 Return "Feature Error Fillet Model Geometry"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletNoEdge
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletNoEdge
                 Return "Feature Error Fillet No Edge"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletNoFace
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletNoFace
                 Return "Feature Error Fillet No Face"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletNoLoop
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletNoLoop
                 Return "Feature Error Fillet No Loop"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletRadiusEliminateElement
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletRadiusEliminateElement
                 Return "Feature Error Fillet Radius Eliminate Element"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletRadiusTooBig
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletRadiusTooBig
                 Return "Feature Error Fillet Radius Too Big"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletRadiusTooBig2
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletRadiusTooBig2
                 Return "Feature Error Fillet Radius Too Big2"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletRadiusTooSmall
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorFilletRadiusTooSmall
                 Return "Feature Error Fillet Radius Too Small"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateBroken
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateBroken
                 Return "Feature Error Mate Broken"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateDanglingGeometry
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateDanglingGeometry
                 Return "Feature Error Mate Dangling Geometry"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateEntityFailed
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateEntityFailed
                 Return "Feature Error Mate Entity Failed"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateEntityNotLinear
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateEntityNotLinear
                 Return "Feature Error Mate Entity Not Linear"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateFailedCreatingSurface
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateFailedCreatingSurface
                 Return "Feature Error Mate Failed Creating Surface"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateIlldefined
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateIlldefined
                 Return "Feature Error Mate Ill defined"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateInvalidEdge
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateInvalidEdge
                 Return "Feature Error Mate Invalid Edge"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateInvalidFace
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateInvalidFace
                 Return "Feature Error Mate Invalid Face"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateOverdefined
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateOverdefined
                 Return "Feature Error Mate Overdefined"
 
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateUnknownTangent
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorMateUnknownTangent
                 Return "Feature Error Mate Unknown Tangent"
 
             ' swFeatureErrorNone still produces a message, so a caller that only wants real errors
             ' must check the code before calling.
-            Case SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorNone
+            Case Global.SolidWorks.Interop.swconst.swFeatureError_e.swFeatureErrorNone
                 Return "Feature Error None"
 
             Case Else

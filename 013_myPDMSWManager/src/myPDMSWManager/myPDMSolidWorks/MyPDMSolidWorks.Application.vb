@@ -596,8 +596,8 @@ Public Class Application
             ' Setup key.
             Dim kayName As String = GetAllSolidWorksVersionInstalled()(0)
             swid = GetIDBySolidWorksVersion(kayName)
-            key = rd_Global.GetRDStandard(0).mcRegister.GetValue(clRegister.e_RootRegistry.HKCR2, "SldWorks.Application." & swid & "\CLSID")
-            lpath = rd_Global.GetRDStandard(0).mcRegister.GetValue(clRegister.e_RootRegistry.HKCR2, "CLSID\" & key & "\LocalServer32")
+            key = rd_Global.GetRDStandard(0).mcRegister.GetValue(clRegister.e_RootRegistry.ClassesRoot, "SldWorks.Application." & swid & "\CLSID", "")
+            lpath = rd_Global.GetRDStandard(0).mcRegister.GetValue(clRegister.e_RootRegistry.ClassesRoot, "CLSID\" & key & "\LocalServer32", "")
             If "".Equals(lpath) Then
                 Return Nothing
 
@@ -622,9 +622,9 @@ Public Class Application
         Dim Version As String
         Try
             For Each Version In allsolidworksversions
-                If rd_Global.GetRDStandard(0).mcRegister.KeyExist(clRegister.e_RootRegistry.HKLM, String.Format("Software\SolidWorks\SolidWorks {0}\Setup", Version)) Then
-                    Dim id As String = rd_Global.GetRDStandard(0).mcRegister.GetValue(clRegister.e_RootRegistry.HKCR2, "SldWorks.Application" & Version & "\CLSID")
-                    Dim lpath As String = rd_Global.GetRDStandard(0).mcRegister.GetValue(clRegister.e_RootRegistry.HKCR2, "CLSID\" & id & "\LocalServer32")
+                If rd_Global.GetRDStandard(0).mcRegister.KeyExist(clRegister.e_RootRegistry.LocalMachine, String.Format("Software\SolidWorks\SolidWorks {0}\Setup", Version)) Then
+                    Dim id As String = rd_Global.GetRDStandard(0).mcRegister.GetValue(clRegister.e_RootRegistry.ClassesRoot, "SldWorks.Application" & Version & "\CLSID", "")
+                    Dim lpath As String = rd_Global.GetRDStandard(0).mcRegister.GetValue(clRegister.e_RootRegistry.ClassesRoot, "CLSID\" & id & "\LocalServer32", "")
                     lstValue.Add(Version)
                 End If
 

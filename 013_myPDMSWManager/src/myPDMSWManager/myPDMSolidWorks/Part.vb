@@ -4,7 +4,7 @@ Namespace myPDMSWManager.myPDMSolidWorks
 Public Class Part
 
 
-    Public Function ChangePartColor(ByVal swPartDoc As SolidWorks.Interop.sldworks.PartDoc, Optional ByVal btRed As Byte = 0, Optional ByVal btGreen As Byte = 0, Optional ByVal btBlue As Byte = 0, Optional oColor As Object = Nothing) As Boolean
+    Public Function ChangePartColor(ByVal swPartDoc As Global.SolidWorks.Interop.sldworks.PartDoc, Optional ByVal btRed As Byte = 0, Optional ByVal btGreen As Byte = 0, Optional ByVal btBlue As Byte = 0, Optional oColor As Object = Nothing) As Boolean
 
 
         Try
@@ -40,10 +40,10 @@ Public Class Part
 
     End Function
 
-    Public Function IsSheetMetal(swDoc As SolidWorks.Interop.sldworks.ModelDoc2) As Boolean
+    Public Function IsSheetMetal(swDoc As Global.SolidWorks.Interop.sldworks.ModelDoc2) As Boolean
         Try
             ' Any bend state other than none counts as sheet metal.
-            Return swDoc.GetBendState <> SolidWorks.Interop.swconst.swSMBendState_e.swSMBendStateNone
+            Return swDoc.GetBendState <> Global.SolidWorks.Interop.swconst.swSMBendState_e.swSMBendStateNone
         Catch ex As Exception
             GetRDStandard(0).myCAD_WriteErrInLog(ex, Err, Nothing)
 
@@ -51,7 +51,7 @@ Public Class Part
         Return False
     End Function
 
-    Public Sub UpdateCutListProperties(swDoc As SolidWorks.Interop.sldworks.ModelDoc2)
+    Public Sub UpdateCutListProperties(swDoc As Global.SolidWorks.Interop.sldworks.ModelDoc2)
         Try
 
             ' up date  flat pattern
@@ -75,20 +75,20 @@ Public Class Part
     End Sub
 
     Private Structure ListFlatPattern
-        Public swFeature As SolidWorks.Interop.sldworks.Feature
+        Public swFeature As Global.SolidWorks.Interop.sldworks.Feature
         Public blSuppress() As Boolean
     End Structure
 
-    Private Function GetAllFlatPatternInColl(swmodel As SolidWorks.Interop.sldworks.ModelDoc2) As ArrayList
+    Private Function GetAllFlatPatternInColl(swmodel As Global.SolidWorks.Interop.sldworks.ModelDoc2) As ArrayList
         Dim FeatureArray As ArrayList = New ArrayList
 
         Try
-            Dim swFeat As SolidWorks.Interop.sldworks.Feature
+            Dim swFeat As Global.SolidWorks.Interop.sldworks.Feature
 
             Dim clFlatDummy As ListFlatPattern
 
             For I As Integer = 0 To swmodel.GetFeatureCount - 1
-                swFeat = CType(swmodel.FeatureByPositionReverse(I), SolidWorks.Interop.sldworks.Feature)
+                swFeat = CType(swmodel.FeatureByPositionReverse(I), Global.SolidWorks.Interop.sldworks.Feature)
                 ' The scan walks back from the last feature and stops at the first
                 ' OriginProfileFeature it meets, so flat patterns before that point are never
                 ' collected.
@@ -118,7 +118,7 @@ Public Class Part
             Dim currentFeature As ListFlatPattern
             For Each obj As Object In clFlat
                 currentFeature = DirectCast(obj, ListFlatPattern)
-                currentFeature.swFeature.SetSuppression2(CInt(SolidWorks.Interop.swconst.swFeatureSuppressionAction_e.swSuppressFeature), CInt(SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration), Nothing)
+                currentFeature.swFeature.SetSuppression2(CInt(Global.SolidWorks.Interop.swconst.swFeatureSuppressionAction_e.swSuppressFeature), CInt(Global.SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration), Nothing)
             Next
 
         Catch ex As Exception
@@ -132,8 +132,8 @@ Public Class Part
             For Each obj As Object In clFlat
                 currentFeature = DirectCast(obj, ListFlatPattern)
                 With currentFeature.swFeature
-                    .SetSuppression2(CInt(SolidWorks.Interop.swconst.swFeatureSuppressionAction_e.swUnSuppressFeature), CInt(SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration), Nothing)
-                    .SetSuppression2(CInt(SolidWorks.Interop.swconst.swFeatureSuppressionAction_e.swSuppressFeature), CInt(SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration), Nothing)
+                    .SetSuppression2(CInt(Global.SolidWorks.Interop.swconst.swFeatureSuppressionAction_e.swUnSuppressFeature), CInt(Global.SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration), Nothing)
+                    .SetSuppression2(CInt(Global.SolidWorks.Interop.swconst.swFeatureSuppressionAction_e.swSuppressFeature), CInt(Global.SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration), Nothing)
                 End With
             Next
 
@@ -145,7 +145,7 @@ Public Class Part
     Private Sub ResetAllFlatPattern(clFlat As ArrayList)
         Try
             Dim currentFeature As ListFlatPattern
-            Dim swFeat As SolidWorks.Interop.sldworks.Feature
+            Dim swFeat As Global.SolidWorks.Interop.sldworks.Feature
 
             For Each obj As Object In clFlat
                 currentFeature = DirectCast(obj, ListFlatPattern)
@@ -153,9 +153,9 @@ Public Class Part
                 ' Only the first stored entry decides whether the feature is unsuppressed or
                 ' suppressed again.
                 If currentFeature.blSuppress(0) = False Then
-                    swFeat.SetSuppression2(CInt(SolidWorks.Interop.swconst.swFeatureSuppressionAction_e.swUnSuppressFeature), CInt(SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration), Nothing)
+                    swFeat.SetSuppression2(CInt(Global.SolidWorks.Interop.swconst.swFeatureSuppressionAction_e.swUnSuppressFeature), CInt(Global.SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration), Nothing)
                 Else
-                    swFeat.SetSuppression2(CInt(SolidWorks.Interop.swconst.swFeatureSuppressionAction_e.swSuppressFeature), CInt(SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration), Nothing)
+                    swFeat.SetSuppression2(CInt(Global.SolidWorks.Interop.swconst.swFeatureSuppressionAction_e.swSuppressFeature), CInt(Global.SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration), Nothing)
                 End If
             Next
         Catch ex As Exception

@@ -9,14 +9,14 @@ Public Class SettingsExport3DPDF
     ''' This is taken once when the object is built. ReadSettings reads rd_Global.swApp each time,
     ''' while ApplySettings uses this field.
     ''' </summary>
-    Private swApp As SolidWorks.Interop.sldworks.SldWorks = rd_Global.swApp
+    Private swApp As Global.SolidWorks.Interop.sldworks.SldWorks = rd_Global.swApp
     ''' <summary>
     ''' 3DPDF Accuracy
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property rd3DPDFAccuracy() As SolidWorks.Interop.swconst.sw3DPDFAccuracy_e
+    Public Property rd3DPDFAccuracy() As Global.SolidWorks.Interop.swconst.sw3DPDFAccuracy_e
     ''' <summary>
     ''' 3DPDF Compress
     ''' </summary>

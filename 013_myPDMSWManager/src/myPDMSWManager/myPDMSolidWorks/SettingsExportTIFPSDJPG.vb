@@ -10,13 +10,13 @@ Public Class SettingsExportTIFPSDJPG
     ''' Taken from rd_Global.swApp when the object is built. ApplySettings writes to this instance,
     ''' while ReadSettings reads rd_Global.swApp afresh on each call.
     ''' </summary>
-    Dim swApp As SolidWorks.Interop.sldworks.SldWorks = rd_Global.swApp
+    Dim swApp As Global.SolidWorks.Interop.sldworks.SldWorks = rd_Global.swApp
 
 #Region "SolidWorks Settings Properties"
 
 #Region "Values from UserPreferences"
-    Public Property rdTIFPSDJPGOutpoutAs As SolidWorks.Interop.swconst.swTiffImageType_e
-    Public Property rdTIFPSDJPGTiffCompressTiff As SolidWorks.Interop.swconst.swTiffCompressionScheme_e
+    Public Property rdTIFPSDJPGOutpoutAs As Global.SolidWorks.Interop.swconst.swTiffImageType_e
+    Public Property rdTIFPSDJPGTiffCompressTiff As Global.SolidWorks.Interop.swconst.swTiffCompressionScheme_e
     Public Property rdTIFPSDJPGTiffCompressJPG As Long
     Public Property rdTIFPSDJPGScreenCapture As Integer
     Public Property rdTIFPSDJPGPrintCapture As Integer
@@ -27,7 +27,7 @@ Public Class SettingsExportTIFPSDJPG
     Public Property rdTIFPSDJPGPrintPad As Boolean
     Public Property rdTIFPSDJPGIncludeLayers As Boolean
     Public Property rdTIFPSDJPGPrintCaptureDPI As Integer
-    Public Property rdTIFPSDJPGPrintCapturePaperSize As SolidWorks.Interop.swconst.swDwgPaperSizes_e
+    Public Property rdTIFPSDJPGPrintCapturePaperSize As Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e
     Public Property rdTIFPSDJPGPrintCaptureWidth As Double
     Public Property rdTIFPSDJPGPrintCaptureHeight As Double
     Public Property rdTIFPSDJPGPrintCaptureScaleToFit As Boolean
@@ -58,14 +58,14 @@ Public Class SettingsExportTIFPSDJPG
     Public Sub ReadSettings()
         Dim swApp = rd_Global.swApp
 
-        rdTIFPSDJPGOutpoutAs = swApp.GetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffImageType)
-        rdTIFPSDJPGTiffCompressTiff = swApp.GetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffCompressionScheme)
+        rdTIFPSDJPGOutpoutAs = swApp.GetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffImageType)
+        rdTIFPSDJPGTiffCompressTiff = swApp.GetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffCompressionScheme)
         ' Held as Long but written back through CInt, which throws if the value is outside the
         ' Int32 range.
         rdTIFPSDJPGTiffCompressJPG = swApp.GetUserPreferenceIntegerValue(385)
         ' Both capture properties read the same preference, so they start out equal.
-        rdTIFPSDJPGScreenCapture = swApp.GetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture)
-        rdTIFPSDJPGPrintCapture = swApp.GetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture)
+        rdTIFPSDJPGScreenCapture = swApp.GetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture)
+        rdTIFPSDJPGPrintCapture = swApp.GetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture)
         ' Both sheet toggles read 405 and both size toggles read 406, so each pair starts out
         ' equal.
         rdTIFPSDJPGAllSheets = swApp.GetUserPreferenceToggle(405)
@@ -74,38 +74,38 @@ Public Class SettingsExportTIFPSDJPG
         rdTIFPSDJPGUsePrintSize = swApp.GetUserPreferenceToggle(406)
         rdTIFPSDJPGPrintPad = swApp.GetUserPreferenceToggle(530)
         rdTIFPSDJPGIncludeLayers = swApp.GetUserPreferenceToggle(583)
-        rdTIFPSDJPGPrintCaptureDPI = swApp.GetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintDPI)
+        rdTIFPSDJPGPrintCaptureDPI = swApp.GetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintDPI)
         ' Raises anything under 50 to 50, so a stored 0 becomes 50 and 300 stays 300.
         ' ApplySettings then writes the raised value back.
         rdTIFPSDJPGPrintCaptureDPI = If(rdTIFPSDJPGPrintCaptureDPI < 50, 50, rdTIFPSDJPGPrintCaptureDPI)
-        rdTIFPSDJPGPrintCapturePaperSize = swApp.GetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintPaperSize)
-        rdTIFPSDJPGPrintCaptureWidth = swApp.GetUserPreferenceDoubleValue(SolidWorks.Interop.swconst.swUserPreferenceDoubleValue_e.swTiffPrintDrawingPaperWidth)
-        rdTIFPSDJPGPrintCaptureHeight = swApp.GetUserPreferenceDoubleValue(SolidWorks.Interop.swconst.swUserPreferenceDoubleValue_e.swTiffPrintDrawingPaperHeight)
-        rdTIFPSDJPGPrintCaptureScaleToFit = swApp.GetUserPreferenceToggle(SolidWorks.Interop.swconst.swUserPreferenceToggle_e.swTiffPrintScaleToFit)
-        rdTIFPSDJPGPrintCaptureScale = swApp.GetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintScaleFactor)
+        rdTIFPSDJPGPrintCapturePaperSize = swApp.GetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintPaperSize)
+        rdTIFPSDJPGPrintCaptureWidth = swApp.GetUserPreferenceDoubleValue(Global.SolidWorks.Interop.swconst.swUserPreferenceDoubleValue_e.swTiffPrintDrawingPaperWidth)
+        rdTIFPSDJPGPrintCaptureHeight = swApp.GetUserPreferenceDoubleValue(Global.SolidWorks.Interop.swconst.swUserPreferenceDoubleValue_e.swTiffPrintDrawingPaperHeight)
+        rdTIFPSDJPGPrintCaptureScaleToFit = swApp.GetUserPreferenceToggle(Global.SolidWorks.Interop.swconst.swUserPreferenceToggle_e.swTiffPrintScaleToFit)
+        rdTIFPSDJPGPrintCaptureScale = swApp.GetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintScaleFactor)
 
     End Sub
     Public Sub ApplySettings()
-        swApp.SetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffImageType, rdTIFPSDJPGOutpoutAs)
-        swApp.SetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffCompressionScheme, rdTIFPSDJPGTiffCompressTiff)
+        swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffImageType, rdTIFPSDJPGOutpoutAs)
+        swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffCompressionScheme, rdTIFPSDJPGTiffCompressTiff)
         swApp.SetUserPreferenceIntegerValue(385, CInt(rdTIFPSDJPGTiffCompressJPG))
         ' This write and the next one target the same preference, so rdTIFPSDJPGPrintCapture
         ' decides the stored value. The same holds for the 405 and 406 pairs below, where the
         ' second property wins.
-        swApp.SetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture, rdTIFPSDJPGScreenCapture)
-        swApp.SetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture, rdTIFPSDJPGPrintCapture)
+        swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture, rdTIFPSDJPGScreenCapture)
+        swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture, rdTIFPSDJPGPrintCapture)
         swApp.SetUserPreferenceToggle(405, rdTIFPSDJPGAllSheets)
         swApp.SetUserPreferenceToggle(405, rdTIFPSDJPGCurrentSheet)
         swApp.SetUserPreferenceToggle(406, rdTIFPSDJPGUseSheetSize)
         swApp.SetUserPreferenceToggle(406, rdTIFPSDJPGUsePrintSize)
         swApp.SetUserPreferenceToggle(530, rdTIFPSDJPGPrintPad)
         swApp.SetUserPreferenceToggle(583, rdTIFPSDJPGIncludeLayers)
-        swApp.SetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintDPI, rdTIFPSDJPGPrintCaptureDPI)
-        swApp.SetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintPaperSize, rdTIFPSDJPGPrintCapturePaperSize)
-        swApp.SetUserPreferenceDoubleValue(SolidWorks.Interop.swconst.swUserPreferenceDoubleValue_e.swTiffPrintDrawingPaperWidth, rdTIFPSDJPGPrintCaptureWidth)
-        swApp.SetUserPreferenceDoubleValue(SolidWorks.Interop.swconst.swUserPreferenceDoubleValue_e.swTiffPrintDrawingPaperHeight, rdTIFPSDJPGPrintCaptureHeight)
-        swApp.SetUserPreferenceToggle(SolidWorks.Interop.swconst.swUserPreferenceToggle_e.swTiffPrintScaleToFit, rdTIFPSDJPGPrintCaptureScaleToFit)
-        swApp.SetUserPreferenceIntegerValue(SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintScaleFactor, rdTIFPSDJPGPrintCaptureScale)
+        swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintDPI, rdTIFPSDJPGPrintCaptureDPI)
+        swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintPaperSize, rdTIFPSDJPGPrintCapturePaperSize)
+        swApp.SetUserPreferenceDoubleValue(Global.SolidWorks.Interop.swconst.swUserPreferenceDoubleValue_e.swTiffPrintDrawingPaperWidth, rdTIFPSDJPGPrintCaptureWidth)
+        swApp.SetUserPreferenceDoubleValue(Global.SolidWorks.Interop.swconst.swUserPreferenceDoubleValue_e.swTiffPrintDrawingPaperHeight, rdTIFPSDJPGPrintCaptureHeight)
+        swApp.SetUserPreferenceToggle(Global.SolidWorks.Interop.swconst.swUserPreferenceToggle_e.swTiffPrintScaleToFit, rdTIFPSDJPGPrintCaptureScaleToFit)
+        swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintScaleFactor, rdTIFPSDJPGPrintCaptureScale)
 
     End Sub
 #End Region

@@ -6,14 +6,14 @@ Public Class SettingsExportVRML
     ''' Fixed when the object is built. ApplySettings writes to this instance, while ReadSettings
     ''' reads rd_Global.swApp afresh.
     ''' </summary>
-    Dim swApp As SolidWorks.Interop.sldworks.SldWorks = rd_Global.swApp
+    Dim swApp As Global.SolidWorks.Interop.sldworks.SldWorks = rd_Global.swApp
 
 
 #Region "SolidWorks Settings Properties"
 
 #Region "Values from UserPreferences"
-    Public Property rdVRMLOutputVersion As SolidWorks.Interop.swconst.swVrmlOutputVersion_e
-    Public Property rdVRMLOutputUnit As SolidWorks.Interop.swconst.swLengthUnit_e
+    Public Property rdVRMLOutputVersion As Global.SolidWorks.Interop.swconst.swVrmlOutputVersion_e
+    Public Property rdVRMLOutputUnit As Global.SolidWorks.Interop.swconst.swLengthUnit_e
     Public Property rdVRMLAllComSingleFileToggle As Boolean
 #End Region
 
@@ -42,7 +42,7 @@ Public Class SettingsExportVRML
         rdVRMLOutputVersion = swApp.GetUserPreferenceIntegerValue(384)
         ' A stored value below 1 is replaced by swVrmlOutputVersion_01, so a stored 0 becomes that
         ' version, and ApplySettings writes it back.
-        rdVRMLOutputVersion = If(rdVRMLOutputVersion < 1, SolidWorks.Interop.swconst.swVrmlOutputVersion_e.swVrmlOutputVersion_01, rdVRMLOutputVersion)
+        rdVRMLOutputVersion = If(rdVRMLOutputVersion < 1, Global.SolidWorks.Interop.swconst.swVrmlOutputVersion_e.swVrmlOutputVersion_01, rdVRMLOutputVersion)
         rdVRMLOutputUnit = swApp.GetUserPreferenceIntegerValue(212)
         rdVRMLAllComSingleFileToggle = swApp.GetUserPreferenceToggle(246)
 

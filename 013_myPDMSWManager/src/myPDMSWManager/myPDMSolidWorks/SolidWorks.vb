@@ -21,7 +21,7 @@ Public Class SolidWorks
         '------------------------------------------------
         'Purpose: create the instances of the library items
         '------------------------------------------------
-        If stPassword <> GetRDStandard(StInstance:=0).DecodingText("8tUMXszPjRnP8Mmgi2Pj31s8eEq8lH4O", "OL") Then
+        If stPassword <> GetRDStandard(0).DecodingText("8tUMXszPjRnP8Mmgi2Pj31s8eEq8lH4O", "OL") Then
             Throw New Exception("An exception has occurred. Invalid password")
         End If
         'create new instance

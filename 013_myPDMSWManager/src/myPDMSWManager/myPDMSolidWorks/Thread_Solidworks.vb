@@ -25,7 +25,7 @@ Public Class SolidWorksResponding
     ''' without it.
     ''' </summary>
     Public Sub New(ByVal StPassword As String)
-        If StPassword <> GetRDStandard(StInstance:=0).mcmyCAD.DecodingText("8tUMXszPjRnP8Mmgi2Pj31s8eEq8lH4O", "OL") Then Throw New Exception("An exception has occurred. Invalid password")
+        If StPassword <> GetRDStandard(0).mcmyCAD.DecodingText("8tUMXszPjRnP8Mmgi2Pj31s8eEq8lH4O", "OL") Then Throw New Exception("An exception has occurred. Invalid password")
     End Sub
 
     Sub StartCheckingSolidworksState(ByVal G_swApp As SldWorks.SldWorks, ByVal _oProcessSW As Process, Optional ByRef oLog As IO.StreamWriter = Nothing, Optional ByVal inInterval As Integer = 20)
@@ -115,10 +115,10 @@ Public Class SolidWorksResponding
     ''' </summary>
     Sub Wait(ByVal dbDelais As Double)
         Dim tbDebut As Double
-        tbDebut = Timer
+        tbDebut = DateAndTime.Timer
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until Math.Abs(tbDebut + dbDelais) < Timer
+        Loop Until Math.Abs(tbDebut + dbDelais) < DateAndTime.Timer
     End Sub
     ''' <summary>
     ''' Kills error-reporting processes whose window title mentions solidworks, and every sldexitapp

@@ -15,7 +15,7 @@ Public Class swffOptionSW
 #End Region
 
     Public Property sOptions As Dictionary(Of String, Stream)
-    Public Property swapp As SolidWorks.Interop.sldworks.SldWorks
+    Public Property swapp As Global.SolidWorks.Interop.sldworks.SldWorks
     Public Property stFormat As String
     Public Property intLanguage As Integer
 
