@@ -2050,7 +2050,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
     End Sub
 
 
-    Private Function FromUri(ByVal _Uri As String, _wClient As Net.WebClient, Optional ByVal _FileName As String = "XMLVersion.xml") As XmlDocument
+    Private Function FromUri(ByVal _Uri As String, _wClient As System.Net.WebClient, Optional ByVal _FileName As String = "XMLVersion.xml") As XmlDocument
         Try
             Dim xmlTemp As New System.Xml.XmlDocument
             Dim stFile As String = Path.Combine(mcIO.GetUserDataFolderPath2(String.Empty, "myCADpassport"), _FileName)
