@@ -216,7 +216,7 @@ Public Class Editor
       EditorFont = newfont
 
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
 
@@ -394,7 +394,7 @@ Public Class Editor
       UpdateFontSizeComboBox()
 
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
     End Try
   End Sub
   ''' <summary>
@@ -407,7 +407,7 @@ Public Class Editor
       timer.Stop()
 
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -441,7 +441,7 @@ Public Class Editor
       EditorFontSize = fontsize
 
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
 
@@ -451,7 +451,7 @@ Public Class Editor
     Try
       Bold()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -460,7 +460,7 @@ Public Class Editor
     Try
       Italic()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -469,7 +469,7 @@ Public Class Editor
     Try
       Underline()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -481,7 +481,7 @@ Public Class Editor
         EditorForeColor = color
       End If
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -493,7 +493,7 @@ Public Class Editor
         EditorBackColor = color
       End If
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -504,12 +504,12 @@ Public Class Editor
   Private Sub ImageButton_Click(sender As Object, e As EventArgs) Handles ImageButton.Click
     Try
       Try
-        MessageBox.Show(Me.ParentForm, mcmyCAD.Traduction("EditorForm.msg02", "", "", "", "", ""), "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(Me.ParentForm, EditorCommon.Standard.mcmyCAD.Traduction("EditorForm.msg02", "", "", "", "", ""), "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Information)
       Catch ex As Exception
       End Try
       InsertImage()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -517,7 +517,7 @@ Public Class Editor
     Try
       JustifyLeft()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -525,7 +525,7 @@ Public Class Editor
     Try
       JustifyCenter()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -533,7 +533,7 @@ Public Class Editor
     Try
       JustifyRight()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -541,7 +541,7 @@ Public Class Editor
     Try
       JustifyFull()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -549,7 +549,7 @@ Public Class Editor
     Try
       OrderedList()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -558,7 +558,7 @@ Public Class Editor
     Try
       UnorderedList()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -567,7 +567,7 @@ Public Class Editor
     Try
       Outdent()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -576,7 +576,7 @@ Public Class Editor
     Try
       Indent()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -584,7 +584,7 @@ Public Class Editor
     Try
       SelectLink()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -593,7 +593,7 @@ Public Class Editor
     Try
       StrikeThrough()
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -615,7 +615,7 @@ Public Class Editor
 
 
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
     End Try
   End Sub
@@ -640,7 +640,7 @@ Public Class Editor
     ' the Html setter ignores it.
     Dim s As Source = New Source
     s.tsource = Me.Html
-    mcmyCAD.TraductionsForm(s, s, Nothing)
+    EditorCommon.Standard.mcmyCAD.TraductionsForm(s, s, Nothing)
     If s.ShowDialog(Me.ParentForm) = DialogResult.OK Then
       Me.Html = s.tsource
     End If
@@ -662,10 +662,10 @@ Public Class Editor
       ' line.
       InitTimer()
       Await WaitCompleteReadyState()
-      mcmyCAD.TraductionsForm(Me, Me, Nothing)
+      EditorCommon.Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
 
     Catch ex As Exception
-      myCAD_WriteErrInLog(ex, Err, Nothing)
+      EditorCommon.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
     End Try
   End Sub
   ''' <summary>

@@ -168,7 +168,7 @@ Public Class clmyCAD
         BackgroundToolStat.WorkerSupportsCancellation = True
         ' This setting is process-wide and applies to every later HttpWebRequest, not only those
         ' made by this class.
-        Net.ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
+        System.Net.ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
     End Sub
 
     Public Sub Dispose()
@@ -576,7 +576,7 @@ Public Class clmyCAD
 
             ' In the AlwaysShow branch iStatus keeps its default value. The AlwaysShow test below
             ' covers that case.
-            Dim iStatus As Service.ValidityType
+            Dim iStatus As Registrations.Service.ValidityType
             If eShow = enmShowRegistration.AlwaysShow Then
                 oRegistrations.ShowFormLicenceInCheck = True
                 oRegistrations.ShowLicense(True, True, stEditor, stVersion)
@@ -586,7 +586,7 @@ Public Class clmyCAD
             ' Status 3 sets the caller's warning flag, and status 2 sets Standard.IsFreeLicence.
             If iStatus = 3 Then blWarningFinaly = True
             If iStatus = 2 Then Standard.IsFreeLicence = True
-            If iStatus <> Service.ValidityType.Failure Or eShow = enmShowRegistration.AlwaysShow Then
+            If iStatus <> Registrations.Service.ValidityType.Failure Or eShow = enmShowRegistration.AlwaysShow Then
                 If oRegistrations.ShowFormLicenceInCheck Then
                     Dim stList As List(Of String) = oRegistrations.GetEncryptedLicensesPDM
                     Dim stLicences As String = ""
@@ -982,7 +982,7 @@ Public Class clmyCAD
         Try
             ' Logs older than five days are removed before a new one is created.
             DeleteLogFile(5)
-            If stName = "" Then stName = Application.ProductName
+            If stName = "" Then stName = System.Windows.Forms.Application.ProductName
             ' The file name is "<name> yyyy-MM-dd HH.mm.ss.log". Two calls with the same name in
             ' the same second write to the same file, and the second truncates it.
             Dim stDate As String = stName & " " & Format(Now, "yyyy-MM-dd HH.mm.ss") & ".log"
@@ -1517,7 +1517,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
             ' reuse the Translations node.
             If xmlDoc.ChildNodes.Count = 0 Then
                 If File.Exists(stPathXML) Then
-                    If MessageBox.Show("Le fichier existe déja, voulez vous ajouter votre formulaire au meme XML ?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
+                    If MessageBox.Show("Le fichier existe déja, voulez vous ajouter votre formulaire au meme XML ?", System.Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
                         xmlDoc.Load(stPathXML)
                         xmlrooNode = xmlDoc.DocumentElement
                         xmlNodeTraduction = xmlDoc.SelectSingleNode("/NLS/Translations")
@@ -1619,7 +1619,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
 
             If xmlDoc.ChildNodes.Count = 0 Then
                 If File.Exists(stPathXML) Then
-                    If MessageBox.Show("Le fichier existe déja, voulez vous ajouter votre formulaire au meme XML ?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
+                    If MessageBox.Show("Le fichier existe déja, voulez vous ajouter votre formulaire au meme XML ?", System.Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
                         xmlDoc.Load(stPathXML)
                         xmlrooNode = xmlDoc.DocumentElement
                         xmlNodeTraduction = xmlDoc.SelectSingleNode("/NLS/Translations")
@@ -1762,7 +1762,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
             wClient.UseDefaultCredentials = True
             ' Pending UI messages are processed before the blocking call, so UI event handlers can
             ' run inside this method.
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
             request.Timeout = 3000
             If Not DirectCast(request.GetResponse(), HttpWebResponse).StatusCode = HttpStatusCode.OK Then
                 request.Abort()
@@ -1789,12 +1789,12 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
         Dim linksWebSite As New List(Of String)
         Try
             wClient.UseDefaultCredentials = True
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
             request.Timeout = 3000
 
             If Not DirectCast(request.GetResponse(), HttpWebResponse).StatusCode = HttpStatusCode.OK Then
                 request.Abort()
-                Throw New Net.WebException("001 : Pas de connexion internet")
+                Throw New System.Net.WebException("001 : Pas de connexion internet")
             End If
 
             Dim xmlFile As String = GetXmlFromFTP("XMLVersion.xml", "https://api.marketplace.example/api/XMLs/downloadFile/")
@@ -1965,11 +1965,11 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
                 request.Timeout = 3000
                 If Not DirectCast(request.GetResponse(), HttpWebResponse).StatusCode = HttpStatusCode.OK Then
                     request.Abort()
-                    Throw New Net.WebException("001 : Pas de connexion internet")
+                    Throw New System.Net.WebException("001 : Pas de connexion internet")
                 End If
             Catch ex As Exception
                 request.Abort()
-                Throw New Net.WebException("001 : Pas de connexion internet")
+                Throw New System.Net.WebException("001 : Pas de connexion internet")
             End Try
 
 
@@ -2423,7 +2423,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
     Private Function SendRequestTimeLab(ByVal postData As String) As Boolean
         Dim requestUrl As String = GetWebSiteLink(e_SiteWebLink.TimeLab).First
         Dim token As String = "Bearer <TIMELAB_API_TOKEN>"
-        Dim _request As Net.HttpWebRequest = System.Net.HttpWebRequest.Create(requestUrl)
+        Dim _request As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create(requestUrl)
         _request.Credentials = CredentialCache.DefaultCredentials
         _request.Headers.Add("Authorization", token)
         _request.ContentType = "application/json"

@@ -175,9 +175,9 @@ Public Class DefaultRecipient : Inherits Model
             Dim st As String = """" + Me.FolderLocation + """" + " "
 
             If Me.SubFolder = True Then
-                st = st + mcmyCAD.Traduction2("msg004", "", "", "", "", "", "")
+                st = st + PDMMessageCommon.Standard.mcmyCAD.Traduction2("msg004", "", "", "", "", "", "")
             Else
-                st = st + mcmyCAD.Traduction2("msg005", "", "", "", "", "", "")
+                st = st + PDMMessageCommon.Standard.mcmyCAD.Traduction2("msg005", "", "", "", "", "", "")
             End If
 
             st = st + " " + "→" + " " + """" + Me.Recipients + """"

@@ -596,7 +596,7 @@ Namespace Talsaro.ePDMCore.Library
                     ' "SBR#2:3:Name", stFields is "SBR#2:3" and the inner field is "|Name|".
                     Dim stFields As String = v_sField.Substring(0, InStrRev(v_sField, ":") - 1)
                     v_sField = "|" & v_sField.Substring(InStrRev(v_sField, ":")) & "|"
-                    v_sField = getFieldValue(v_sField, Nothing)
+                    v_sField = getFieldValue(v_sField)
                     If v_sField = "" Then
                         ssResult = ""
                     Else
@@ -650,7 +650,7 @@ Namespace Talsaro.ePDMCore.Library
                     ' colon, so it cannot itself contain a colon.
                     Dim stFields As String = v_sField.Substring(0, InStrRev(v_sField, ":") - 1)
                     v_sField = "|" & v_sField.Substring(InStrRev(v_sField, ":")) & "|"
-                    v_sField = getFieldValue(v_sField, Nothing)
+                    v_sField = getFieldValue(v_sField)
                     Dim aSplit() As String
 
                     aSplit = stFields.Replace("SPLIT#", "").Split(":")
