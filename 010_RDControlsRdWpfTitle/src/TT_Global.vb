@@ -18,7 +18,10 @@ Public Class TT_Global
    ''' </summary>
    Public Shared ReadOnly Property rdStandard() As Standard
       Get
-         If _rdStandard Is Nothing Then _rdStandard = New myPDMStandard2013.Standard("FARO2014", -1, "")
+         If _rdStandard Is Nothing Then
+            _rdStandard = New myPDMStandard2013.Standard("FARO2014", -1, "")
+            _rdStandard.mcmyCAD.LoadXml(NLS_RESSOURCE)
+         End If
          Return _rdStandard
       End Get
    End Property

@@ -12,6 +12,7 @@ Partial Public Class clInfo
     ''' are written to the log rather than raised.
     ''' </summary>
     Private myPDMStandard As myPDMStandard2013.Standard
+    Private myPDMSWdocumentMgr As myPDMSWManager.SWDocumentManager
     ''' <summary>
     ''' Pictures folder under the application's startup folder.
     ''' </summary>

@@ -76,7 +76,7 @@ Partial Public Class swffMain
 
         End Try
     End Sub
-    Private Sub swftcTabs_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub swftcTabs_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swftcTabs.SelectedIndexChanged
         Try
             ' These cases follow the tab order: 0 preview, 1 properties, 2 PDM configuration, 3
             ' references, 4 info, 5 about. Reordering the tabs breaks this mapping.
@@ -116,7 +116,7 @@ Partial Public Class swffMain
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
         End Try
     End Sub
-    Private Sub swftvInfosSW_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub swftvInfosSW_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles swftvInfosSW.AfterSelect
         Try
             Dim stFile As String = swfcbAddress.Text
             ' Node.Index is the position among siblings: 0 file, 1 SolidWorks info, 2 summary.
@@ -134,9 +134,9 @@ Partial Public Class swffMain
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
         End Try
     End Sub
-    Private Sub swfcbAddress_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub swfcbAddress_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles swfcbAddress.MouseWheel
     End Sub
-    Friend Sub swfcbAdress_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Friend Sub swfcbAdress_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swfcbAddress.SelectedIndexChanged
         Try
             Try
                 ' An info form left open belongs to the previous file, so it is closed before
@@ -237,14 +237,14 @@ Partial Public Class swffMain
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
         End Try
     End Sub
-    Private Sub swfcbAdress_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub swfcbAdress_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles swfcbAddress.DragDrop
         ' Each dropped path is added to the list, and adding one does not by itself skip the
         ' preview.
         For Each stFile As String In CType(e.Data.GetData(DataFormats.FileDrop, True), IEnumerable)
             clFunction.AddFileToList(swfcbAddress, stFile)
         Next
     End Sub
-    Private Sub swfcbAdress_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub swfcbAdress_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles swfcbAddress.DragEnter
         ' The copy effect is offered only for file drops, so other dragged data is refused.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
@@ -383,7 +383,7 @@ Partial Public Class swffMain
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
         End Try
     End Sub
-    Private Sub swfcbListConfigurations_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub swfcbListConfigurations_SelectedIndexChanged(sender As Object, e As EventArgs) Handles swfcbListConfigurations.SelectedIndexChanged
         Try
             Dim stFile As String = swfcbAddress.Text
             clFunction.GetListProperties(swflvProperties, stFile, swfcbListConfigurations.Text)
@@ -393,14 +393,14 @@ Partial Public Class swffMain
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
         End Try
     End Sub
-    Private Sub swfcbAdress_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub swfcbAdress_KeyDown(sender As Object, e As KeyEventArgs) Handles swfcbAddress.KeyDown
         ' The typed path is previewed first and then added to the recent list.
         If e.KeyCode = Keys.Enter Then
             swfcbAdress_SelectedIndexChanged(Nothing, Nothing)
             clFunction.AddFileToList(swfcbAddress, swfcbAddress.Text)
         End If
     End Sub
-    Private Sub swflvReferences_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub swflvReferences_DoubleClick(sender As Object, e As EventArgs) Handles swflvReferences.DoubleClick
         Dim selectedItem As ListViewItem = swflvReferences.SelectedItems(0)
         If selectedItem IsNot Nothing Then
             ' Column 1 holds the full path. Only files that exist locally are opened.
@@ -411,7 +411,7 @@ Partial Public Class swffMain
             End If
         End If
     End Sub
-    Private Sub swflvWhereUsed_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub swflvWhereUsed_DoubleClick(sender As Object, e As EventArgs) Handles swflvWhereUsed.DoubleClick
         Dim selectedItem As ListViewItem = swflvWhereUsed.SelectedItems(0)
         If selectedItem IsNot Nothing Then
             Dim stFIle As String = selectedItem.SubItems(1).Text

@@ -65,7 +65,7 @@ Partial Public Class swffMain
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, myStream)
         End Try
     End Sub
-    Private Sub swflvProperties_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub swflvProperties_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles swflvProperties.KeyDown
 
         Dim oItem As ListViewItem
 
@@ -94,7 +94,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbOpen_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub swfpbOpen_Click(sender As System.Object, e As System.EventArgs) Handles swfpbOpen.Click
 
         Dim stFilePath As String, stPath As String
 
@@ -135,7 +135,7 @@ Partial Public Class swffMain
         End Try
     End Sub
 
-    Private Sub swfpbPrevious_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub swfpbPrevious_Click(sender As System.Object, e As System.EventArgs) Handles swfpbPrevious.Click
         Dim stFilePath As String
         Dim nItem As Integer
         Dim nCount As Integer
@@ -170,7 +170,7 @@ Partial Public Class swffMain
         End Try
     End Sub
 
-    Private Sub swfpbNext_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub swfpbNext_Click(sender As System.Object, e As System.EventArgs) Handles swfpbNext.Click
 
         Dim stFilePath As String
         Dim nItem As Integer
@@ -308,7 +308,7 @@ Partial Public Class swffMain
         swflInfos.Text = inItem.ToString & "/" & inCount.ToString
 
     End Sub
-    Private Sub swfpbPrevious_EnabledChanged(sender As Object, e As System.EventArgs)
+    Private Sub swfpbPrevious_EnabledChanged(sender As Object, e As System.EventArgs) Handles swfpbPrevious.EnabledChanged
 
         Try
 
@@ -329,7 +329,7 @@ Partial Public Class swffMain
         End Try
 
     End Sub
-    Private Sub swfbQuit_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub swfbQuit_Click(sender As System.Object, e As System.EventArgs) Handles swfbQuit.Click
 
         Try
 
@@ -678,7 +678,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swflvInfoSW_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub swflvInfoSW_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles swflvInfoSW.KeyDown
         Dim oItem As ListViewItem, stCopy As String
         Try
             Select Case e.KeyCode

@@ -64,10 +64,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    ''' <summary>
-    ''' There is no Handles clause, so this runs only for a list attached to it with AddHandler.
-    ''' </summary>
-    Private Sub swflvReferences_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub swflvReferences_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles swflvReferences.KeyDown
 
         Select Case e.KeyCode
 
@@ -109,10 +106,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    ''' <summary>
-    ''' There is no Handles clause, so this runs only for a list attached to it with AddHandler.
-    ''' </summary>
-    Private Sub swflvWhereUsed_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub swflvWhereUsed_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles swflvWhereUsed.KeyDown
 
         Select Case e.KeyCode
 
@@ -155,7 +149,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfbPathReferences_Click(sender As Object, e As EventArgs)
+    Private Sub swfbPathReferences_Click(sender As Object, e As EventArgs) Handles swfbPathReferences.Click
 
         Dim myPath As String
 
@@ -182,7 +176,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfbShearch_Click(sender As Object, e As EventArgs)
+    Private Sub swfbShearch_Click(sender As Object, e As EventArgs) Handles swfbShearch.Click
 
         ' The search runs on the UI thread, so the wait cursor stays up for its whole duration.
         ' swfpbInfo is handed over for progress.
@@ -194,7 +188,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbPrevious_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub swfpbPrevious_MouseDown(sender As Object, e As MouseEventArgs) Handles swfpbPrevious.MouseDown
 
         Try
 
@@ -214,7 +208,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbPrevious_MouseHover(sender As Object, e As EventArgs)
+    Private Sub swfpbPrevious_MouseHover(sender As Object, e As EventArgs) Handles swfpbPrevious.MouseHover
 
         Try
 
@@ -230,7 +224,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbPrevious_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub swfpbPrevious_MouseLeave(sender As Object, e As EventArgs) Handles swfpbPrevious.MouseLeave
 
         Try
 
@@ -246,7 +240,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbPrevious_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub swfpbPrevious_MouseUp(sender As Object, e As MouseEventArgs) Handles swfpbPrevious.MouseUp
 
         Try
 
@@ -262,7 +256,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbNext_MouseHover(sender As Object, e As EventArgs)
+    Private Sub swfpbNext_MouseHover(sender As Object, e As EventArgs) Handles swfpbNext.MouseHover
 
         Try
 
@@ -280,7 +274,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbNext_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub swfpbNext_MouseLeave(sender As Object, e As EventArgs) Handles swfpbNext.MouseLeave
 
         Try
 
@@ -296,7 +290,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbNext_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub swfpbNext_MouseDown(sender As Object, e As MouseEventArgs) Handles swfpbNext.MouseDown
 
         Try
 
@@ -312,7 +306,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbNext_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub swfpbNext_MouseUp(sender As Object, e As MouseEventArgs) Handles swfpbNext.MouseUp
 
         Try
 
@@ -328,7 +322,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbOpen_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub swfpbOpen_MouseDown(sender As Object, e As MouseEventArgs) Handles swfpbOpen.MouseDown
 
         Try
 
@@ -346,7 +340,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbOpen_MouseHover(sender As Object, e As EventArgs)
+    Private Sub swfpbOpen_MouseHover(sender As Object, e As EventArgs) Handles swfpbOpen.MouseHover
 
         Try
 
@@ -362,7 +356,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbOpen_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub swfpbOpen_MouseLeave(sender As Object, e As EventArgs) Handles swfpbOpen.MouseLeave
 
         Try
 
@@ -378,7 +372,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbOpen_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub swfpbOpen_MouseUp(sender As Object, e As MouseEventArgs) Handles swfpbOpen.MouseUp
 
         Try
 
@@ -394,7 +388,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfpbNext_EnabledChanged(sender As Object, e As EventArgs)
+    Private Sub swfpbNext_EnabledChanged(sender As Object, e As EventArgs) Handles swfpbNext.EnabledChanged
 
         Try
 
@@ -416,7 +410,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfcbListEDrawing1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub swfcbListEDrawing1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles swfcbListEDrawing1.SelectedIndexChanged
 
         ' SelectedIndex is -1 when the combo is cleared, and that value is passed through
         ' unchanged.
@@ -424,7 +418,7 @@ Partial Public Class swffMain
 
     End Sub
 
-    Private Sub swfcbListEDrawing1_VisibleChanged(sender As Object, e As System.EventArgs)
+    Private Sub swfcbListEDrawing1_VisibleChanged(sender As Object, e As System.EventArgs) Handles swfcbListEDrawing1.VisibleChanged
 
         ' The caption label is shown and hidden together with the combo box.
         swflListEDrawing.Visible = swfcbListEDrawing1.Visible
@@ -606,9 +600,10 @@ Partial Public Class swffMain
 
     Private Sub tsbEdrawingToolsMeasure_Click(sender As System.Object, e As System.EventArgs) Handles tsbEdrawingOrientationHome.Click,
     tsbEdrawingToolsMeasure.Click,
+    tsbEdrawingToolsMoveComponent.Click,
     tsbEdrawingToolsExplode.Click
 
-        ' The branch is chosen by Name. Only the items listed in Handles can reach this Select.
+        ' The branch is chosen by Name.
         Select Case DirectCast(sender, ToolStripMenuItem).Name
 
             Case "tsbEdrawingOrientationHome"

@@ -17,6 +17,7 @@ Partial Public Class swffMain
     ''' </summary>
     Private objMutex As System.Threading.Mutex
     Private myPDMStandard As Standard
+    Private myPDMSWdocumentMgr As myPDMSWManager.SWDocumentManager
     Private clFunction As clInfo
     Private oFormInfo As swffInfoPart
 
@@ -168,6 +169,37 @@ Partial Public Class swffMain
 
     End Sub
 
+
+    ''' <summary>
+    ''' Restores what the closing saved (form state, recent files, tab), makes this form the one the
+    ''' single-instance server hands files to, joins the viewer's events and opens the FilePath
+    ''' argument. Started with GetEDRWRef:=true, the viewer is only created and the program ends.
+    ''' </summary>
+    Private Sub swffMain_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Try
+            If GetArgument("GetEDRWRef").ToLower = "true" Then
+                Close()
+                Return
+            End If
+
+            clShared.MainViewForm = Me
+            myPDMStandard.mcControl.GetFormState(Me)
+            GetRegister()
+            swftcTabs.SelectedIndex = CInt(myPDMStandard.mcmyCAD.GetXMLSetting("Variables", "Tab", "0"))
+
+            m_Markup = swfEDrawingView.eDrawingControlWrapper
+            AddHandler swfEDrawingView.eDrawingControlWrapper.OnFinishedLoadingDocument, AddressOf OnFinishedLoadingDocument
+            AddHandler swfEDrawingView.eDrawingControlWrapper.OnComponentSelectionNotify2, AddressOf OnComponentSelectionNotify2EventHandler
+            AddHandler swfEDrawingView.eDrawingControlWrapper.OnComponentMouseOverNotify2, AddressOf OnComponentMouseNotify2EventHandler
+
+            Dim stFile As String = GetArgument("FilePath")
+            If stFile <> "" Then clFunction.AddFileToList(swfcbAddress, stFile)
+        Catch ex As Exception
+            swftTitle.mcShowLog = True
+            myPDMStandard.myCAD_WriteInLog("Error in swffMain_Load")
+            myPDMStandard.myCAD_WriteErrInLog(ex, Err)
+        End Try
+    End Sub
 
     Friend WithEvents swfEDrawingView As eDrawingHostControl.eDrawingControl
 

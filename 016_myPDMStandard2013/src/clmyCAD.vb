@@ -113,6 +113,7 @@ Public Class clmyCAD
         RssList
         Forum
         MailSupport
+        mailSupport_PDM_EE = MailSupport
         GotoAssist
         Statistic
         News
