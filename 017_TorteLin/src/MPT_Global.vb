@@ -8,6 +8,12 @@ Class MPT_Global
     Public Const NLS_RESSOURCE As String = "TorteLin.NLSmyPDMtools.xml"
     Public Const PRODUCT_VERSIONDATE As Integer = 20250603
 
+    ''' <summary>The service pack of this version, with its build date when withDate is set.</summary>
+    Public Shared Function BUILD(ByVal withDate As Boolean) As String
+        If withDate Then Return " SP1.1 - " & PRODUCT_VERSIONDATE
+        Return " SP1.1"
+    End Function
+
     ''' <summary>
     ''' Builds a new list on every call. Entry order is the order the commands are offered, and
     ''' Nothing entries mark group breaks, so consumers must skip them.

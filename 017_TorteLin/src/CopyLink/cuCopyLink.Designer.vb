@@ -57,7 +57,7 @@ Partial Class cuCopyLink
         Me.swftxtNameMenuCopyLink = New System.Windows.Forms.TextBox()
         Me.CopyLink_swfcbActivate = New System.Windows.Forms.CheckBox()
         Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
-        Me.AdvancedLinksUserControl1 = New TorteLin.CopyLink.AdvancedLinksUserControl()
+        Me.AdvancedLinksUserControl1 = New TorteLin.AdvancedLinksUserControl()
         CType(Me.swfpbOptions, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.CopyLink_UserPanel2.SuspendLayout()
         Me.Panel1.SuspendLayout()
@@ -517,12 +517,12 @@ Partial Class cuCopyLink
         Me.AdvancedLinksUserControl1.Configuration = Nothing
         Me.AdvancedLinksUserControl1.Id = New System.Guid("00000000-0000-0000-0000-000000000000")
         Me.AdvancedLinksUserControl1.ListViewColumns = Nothing
-        Me.AdvancedLinksUserControl1.ListViewItems = CType(resources.GetObject("AdvancedLinksUserControl1.ListViewItems"), System.Collections.Generic.List(Of TorteLin.CopyLink.AdvancedLinkModel))
+        Me.AdvancedLinksUserControl1.ListViewItems = CType(resources.GetObject("AdvancedLinksUserControl1.ListViewItems"), System.Collections.Generic.List(Of TorteLin.AdvancedLinkModel))
         Me.AdvancedLinksUserControl1.Location = New System.Drawing.Point(0, 350)
         Me.AdvancedLinksUserControl1.MinimumSize = New System.Drawing.Size(0, 200)
         Me.AdvancedLinksUserControl1.Name = "AdvancedLinksUserControl1"
         Me.AdvancedLinksUserControl1.OwnerView = Nothing
-        Me.AdvancedLinksUserControl1.SelectedListViewItems = CType(resources.GetObject("AdvancedLinksUserControl1.SelectedListViewItems"), System.Collections.Generic.List(Of TorteLin.CopyLink.AdvancedLinkModel))
+        Me.AdvancedLinksUserControl1.SelectedListViewItems = CType(resources.GetObject("AdvancedLinksUserControl1.SelectedListViewItems"), System.Collections.Generic.List(Of TorteLin.AdvancedLinkModel))
         Me.AdvancedLinksUserControl1.Size = New System.Drawing.Size(743, 200)
         Me.AdvancedLinksUserControl1.Standard = Nothing
         Me.AdvancedLinksUserControl1.TabIndex = 73
@@ -569,7 +569,7 @@ Partial Class cuCopyLink
     Friend WithEvents swftxtNameMenuCopyLink As System.Windows.Forms.TextBox
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents swfpbOptions As System.Windows.Forms.PictureBox
-    Friend WithEvents AdvancedLinksUserControl1 As TorteLin.CopyLink.AdvancedLinksUserControl
+    Friend WithEvents AdvancedLinksUserControl1 As TorteLin.AdvancedLinksUserControl
     Friend WithEvents TableLayoutPanel2 As TableLayoutPanel
     Friend WithEvents CopyLink_swfcbMail As CheckBox
     Friend WithEvents Panel2 As Panel

@@ -463,7 +463,7 @@ Namespace myPDMtools
                 ' DataRecovery_Activate.
                 Try
 
-                    Dim _rcmDataRecoveryConfigMng As New DataRecovery.DataRecoveryConfigurationManagement(Of DataRecoveryConfigData)
+                    Dim _rcmDataRecoveryConfigMng As New myPDMStandard2013.DataRecovery.DataRecoveryConfigurationManagement(Of DataRecoveryConfigData)
                     _rcmDataRecoveryConfigMng.LoadConfigurationFromConfigString(tmp.Configuration.DataRecovery_Options)
 
                     ExplorerActive = tmp.Configuration.DataRecovery_Activate
@@ -527,7 +527,7 @@ Namespace myPDMtools
                     tmp = frm.rtcmTaskConfigMng
 
 
-                    Dim _rcmDataRecoveryConfigManagement As New DataRecovery.DataRecoveryConfigurationManagement(Of DataRecoveryConfigData)
+                    Dim _rcmDataRecoveryConfigManagement As New myPDMStandard2013.DataRecovery.DataRecoveryConfigurationManagement(Of DataRecoveryConfigData)
                     _rcmDataRecoveryConfigManagement.LoadConfigurationFromConfigString(tmp.Configuration.DataRecovery_Options)
                     Dim _rcmPDMReportConfigManagement As New PDMReportConfigurationManagement(Of PDMReportConfigData)
                     _rcmPDMReportConfigManagement.LoadConfigurationFromConfigString(tmp.Configuration.PDMReport_Options)

@@ -24,7 +24,7 @@ Partial Public Class Generate
     ''' in an activation flag or a list count means the change needs a restart.
     ''' </summary>
     Private Function IsRestartExplorer(ByVal _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData),
-                                       ByVal _rcmConfigDataRecovery As DataRecovery.DataRecoveryConfigurationManagement(Of DataRecovery.DataRecoveryConfigData),
+                                       ByVal _rcmConfigDataRecovery As myPDMStandard2013.DataRecovery.DataRecoveryConfigurationManagement(Of myPDMStandard2013.DataRecovery.DataRecoveryConfigData),
                                        ByVal blAdvancedBom_Activate As Boolean,
                                        ByVal blPDMRebuild_CheckAuto As Boolean,
                                        ByVal blPDMRebuild_Activate As Boolean,
@@ -351,7 +351,7 @@ Partial Public Class Generate
     Private Function LaunchDocBundle(ByVal v_ppoData As Array, ByRef oCmd As EdmCmd, ByVal rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), ByVal OptionGeneral As myPDMtools_SaveLoadOptions(Of TaskConfigData), ByVal riedmtiTaskInstance As EPDM.Interop.epdm.IEdmTaskInstance) As Array
 
         ' Created outside the Try so the Finally can close it on every path.
-        Dim myPDMStandard As Standard = New Standard("VELNONOR2014", OptionGeneral.Configuration.General_Language, VERSION & BUILD(True))
+        Dim myPDMStandard As Standard = New Standard("VELNONOR2014", OptionGeneral.Configuration.General_Language, MPT_Global.VERSION & MPT_Global.BUILD(True))
 
         Try
 
@@ -363,14 +363,14 @@ Partial Public Class Generate
                 myPDMStandard.oLogFile = myPDMStandard.CreateLogFile("DocBundle-TaskLaunch", OptionGeneral.Configuration.General_Pathlog, OptionGeneral.Configuration.General_DayLogKeep)
             End If
 
-            myPDMStandard.myCAD_WriteInLog(VERSION & BUILD(True), False)
+            myPDMStandard.myCAD_WriteInLog(MPT_Global.VERSION & MPT_Global.BUILD(True), False)
             myPDMStandard.myCAD_WriteInLog("----------------------------------------------", False)
 
             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg069-2", "", "", "", "", "", ""), False)
 
             myPDMStandard.myCAD_WriteInLog(riedmtiTaskInstance.GetValEx("LaunchLog"), False)
 
-            DocBundle.DocBundleEventHandler.INSTANCE(myPDMStandard, OptionGeneral, rtcmTaskConfigMng, Me).OnTaskLaunch(oCmd, v_ppoData)
+            DocBundleEventHandler.INSTANCE(myPDMStandard, OptionGeneral, rtcmTaskConfigMng, Me).OnTaskLaunch(oCmd, v_ppoData)
 
             Return v_ppoData
 
