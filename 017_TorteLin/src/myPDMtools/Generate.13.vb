@@ -274,8 +274,9 @@ Partial Public Class Generate
                 _myPDMStandard.mcmyCAD.TraductionsForm(spOptions, spOptions, Nothing)
 
                 ' The handler is attached after LoadData, so selection changes made while loading
-                ' do not reach this handler.
-                AddHandler spOptions.swfcbTools.SelectedIndexChanged, AddressOf spOptions.swfcbTools_SelectedIndexChanged
+                ' do not reach this handler. It disables the PDMMessage page for the PDMMessage tool.
+                Dim toolToggler As New MessageTaskToggler With {.messageTask = PDMMessageOptions, .owner = Me}
+                AddHandler spOptions.swfcbTools.SelectedIndexChanged, AddressOf toolToggler.OnToolChanged
 
                 ' VB sizes arrays by upper bound, so (2) gives three pages. The indexes fix their
                 ' order: task options, tools, then PDMMessage.

@@ -48,6 +48,8 @@ Namespace myPDMtools
                 poCmdMgr.AddHook(EdmCmdType.EdmCmd_PreAdd)
                 poCmdMgr.AddHook(CType(16, EdmCmdType))
                 poCmdMgr.AddHook(EdmCmdType.EdmCmd_PostAdd)
+                poCmdMgr.AddHook(EdmCmdType.EdmCmd_PostUnlock)
+                poCmdMgr.AddHook(EdmCmdType.EdmCmd_TaskLaunchButton)
 
                 Dim sTitle As String = "Register myPDMtools"
                 Dim sSection As String = "Options"
@@ -547,7 +549,7 @@ Namespace myPDMtools
                                 ' If one AddCmd throws, the remaining commands are not registered,
                                 ' and the error is swallowed.
                                 lstAddMenuPDM.ForEach(Sub(m)
-                                                          poCmdMgr.AddCmd(m.IdMenu, m.Name, m.MenuFlags, m.Hint, m.ToolTip)
+                                                          poCmdMgr.AddCmd(m.lCmdID, m.Name, m.flag, m.StatusBarHelp, m.bsToolbarToolTip)
                                                       End Sub)
                             End If
                         Catch ex As Exception
