@@ -19,7 +19,7 @@ namespace Publish
 
         #region Propiedades
 
-        private ECardActionsCommands command;
+        private ECardActionsCommands command = ECardActionsCommands.Publish;
 
         public string CommandName
         {

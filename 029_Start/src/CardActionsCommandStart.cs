@@ -29,6 +29,16 @@ namespace Start
                 return true;
             }
         }
+        /// <summary>The Start settings in a dialog; OK writes them back to the action.</summary>
+        public Form Config(CardAction action, Standard standard, EdmVault5 vault)
+        {
+            ucStartConfig ucStartConfig = new ucStartConfig();
+            CardActions.Forms.CommandConfigForm frm = new CardActions.Forms.CommandConfigForm(ucStartConfig, action);
+            ucStartConfig.LoadData(action.SerializedActionSetting, vault, standard);
+            frm.OkButton.Click += (s, e) => { action.SerializedActionSetting = ucStartConfig.StoreData(); };
+            return frm;
+        }
+
         public bool Run(CardAction action, Standard standard, ref EdmCmd poCmd, ref EdmCmdData[] ppoData, ref object mpoExtra, ref RunData runData)
         {
             // Marked invoked before any work, so if anything below throws the status stays

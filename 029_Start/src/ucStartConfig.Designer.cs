@@ -376,5 +376,8 @@ namespace Start
         private System.Windows.Forms.Label swflArguments;
         private System.Windows.Forms.RadioButton swfrbLink;
         private System.Windows.Forms.RadioButton swfrbExecute;
+        private myPDMStandard2013.ucConcatFileName cfnLinkPath;
+        private myPDMStandard2013.ucConcatFileName cfnExecutePath;
+        private myPDMStandard2013.ucConcatFileName cfnExecuteArguments;
     }
 }
