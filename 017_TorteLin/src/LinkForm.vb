@@ -56,10 +56,10 @@ Friend Class LinkForm
 
     Public Property OwnerView As IView Implements IView.OwnerView
 
-    Public Property Vault As EPDM.Interop.epdm.IEdmVault5 Implements IView.Vault
-    Public Property VaultName As String Implements IView.VaultName
-    Public Property CommandId As Integer Implements IView.CommandId
-    Public Property Standard As myPDMStandard2013.Standard Implements IView.Standard
+    Public Property Vault As EPDM.Interop.epdm.IEdmVault5 Implements ILinkView.Vault
+    Public Property VaultName As String Implements ILinkView.VaultName
+    Public Property CommandId As Integer Implements ILinkView.CommandId
+    Public Property Standard As myPDMStandard2013.Standard Implements ILinkView.Standard
 
     ''' <summary>
     ''' Private, so Name is reachable only through the ILinkViewModel interface.
