@@ -1503,6 +1503,56 @@ Namespace SerialNumber
         End Sub
 #End Region
 
+#Region "Serial numbers from a card button"
+
+        ''' <summary>
+        ''' Card button "SerialNumber.Increment.&lt;name&gt;": each serial definition matching the name
+        ''' gets a new counter value on the card's file, written through the card (poCmd.mpoExtra).
+        ''' Silent shows no message.
+        ''' </summary>
+        Public Sub IncrementSerialNumber(ByVal edmFile As IEdmFile5, poCmd As EdmCmd, ByRef ppoData As Array, ByRef _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal SilentCode As Boolean, ByVal ActiveConfigOnly As Boolean)
+            CardSerialNumber(edmFile, poCmd, ppoData, _rcmConfigManagement, True, SilentCode, ActiveConfigOnly)
+        End Sub
+
+        ''' <summary>
+        ''' Card button "SerialNumber.Update.&lt;name&gt;": each serial definition matching the name is
+        ''' computed again on the card's file from its current counter.
+        ''' </summary>
+        Public Sub ReloadSerialNumber(ByVal edmFile As IEdmFile5, poCmd As EdmCmd, ByRef ppoData As Array, ByRef _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal ActiveConfigOnly As Boolean)
+            CardSerialNumber(edmFile, poCmd, ppoData, _rcmConfigManagement, False, False, ActiveConfigOnly)
+        End Sub
+
+        Private Sub CardSerialNumber(ByVal edmFile As IEdmFile5, poCmd As EdmCmd, ByRef ppoData As Array, ByRef _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal blIncrement As Boolean, ByVal blSilent As Boolean, ByVal ActiveConfigOnly As Boolean)
+            Dim stError As String = ""
+            Try
+                Dim _commentSplit() As String = poCmd.mbsComment.Split(".")
+                Dim oListSerial As List(Of TaskConfigData.clSerialNumber) = _rcmConfigManagement.Configuration.SerialNumber_lst.FindAll(Function(m1) _myPDMStandard.mcStrings.CheckEgalityWithJoker(m1.Name, _commentSplit(2), False))
+                If oListSerial.Count = 0 Then
+                    If Not blSilent Then MessageBox.Show(_myPDMStandard.mcmyCAD.Traduction2("SerialNumber.msg055-1", _commentSplit(2), poCmd.mbsComment, "", "", "", ""), "myPDMtools-SerialNumber", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Exit Sub
+                End If
+
+                Dim poData As EdmCmdData = CType(ppoData.GetValue(ppoData.GetLowerBound(0)), EdmCmdData)
+                Dim edmFolder As IEdmFolder5 = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_Folder, poData.mlObjectID2)
+                Dim oEnumVar As IEdmEnumeratorVariable5 = poCmd.mpoExtra
+                Dim msg As String = ""
+                For Each oserialnumber As TaskConfigData.clSerialNumber In oListSerial
+                    If Not SetSerialNumber(oserialnumber, oEnumVar, Nothing, Nothing, edmFile, edmFolder, blIncrement, True, stError, ConfigActiveOnly:=ActiveConfigOnly, sActiveConfigName:=poData.mbsStrData1, CardButton:=True) Then
+                        msg += oserialnumber.Name & ": " & vbNewLine & _myPDMStandard.mcmyCAD.Traduction2("SerialNumber.msg067", "", "", "", "", "", "") & stError & vbNewLine
+                    End If
+                Next
+                oEnumVar.Flush()
+                If msg <> "" AndAlso Not blSilent Then
+                    MessageBox.Show(msg, "SerialNumber", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                End If
+            Catch ex As Exception
+                _myPDMStandard.myCAD_WriteInLog("Error in CardSerialNumber", False, Nothing)
+                _myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                If Not blSilent Then MessageBox.Show(ex.Message)
+            End Try
+        End Sub
+#End Region
+
     End Class
 
 End Namespace

@@ -1348,7 +1348,7 @@ Friend Class ucTaskaction
                                 Case myPDMStandard2013.myPDMtools.ToolsName.RevisionTable
                                     Dim clActSelectedAction As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.RevisionTable, .Name = "RevisionTable", .SerializedSetting = generalOptions.Configuration.RevisionTable_Options}
                                     AddNewAction(clActSelectedAction)
-                                Case myPDMStandard2013.myPDMtools.ToolsName.PDMTaskAction
+                                Case myPDMStandard2013.myPDMtools.ToolsName.TaskActions
                                     Dim rtcmTask As New TaskActionsConfigurationManagement(Of TaskActionsConfigData)
                                     If rtcmTask.LoadConfigurationFromConfigString(generalOptions.Configuration.PDMTaskActions_Options) Then
                                         For Each clActSelectedAction As TaskActionsConfigData.clAction In rtcmTask.Configuration.lstClActions

@@ -278,7 +278,7 @@ Partial Public Class Generate
 
                     ' Card actions and AddFile tasks also record the selected file versions at
                     ' launch, so the later run can find them.
-                    If (rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.CardActions Or rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.AddFile) AndAlso
+                    If (rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.TaskActions Or rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.DocPublicationAddList) AndAlso
                         oCmd.meCmdType = EdmCmdType.EdmCmd_TaskLaunch Then
                         AddVersionToppoData(v_ppoData, mpoVault, cTaskInstance, OptionGeneral.Configuration.General_Language)
                     End If
@@ -314,17 +314,17 @@ Partial Public Class Generate
                                 processTaskRevisionTable(mpoVault, v_ppoData, rtcmTaskConfigMng, OptionGeneral, "", cTaskInstance, iUser)
                             Case ToolsName.PDMRebuild
                                 processTaskPDMRebuild(mpoVault, v_ppoData, OptionGeneral, "", cTaskInstance, rtcmTaskConfigMng)
-                            Case ToolsName.Printer
+                            Case ToolsName.DocPrinter
                                 processTaskDocPrint(mpoVault, v_ppoData, rtcmTaskConfigMng, OptionGeneral, cTaskInstance, iUser)
-                            Case ToolsName.AddFile
+                            Case ToolsName.DocPublicationAddList
                                 processTaskAddFileInTaskList(mpoVault, v_ppoData, rtcmTaskConfigMng, OptionGeneral, cTaskInstance)
                             Case ToolsName.PDMReport
                                 processTaskPDMReport(mpoVault, v_ppoData, rtcmTaskConfigMng, OptionGeneral, cTaskInstance, iUser)
                             Case ToolsName.DocBundle
                                 processTaskDocBundle(mpoVault, v_ppoData, rtcmTaskConfigMng, OptionGeneral, cTaskInstance, iUser, oCmd)
-                            Case ToolsName.CardActions
+                            Case ToolsName.TaskActions
                                 processTaskActions(mpoVault, v_ppoData, rtcmTaskConfigMng, OptionGeneral, cTaskInstance, iUser)
-                            Case ToolsName.Message
+                            Case ToolsName.PDMMessage
                                 processTaskPDMmessage(mpoVault, v_ppoData, rtcmTaskConfigMng, OptionGeneral, cTaskInstance, False)
                         End Select
 

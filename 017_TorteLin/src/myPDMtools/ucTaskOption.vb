@@ -106,7 +106,7 @@ Friend Class ucTaskOption
             Next
             swfbList.Text = rtcmTaskConfigMng.Configuration.DocPublication_ListFile
             ' A task with no stored tool opens on the first entry and lets the user choose.
-            If rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.None Then
+            If rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.NoSelection Then
                 swfcbTools.SelectedIndex = 0
                 swfcbTools.Enabled = True
             Else
@@ -355,7 +355,7 @@ Friend Class ucTaskOption
                     swfbGlobal.Checked = False
                     swfbGlobal.Enabled = False
                     swfbFile.Checked = True
-                Case ToolsName.DocPublicationAddFile
+                Case ToolsName.DocPublicationAddList
                     spOptionsTools.ucDocPublicationOptions.Visible = False
                     spOptionsTools.ucOptionRevisionTable.Visible = False
                     spOptionsTools.swfpPDMRebuild.Visible = False
@@ -369,7 +369,7 @@ Friend Class ucTaskOption
                     _ucPdmMessageTask.Enabled = True
                     _ucPdmMessageTask.UserControlTitle1.mcTitle = "myPDMtools"
                     spOptionsTools.Title1.mcTitle = "myPDMtools"
-                    rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.DocPublicationAddFile
+                    rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.DocPublicationAddList
                     riedmTaskProperties.TaskFlags = 22
                     Panel2.Visible = False
                     swfupPlanification.Height = 115
@@ -410,7 +410,7 @@ Friend Class ucTaskOption
                     swfupPlanification.Height = 115
                     swfupPlanif.Visible = Not Me.Visible
                     swfbGlobal.Enabled = True
-                Case ToolsName.PDMReportTask
+                Case ToolsName.PDMReport
                     spOptionsTools.ucDocPublicationOptions.Visible = False
                     spOptionsTools.ucOptionRevisionTable.Visible = False
                     spOptionsTools.swfpPDMRebuild.Visible = False
@@ -429,7 +429,7 @@ Friend Class ucTaskOption
                     swfpFlux.Visible = False
                     Panel2.Visible = False
                     spOptionsTools.Title1.mcTitle = "PDMReport"
-                    rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.PDMReportTask
+                    rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.PDMReport
                     riedmTaskProperties.TaskFlags = 14
                     swfupPlanification.Height = 115
                     swfupPlanif.Visible = Not Me.Visible
@@ -466,7 +466,7 @@ Friend Class ucTaskOption
                     swfupPlanification.Height = 115
                     swfupPlanif.Visible = Not Me.Visible
                     swfpFlux.Location = New Point(0, 185)
-                Case ToolsName.Tasks
+                Case ToolsName.TaskActions
                     spOptionsTools.ucDocPublicationOptions.Visible = False
                     spOptionsTools.ucOptionRevisionTable.Visible = False
                     spOptionsTools.swfpPDMRebuild.Visible = False
@@ -493,7 +493,7 @@ Friend Class ucTaskOption
                         spOptionsTools.ucDocPublicationOptions.cbUseExplorer.Enabled = True
                         riedmTaskProperties.TaskFlags = 22
                     End If
-                    rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.Tasks
+                    rtcmTaskConfigMng.Configuration.Task_ToolsUsed = ToolsName.TaskActions
                     swfpFlux.Visible = True
                     Panel2.Visible = True
                     swfpFlux.Location = New Point(0, 277)
