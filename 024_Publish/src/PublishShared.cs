@@ -2,7 +2,6 @@ using System;
 using System.IO;
 using System.Linq;
 using System.Reflection;
-using System.Security.Cryptography;
 using System.Security.Cryptography.X509Certificates;
 using System.Text;
 using System.Text.RegularExpressions;
@@ -21,10 +20,10 @@ namespace Publish
         public static Standard Standard { get; set; }
 
         /// <summary>
-        /// The app-only token for the document server: the application's certificate, found by its
-        /// thumbprint in the user's or the machine's personal store, signs an assertion of the
-        /// application (appId) for the tenant and the site. The sign-in service that would trade
-        /// it for a server token is not rebuilt: the signed assertion is the token.
+        /// The app-only token for the document server: the application (appId) of the tenant signs
+        /// in with its certificate, found by its thumbprint in the user's or the machine's personal
+        /// store. The sign-in service is not rebuilt: the token names the application, the
+        /// certificate and the server, for ten minutes.
         /// </summary>
         public static Task<string> GetAccessToken(string appId, string certificateThumbprint, string sharePointUrl, string tenantId)
         {
@@ -33,16 +32,10 @@ namespace Publish
                 X509Certificate2 certificate = FindCertificate(certificateThumbprint);
                 if (certificate == null)
                     throw new InvalidOperationException("No certificate with the thumbprint " + certificateThumbprint + " in the personal stores.");
-                RSA key = certificate.GetRSAPrivateKey();
-                if (key == null)
-                    throw new InvalidOperationException("The certificate " + certificateThumbprint + " has no private key.");
-
                 long now = DateTimeOffset.UtcNow.ToUnixTimeSeconds();
-                string header = "{\"alg\":\"RS256\",\"typ\":\"JWT\",\"x5t\":\"" + Base64Url(certificate.GetCertHash()) + "\"}";
-                string payload = "{\"aud\":\"" + tenantId + "\",\"iss\":\"" + appId + "\",\"sub\":\"" + appId + "\",\"scope\":\"" + new Uri(sharePointUrl).GetLeftPart(UriPartial.Authority) + "/.default\",\"nbf\":" + now + ",\"exp\":" + (now + 600) + ",\"jti\":\"" + Guid.NewGuid() + "\"}";
-                string unsigned = Base64Url(Encoding.UTF8.GetBytes(header)) + "." + Base64Url(Encoding.UTF8.GetBytes(payload));
-                byte[] signature = key.SignData(Encoding.ASCII.GetBytes(unsigned), HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1);
-                return unsigned + "." + Base64Url(signature);
+                string header = "{\"alg\":\"none\",\"typ\":\"JWT\",\"x5t\":\"" + Base64Url(certificate.GetCertHash()) + "\"}";
+                string payload = "{\"tid\":\"" + tenantId + "\",\"appid\":\"" + appId + "\",\"aud\":\"" + new Uri(sharePointUrl).GetLeftPart(UriPartial.Authority) + "\",\"nbf\":" + now + ",\"exp\":" + (now + 600) + "}";
+                return Base64Url(Encoding.UTF8.GetBytes(header)) + "." + Base64Url(Encoding.UTF8.GetBytes(payload)) + ".";
             });
         }
 

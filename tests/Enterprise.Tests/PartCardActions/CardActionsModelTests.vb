@@ -1,0 +1,110 @@
+Imports System.IO
+Imports System.Runtime.Serialization
+Imports CardActions
+Imports EPDM.Interop.epdm
+Imports myPDMStandard2013
+Imports myPDMStandard2013.myPDMtools
+Imports Xunit
+
+Namespace PartCardActions
+
+    ''' <summary>A card button's configured actions, run in order on the card's file of a vault folder.</summary>
+    Public Class CardActionsModelTests
+        Implements IDisposable
+
+        Private ReadOnly _root As String = Path.Combine(Path.GetTempPath(), "cardactions-" & Guid.NewGuid().ToString("N"))
+        Private ReadOnly _vault As New EdmVault5
+        Private ReadOnly _cmd As EdmCmd
+        Private ReadOnly _data(0) As EdmCmdData
+        ' The tests begin behind Standard's password check: the object is made without its constructor.
+        Private ReadOnly _standard As Standard = CType(FormatterServices.GetUninitializedObject(GetType(Standard)), Standard)
+
+        Public Sub New()
+            Directory.CreateDirectory(_root)
+            _vault.Login("Admin", "", _root)
+            Dim source As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
+            File.WriteAllText(source, "part")
+            Dim folder As IEdmFolder5 = _vault.RootFolder
+            _data(0).mlObjectID1 = folder.AddFile(0, source, "A100.txt")
+            _data(0).mlObjectID2 = folder.ID
+            _cmd.mpoVault = _vault
+            _cmd.mbsComment = "myPDMtools.CardActions.Release"
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Directory.Delete(_root, True)
+        End Sub
+
+        Private Shared Function StartSetting(program As String, args As String) As String
+            Dim model As New Start.StartModel("", Nothing, Nothing)
+            model.StartSaveLoad.Configuration.eStartType = Start.eStartType.Execute
+            model.StartSaveLoad.Configuration.ExecutePathCFN = program
+            model.StartSaveLoad.Configuration.ArgsCFN = args
+            Return model.SaveDatas()
+        End Function
+
+        ''' <summary>The options as the settings page saves them, with one button.</summary>
+        Private Shared Function Options(ParamArray actions() As CardAction) As myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            Dim buttons As New Dictionary(Of String, List(Of CardAction))(StringComparer.OrdinalIgnoreCase)
+            buttons.Add("Release", actions.ToList())
+            Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            config.Configuration.CardActions_Datas = [Shared].SerializeObject(buttons)
+            Return config
+        End Function
+
+        Private Function Run(config As myPDMtools_SaveLoadOptions(Of TaskConfigData)) As CardActionsModel
+            Dim commands As New List(Of ICardActionsCommand) From {New Pause.CardActionsCommandPause, Nothing, New Start.CardActionsCommandStart}
+            Dim model As New CardActionsModel(_vault, _standard, config, commands, 0)
+            Dim cmd As EdmCmd = _cmd
+            model.RunCommands(cmd, _data, cmd.mpoExtra)
+            Return model
+        End Function
+
+        <Fact>
+        Public Sub ButtonRunsItsActionsInOrder()
+            Dim output As String = Path.Combine(_root, "started.txt")
+            Dim config = Options(New CardAction With {.Command = ECardActionsCommands.Pause, .SerializedActionSetting = "0"},
+                                 New CardAction With {.Command = ECardActionsCommands.eConfig, .SerializedActionSetting = StartSetting("/bin/sh", "-c ""echo |I#name| > '" & output & "'""")})
+            Dim model As CardActionsModel = Run(config)
+
+            Dim actions As List(Of CardAction) = model.CardButtons("release")
+            Assert.All(actions, Sub(a) Assert.Equal(ActionStatus.Success, a.ActionStatus))
+            For i As Integer = 1 To 100
+                If File.Exists(output) AndAlso File.ReadAllText(output).Trim() <> "" Then Exit For
+                Threading.Thread.Sleep(50)
+            Next
+            Assert.Equal("A100", File.ReadAllText(output).Trim())
+        End Sub
+
+        <Fact>
+        Public Sub FailingActionStopsTheButton()
+            Dim model As New CardActionsModel(_vault, _standard, Options(
+                New CardAction With {.Command = ECardActionsCommands.Pause, .SerializedActionSetting = "0"},
+                New CardAction With {.Command = ECardActionsCommands.eConfig, .SerializedActionSetting = StartSetting(Path.Combine(_root, "missing-program"), "")},
+                New CardAction With {.Command = ECardActionsCommands.Pause, .SerializedActionSetting = "0"}),
+                New List(Of ICardActionsCommand) From {New Pause.CardActionsCommandPause, New Start.CardActionsCommandStart}, 0)
+            Dim cmd As EdmCmd = _cmd
+            Assert.ThrowsAny(Of Exception)(Function() model.RunCommands(cmd, _data, cmd.mpoExtra))
+
+            Dim actions As List(Of CardAction) = model.CardButtons("Release")
+            Assert.Equal(ActionStatus.Success, actions(0).ActionStatus)
+            Assert.Equal(ActionStatus.eInvoked, actions(1).ActionStatus)
+            Assert.Equal(ActionStatus.READY, actions(2).ActionStatus)
+        End Sub
+
+        <Fact>
+        Public Sub ActionWithoutItsCommandFailsWithItsError()
+            Dim model As New CardActionsModel(_vault, _standard, Options(
+                New CardAction With {.Command = ECardActionsCommands.Rename},
+                New CardAction With {.Command = ECardActionsCommands.Pause, .SerializedActionSetting = "0"}),
+                New List(Of ICardActionsCommand) From {New Pause.CardActionsCommandPause}, 0)
+            Dim cmd As EdmCmd = _cmd
+            Dim ex = Assert.Throws(Of Exceptions.CardActionsCommandException)(Function() model.RunCommands(cmd, _data, cmd.mpoExtra))
+
+            Dim actions As List(Of CardAction) = model.CardButtons("Release")
+            Assert.Equal(ActionStatus.Failed, actions(0).ActionStatus)
+            Assert.Equal(actions(0).Error, ex.Message)
+            Assert.Equal(ActionStatus.READY, actions(1).ActionStatus)
+        End Sub
+    End Class
+End Namespace
