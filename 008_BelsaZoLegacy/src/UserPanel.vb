@@ -33,6 +33,13 @@ Public Class UserPanel
         Rounded = BorderDefault
         Title = AsTitle
         TitleOnly = BorderNoneTitle
+        ' Names the forms of 001, 015 and 020 use.
+        Curve = BorderDefault
+        StdSwExpressColors = BorderDefault
+        Line1 = SingleBorder
+        FrameIn = SingleBorder
+        NoLine = BorderNone
+        HideBorder = BorderNone
     End Enum
 
     Public Enum inColorStyle
@@ -40,6 +47,12 @@ Public Class UserPanel
         Classic = 0
         [Default] = Classic
         Standard = Classic
+        ' Names the forms of 001, 015 and 020 use.
+        None = Classic
+        NoColor = Classic
+        MonoColor = Classic
+        Grey = Classic
+        Color = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

@@ -1,5 +1,5 @@
 Imports System.IO
-Imports [Epdm] = EPDM.Interop.epdm
+Imports EPDM.Interop.epdm
 
 Partial Public Class SelectFilesAndFolders
     Inherits System.Windows.Forms.UserControl
@@ -205,7 +205,7 @@ Partial Public Class SelectFilesAndFolders
 
             ' Sub-item 1 holds the full path that is used to find the file in the vault.
             Dim l_stFullFilePath As String = e.Item.SubItems(1).Text
-            Dim l_epdmFile As [Epdm].IEdmFile5 = myCADEpdm.GetVault.GetFileFromPath(l_stFullFilePath, Nothing)
+            Dim l_epdmFile As IEdmFile5 = myCADEpdm.GetVault.GetFileFromPath(l_stFullFilePath, Nothing)
             If l_epdmFile IsNot Nothing Then
                 Dim l_Variable As [Epdm].IEdmEnumeratorVariable8 = l_epdmFile.GetEnumeratorVariable()
                 Dim l_Bitmap As [Epdm].IEdmBitmap5 = l_Variable.GetThumbnail()

@@ -17,7 +17,7 @@ Partial Public Class SelectFilesAndFolders
 
         Dim lst As New List(Of String)
         Dim epdmVault As IEdmVault5
-        epdmVault = ralreTiaEpdm.GetVault
+        epdmVault = myCADEpdm.GetVault
         Try
             lst = GetSelectedePdmFiles()
             If lst.Count = 0 Then Exit Sub
@@ -27,7 +27,7 @@ Partial Public Class SelectFilesAndFolders
                 ' vault found from the first such entry's path is used, and later entries from
                 ' another vault are looked up in that session.
                 If Not epdmVault.IsLoggedIn Then
-                    epdmVault.LoginAuto(ralreTiaEpdm.getVaultByPath(lst(i)), Me.FindForm.Handle.ToInt32)
+                    epdmVault.LoginAuto(myCADEpdm.getVaultByPath(lst(i)), Me.FindForm.Handle.ToInt32)
                 End If
 
                 ' An entry with no extension is treated as a vault folder and anything else as a
@@ -191,14 +191,14 @@ Partial Public Class SelectFilesAndFolders
 
         Dim lst As New List(Of String)
         Dim epdmVault As IEdmVault5
-        epdmVault = ralreTiaEpdm.GetVault
+        epdmVault = myCADEpdm.GetVault
         Try
             lst = GetSelectedePdmFiles()
             If lst.Count = 0 Then Exit Sub
 
             For i As Integer = 0 To lst.Count - 1
                 If Not epdmVault.IsLoggedIn Then
-                    epdmVault.LoginAuto(ralreTiaEpdm.getVaultByPath(lst(i)), Me.FindForm.Handle.ToInt32)
+                    epdmVault.LoginAuto(myCADEpdm.getVaultByPath(lst(i)), Me.FindForm.Handle.ToInt32)
                 End If
 
                 ' Folders fail this lookup, so they only produce the msg69 message.
@@ -359,7 +359,7 @@ Partial Public Class SelectFilesAndFolders
             loAllFile = CreateDocumentList(swflvFiles, False, swfcbRecursivity.Checked, True)
 
 
-            Dim lEPDMvault As IEdmVault8 = ralreTiaEpdm.GetVault
+            Dim lEPDMvault As IEdmVault8 = myCADEpdm.GetVault
             Dim lEPDMuser As IEdmUserMgr5
             Dim lEPDMFile As IEdmFile5
 
@@ -531,9 +531,9 @@ Partial Public Class SelectFilesAndFolders
         ' A vault entry with no local copy is fetched from the vault first, but only when a PDM
         ' licence is present.
         If File.Exists(stFileName) = False Then
-            If Not ralreTiaEpdm.edmLicence = ePDMConnecteur.LicenceStatus.None Then
+            If Not myCADEpdm.edmLicence = ePDMConnecteur.LicenceStatus.None Then
                 If IsEpdmFileOrFolder(True, stFileName) Then
-                    ralreTiaEpdm.GetCopyFileFromVault(stFileName, 0)
+                    myCADEpdm.GetCopyFileFromVault(stFileName, 0)
                 End If
             End If
         End If
@@ -557,12 +557,6 @@ Partial Public Class SelectFilesAndFolders
 #End Region
 
 #Region "Allow disabled buttons"
-    Public Property mcShowAddFiles As Boolean
-    Public Property mcShowInfoSelection As Boolean
-    Public Property mcShowAddFolder As Boolean
-    Public Property mcShowSubFolder As Boolean
-    Public Property mcShowActiveDoc As Boolean
-    Public Property mcShowPreview As Boolean
     Public Sub FreezeButtonsAndOptions(Optional Files As Boolean = True, Optional OneFolder As Boolean = True, Optional ActiveDoc As Boolean = True, Optional PDMFile As Boolean = True, Optional SubFolder As Boolean = True, Optional Dependencies As Boolean = True, Optional Preview As Boolean = True, Optional SelectionInfo As Boolean = True)
         mcShowAddFiles = Files
         mcShowAddFolder = OneFolder

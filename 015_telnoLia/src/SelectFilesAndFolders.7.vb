@@ -23,7 +23,7 @@ Partial Public Class SelectFilesAndFolders
     ''' </summary>
     ''' <param name="edmVault"></param>
     ''' <param name="myPDMstandard"></param>
-    Public Delegate Sub SendVaultEventHandler(ByVal edmVault As IEdmVault5, ByVal myPDMstandard As talriRoStandard2013.Standard)
+    Public Delegate Sub SendVaultEventHandler(ByVal edmVault As IEdmVault5, ByVal myPDMstandard As myPDMStandard2013.Standard)
 
     Public Delegate Sub mcFileAddedEventHandler(ByVal sender As Object, ByVal e As EventArgs)
 
@@ -44,7 +44,7 @@ Partial Public Class SelectFilesAndFolders
 
         Dim objvault As IEdmVault5
 
-        objvault = ralreTiaEpdm.GetVault
+        objvault = myCADEpdm.GetVault
         ' The vault is logged in before any path is resolved. The control's window handle is the
         ' parent for any login prompt.
         If objvault.IsLoggedIn = False Then
@@ -153,7 +153,7 @@ Partial Public Class SelectFilesAndFolders
 
         Dim objvault As IEdmVault5
 
-        objvault = ralreTiaEpdm.GetVault
+        objvault = myCADEpdm.GetVault
         If objvault.IsLoggedIn = False Then
             objvault.LoginAuto(Me.sView, Me.Handle.ToInt32)
         End If

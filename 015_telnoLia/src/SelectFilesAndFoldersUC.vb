@@ -10,7 +10,7 @@ Partial Public Class SelectFilesAndFolders
         'Path du dossier à traiter
         Try
             ' Fetched for both branches because it is also sent with SendVaultEvent.
-            Dim oVault As IEdmVault5 = ralreTiaEpdm.GetVault
+            Dim oVault As IEdmVault5 = myCADEpdm.GetVault
             Dim stPath As String = ""
 
             ' An empty sView uses the local folder dialog; any other value is passed as the vault
@@ -54,7 +54,7 @@ Partial Public Class SelectFilesAndFolders
                                                    "2025",
                                                    stApplicationName)
             '****event ***
-            RaiseEvent SendVaultEvent(oVault, myCADstandard)
+            RaiseEvent SendVault(oVault, myCADstandard)
             ' Built once and passed to every AddFileOrFolder call of this run.
             Dim gArrayView As ArrayList = AddExistitemInList(swflvFiles)
 
@@ -85,7 +85,7 @@ Partial Public Class SelectFilesAndFolders
                 blProcessStart = False
                 'ajoute les informations des colonnes avec le threadcount
                 Await AddViewProperties(swflvFiles, swfcbRecursivity.Checked)
-                RaiseEvent mcFileAddedEvent(sender, e)
+                RaiseEvent mcFileAdded(sender, e)
                 ' Leaves here so the single-path add below does not run a second time.
                 Exit Sub
             End If
@@ -94,7 +94,7 @@ Partial Public Class SelectFilesAndFolders
             blProcessStart = False
             'ajoute les informations des colonnes avec le threadcount
             Await AddViewProperties(swflvFiles, swfcbRecursivity.Checked)
-            RaiseEvent mcFileAddedEvent(sender, e)
+            RaiseEvent mcFileAdded(sender, e)
         Catch ex As Exception
             myCADstandard.ralreTia_WriteErrInLog(ex, Err)
         End Try
@@ -294,7 +294,7 @@ Partial Public Class SelectFilesAndFolders
                     End If
             End Select
             ' Common tail for every case, whatever the user answered.
-            RaiseEvent SendVaultEvent(ralreTiaEpdm.GetVault, myCADstandard)
+            RaiseEvent SendVault(myCADEpdm.GetVault, myCADstandard)
             swflvFiles.EndUpdate()
             Me.ParentForm.Cursor = Cursors.Default
             Enabled = True
