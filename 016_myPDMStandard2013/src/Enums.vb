@@ -657,6 +657,9 @@ Namespace myPDMtools
 		All
 		Specify
 		First
+		' Names 021 uses: the "@" or first configuration, the configuration named in the options.
+		ActiveConfiguration = First
+		ConfigurationName = Specify
 	End Enum
 
 	<System.Serializable()>
