@@ -27,7 +27,7 @@ Partial Public Class ClCounters
     Public Property _CreateReport As Boolean
     Public Property _OldFormat As Boolean = False
 
-    Public Property _ovault As epdm.IEdmVault5
+    Public Property _ovault As EPDM.Interop.epdm.IEdmVault5
     Dim clLibSW As ClSwPDMLibrary
     Dim clLibStandard As ClLightLibrary
     ''' <summary>
@@ -141,7 +141,7 @@ Partial Public Class ClCounters
 
         ' The SQLite file is the folder joined with the name plus ".sqlite", e.g. C:\Data and
         ' SmartCounter give C:\Data\SmartCounter.sqlite.
-        EF_ServicesNew.Instance(_sServerNameSQL, _sDatabaseNameSQL, _sUserSQL, _sPassWordSQL, _sPathLogsSQL, clLibStandard, _enFormatSmartCounter, Path.Combine(_sDatabasePathSQLite, _sDatabaseNameSQLite & ".sqlite"))
+        Dim oEFServices As EF_ServicesNew = EF_ServicesNew.Instance(_sServerNameSQL, _sDatabaseNameSQL, _sUserSQL, _sPassWordSQL, _sPathLogsSQL, clLibStandard, _enFormatSmartCounter, Path.Combine(_sDatabasePathSQLite, _sDatabaseNameSQLite & ".sqlite"))
         Return EF_ServicesNew.Instance.GetAllCounterNameSQL()
 
     End Function
@@ -222,7 +222,7 @@ Partial Public Class ClCounters
     End Function
 
     Private Function GetNextValueWeb(_IDName As String, stPathName As String, swModelDoc As ModelDoc2,
-                                     stConfiguration As String, lstProperties As List(Of Tuple(Of String, String)), enumVar As epdm.IEdmEnumeratorVariable5) As String
+                                     stConfiguration As String, lstProperties As List(Of Tuple(Of String, String)), enumVar As EPDM.Interop.epdm.IEdmEnumeratorVariable5) As String
 
         Try
 
@@ -257,7 +257,7 @@ Partial Public Class ClCounters
             If ClCounters.GetInstance()._ovault IsNot Nothing Then
                 ' The vault object is cast to its user manager to get the logged-in PDM user.
                 ' Without a vault the login stays empty.
-                Dim CurrentUsers = CType(ClCounters.GetInstance()._ovault, epdm.IEdmUserMgr5).GetLoggedInUser()
+                Dim CurrentUsers = CType(ClCounters.GetInstance()._ovault, EPDM.Interop.epdm.IEdmUserMgr5).GetLoggedInUser()
                 If CurrentUsers IsNot Nothing Then login = CurrentUsers.Name
             End If
 
@@ -301,7 +301,7 @@ Partial Public Class ClCounters
         Return Nothing
     End Function
 
-    Public Function GetNextValue(_IDName As String, stPathName As String, stConfiguration As String, enumProp As epdm.IEdmEnumeratorVariable5) As String
+    Public Function GetNextValue(_IDName As String, stPathName As String, stConfiguration As String, enumProp As EPDM.Interop.epdm.IEdmEnumeratorVariable5) As String
 
         If _enFormatSmartCounter = enmFormatOptions.XML Then
             Return GetNextValueXML(_IDName, stPathName, Nothing, stConfiguration, Nothing, enumProp)
@@ -316,7 +316,7 @@ Partial Public Class ClCounters
 
     Private Function GetNextValueXML(_IDName As String, stPathName As String, swModelDoc As ModelDoc2,
                                      stConfiguration As String, lstProperties As Generic.List(Of System.Tuple(Of String, String)),
-                                     enumVar As epdm.IEdmEnumeratorVariable5) As String
+                                     enumVar As EPDM.Interop.epdm.IEdmEnumeratorVariable5) As String
         Try
             ' Failures come back as a string that starts with the msg018 text instead of an
             ' exception. Callers must check the text to tell an error from a number.
@@ -507,7 +507,7 @@ Partial Public Class ClCounters
 
         End Try
     End Sub
-    Private Function GetNextValueInternalSQL(_IDName As String, stPathName As String, swModelDoc As ModelDoc2, stConfiguration As String, lstProperties As Generic.List(Of System.Tuple(Of String, String)), enumVar As epdm.IEdmEnumeratorVariable5) As String
+    Private Function GetNextValueInternalSQL(_IDName As String, stPathName As String, swModelDoc As ModelDoc2, stConfiguration As String, lstProperties As Generic.List(Of System.Tuple(Of String, String)), enumVar As EPDM.Interop.epdm.IEdmEnumeratorVariable5) As String
 
         Try
             If _IDName = "" Then Return clLibStandard.Traduction2("msg018", "", "", "", "", "", "") & clLibStandard.Traduction2("msg023", "", "", "", "", "", "")
@@ -542,7 +542,7 @@ Partial Public Class ClCounters
 
     End Function
 
-    Private Function GetcounterAndNewValueSQL(_IDName As String, stPathName As String, swModelDoc As ModelDoc2, stConfiguration As String, lstProperties As Generic.List(Of System.Tuple(Of String, String)), enumVar As epdm.IEdmEnumeratorVariable5, ByRef oCounter As clTypeCounter, ByRef stNameAuto As String, ByRef stNameCounter As String) As String
+    Private Function GetcounterAndNewValueSQL(_IDName As String, stPathName As String, swModelDoc As ModelDoc2, stConfiguration As String, lstProperties As Generic.List(Of System.Tuple(Of String, String)), enumVar As EPDM.Interop.epdm.IEdmEnumeratorVariable5, ByRef oCounter As clTypeCounter, ByRef stNameAuto As String, ByRef stNameCounter As String) As String
 
         ' GetCounterbyIdSQL returns Nothing on an unknown ID or on a failure. The next line
         ' then throws, and GetNextValueInternalSQL turns that into an msg018 error string.
@@ -653,7 +653,7 @@ Partial Public Class ClCounters
         Return clLibSW.GetValueNameAuto(_TemplateCounter.AutoName, stPathFile, stConfiguration, swModelDoc)
     End Function
 
-    Public Function GetNameAutoCounter(_TemplateCounter As clTypeCounter, stPathFile As String, enumVar As epdm.IEdmEnumeratorVariable5, Optional stConfiguration As String = "") As String
+    Public Function GetNameAutoCounter(_TemplateCounter As clTypeCounter, stPathFile As String, enumVar As EPDM.Interop.epdm.IEdmEnumeratorVariable5, Optional stConfiguration As String = "") As String
         Return clLibSW.GetValueNameAuto(_TemplateCounter.AutoName, stPathFile, enumVar, stConfiguration)
     End Function
 
@@ -807,7 +807,7 @@ Partial Public Class ClCounters
             ' A dropped EF instance is rebuilt from the current settings before the lookup.
             If EF_ServicesNew.Instance Is Nothing Then
                 EF_ServicesNew.RemoveInstanceSQL()
-                EF_ServicesNew.Instance(_sServerNameSQL, _sDatabaseNameSQL, _sUserSQL, _sPassWordSQL, _sPathLogsSQL, clLibStandard, _enFormatSmartCounter, Path.Combine(_sDatabasePathSQLite, _sDatabaseNameSQLite & ".sqlite"))
+                Dim oEFServices As EF_ServicesNew = EF_ServicesNew.Instance(_sServerNameSQL, _sDatabaseNameSQL, _sUserSQL, _sPassWordSQL, _sPathLogsSQL, clLibStandard, _enFormatSmartCounter, Path.Combine(_sDatabasePathSQLite, _sDatabaseNameSQLite & ".sqlite"))
             End If
             Return EF_ServicesNew.Instance.GetClTypeCounterbyIdSQL(stCounterId)
         Catch ex As Exception
@@ -883,11 +883,11 @@ Partial Public Class ClCounters
             ' When a vault is given, each key found in its dictionary overrides the local
             ' setting read above. Keys not present keep the local value.
             If _ovault IsNot Nothing Then
-                Dim oDic As epdm.IEdmDictionary5
+                Dim oDic As EPDM.Interop.epdm.IEdmDictionary5
                 oDic = _ovault.GetDictionary("tormeLor-SmartCounter", True)
                 Dim stKey As String = ""
                 Dim stValue As String = ""
-                Dim oPos As epdm.IEdmPos5
+                Dim oPos As EPDM.Interop.epdm.IEdmPos5
 
                 Dim CreateCSVReportexist As Boolean = False
                 oPos = oDic.StringGetFirstPosition()
@@ -988,7 +988,7 @@ Partial Public Class ClCounters
             clLibStandard.SaveXMLSetting("Variables", "DatabasePathSQLite", _sDatabasePathSQLite, VERSION, PRODUCT_NAME, "")
 
             If _ovault IsNot Nothing Then
-                Dim oDic As epdm.IEdmDictionary5
+                Dim oDic As EPDM.Interop.epdm.IEdmDictionary5
                 oDic = _ovault.GetDictionary("tormeLor-SmartCounter", True)
 
                 ' StringTestAndSetAt only adds a key that does not exist yet. When it returns
@@ -1468,7 +1468,7 @@ Partial Public Class ClCounters
     ''' assemblies is touched. The language file is loaded before the options so that the
     ''' options code can log translated messages.
     ''' </summary>
-    Private Sub New(Optional ovault As epdm.IEdmVault5 = Nothing)
+    Private Sub New(Optional ovault As EPDM.Interop.epdm.IEdmVault5 = Nothing)
         AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf MyResolveEventHandler
 
         _ovault = ovault
@@ -1485,10 +1485,10 @@ Partial Public Class ClCounters
         ' returns Nothing.
         LoadAutoMapper()
 
-        EF_ServicesNew.Instance(_sServerNameSQL, _sDatabaseNameSQL, _sUserSQL, _sPassWordSQL, _sPathLogsSQL, clLibStandard, _enFormatSmartCounter, Path.Combine(_sDatabasePathSQLite, _sDatabaseNameSQLite & ".sqlite"))
+        Dim oEFServices As EF_ServicesNew = EF_ServicesNew.Instance(_sServerNameSQL, _sDatabaseNameSQL, _sUserSQL, _sPassWordSQL, _sPathLogsSQL, clLibStandard, _enFormatSmartCounter, Path.Combine(_sDatabasePathSQLite, _sDatabaseNameSQLite & ".sqlite"))
     End Sub
 
-    Private Sub New(_clLibStandard As ClLightLibrary, Optional ovault As epdm.IEdmVault5 = Nothing, Optional licenceSw As String = "", Optional orderId As String = "")
+    Private Sub New(_clLibStandard As ClLightLibrary, Optional ovault As EPDM.Interop.epdm.IEdmVault5 = Nothing, Optional licenceSw As String = "", Optional orderId As String = "")
 
         _ovault = ovault
         clLibStandard = _clLibStandard
@@ -1506,7 +1506,7 @@ Partial Public Class ClCounters
             ControllerWeb = Nothing
         End Try
 
-        EF_ServicesNew.Instance(_sServerNameSQL, _sDatabaseNameSQL, _sUserSQL, _sPassWordSQL, _sPathLogsSQL, clLibStandard, _enFormatSmartCounter, Path.Combine(_sDatabasePathSQLite, _sDatabaseNameSQLite & ".sqlite"))
+        Dim oEFServices As EF_ServicesNew = EF_ServicesNew.Instance(_sServerNameSQL, _sDatabaseNameSQL, _sUserSQL, _sPassWordSQL, _sPathLogsSQL, clLibStandard, _enFormatSmartCounter, Path.Combine(_sDatabasePathSQLite, _sDatabaseNameSQLite & ".sqlite"))
 
     End Sub
     Private Shared instance As ClCounters = Nothing
@@ -1522,7 +1522,7 @@ Partial Public Class ClCounters
     ''' only reach a newly created web controller. A failed controller setup leaves
     ''' ControllerWeb Nothing, so the web lookups return Nothing.
     ''' </summary>
-    Public Shared Function GetInstance(Optional ovault As epdm.IEdmVault5 = Nothing, Optional isWeb As Boolean = False) As ClCounters
+    Public Shared Function GetInstance(Optional ovault As EPDM.Interop.epdm.IEdmVault5 = Nothing, Optional isWeb As Boolean = False) As ClCounters
 
         If instance Is Nothing Then
             instance = New ClCounters(ovault)

@@ -10,6 +10,7 @@ Module Extensions
     ''' <param name="_Pen">The Pen to draw with</param>
     ''' <param name="_Rectangle">The Rectangle to transform</param>
     ''' <param name="_Round">The roundness of the corners</param>
+    <Runtime.CompilerServices.Extension()>
     Public Sub DrawRoundedRectangle(ByVal _Graphics As Graphics, ByVal _Pen As Pen, ByVal _Rectangle As Rectangle, ByVal _Round As Int32)
 
         'Draw the Rounded Rectangle
@@ -39,6 +40,7 @@ Module Extensions
     ''' <param name="_Brush">The Brush to draw with</param>
     ''' <param name="_Rectangle">The Rectangle to transform</param>
     ''' <param name="_Round">The roundness of the corners</param>
+    <Runtime.CompilerServices.Extension()>
     Public Sub FillRoundedRectangle(ByVal _Graphics As Graphics, ByVal _Brush As SolidBrush, ByVal _Rectangle As Rectangle, ByVal _Round As Int32)
 
         ' A cross of two overlapping rectangles plus four full circles, one per corner, fills

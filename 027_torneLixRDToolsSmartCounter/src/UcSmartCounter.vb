@@ -93,7 +93,7 @@ addcountername:
             ' any other format no counter object is added, while the name still goes into the
             ' combo below.
             If _clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.XML Then
-                _lstCounter.Add(New clTypeCounter(_LightLibrary, strName, Nothing))
+                _lstCounter.Add(New clTypeCounter(_LightLibrary, strName, CType(Nothing, EF_ServicesNew)))
 
             ElseIf (_clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQL) Or (_clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQLITE) Then
 
