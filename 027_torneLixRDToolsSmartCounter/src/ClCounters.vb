@@ -114,7 +114,7 @@ Partial Public Class ClCounters
                     For Each myNode As XmlNode In root.ChildNodes
                         ' Only XmlException is caught. A new-format node without a name
                         ' attribute throws a NullReferenceException that reaches the caller.
-                        lstAllCounterName.Add(myNode.Attributes.Item("name").InnerText)
+                        lstAllCounterName.Add(myNode.Attributes("name").InnerText)
                     Next
                 Case "Increment"
                     Dim Counter As String = ""

@@ -711,7 +711,7 @@ modifycountername:
                 ' Every child of the root is expected to carry an "id" attribute. Without one,
                 ' Item returns Nothing, InnerText throws, and the Catch below logs the error and
                 ' ends the scan.
-                Dim strID As String = XmlNode.Attributes.Item("id").InnerText
+                Dim strID As String = XmlNode.Attributes("id").InnerText
                 Dim oCounter As clTypeCounter = _lstCounter.Find(Function(m1 As clTypeCounter) m1.ID = strID)
                 'Delete counter
                 If oCounter Is Nothing Then
