@@ -32,8 +32,21 @@ namespace SmartCounterWeb
             client = new HttpClient { BaseAddress = new Uri(baseUrl.EndsWith("/") ? baseUrl : baseUrl + "/") };
         }
 
-        /// <summary>Gets a token when none is stored, then reads the logged company.</summary>
+        /// <summary>Gets a token when none is stored (or the stored one is refused), then reads the logged company.</summary>
         public async Task SetupController()
+        {
+            try
+            {
+                await SignIn();
+            }
+            catch (ApiException ex) when (ex.StatusCode == 401)
+            {
+                RemoveStoredToken();
+                await SignIn();
+            }
+        }
+
+        private async Task SignIn()
         {
             var token = ClLightLibrary.GetInstance().GetXMLSetting("Variables", TokenSetting, "", Shared.Version, Shared.AppName);
             if (string.IsNullOrEmpty(token))
