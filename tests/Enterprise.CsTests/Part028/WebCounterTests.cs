@@ -6,6 +6,7 @@ using System.Net.Sockets;
 using SmartCounterWeb;
 using SmartCounterWeb.ViewModel;
 using SmartCounterWebServer;
+using torneLix.RD.Tools.SmartCounter;
 using Xunit;
 
 namespace Enterprise.CsTests.Part028
@@ -116,6 +117,33 @@ namespace Enterprise.CsTests.Part028
             var code = counter.ShareCode;
             controller.UnshareCounter(counter).GetAwaiter().GetResult();
             Assert.Equal(404, Assert.Throws<ApiException>(() => controller.UseShareCounter(code).GetAwaiter().GetResult()).StatusCode);
+        }
+
+        [Fact]
+        public void CounterStore_OnTheWebFormat_ListsLooksUpAndIssuesThroughTheService()
+        {
+            viewModel.AddCounter("Invoices");
+            var web = viewModel.SmartCounters.Single(c => c.Name == "Invoices");
+            web.StartValue = "7";
+            viewModel.UpdateCounter(web);
+
+            var store = ClCounters.GetInstance(null, false);
+            var format = store._enFormatSmartCounter;
+            var previous = store.ControllerWeb;
+            try
+            {
+                store._enFormatSmartCounter = ClCounters.enmFormatOptions.WEB;
+                store.ControllerWeb = controller;
+                Assert.Contains(store.GetAllCounter(), c => c.ID == web.Id && c.Name == "Invoices");
+                Assert.Equal("7", store.GetCounterbyId(web.Id).StartCounter);
+                Assert.Equal("07", store.GetNextValue(web.Id, new System.Collections.Generic.List<Tuple<string, string>>()));
+                Assert.Equal("#[CounterUnavailable1]", store.GetNextValue("IDunknown", new System.Collections.Generic.List<Tuple<string, string>>()));
+            }
+            finally
+            {
+                store._enFormatSmartCounter = format;
+                store.ControllerWeb = previous;
+            }
         }
 
         [Fact]

@@ -91,6 +91,18 @@ Namespace Part027
         End Sub
 
         <Fact>
+        Public Sub Picker_ListsTheCountersAndPreviewsTheChosenOne()
+            Dim oCounter = NewCounter("Picked", clTypeCounter.enmTypeCounter._Number, "5", "")
+            Using picker As New ucListCounter
+                picker.LoadData(CType(Counters._ovault, EPDM.Interop.epdm.EdmVault5))
+                Assert.True(picker.m_SelectCounter(oCounter.ID))
+                Assert.Equal(oCounter.ID, picker.m_IDSelectCounter)
+                Assert.Equal("0005", picker.PreviewNewValue())
+                Assert.False(picker.m_SelectCounter("IDunknown"))
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub ReservedRange_IsWrittenToScxmlAndCsv_AndReadBack()
             Dim oCounter = NewCounter("Reserved", clTypeCounter.enmTypeCounter._Number, "1", "")
             Dim stScxml As String = Path.Combine(Folder, "Batch1.scxml")
