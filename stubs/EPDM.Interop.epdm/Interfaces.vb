@@ -322,6 +322,7 @@ Namespace EPDM.Interop.epdm
         Function StringGetFirstPosition() As IEdmPos5
         Sub StringGetNextAssoc(poPos As IEdmPos5, ByRef pbsKey As String, ByRef pbsValue As String)
         Sub Refresh()
+        Sub RemoveDictionary()
     End Interface
 
     '---------------------------------------------------------------- search

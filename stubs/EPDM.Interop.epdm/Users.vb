@@ -267,6 +267,14 @@ Namespace EPDM.Interop.epdm
             _vault.Store.ReloadIfChanged()
         End Sub
 
+        ''' <summary>Removes the dictionary and all its entries from the vault.</summary>
+        Public Sub RemoveDictionary() Implements IEdmDictionary5.RemoveDictionary
+            Dim d As XElement = El
+            If d Is Nothing Then Return
+            d.Remove()
+            _vault.Store.Save()
+        End Sub
+
         Public Sub StringGetNextAssoc(poPos As IEdmPos5, ByRef pbsKey As String, ByRef pbsValue As String) Implements IEdmDictionary5.StringGetNextAssoc
             Dim kv As KeyValuePair(Of String, String) = CType(CType(poPos, EdmPos).NextItem(), KeyValuePair(Of String, String))
             pbsKey = kv.Key
