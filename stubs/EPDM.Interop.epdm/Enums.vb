@@ -24,6 +24,10 @@ Namespace EPDM.Interop.epdm
         EdmObject_ItemRootFolder = 18
     End Enum
 
+    ''' <summary>
+    ''' The hooks the add-in registers by number in GetAddInInfo (16, 23, 37, 40-44) are the
+    ''' commands its OnCmd handles by name: the two file hooks and the task commands.
+    ''' </summary>
     Public Enum EdmCmdType
         EdmCmd_Unknown = 0
         EdmCmd_Menu = 1
@@ -32,22 +36,22 @@ Namespace EPDM.Interop.epdm
         EdmCmd_CardListSrc = 4
         EdmCmd_InstallAddIn = 5
         EdmCmd_UninstallAddIn = 6
-        EdmCmd_PreState = 7
         EdmCmd_PostState = 8
         EdmCmd_PreAdd = 9
         EdmCmd_PostAdd = 10
         EdmCmd_PreLock = 11
         EdmCmd_PostLock = 12
         EdmCmd_PreUnlock = 13
-        EdmCmd_PostUnlock = 14
+        EdmCmd_PostDelete = 14
         EdmCmd_PreDelete = 15
-        EdmCmd_PostDelete = 16
+        EdmCmd_PostUnlock = 16
+        EdmCmd_PreState = 23
+        EdmCmd_TaskLaunchButton = 37
         EdmCmd_TaskRun = 40
         EdmCmd_TaskSetup = 41
         EdmCmd_TaskSetupButton = 42
         EdmCmd_TaskDetails = 43
         EdmCmd_TaskLaunch = 44
-        EdmCmd_TaskLaunchButton = 45
     End Enum
 
     <Flags>
