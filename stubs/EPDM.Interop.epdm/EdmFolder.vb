@@ -75,7 +75,7 @@ Namespace EPDM.Interop.epdm
             Dim prefix As String = If(rel = "", "", rel & "\")
             Return Store.Section("folders").Elements("folder").Where(Function(e)
                                                                          Dim p As String = CStr(e.Attribute("path"))
-                                                                         Return p <> "" AndAlso p.StartsWith(prefix, StringComparison.OrdinalIgnoreCase) AndAlso p.Length > prefix.Length AndAlso p.IndexOf("\"c, prefix.Length) < 0 AndAlso IO.Directory.Exists(Store.FullPath(p))
+                                                                         Return p <> "" AndAlso e.Attribute("deleted") Is Nothing AndAlso p.StartsWith(prefix, StringComparison.OrdinalIgnoreCase) AndAlso p.Length > prefix.Length AndAlso p.IndexOf("\"c, prefix.Length) < 0 AndAlso IO.Directory.Exists(Store.FullPath(p))
                                                                      End Function).ToList()
         End Function
 
@@ -208,6 +208,7 @@ Namespace EPDM.Interop.epdm
             Next
             Dim path As String = sub5.LocalPath
             If IO.Directory.Exists(path) Then IO.Directory.Delete(path, True)
+            Store.FolderEl(lFolderID).SetAttributeValue("deleted", DateTime.Now.ToString("s"))
             Store.Save()
         End Sub
 
@@ -275,6 +276,8 @@ Namespace EPDM.Interop.epdm
                 done.Add(New EdmFileInfo With {.mlFileID = CInt(e.Attribute("id")), .mlFolderID = inFolder, .mbsPath = IO.Path.Combine(New EdmFolder(_vault, inFolder).LocalPath, CStr(e.Attribute("name"))), .mhResult = 0})
                 e.Remove()
             Next
+            Store.Section("folders").Elements("folder").Where(Function(f) f.Attribute("deleted") IsNot Nothing AndAlso folders.Contains(CInt(f.Attribute("id"))) AndAlso
+                                                                 Not Store.Section("files").Elements("file").Any(Function(x) VaultStore.FileFolders(x).Contains(CInt(f.Attribute("id"))))).Remove()
             Store.Save()
             ppoFiles = done.ToArray()
             ppoErrors = New EdmBatchDelErrInfo() {}

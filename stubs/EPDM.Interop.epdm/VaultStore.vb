@@ -163,7 +163,7 @@ Namespace EPDM.Interop.epdm
         End Function
 
         Public Function FolderElByRel(rel As String) As XElement
-            Return Section("folders").Elements("folder").FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("path")), rel, StringComparison.OrdinalIgnoreCase))
+            Return Section("folders").Elements("folder").FirstOrDefault(Function(e) e.Attribute("deleted") Is Nothing AndAlso String.Equals(CStr(e.Attribute("path")), rel, StringComparison.OrdinalIgnoreCase))
         End Function
 
         Public Function FileEl(id As Integer) As XElement
