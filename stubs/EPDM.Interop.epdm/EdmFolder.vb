@@ -104,7 +104,7 @@ Namespace EPDM.Interop.epdm
         Public Function GetFile(bsFileName As String) As IEdmFile5 Implements IEdmFolder5.GetFile
             _vault.CheckLoggedIn()
             Dim e As XElement = Store.FileElIn(_id, bsFileName)
-            If e Is Nothing OrElse e.Attribute("deleted") IsNot Nothing Then Return Nothing
+            If e Is Nothing Then Return Nothing
             Return New EdmFile(_vault, CInt(e.Attribute("id")))
         End Function
 
@@ -120,7 +120,7 @@ Namespace EPDM.Interop.epdm
             Dim name As String = If(String.IsNullOrEmpty(bsNewName), IO.Path.GetFileName(src), bsNewName)
             If String.IsNullOrEmpty(name) Then Throw New COMException("No file name to add.", &H80040000 Or 7)
             Dim dest As String = IO.Path.Combine(LocalPath, name)
-            Dim existing As XElement = Store.FileElIn(_id, name)
+            Dim existing As XElement = Store.FileElIn(_id, name, True)
             If existing IsNot Nothing AndAlso existing.Attribute("deleted") Is Nothing Then Throw New COMException("The file '" & name & "' is already in the folder.", &H80040000 Or 8)
             If src <> "" AndAlso Not String.Equals(VaultStore.NormalizePath(src), VaultStore.NormalizePath(dest), StringComparison.OrdinalIgnoreCase) Then
                 IO.File.Copy(src, dest, True)

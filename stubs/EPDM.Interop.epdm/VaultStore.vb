@@ -171,8 +171,8 @@ Namespace EPDM.Interop.epdm
         End Function
 
         ''' <summary>The file of this name in this folder (a file may stand in several folders).</summary>
-        Public Function FileElIn(folderId As Integer, name As String) As XElement
-            Return Section("files").Elements("file").FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("name")), name, StringComparison.OrdinalIgnoreCase) AndAlso FileFolders(e).Contains(folderId))
+        Public Function FileElIn(folderId As Integer, name As String, Optional includeDeleted As Boolean = False) As XElement
+            Return Section("files").Elements("file").FirstOrDefault(Function(e) (includeDeleted OrElse e.Attribute("deleted") Is Nothing) AndAlso String.Equals(CStr(e.Attribute("name")), name, StringComparison.OrdinalIgnoreCase) AndAlso FileFolders(e).Contains(folderId))
         End Function
 
         Public Shared Function FileFolders(fileEl As XElement) As List(Of Integer)
