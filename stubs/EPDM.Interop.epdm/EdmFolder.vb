@@ -242,7 +242,7 @@ Namespace EPDM.Interop.epdm
             Dim ext As String = If(bsExtension, "").TrimStart("."c).ToLowerInvariant()
             If bsExtension = "." Then ext = "."
             For Each c As XElement In Store.Section("cards").Elements("card")
-                Dim exts() As String = CStr(c.Attribute("extensions")).ToLowerInvariant().Split(New Char() {";"c, ","c, " "c}, StringSplitOptions.RemoveEmptyEntries)
+                Dim exts() As String = If(CStr(c.Attribute("extensions")), "").ToLowerInvariant().Split(New Char() {";"c, ","c, " "c}, StringSplitOptions.RemoveEmptyEntries)
                 If exts.Contains(ext) OrElse (ext <> "." AndAlso exts.Contains("*")) Then Return CInt(c.Attribute("id"))
             Next
             Return 0

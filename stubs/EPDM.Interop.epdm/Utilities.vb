@@ -242,7 +242,7 @@ Namespace EPDM.Interop.epdm
 
         Public Sub GetRevisionNumberComponents2(lRevNoID As Integer, ByRef ppoComponents() As EdmRevComponent2) Implements IEdmRevisionMgr2.GetRevisionNumberComponents2
             ppoComponents = Section.Descendants("component").Where(Function(c) CInt(c.Attribute("id")) = lRevNoID OrElse CInt(c.Parent.Attribute("id")) = lRevNoID).
-                Select(Function(c) New EdmRevComponent2 With {.mlComponentID = CInt(c.Attribute("id")), .mbsComponentName = CStr(c.Attribute("name")), .mbsData = CStr(c.Attribute("data")), .mlEdmRevComponentFlags = CInt(c.Attribute("flags"))}).ToArray()
+                Select(Function(c) New EdmRevComponent2 With {.mlComponentID = CInt(c.Attribute("id")), .mbsComponentName = CStr(c.Attribute("name")), .mbsData = CStr(c.Attribute("data")), .mlEdmRevComponentFlags = CInt(If(c.Attribute("flags"), New XAttribute("flags", 0)))}).ToArray()
         End Sub
 
         Public Sub SetRevisionCounters(lFileID As Integer, ByRef ppoCounters() As EdmRevCounter) Implements IEdmRevisionMgr2.SetRevisionCounters

@@ -46,7 +46,7 @@ Namespace EPDM.Interop.epdm
 
         Public ReadOnly Property VariableType As EdmVariableType Implements IEdmVariable5.VariableType
             Get
-                Return CType(CInt(El.Attribute("type")), EdmVariableType)
+                Return CType(CInt(If(El.Attribute("type"), New XAttribute("type", 1))), EdmVariableType)
             End Get
         End Property
 
@@ -77,7 +77,7 @@ Namespace EPDM.Interop.epdm
             cfg = NormCfg(cfg)
             Dim def As XElement = store.VariableElOrNew(name)
             Dim ver As Integer = CInt(fileEl.Attribute("version"))
-            Dim text As String = ToText(value, CType(CInt(def.Attribute("type")), EdmVariableType))
+            Dim text As String = ToText(value, CType(CInt(If(def.Attribute("type"), New XAttribute("type", 1))), EdmVariableType))
             Dim v As XElement = fileEl.Elements("var").FirstOrDefault(Function(x) String.Equals(CStr(x.Attribute("name")), CStr(def.Attribute("name")), StringComparison.OrdinalIgnoreCase) AndAlso
                                                                           String.Equals(CStr(x.Attribute("cfg")), cfg, StringComparison.OrdinalIgnoreCase) AndAlso CInt(x.Attribute("ver")) = ver)
             If v Is Nothing Then
@@ -156,7 +156,7 @@ Namespace EPDM.Interop.epdm
                 Return False
             End If
             Dim def As XElement = _vault.Store.VariableEl(bsVarName)
-            poRetValue = FromText(v.Value, If(def Is Nothing, EdmVariableType.EdmVarType_Text, CType(CInt(def.Attribute("type")), EdmVariableType)))
+            poRetValue = FromText(v.Value, If(def Is Nothing, EdmVariableType.EdmVarType_Text, CType(CInt(If(def.Attribute("type"), New XAttribute("type", 1))), EdmVariableType)))
             Return True
         End Function
 
