@@ -33,6 +33,7 @@ Public Class UserPanel
         Rounded = BorderDefault
         Title = AsTitle
         TitleOnly = BorderNoneTitle
+        LineTop = BorderNoneTitle
     End Enum
 
     Public Enum inColorStyle

@@ -7,7 +7,7 @@ Public Class TT_Global
 
 #Region "Membres cachés"
 
-   Private Shared _rdStandard As Standard
+   Private Shared _rdStandard As myPDMStandard2013.Standard
 
 #End Region
 
@@ -16,7 +16,7 @@ Public Class TT_Global
    ''' <summary>
    ''' Created on first access and reused by every later call in the process.
    ''' </summary>
-   Public Shared ReadOnly Property rdStandard() As Standard
+   Public Shared ReadOnly Property rdStandard() As myPDMStandard2013.Standard
       Get
          If _rdStandard Is Nothing Then
             _rdStandard = New myPDMStandard2013.Standard("FARO2014", -1, "")

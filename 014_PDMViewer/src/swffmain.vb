@@ -16,7 +16,7 @@ Partial Public Class swffMain
     ''' This is held in a field so that the first copy owns the named mutex for its whole lifetime.
     ''' </summary>
     Private objMutex As System.Threading.Mutex
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
     Private myPDMSWdocumentMgr As myPDMSWManager.SWDocumentManager
     Private clFunction As clInfo
     Private oFormInfo As swffInfoPart
@@ -79,7 +79,7 @@ Partial Public Class swffMain
         Try
 
             ' Val returns 0 when the Language argument is missing or not numeric.
-            myPDMStandard = New Standard("FARO2014", Val(GetArgument("Language")), "PDMViewer")
+            myPDMStandard = New myPDMStandard2013.Standard("FARO2014", Val(GetArgument("Language")), "PDMViewer")
             myPDMSWdocumentMgr = New myPDMSWManager.SWDocumentManager("FARO2014", Nothing, "")
             myPDMStandard.mcmyCAD.LoadXml("PDMViewer.NLSViewer.xml")
 
