@@ -3,7 +3,7 @@
 ' Check-out and check-in change that data only; the file on disk stays as it is.
 Namespace EPDM.Interop.epdm
 
-    Friend Class EdmFile
+    Partial Friend Class EdmFile
         Implements IEdmFile11, IEdmEnumeratorVersion5, IEdmEnumeratorCustomReference6
 
         Private ReadOnly _vault As EdmVault5
@@ -194,6 +194,7 @@ Namespace EPDM.Interop.epdm
                 e.SetAttributeValue("version", n)
                 e.Add(New XElement("version", New XAttribute("no", n), New XAttribute("user", user), New XAttribute("date", DateTime.Now.ToString("s")), New XAttribute("comment", If(bsComment, ""))))
             End If
+            If IO.File.Exists(path) Then Store.ReadCadData(e, path)
             ClearLock(e)
             Store.Save()
         End Sub
@@ -356,7 +357,7 @@ Namespace EPDM.Interop.epdm
         End Function
     End Class
 
-    Friend Class EdmVersion
+    Partial Friend Class EdmVersion
         Implements IEdmVersion5
 
         Private ReadOnly _file As EdmFile
