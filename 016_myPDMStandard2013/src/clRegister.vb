@@ -7,6 +7,7 @@ Partial Public Class clRegister
     Public Enum e_RootRegistry
         CurrentUser = 0
         LocalMachine = 1
+        HKEY_LOCAL_MACHINE = LocalMachine
         ClassesRoot = 2
         Users = 3
         PerformanceData = 4
