@@ -43,7 +43,7 @@ Public NotInheritable Class Service
          Dim SP_version As String
          ' Val returns 0 for a non-numeric part, so that part becomes "0".
          If Val(tab(1)) > 0 Then
-            SP_version = tab(1).Replace("0", "")
+            SP_version = tab(1).TrimStart("0"c)
          Else
             SP_version = "0"
          End If
