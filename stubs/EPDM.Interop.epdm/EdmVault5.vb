@@ -4,7 +4,7 @@
 ' that the callers ask for. Dialogs of the host (browse for file/folder) are plain WinForms dialogs.
 Namespace EPDM.Interop.epdm
 
-    Public Class EdmVault5
+    Partial Public Class EdmVault5
         Implements IEdmVault15, IEdmUserMgr7, IEdmVariableMgr7, IEdmWorkflowMgr6, IEdmTemplateMgr5
 
         Friend Store As VaultStore
@@ -33,7 +33,7 @@ Namespace EPDM.Interop.epdm
 
         Private Shared Sub RegisterView(name As String, root As String)
             Dim list As List(Of EdmViewInfo) = ReadViews()
-            list.RemoveAll(Function(v) String.Equals(v.mbsVaultName, name, StringComparison.OrdinalIgnoreCase))
+            list.RemoveAll(Function(v) String.Equals(v.mbsVaultName, name, StringComparison.OrdinalIgnoreCase) OrElse Not IO.Directory.Exists(v.mbsPath))
             list.Add(New EdmViewInfo With {.mbsVaultName = name, .mbsPath = root})
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(ViewsFile))
             IO.File.WriteAllLines(ViewsFile, list.Select(Function(v) v.mbsVaultName & "|" & v.mbsPath).ToArray())
@@ -307,7 +307,8 @@ Namespace EPDM.Interop.epdm
             Else
                 path = Store.Root
             End If
-            Process.Start(If(IO.Directory.Exists(path), path, IO.Path.GetDirectoryName(path)))
+            ' The host's file explorer is not rebuilt: the folder is only checked.
+            If Not IO.Directory.Exists(If(IO.Directory.Exists(path), path, IO.Path.GetDirectoryName(path))) Then Throw New COMException("The folder of '" & path & "' does not exist.", &H80040000 Or 17)
         End Sub
 
         Public Function CreateCardViewEx2(ByRef poParams As EdmCardViewParams, poCallback As IEdmCardViewCallback6) As IEdmCardView63 Implements IEdmVault5.CreateCardViewEx2
@@ -425,7 +426,7 @@ Namespace EPDM.Interop.epdm
     End Class
 
     ''' <summary>The creatable class of the vault object.</summary>
-    Public Class EdmVault5Class
+    Partial Public Class EdmVault5Class
         Inherits EdmVault5
     End Class
 
