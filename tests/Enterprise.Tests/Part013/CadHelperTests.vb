@@ -30,11 +30,12 @@ Namespace Part013
 
         Friend Function Drawing(part As String) As String
             Return Write("bracket.slddrw", "<Properties/><Reference path=""" & part & """ configuration=""Alt""/>" &
-                         "<Sheet name=""Sheet1"" paper=""6"" width=""0.42"" height=""0.297""><View name=""View1"" document=""" & part & """ configuration=""Alt""/></Sheet>" &
+                         "<Sheet name=""Sheet1"" paper=""6"" width=""0.42"" height=""0.297""><View name=""View1"" document=""" & part & """ configuration=""Alt""/>" &
+                         "<Table name=""BOM1"" type=""BOM""><Row><Cell>1</Cell><Cell>bracket</Cell></Row></Table></Sheet>" &
                          "<Sheet name=""Sheet2"" paper=""6"" width=""0.297"" height=""0.21""/>")
         End Function
 
-        Private Function Write(name As String, body As String) As String
+        Friend Function Write(name As String, body As String) As String
             Dim p = Path.Combine(Dir(), name)
             File.WriteAllText(p, "<CadDocument version=""2015""><Summary/>" & body & "</CadDocument>")
             Return p
@@ -123,7 +124,7 @@ Namespace Part013
         End Sub
 
         <Fact>
-        Public Sub Drawing_helpers_walk_the_sheets_from_the_first()
+        Public Sub Drawing_helpers_walk_the_sheets_from_the_first_and_export_the_BOM_tables_to_csv()
             Dim app As New SldWorks
             Dim drw As DrawingDoc = New SwApplication().OpenDocument2(app, Cad013.Drawing(Cad013.Part()))
             drw.ActivateSheet("Sheet2")
@@ -131,6 +132,15 @@ Namespace Part013
             helper.ActivateFirstSheet(drw)
             Assert.Equal("Sheet1", CType(drw.GetCurrentSheet(), Sheet).GetName())
             Assert.Equal("Sheet2", helper.GetNextSheet(drw).GetName())
+            Assert.Equal(1, helper.ExportBomTable(drw, Cad013.Dir()))
+            Assert.Equal({"1;bracket"}, File.ReadAllLines(Path.Combine(Cad013.Dir(), "bracket-Sheet1-1.csv")))
+        End Sub
+
+        <Fact>
+        Public Sub Document_dependencies_keep_the_full_paths_only()
+            Dim asm = Cad013.Write("top.sldasm", "<Reference path=""C:\Vault\bracket.sldprt""/><Reference path=""C:\Vault\sub.sldasm""/>")
+            Dim deps As String() = New SwApplication().GetAllDocumentDependencies(New SldWorks, asm)
+            Assert.Equal({"C:\Vault\bracket.sldprt", "C:\Vault\sub.sldasm"}, deps)
         End Sub
 
         <Fact>
