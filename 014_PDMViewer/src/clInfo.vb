@@ -371,7 +371,7 @@ Partial Public Class clInfo
                             ' The control's VariableID is resolved to the vault variable so that
                             ' its name can label the row and key the value lookup.
                             oVariable = edmVault.GetObject(9, lVarId)
-                            oListView.Items.Add(oVariable.Name, 11).SubItems.Add(oFieldConverter.getFieldValue(oVariable.Name, Nothing))
+                            oListView.Items.Add(oVariable.Name, 11).SubItems.Add(oFieldConverter.getFieldValue(oVariable.Name))
                         Case Else
                             Continue Do
                     End Select
