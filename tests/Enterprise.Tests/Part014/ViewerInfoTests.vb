@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Windows.Forms
+Imports EPDM.Interop.epdm
 Imports myPDMSWManager
 Imports PDMViewer
 Imports Xunit
@@ -76,6 +77,34 @@ Namespace Part014
             Assert.Equal({"Part|" & part & "|Intact", "Part|" & missing & "|Broken"}, Viewer014.Rows(lv))
             info.DefineWhereUsed(lv, part, folder, New ProgressBar)
             Assert.Equal({"Drawing|" & drawing & "|Found"}, Viewer014.Rows(lv))
+        End Sub
+
+        <Fact>
+        Public Sub DataCardValuesOfTheVaultFileAreListed()
+            Dim info = Viewer014.Info()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim f = Part016.Vault016.AddFile(vault, "bracket.sldprt")
+            Dim vars As IEdmEnumeratorVariable5 = f.File.GetEnumeratorVariable()
+            vars.SetVar("Number", "@", "N-42")
+            vars.SetVar("Description", "@", "Bracket")
+            vars.CloseFile(True)
+            ' The card of the part files, as the vault's data file defines cards: two edit boxes and a label.
+            Dim data = Path.Combine(vault.RootFolderPath, "vault.pdm.xml")
+            Dim x = XDocument.Load(data)
+            If x.Root.Element("cards") Is Nothing Then x.Root.Add(<cards/>)
+            x.Root.Element("cards").Add(<card id="900" name="Part" extensions="sldprt">
+                                            <control id="901" name="Number" type="4" variable="Number"/>
+                                            <control id="902" name="Title" type="1"/>
+                                            <control id="903" name="Description" type="4" variable="Description"/>
+                                        </card>)
+            x.Save(data)
+            File.SetLastWriteTimeUtc(data, DateTime.UtcNow.AddSeconds(5))
+            Dim lv As New ListView
+            info.DefineInfoPDM(lv, Path.Combine(vault.RootFolderPath, "bracket.sldprt"), vault, "@")
+            Assert.Equal({"Number|N-42", "Description|Bracket"}, Viewer014.Rows(lv))
+            info.DefineInfoPDM(lv, Path.Combine(vault.RootFolderPath, "bracket.sldprt"), Nothing, "@")
+            Assert.Empty(Viewer014.Rows(lv))
+            Assert.False(lv.Enabled)
         End Sub
 
         <Fact>
