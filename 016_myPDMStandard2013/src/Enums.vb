@@ -95,6 +95,8 @@ Namespace PDMMessage.Common.MVP.Views
 		Err
 		Warn
 		Info
+		[Error] = Err
+		ErrorMsg = Err
 	End Enum
 
 	Public Interface IView
@@ -345,6 +347,14 @@ Namespace PDMMessage.Services
 		POPUP
 		SEND
 		COPY
+		' Names the tools use: shown to the user first, sent at once, copied.
+		Open = POPUP
+		OpenEmailClientInForeground = POPUP
+		OpenEmailClientInBackground = SEND
+		EmailTo = SEND
+		ePDM = SEND
+		vault = SEND
+		CopyToClipboard = COPY
 	End Enum
 End Namespace
 

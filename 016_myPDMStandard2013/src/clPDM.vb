@@ -85,6 +85,27 @@ Public Class clPDM
         OK = 0
         KO = 1
         NoUsed = 2
+        ' Names the tools use: done, failed, and the steps a file goes through.
+        Success = OK
+        ProcessOK = OK
+        TPF_ActionOK = OK
+        conversionOK = OK
+        Valid_File = OK
+        [Error] = KO
+        err = KO
+        TPF_ActionError = KO
+        Converted_KO = KO
+        ANOMALY = KO
+        NotTreated = 3
+        unprocessed = NotTreated
+        Selected = 4
+        Doing = 5
+        All = 6
+        Undo_File = 7
+        Warning = 8
+        NoOperation = 9
+        NoActions = 10
+        TaskErrorWithAskingUser = 11
     End Enum
 
     Public Sub New(_clStandard As Standard)
