@@ -41,6 +41,9 @@ Public Class UserPanel
         FrameIn = SingleBorder
         NoLine = BorderNone
         HideBorder = BorderNone
+        ' Names the message task panel of 016 uses.
+        Flat3 = SingleBorder
+        Flat4 = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -54,6 +57,7 @@ Public Class UserPanel
         MonoColor = Classic
         Grey = Classic
         Color = Classic
+        Default1 = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

@@ -22,11 +22,11 @@ Partial Class PDMmessageTaskUc
     'Ne la modifiez pas à l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.UserPanel1 = New torneLix.RD.Tools.SmartCounter.UserPanel()
+        Me.UserPanel1 = New myPDMStandard2013.myPDMPanel.UserPanel()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.swfcbMessageAddContextMenu = New System.Windows.Forms.CheckBox()
         Me.swftbMessage = New System.Windows.Forms.TextBox()
-        Me.UserPanel2 = New torneLix.RD.Tools.SmartCounter.UserPanel()
+        Me.UserPanel2 = New myPDMStandard2013.myPDMPanel.UserPanel()
         Me.SelectMsgModelUc1 = New myPDMStandard2013.SelectMsgModelUc()
         Me.PreviewCheckBox = New System.Windows.Forms.CheckBox()
         Me.UserPanel1.SuspendLayout()
@@ -43,7 +43,7 @@ Partial Class PDMmessageTaskUc
         Me.UserPanel1.BackColorTitle2 = System.Drawing.Color.FromArgb(CType(CType(200, Byte), Integer), CType(CType(200, Byte), Integer), CType(CType(200, Byte), Integer))
         Me.UserPanel1.BorderColor = System.Drawing.Color.FromArgb(CType(CType(150, Byte), Integer), CType(CType(140, Byte), Integer), CType(CType(130, Byte), Integer))
         Me.UserPanel1.BorderWidht = 1
-        Me.UserPanel1.ColorStyle = torneLix.RD.Tools.SmartCounter.UserPanel.inColorStyle.Default1
+        Me.UserPanel1.ColorStyle = myPDMStandard2013.myPDMPanel.UserPanel.inColorStyle.Default1
         Me.UserPanel1.Controls.Add(Me.TableLayoutPanel1)
         Me.UserPanel1.Controls.Add(Me.UserPanel2)
         Me.UserPanel1.Dock = System.Windows.Forms.DockStyle.Fill
@@ -51,7 +51,7 @@ Partial Class PDMmessageTaskUc
         Me.UserPanel1.ExpandHight = 200
         Me.UserPanel1.Location = New System.Drawing.Point(0, 0)
         Me.UserPanel1.Name = "UserPanel1"
-        Me.UserPanel1.PanelStyle = torneLix.RD.Tools.SmartCounter.UserPanel.inBorderSyle.Flat3
+        Me.UserPanel1.PanelStyle = myPDMStandard2013.myPDMPanel.UserPanel.inBorderSyle.Flat3
         Me.UserPanel1.ShowHighlight = False
         Me.UserPanel1.Size = New System.Drawing.Size(599, 192)
         Me.UserPanel1.StepLine = 15
@@ -107,14 +107,14 @@ Partial Class PDMmessageTaskUc
         Me.UserPanel2.BackColorTitle2 = System.Drawing.Color.FromArgb(CType(CType(200, Byte), Integer), CType(CType(200, Byte), Integer), CType(CType(200, Byte), Integer))
         Me.UserPanel2.BorderColor = System.Drawing.Color.FromArgb(CType(CType(150, Byte), Integer), CType(CType(140, Byte), Integer), CType(CType(130, Byte), Integer))
         Me.UserPanel2.BorderWidht = 1
-        Me.UserPanel2.ColorStyle = torneLix.RD.Tools.SmartCounter.UserPanel.inColorStyle.Default1
+        Me.UserPanel2.ColorStyle = myPDMStandard2013.myPDMPanel.UserPanel.inColorStyle.Default1
         Me.UserPanel2.Controls.Add(Me.SelectMsgModelUc1)
         Me.UserPanel2.Controls.Add(Me.PreviewCheckBox)
         Me.UserPanel2.Expand = True
         Me.UserPanel2.ExpandHight = 200
         Me.UserPanel2.Location = New System.Drawing.Point(3, 65)
         Me.UserPanel2.Name = "UserPanel2"
-        Me.UserPanel2.PanelStyle = torneLix.RD.Tools.SmartCounter.UserPanel.inBorderSyle.Flat4
+        Me.UserPanel2.PanelStyle = myPDMStandard2013.myPDMPanel.UserPanel.inBorderSyle.Flat4
         Me.UserPanel2.ShowHighlight = False
         Me.UserPanel2.Size = New System.Drawing.Size(592, 92)
         Me.UserPanel2.StepLine = 15
@@ -166,8 +166,8 @@ Partial Class PDMmessageTaskUc
     End Sub
     Public WithEvents SelectMsgModelUc1 As SelectMsgModelUc
     Public WithEvents PreviewCheckBox As CheckBox
-    Friend WithEvents UserPanel1 As torneLix.RD.Tools.SmartCounter.UserPanel
-    Friend WithEvents UserPanel2 As torneLix.RD.Tools.SmartCounter.UserPanel
+    Friend WithEvents UserPanel1 As myPDMStandard2013.myPDMPanel.UserPanel
+    Friend WithEvents UserPanel2 As myPDMStandard2013.myPDMPanel.UserPanel
     Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
     Public WithEvents swfcbMessageAddContextMenu As CheckBox
     Public WithEvents swftbMessage As TextBox
