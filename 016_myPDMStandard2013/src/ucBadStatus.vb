@@ -323,14 +323,14 @@ Public Class ucBadStatus
         End If
     End Sub
 
-    Private Sub DataGridView1_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub DataGridView1_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.RowHeaderMouseClick
         Dim aRow As DataGridViewRow = DataGridView1.CurrentRow
         If Not (aRow Is Nothing) Then
             DataGridView3.Rows.Item(aRow.Index).Selected = True
         End If
     End Sub
 
-    Private Sub DataGridView3_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub DataGridView3_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView3.RowHeaderMouseClick
         Dim aRow As DataGridViewRow = DataGridView3.CurrentRow
         If Not (aRow Is Nothing) Then
             DataGridView1.Rows.Item(aRow.Index).Selected = True

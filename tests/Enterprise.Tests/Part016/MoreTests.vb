@@ -50,3 +50,36 @@ Namespace Part016
     End Class
 
 End Namespace
+
+Namespace Part016
+
+    Public Class CommandAndTaskTests
+
+        <Fact>
+        Public Sub AMenuCommandGivesTheFileItNames()
+            Dim vault = Vault016.NewVault()
+            Dim f = Vault016.AddFile(vault, "BASE-1.txt")
+            Dim data As New EPDM.Interop.epdm.EdmCmdData With {.mlObjectID1 = f.File.ID, .mlObjectID3 = f.ParentFolder.ID}
+            Dim found = New ePDMManagement(vault).GetePDMFileFromCommandData(EPDM.Interop.epdm.EdmCmdType.EdmCmd_Menu, data)
+            Assert.Equal("BASE-1.txt", found.Name)
+            Assert.Equal(f.FullPath, found.FullPath)
+            Assert.Null(New ePDMManagement(vault).GetePDMFileFromCommandData(EPDM.Interop.epdm.EdmCmdType.EdmCmd_CardButton, data))
+        End Sub
+
+        <Fact>
+        Public Sub ToolSettingsAreCopiedIntoATaskFile()
+            Dim s = Std016.Create()
+            Dim folder = Std016.NewFolder()
+            Dim settings = Path.Combine(folder, "DataSettings.xml")
+            s.mcmyCAD.SaveXMLSetting("Settings", "swfcbStatTools.Checked", "False", "", "", "", settings)
+            Dim task = Path.Combine(folder, "Task.xml")
+            s.mcTaskPlanner.SaveXMLFile(task, "Files", "File1", "A.sldprt")
+            s.mcTaskPlanner.CopyOptionSettingToolsInTask("PDMCheck", task, settings)
+            Assert.Equal("A.sldprt", s.mcTaskPlanner.GetXMLFile(task, "Files", "File1"))
+            Assert.Equal("False", s.mcTaskPlanner.GetXMLFile(task, "SettingTools/Settings", "swfcbStatTools.Checked"))
+            Assert.Equal("none", s.mcTaskPlanner.GetXMLFile(task, "Files", "File2", "none"))
+        End Sub
+
+    End Class
+
+End Namespace
