@@ -43,6 +43,9 @@ Public Class UserPanel
         HideBorder = BorderNone
         ' The name the form of 014 uses.
         LineTop = SingleBorder
+        ' Names the message task panel of 016 uses.
+        Flat3 = SingleBorder
+        Flat4 = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -56,6 +59,7 @@ Public Class UserPanel
         MonoColor = Classic
         Grey = Classic
         Color = Classic
+        Default1 = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
