@@ -160,7 +160,7 @@ Namespace Part013
         End Sub
 
         <Fact>
-        Public Sub Export_options_are_read_from_the_CAD_program_and_kept_through_the_options_control()
+        Public Sub Export_options_are_read_from_the_CAD_program_and_kept_through_the_options_dialog()
             Dim app As New SldWorks
             app.SetUserPreferenceToggle(323, True)
             Cad013.Dir()
@@ -176,6 +176,9 @@ Namespace Part013
             Assert.True(options.LoadData(saved, True, 0, app, SwApplication.e_swVersion.sw2015))
             pdf = New Xml.Serialization.XmlSerializer(GetType(valdaRix.talriRoSolidWorks.SettingsExportPDF)).Deserialize(options.SaveData()("PDF"))
             Assert.True(pdf.rdPDFInColor)
+            Dim dialog As New swffOptionSW(SwApplication.e_swVersion.sw2015) With {.swapp = app, .stFormat = "PDF", .sOptions = saved}
+            Assert.True(dialog.loadData())
+            Assert.Equal("Export options", dialog.Text)
         End Sub
 
         <Fact>
