@@ -46,6 +46,19 @@ Public Class UserPanel
         ' Names the message task panel of 016 uses.
         Flat3 = SingleBorder
         Flat4 = SingleBorder
+        ' Names the option dialogs of 005 use.
+        BasStyle = BorderDefault
+        Rectangle = SingleBorder
+        RectRounded = BorderDefault
+        Trait = SingleBorder
+        DottedVertical = SingleBorder
+        DottedHorizontal = SingleBorder
+        SolidThickVertical = SingleBorder
+        Flat = SingleBorder
+        PanelLine_Bar_Down = SingleBorder
+        NoBorder = BorderNone
+        ThickPlate = BorderDefault
+        Only3Side = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -60,6 +73,13 @@ Public Class UserPanel
         Grey = Classic
         Color = Classic
         Default1 = Classic
+        ' Names the option dialogs of 005 use.
+        inStandard = Classic
+        PrimaryColor = Classic
+        Blue = Classic
+        BlueStyle = Classic
+        Gradient2 = Classic
+        DefaultColor = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
@@ -719,7 +739,7 @@ Public Class UserPanel
 
     End Sub
 
-    Sub AllControlLocalize()
+    Sub AllControlLocalize(Optional ByVal blRefresh As Boolean = True)
         Try
 
             Dim oPanelParent As Control

@@ -64,6 +64,9 @@ Public Class ucConcatFileName
         VarFirstChild
         Counter
         SysVar
+        zreather
+        NotChecked
+        Numérique
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut

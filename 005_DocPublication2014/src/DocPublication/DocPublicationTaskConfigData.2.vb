@@ -292,6 +292,7 @@ Namespace DocPublication
         <Serializable()> Public Enum ConvertDWGType
             DraftSight = 0
             AutoCAD = 1
+            none = 2
         End Enum
 
         <Serializable()> Public Enum ExportFormat

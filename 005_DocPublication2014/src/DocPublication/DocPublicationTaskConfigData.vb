@@ -386,7 +386,7 @@ Namespace DocPublication
                     '----Traite l'extension
                     If stExtension.ToLower = "sldprt" Or stExtension.ToLower = "sldasm" Or stExtension.ToLower = "slddrw" Then
                         Dim stExtFile As String
-                        stExtFile = edmFieldSource.getFieldValue("|I#fileextension|", Nothing)
+                        stExtFile = edmFieldSource.getFieldValue("|I#fileextension|")
                         If stExtension.ToLower = stExtFile.ToLower Then
                             stExtension = stExtFile
                         End If
@@ -577,6 +577,7 @@ Namespace DocPublication
             Replace
             Move
             Delete
+            Overwrite
         End Enum
         <Serializable()> Public Enum enmFormatExtension
             Majuscule

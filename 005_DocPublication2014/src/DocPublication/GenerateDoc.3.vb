@@ -84,7 +84,7 @@ Partial Public Class GenerateDoc
             ' function returns True. The caller therefore carries on as for a converted file,
             ' unlike the office exports, which return False.
             If TaskConfigMngDocPublication.Configuration.blGenerateDrafsight Then
-                If TaskConfigMngDocPublication.Configuration.PDF_DWG_ToolsConvert = DocPublicationTaskConfigData.enmPDF_DWG_ToolsConvert.DrafSight Then
+                If TaskConfigMngDocPublication.Configuration.PDF_DWG_ToolsConvert = DocPublicationTaskConfigData.ConvertDWGType.DraftSight Then
                     'Utilisation de DraftSight
                     If TaskConfigMngDocPublication.Configuration.PDF_Drafsight_Separator_MultiSheet Is Nothing Then TaskConfigMngDocPublication.Configuration.PDF_Drafsight_Separator_MultiSheet = "-"
 

@@ -26,7 +26,7 @@ Partial Public Class GenerateDoc
         Dim ILstFileAdded As New List(Of String)
         For Each gftmpGeneratedFile As GenerateDoc.GeneratedFile In glsFiles
           ' Settings that eQualOptions judges equal are processed only once for this file.
-          For Each ignore As DocPublicationTaskConfigData.SettingsExportPath In lstExport.FindAll(Function(x) x.ListGenerateOption.Contains(gftmpGeneratedFile.settingGenerate)).Distinct(New eQualOptions)
+          For Each ignore As DocPublicationTaskConfigData.SettingsExportPath In lstExport.FindAll(Function(x) String.Equals(x.Path_TypeFormat, gftmpGeneratedFile.extension, StringComparison.OrdinalIgnoreCase)).Distinct(New eQualOptions)
             Call myPDMStandard.myCAD_WriteInLog("---------------------------------------------", False)
             Call myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg035-2", ignore.Path_Directory, ignore.Path_FileName, "", "", "", ""), False)
 
@@ -109,7 +109,7 @@ Partial Public Class GenerateDoc
       If SCommentCheckIn.Contains("|") Then
         ' Each "|x|" is replaced by the converter's evaluator. For example, in "A |B| C" the match
         ' "|B|" is evaluated with B in group 1, and the text around it is kept.
-        sFinalComment = Regex.Replace(SCommentCheckIn, "[|]{1}([^|]*)[|]{1}", New System.Text.RegularExpressions.MatchEvaluator(oSourceFielConverter.matchEvaluatorFunction))
+        sFinalComment = Regex.Replace(SCommentCheckIn, "[|]{1}([^|]*)[|]{1}", New System.Text.RegularExpressions.MatchEvaluator(AddressOf oSourceFielConverter.matchEvaluatorFunction))
       Else
         sFinalComment = SCommentCheckIn
       End If
@@ -288,7 +288,7 @@ Partial Public Class GenerateDoc
           ' A Source containing "|" is a template with fields. Otherwise the whole Source is one
           ' field name. I#LayerName is only replaced in templates.
           If SettingVar.Source.Contains("|") Then
-            SValue = Regex.Replace(SettingVar.Source, "[|]{1}([^|]*)[|]{1}", New System.Text.RegularExpressions.MatchEvaluator(oSourceFielConverter.matchEvaluatorFunction))
+            SValue = Regex.Replace(SettingVar.Source, "[|]{1}([^|]*)[|]{1}", New System.Text.RegularExpressions.MatchEvaluator(AddressOf oSourceFielConverter.matchEvaluatorFunction))
             If Not String.IsNullOrEmpty(gftmpGeneratedFile.LayerName) Then SValue = SValue.Replace("I#LayerName", gftmpGeneratedFile.LayerName)
           Else
             SValue = oSourceFielConverter.getFieldValue(SettingVar.Source)

@@ -104,7 +104,7 @@ Partial Public Class GenerateDoc
                 Dim sValueVar As String = ""
 
                 'récupération de la valeur du cartouche
-                sValueVar = FieldConv_PDMSource.getFieldValue(tgVar.Source, Nothing)
+                sValueVar = FieldConv_PDMSource.getFieldValue(tgVar.Source)
                 ' Each variable has its own handler, so one failed SetVar does not stop the rest.
                 Try
                     ' Blank or whitespace values are skipped, so an existing value on the PDF is

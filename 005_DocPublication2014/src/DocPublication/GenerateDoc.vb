@@ -50,6 +50,8 @@ Partial Public Class GenerateDoc
 
     Private oConvertSW As ClConvertSW
 
+    Private myCADSolidWorksResponding As myPDMSWManager.myPDMSolidWorks.SolidWorksResponding
+
     Private oConverteDRW As clConverteDRW
 
 

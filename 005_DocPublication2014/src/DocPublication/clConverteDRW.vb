@@ -131,14 +131,14 @@ Public Class clConverteDRW
                     ' GetFormatSizebyName then leaves its ByRef outputs untouched.
                     Dim stWidth As String = 0
                     Dim stLength As String = 0
-                    Dim stFormat As String = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFMappingFormat, Nothing)
+                    Dim stFormat As String = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFMappingFormat)
                     GetFormatSizebyName(stFormat, stWidth, stLength)
                     SbVARP(1) = stLength
                     SbVARP(2) = stWidth
                     fieldConvert = Nothing
                 Else
-                    SbVARP(1) = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFFormatlength, Nothing)
-                    SbVARP(2) = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFFormatWidth, Nothing)
+                    SbVARP(1) = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFFormatlength)
+                    SbVARP(2) = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFFormatWidth)
                     pdmStandard.myCAD_WriteInLog(vbTab & vbTab & "Width: " & SbVARP(1) & vbTab & "Height: " & SbVARP(2), False, Nothing)
                     fieldConvert = Nothing
                 End If

@@ -15,6 +15,7 @@ Partial Public Class swffOptionPDF
   Public Sub loadData(ByVal _myCADStandard As Standard, ByVal _rtcmTaskConfigMng As DocPublicationTaskConfigurationManagement(Of DocPublicationTaskConfigData), ByVal _edmVault As EPDM.Interop.epdm.IEdmVault10)
     rtcmTaskConfigMng = _rtcmTaskConfigMng
     myCADStandard = _myCADStandard
+    ralreTiaStandard = _myCADStandard
     edmVault = _edmVault
     ' Translates the form before the lists are filled. The keyed texts added below would otherwise
     ' be overwritten or missed.

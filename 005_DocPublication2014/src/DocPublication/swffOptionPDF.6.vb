@@ -418,7 +418,7 @@ Partial Public Class swffOptionPDF
                 Next LayerRow
             End If
             'Version SolidWorks
-            If Not String.IsNullOrEmpty(_swVersion) Then swfbVersionSW.Text = CInt(_swVersion) + 1992 Else swfbVersionSW.Text = Traduction2("swffOptionPDF.SWAuto.Text", "", "", "", "", "", "")
+            If Not String.IsNullOrEmpty(_swVersion) Then swfbVersionSW.Text = CInt(_swVersion) + 1992 Else swfbVersionSW.Text = myCADStandard.mcmyCAD.Traduction2("swffOptionPDF.SWAuto.Text", "", "", "", "", "", "")
             'Parametre Picture
             UcConcatFileNameNote.TextValueWithIDCounter = AllSettings.InsertPictureNote
             Select Case (AllSettings.InsertPictureType)
@@ -473,9 +473,9 @@ Partial Public Class swffOptionPDF
             ' With a stored Count of 0 the array keeps its single initial element, 0.
             Dim customArray(0) As Integer
             Dim i As Integer
-            count = GetXMLSetting("CustomColors", "Count", "0", "", "", "")
+            count = myCADStandard.mcmyCAD.GetXMLSetting("CustomColors", "Count", "0", "", "", "")
             For i = 1 To count
-                color = GetXMLSetting("CustomColors", "Color" & i, "16777215", "", "", "")
+                color = myCADStandard.mcmyCAD.GetXMLSetting("CustomColors", "Color" & i, "16777215", "", "", "")
                 ' Grows the array by one slot on each pass, keeping earlier values.
                 ReDim Preserve customArray(i - 1)
                 customArray(i - 1) = color
@@ -490,9 +490,9 @@ Partial Public Class swffOptionPDF
                 ' were written.
                 For Each value In swfcdDocumentColor.CustomColors
                     i = i + 1
-                    SaveXMLSetting("CustomColors", "Color" & i, value, "", "", "", "")
+                    myCADStandard.mcmyCAD.SaveXMLSetting("CustomColors", "Color" & i, value, "", "", "", "")
                 Next
-                SaveXMLSetting("CustomColors", "Count", i, "", "", "", "")
+                myCADStandard.mcmyCAD.SaveXMLSetting("CustomColors", "Count", i, "", "", "", "")
             End If
 
         Catch ex As Exception
