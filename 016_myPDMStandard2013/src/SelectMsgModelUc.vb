@@ -1,6 +1,5 @@
 Imports EPDM.Interop.epdm
 Imports myPDMStandard2013.PDMMessage.Common.MVP.Views
-Imports myPDMStandard2013.PDMMessage.Context
 Imports myPDMStandard2013.PDMMessage.Models
 Imports myPDMStandard2013.PDMMessage.Presenters
 Imports myPDMStandard2013.PDMMessage.Views
@@ -136,33 +135,9 @@ Public Class SelectMsgModelUc
     End Sub
 #End Region
 
-    ''' <summary>Edits the model's texts in a small dialog; on OK it is stored in the vault and handed to AfterChildViewApply.</summary>
+    ''' <summary>Edits the model in the model dialog; on OK it is stored in the vault and handed to AfterChildViewApply.</summary>
     Private Sub EditModel(ByVal model As MsgModel)
-        Using dlg As New Form With {.Text = "PDMMessage", .Size = New Size(500, 360), .StartPosition = FormStartPosition.CenterParent}
-            Dim fields As New TableLayoutPanel With {.Dock = DockStyle.Fill, .ColumnCount = 2}
-            Dim boxes As New Dictionary(Of String, TextBox)
-            For Each name As String In {"Name", "Description", "Subject", "Introduction", "Conclusion"}
-                fields.Controls.Add(New Label With {.Text = name, .AutoSize = True})
-                Dim box As New TextBox With {.Width = 350, .Multiline = name = "Introduction" OrElse name = "Conclusion", .Height = If(name = "Introduction" OrElse name = "Conclusion", 60, 20),
-                    .Text = CStr(GetType(MsgModel).GetProperty(name).GetValue(model, Nothing))}
-                boxes(name) = box
-                fields.Controls.Add(box)
-            Next
-            Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Dock = DockStyle.Bottom}
-            dlg.Controls.Add(fields)
-            dlg.Controls.Add(ok)
-            dlg.AcceptButton = ok
-            If dlg.ShowDialog(Me) <> DialogResult.OK OrElse boxes("Name").Text.Trim() = "" Then Return
-            For Each pair In boxes
-                GetType(MsgModel).GetProperty(pair.Key).SetValue(model, pair.Value.Text, Nothing)
-            Next
-        End Using
-        Dim context As New ListOfModelContext(Vault)
-        Dim models As List(Of MsgModel) = If(context.SerializedItemValue, New List(Of MsgModel))
-        models.RemoveAll(Function(m) m.Id = model.Id)
-        models.Add(model)
-        context.SerializedItemValue = models
-        context.SaveChanges()
+        If Not MsgModelEditor.Edit(Me, Vault, model) Then Return
         If AfterChildViewApply IsNot Nothing Then AfterChildViewApply.Invoke(model)
     End Sub
 

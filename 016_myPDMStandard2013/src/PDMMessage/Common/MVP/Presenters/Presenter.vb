@@ -44,14 +44,22 @@ Namespace PDMMessage.Common.MVP.Presenters
         ''' <summary>A new model whose properties take the values of the view's properties of the same name.</summary>
         Protected Function GetModelFromView(Of T)() As T
             Dim model As T = Activator.CreateInstance(Of T)()
+            UpdateModelFromView(model)
+            Return model
+        End Function
+
+        ''' <summary>
+        ''' The model takes the values of the view's properties of the same name that the view lets
+        ''' the user change (read-write in the view's contract); the others keep their value.
+        ''' </summary>
+        Protected Sub UpdateModelFromView(Of T)(ByVal model As T)
             For Each modelProperty As PropertyInfo In model.GetType().GetProperties()
                 Dim viewProperty As PropertyInfo = FindViewProperty(modelProperty.Name)
-                If modelProperty.CanWrite AndAlso viewProperty IsNot Nothing AndAlso viewProperty.CanRead AndAlso modelProperty.PropertyType.IsAssignableFrom(viewProperty.PropertyType) Then
+                If modelProperty.CanWrite AndAlso viewProperty IsNot Nothing AndAlso viewProperty.CanRead AndAlso viewProperty.CanWrite AndAlso modelProperty.PropertyType.IsAssignableFrom(viewProperty.PropertyType) Then
                     modelProperty.SetValue(model, viewProperty.GetValue(_View, Nothing), Nothing)
                 End If
             Next
-            Return model
-        End Function
+        End Sub
 
         ''' <summary>Shows the model in the view: each view property takes the value of the model's property of the same name.</summary>
         Protected Sub UpdateViewFromModel(Of T)(ByVal model As T)
@@ -93,12 +101,15 @@ Namespace PDMMessage.Common.MVP.Presenters
         Public MustOverride Function LoadViewModel() As T
         Public MustOverride Sub ApplyViewModel(ByVal viewModel As T)
 
+        ''' <summary>The model shown, which Apply updates from the view and applies.</summary>
+        Private _ViewModel As T
+
         Protected Overrides Sub InitView()
             InitViewStart()
-            Dim viewModel As T = LoadViewModel()
-            If viewModel Is Nothing Then viewModel = Activator.CreateInstance(Of T)()
-            UpdateViewFromModel(viewModel)
-            InitViewEnd(viewModel)
+            _ViewModel = LoadViewModel()
+            If _ViewModel Is Nothing Then _ViewModel = Activator.CreateInstance(Of T)()
+            UpdateViewFromModel(_ViewModel)
+            InitViewEnd(_ViewModel)
         End Sub
 
         Protected Overridable Sub InitViewStart()
@@ -119,7 +130,8 @@ Namespace PDMMessage.Common.MVP.Presenters
 
         Protected Overridable Sub OnApply(ByVal sender As Object, ByVal e As EventArgs)
             If Not ValidateView() Then Return
-            ApplyViewModel(GetModelFromView(Of T)())
+            UpdateModelFromView(_ViewModel)
+            ApplyViewModel(_ViewModel)
             _View.CloseView()
         End Sub
 
