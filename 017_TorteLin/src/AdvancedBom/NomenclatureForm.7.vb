@@ -69,7 +69,7 @@ Partial Friend Class NomenclatureForm
     Private Sub swffTreeListView_mcListView_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles swffTreeListView.mcListView_MouseClick
     End Sub
 
-    Private Sub txtSearch_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtSearch_KeyDown(sender As Object, e As KeyEventArgs) Handles txtSearch.KeyDown
         If e.KeyCode = Keys.Enter Then
             Search()
 

@@ -181,7 +181,7 @@ Class swffSerialNumber
         End If
     End Sub
 
-    Private Sub swfcbUpdateVar_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub swfcbUpdateVar_CheckedChanged(sender As Object, e As EventArgs) Handles swfcbUpdateVar.CheckedChanged
         If swfcbUpdateVar.Checked Then
             swfcbSerialVar.Enabled = True
         Else
