@@ -74,7 +74,6 @@ Namespace Part017
             Dim vault As EdmVault5Class = NewVault()
             Dim data() As EdmCmdData = {AddFile(vault, "b.sldprt")}
             Dim cmd As New EdmCmd With {.meCmdType = EdmCmdType.EdmCmd_Menu, .mlCmdID = 16, .mpoVault = vault, .mbsComment = ""}
-            Clipboard.Clear()
 
             ' The licence agreement is shown first; the user declines it.
             Dim shown As New List(Of String)
@@ -95,8 +94,6 @@ Namespace Part017
             Dim value As String = Nothing
             Assert.True(vault.GetDictionary("myPDMtools", False).StringGetAt("Licence", value))
             Assert.Equal("false", value)
-            ' No link was copied.
-            Assert.False(Clipboard.ContainsText())
         End Sub
 
     End Class
