@@ -52,7 +52,7 @@ Friend Class CardActionsCommandRename
     ''' Status goes Running, then Done or Failed; any exception is rethrown and leaves it at
     ''' Running.
     ''' </summary>
-    Public Function Run(action As CardAction, standard As Standard, ByRef poCmd As EPDM.Interop.epdm.EdmCmd, ByRef ppoData() As EPDM.Interop.epdm.EdmCmdData, ByRef mpoExtra As Object, ByRef runData As CardActions.RunData) As Boolean Implements CardActions.ICardActionsCommand.Run
+    Public Function Run(action As CardAction, standard As myPDMStandard2013.Standard, ByRef poCmd As EPDM.Interop.epdm.EdmCmd, ByRef ppoData() As EPDM.Interop.epdm.EdmCmdData, ByRef mpoExtra As Object, ByRef runData As CardActions.RunData) As Boolean Implements CardActions.ICardActionsCommand.Run
         action.ActionStatus = ActionStatus.Running
         Try
             Dim listOfCouple As New List(Of Tuple(Of ePDMFile, String, Boolean, Boolean))
@@ -103,7 +103,7 @@ Friend Class CardActionsCommandRename
     End Function
 
 
-    Public Function Config(action As CardAction, standard As Standard, vault As EPDM.Interop.epdm.EdmVault5) As Form Implements CardActions.ICardActionsCommand.Config
+    Public Function Config(action As CardAction, standard As myPDMStandard2013.Standard, vault As EPDM.Interop.epdm.EdmVault5) As Form Implements CardActions.ICardActionsCommand.Config
         Dim frm As New frmRenameFiles(vault, standard)
         standard.mcmyCAD.TraductionsForm(frm, frm, Nothing)
         frm.Text = "CardActions - " & action.Name

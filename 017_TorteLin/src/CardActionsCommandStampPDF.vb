@@ -48,7 +48,7 @@ Friend Class CardActionsCommandStampPDF
     ''' Status goes Running, then Done or Failed; exceptions, including a failed setting load, are
     ''' rethrown with it left at Running.
     ''' </summary>
-    Public Function Run(action As CardAction, standard As Standard, ByRef poCmd As EPDM.Interop.epdm.EdmCmd, ByRef ppoData() As EPDM.Interop.epdm.EdmCmdData, ByRef mpoExtra As Object, ByRef runData As CardActions.RunData) As Boolean Implements CardActions.ICardActionsCommand.Run
+    Public Function Run(action As CardAction, standard As myPDMStandard2013.Standard, ByRef poCmd As EPDM.Interop.epdm.EdmCmd, ByRef ppoData() As EPDM.Interop.epdm.EdmCmdData, ByRef mpoExtra As Object, ByRef runData As CardActions.RunData) As Boolean Implements CardActions.ICardActionsCommand.Run
         action.ActionStatus = ActionStatus.Running
         Try
             Dim StampPDFservices As New StampPDFservices(poCmd.mpoVault, standard, "", False, False)
@@ -86,7 +86,7 @@ Friend Class CardActionsCommandStampPDF
         Return True
     End Function
 
-    Public Function Config(action As CardAction, standard As Standard, vault As EPDM.Interop.epdm.EdmVault5) As Form Implements CardActions.ICardActionsCommand.Config
+    Public Function Config(action As CardAction, standard As myPDMStandard2013.Standard, vault As EPDM.Interop.epdm.EdmVault5) As Form Implements CardActions.ICardActionsCommand.Config
         Dim frm As New ucStampPDF(vault, standard)
         frm.LoadData(action.SerializedActionSetting)
         ' The setting is written back whenever the form is disposed, however it was closed.

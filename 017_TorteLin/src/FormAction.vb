@@ -24,7 +24,7 @@ Friend Class FormAction
 
 #Region "Condition"
 
-    Public Sub loadData(Standard As Standard, vault As EdmVault5, oTaskAction As taskActions.TaskActionsConfigData.clAction)
+    Public Sub loadData(Standard As myPDMStandard2013.Standard, vault As EdmVault5, oTaskAction As taskActions.TaskActionsConfigData.clAction)
         UcConcatFileNameEqual.loadData(vault, Standard.iLanguage)
         UcConcatFileNameEqual.mcShowFirstSonVar = True
         UcConcatFileNameEqual.mcShowFixValue = True

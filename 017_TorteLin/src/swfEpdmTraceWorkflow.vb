@@ -145,12 +145,12 @@ Friend Class swfEpdmTraceWorkflow
     Private _PassWord As String
     Private _UserName As String
     Private _ConnectionString As String
-    Private _Standard As Standard
-    Public Property Standard As Standard
+    Private _Standard As myPDMStandard2013.Standard
+    Public Property Standard As myPDMStandard2013.Standard
         Get
             Return _Standard
         End Get
-        Set(value As Standard)
+        Set(value As myPDMStandard2013.Standard)
             _Standard = value
         End Set
     End Property

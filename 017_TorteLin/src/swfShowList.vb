@@ -39,13 +39,13 @@ Public Class swfShowList
         End Set
     End Property
 
-    Private _myPDMstandard As Standard
+    Private _myPDMstandard As myPDMStandard2013.Standard
 
-    Public Property myPDMstandard() As Standard
+    Public Property myPDMstandard() As myPDMStandard2013.Standard
         Get
             Return _myPDMstandard
         End Get
-        Set(ByVal value As Standard)
+        Set(ByVal value As myPDMStandard2013.Standard)
             _myPDMstandard = value
         End Set
     End Property

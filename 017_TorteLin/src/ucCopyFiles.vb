@@ -2,14 +2,14 @@ Imports myPDMStandard2013
 
 Public Class ucCopyFiles
     Public Property vault As EPDM.Interop.epdm.IEdmVault10
-    Dim myPDMStandard As Standard
+    Dim myPDMStandard As myPDMStandard2013.Standard
     Dim rtcmTaskConfigMng As CopyFile.CopyFileConfigurationManagement(Of CopyFile.CopyFileConfigData)
 
     ''' <summary>
     ''' Vault must be set before this call, because both name pickers load from it. StoreData and
     ''' the folder button also rely on this call having run first.
     ''' </summary>
-    Public Function LoadData(setting As String, ByVal _myPDMStandard As Standard)
+    Public Function LoadData(setting As String, ByVal _myPDMStandard As myPDMStandard2013.Standard)
         myPDMStandard = _myPDMStandard
         rtcmTaskConfigMng = New CopyFile.CopyFileConfigurationManagement(Of CopyFile.CopyFileConfigData)
         rtcmTaskConfigMng.LoadConfigurationFromConfigString(setting)

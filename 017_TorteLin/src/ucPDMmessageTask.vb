@@ -14,10 +14,10 @@ Class ucPDMmessageTask
 
 
     Private _TaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData)
-    Private _Standard As Standard
+    Private _Standard As myPDMStandard2013.Standard
 
 
-    Public Sub New(pdmVault As EPDM.Interop.epdm.IEdmVault11, taskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), standard As Standard)
+    Public Sub New(pdmVault As EPDM.Interop.epdm.IEdmVault11, taskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), standard As myPDMStandard2013.Standard)
         InitializeComponent()
 
         Vault = pdmVault

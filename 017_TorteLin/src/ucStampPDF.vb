@@ -12,7 +12,7 @@ Public Class ucStampPDF
     ''' call, because the path pickers and the picture lookup use it. The function always returns
     ''' Nothing.
     ''' </summary>
-    Public Function LoadData(ByVal setting As String, ByVal _myPDMStandard As Standard) As Object
+    Public Function LoadData(ByVal setting As String, ByVal _myPDMStandard As myPDMStandard2013.Standard) As Object
         myPDMStandard = _myPDMStandard
         rtcmTaskConfigMng = New StampPDFConfigurationManagement(Of StampPDFConfigData)
         rtcmTaskConfigMng.LoadConfigurationFromConfigString(setting)

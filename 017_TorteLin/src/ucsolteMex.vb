@@ -10,7 +10,7 @@ Friend Class ucsolteMex
 #End Region 'Variables
 
 #Region "Data Option"
-    Public Function LoadData(Product As String, sVersion As List(Of String), vaultName As String, _myPDMStandard As Standard)
+    Public Function LoadData(Product As String, sVersion As List(Of String), vaultName As String, _myPDMStandard As myPDMStandard2013.Standard)
         svaultName = vaultName
         myPDMStandard = _myPDMStandard
         _Product = Product

@@ -150,7 +150,7 @@ Partial Friend Class NomenclatureForm
 
     End Function
 
-    Public Sub New(_Options_myPDMtools As myPDMtools_SaveLoadOptions(Of TaskConfigData), _PathExe As String, _myPDMStandard As Standard)
+    Public Sub New(_Options_myPDMtools As myPDMtools_SaveLoadOptions(Of TaskConfigData), _PathExe As String, _myPDMStandard As myPDMStandard2013.Standard)
 
         Try
 

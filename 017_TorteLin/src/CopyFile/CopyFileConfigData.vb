@@ -41,7 +41,7 @@ Namespace CopyFile
         End Sub
 
         'Si retour d'erreur alors retour vide
-        Public Function GetFinallyPath(edmFieldSource As Library.FieldConverter2, myPDMStandard As Standard) As String
+        Public Function GetFinallyPath(edmFieldSource As Library.FieldConverter2, myPDMStandard As myPDMStandard2013.Standard) As String
             ' Any failure is logged and returns "", so callers must treat an empty result as no
             ' copy path.
             Try

@@ -73,7 +73,7 @@ Namespace CopyLink
         ''' Returns False after logging any exception; fields assigned before the failure stay
         ''' changed. The menu name is stored as typed, including an empty string.
         ''' </summary>
-        Public Function storeData(ByRef r_rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), myPDMStandard As Standard) As Boolean
+        Public Function storeData(ByRef r_rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), myPDMStandard As myPDMStandard2013.Standard) As Boolean
             Try
                 r_rtcmTaskConfigMng.Configuration.CopyLink_Activate = CopyLink_swfcbActivate.Checked
                 r_rtcmTaskConfigMng.Configuration.CopyLink_ActivateName = swftxtNameMenuCopyLink.Text

@@ -8,7 +8,7 @@ Partial Friend Class ucDataRecovery
     Inherits System.Windows.Forms.UserControl
 
     Private edmVault As IEdmVault5
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
     Private stPathFolderAddins As String
 
 
@@ -202,7 +202,7 @@ Partial Friend Class ucDataRecovery
     ''' folder and the shared options that every handler uses. The fields are assigned before the
     ''' Try so the Catch can still log.
     ''' </summary>
-    Public Sub LoadData(ByVal stLoadConfig As String, ByVal _edmVault As EdmVault5, ByVal _myPDMStandard As Standard, ByVal _stPathFolderAddins As String, ByRef _rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData))
+    Public Sub LoadData(ByVal stLoadConfig As String, ByVal _edmVault As EdmVault5, ByVal _myPDMStandard As myPDMStandard2013.Standard, ByVal _stPathFolderAddins As String, ByRef _rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData))
         edmVault = _edmVault
         myPDMStandard = _myPDMStandard
         stPathFolderAddins = _stPathFolderAddins

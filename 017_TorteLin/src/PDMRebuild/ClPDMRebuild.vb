@@ -18,7 +18,7 @@ Namespace PDMRebuild
 ''' </summary>
 Class ClPDMrebuild
 
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
 
     Public Class DocInfo
         Public Property PathName As String
@@ -63,7 +63,7 @@ Class ClPDMrebuild
     ''' When Options is Nothing, ExtractDependencies and TypeRebuild come from the general
     ''' configuration. Errors are logged and not thrown.
     ''' </summary>
-    Public Sub New(ByVal _edmvault As EdmVault5, ByVal _myPDMStandard As Standard, _rtcmTaskConfigMngGeneral As myPDMtools_SaveLoadOptions(Of TaskConfigData), Optional _rtcmTaskConfigMngTask As myPDMtools_SaveLoadOptions(Of TaskConfigData) = Nothing, Optional Options As PDMRebuildConfigurationManagement(Of PDMRebuildConfigData) = Nothing)
+    Public Sub New(ByVal _edmvault As EdmVault5, ByVal _myPDMStandard As myPDMStandard2013.Standard, _rtcmTaskConfigMngGeneral As myPDMtools_SaveLoadOptions(Of TaskConfigData), Optional _rtcmTaskConfigMngTask As myPDMtools_SaveLoadOptions(Of TaskConfigData) = Nothing, Optional Options As PDMRebuildConfigurationManagement(Of PDMRebuildConfigData) = Nothing)
         Try
             If Options Is Nothing Then
                 Options = New PDMRebuildConfigurationManagement(Of PDMRebuildConfigData)()

@@ -12,7 +12,7 @@ Friend Class swffRename
     Private clSerialNumber As myPDMStandard2013.myPDMtools.TaskConfigData.clSerialNumber
     Private vPpoData As Array
     Private edmVault As IEdmVault9
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
 
     Private blRenameChild As Boolean
 
@@ -38,7 +38,7 @@ Friend Class swffRename
 
     End Sub
 
-    Public Sub New(ByVal _clSerialNumber As myPDMStandard2013.myPDMtools.TaskConfigData.clSerialNumber, ByVal _vPpoData As Array, ByVal _edmVault As IEdmVault9, ByVal _myPDMStandard As Standard, ByRef _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal _blRenameChild As Boolean)
+    Public Sub New(ByVal _clSerialNumber As myPDMStandard2013.myPDMtools.TaskConfigData.clSerialNumber, ByVal _vPpoData As Array, ByVal _edmVault As IEdmVault9, ByVal _myPDMStandard As myPDMStandard2013.Standard, ByRef _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal _blRenameChild As Boolean)
 
         ' Cet appel est requis par le concepteur.
         InitializeComponent()

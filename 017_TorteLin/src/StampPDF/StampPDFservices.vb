@@ -15,7 +15,7 @@ Namespace StampPDF
     ''' </summary>
     Friend Class StampPDFservices
 
-        Dim myPDMStandard As Standard
+        Dim myPDMStandard As myPDMStandard2013.Standard
         Dim edmvault As IEdmVault5
 
 
@@ -32,7 +32,7 @@ Namespace StampPDF
 
 #End Region
 
-        Public Sub New(_edmvault As EdmVault5, _myPDMStandard As Standard, _CheckinComment As String, _CheckInReplaceVersion As Boolean, _NoActionsCkeckin As Boolean)
+        Public Sub New(_edmvault As EdmVault5, _myPDMStandard As myPDMStandard2013.Standard, _CheckinComment As String, _CheckInReplaceVersion As Boolean, _NoActionsCkeckin As Boolean)
             Try
                 Me.myPDMStandard = _myPDMStandard
                 Me.CheckinComment = _CheckinComment

@@ -4,7 +4,7 @@ Imports myPDMStandard2013
 Namespace TaskActions
 Friend Class ucTaskaction
     Private edmVault As EPDM.Interop.epdm.IEdmVault5
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
 
 
     Private rtcmTaskConfigMng As TaskActionsConfigurationManagement(Of TaskActionsConfigData)

@@ -82,7 +82,7 @@ Partial Class ucTaskProperties
     ''' override above does not release it.
     ''' </summary>
     Private EdmVault As IEdmVault5
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
     Private blFirst As Boolean
 
 End Class

@@ -14,7 +14,7 @@ Namespace myPDMtools
 Class DocBundleEventHandler
 
 #Region "Declarations"
-    Private Shared _Standard As Standard
+    Private Shared _Standard As myPDMStandard2013.Standard
     Private Shared _Generate As Generate
     Private Shared _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData)
     Private Shared _rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData)
@@ -38,7 +38,7 @@ Class DocBundleEventHandler
     ''' <summary>
     ''' Constructeur de la classe
     ''' </summary>
-    Private Sub New(standard As Standard, rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData), rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), igenerate As Generate)
+    Private Sub New(standard As myPDMStandard2013.Standard, rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData), rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), igenerate As Generate)
         _Standard = standard
         _rcmConfigManagement = rcmConfigManagement
         _rtcmTaskConfigMng = rtcmTaskConfigMng

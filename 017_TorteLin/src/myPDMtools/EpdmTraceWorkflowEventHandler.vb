@@ -4,7 +4,7 @@ Imports myPDMStandard2013
 Namespace myPDMtools
 Friend Class EpdmTraceWorkflowEventHandler
 
-    Public _Standard As Standard
+    Public _Standard As myPDMStandard2013.Standard
     ''' <summary>
     ''' Shared, so the INSTANCE property and every instance read the same configuration.
     ''' </summary>

@@ -20,7 +20,7 @@ Partial Public Class Generate
     ''' Collects the files of curFolder into lstePDMFile and the folder itself into lstFolder, and
     ''' with AddSubFolder the whole subtree. Errors are logged and never thrown to the caller.
     ''' </summary>
-    Private Function GetFolderReferences(ByVal edmVault As EPDM.Interop.epdm.IEdmVault5, ByVal myPDMStandardTaskProperties As Standard, ByVal lstePDMFile As List(Of Talsaro.ePDMCore.Library.ePDMFile), ByVal lsFileVersion As List(Of FileAndParentID), ByVal curFolder As EPDM.Interop.epdm.IEdmFolder5, ByVal AddSubFolder As Boolean, ByVal lstFolder As List(Of FolderTaskProperties)) As Boolean
+    Private Function GetFolderReferences(ByVal edmVault As EPDM.Interop.epdm.IEdmVault5, ByVal myPDMStandardTaskProperties As myPDMStandard2013.Standard, ByVal lstePDMFile As List(Of Talsaro.ePDMCore.Library.ePDMFile), ByVal lsFileVersion As List(Of FileAndParentID), ByVal curFolder As EPDM.Interop.epdm.IEdmFolder5, ByVal AddSubFolder As Boolean, ByVal lstFolder As List(Of FolderTaskProperties)) As Boolean
 
         Try
             Dim FilePos As EPDM.Interop.epdm.IEdmPos5
@@ -82,7 +82,7 @@ Partial Public Class Generate
     ''' Fills a dynamic list on a data card. The list group is chosen by the task name taken from
     ''' the command comment.
     ''' </summary>
-    Private Sub ShowDynamicList(ByVal _myPDMStandard As Standard, ByVal _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByRef poCmd As EPDM.Interop.epdm.EdmCmd, ByRef ppoData As System.Array)
+    Private Sub ShowDynamicList(ByVal _myPDMStandard As myPDMStandard2013.Standard, ByVal _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByRef poCmd As EPDM.Interop.epdm.EdmCmd, ByRef ppoData As System.Array)
         Try
             'Create LOG
             If _rcmConfigManagement.Configuration.General_CreateLog = True Then _myPDMStandard.CreateLogFile("DynamicList", _rcmConfigManagement.Configuration.General_Pathlog, _rcmConfigManagement.Configuration.General_DayLogKeep)
@@ -197,7 +197,7 @@ Partial Public Class Generate
     ''' group with SeePDMSearch.
     ''' </summary>
     Private Sub ShowPDMSearch(ByVal vPpoData As System.Array, ByVal _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal poCmd As EPDM.Interop.epdm.EdmCmd, ByVal SearchID As Integer)
-        Dim _myPDMStandard As New Standard("VELNONOR2014", _rcmConfigManagement.Configuration.General_Language)
+        Dim _myPDMStandard As New myPDMStandard2013.Standard("VELNONOR2014", _rcmConfigManagement.Configuration.General_Language)
         _myPDMStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
         Try
             'Create LOG
@@ -313,7 +313,7 @@ Partial Public Class Generate
     Private Function ShowPDMCheck(ByVal vPpoData As System.Array, ByRef _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal poCmd As EPDM.Interop.epdm.EdmCmd) As Boolean
         Dim vfResult As Boolean
 
-        Dim _myPDMStandard As New Standard("VELNONOR2014", _rcmConfigManagement.Configuration.General_Language)
+        Dim _myPDMStandard As New myPDMStandard2013.Standard("VELNONOR2014", _rcmConfigManagement.Configuration.General_Language)
 
         _myPDMStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
         Try
@@ -370,7 +370,7 @@ Partial Public Class Generate
     Private Function WorkCopyLink(ByVal vPpoData As System.Array, ByRef _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal poCmd As EPDM.Interop.epdm.EdmCmd) As Boolean
         Dim vfResult As Boolean
 
-        Dim _myPDMStandard As New Standard("VELNONOR2014", _rcmConfigManagement.Configuration.General_Language)
+        Dim _myPDMStandard As New myPDMStandard2013.Standard("VELNONOR2014", _rcmConfigManagement.Configuration.General_Language)
         _myPDMStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
         Try
             'Create LOG

@@ -28,7 +28,7 @@ Partial Public Class Generate
         ''' and returns it. Returns Nothing if no form is opened.
         ''' </summary>
         Private Function ShowAdvancedBOM(ByVal vPpoData As System.Array, ByVal _riedmGlobalVault As EdmVault5, ByRef Options_myPDMtools As myPDMtools_SaveLoadOptions(Of TaskConfigData), ByVal stPathExeToExport As String) As NomenclatureForm
-            Dim Std As Standard = New Standard("FARO2014", Options_myPDMtools.Configuration.General_Language, "")
+            Dim Std As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("FARO2014", Options_myPDMtools.Configuration.General_Language, "")
             Dim subMain As NomenclatureForm
 
             Try
@@ -113,7 +113,7 @@ Partial Public Class Generate
     ''' qualifies.
     ''' </summary>
     Private Function AddDocumentToPDMRRebuild(ByVal vPpoData As System.Array, ByVal _riedmGlobalVault As EdmVault5, ByRef Options_myPDMtools As myPDMtools_SaveLoadOptions(Of TaskConfigData), Optional ByVal blCheckFolder As Boolean = False, Optional ByVal IdFolder As List(Of String) = Nothing) As Boolean
-        Dim std As Standard = New Standard("FARO2014", Options_myPDMtools.Configuration.General_Language, "")
+        Dim std As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("FARO2014", Options_myPDMtools.Configuration.General_Language, "")
         Try
             std.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
             If Options_myPDMtools.Configuration.General_CreateLog Then
@@ -259,7 +259,7 @@ Partial Public Class Generate
     ''' vault here.
     ''' </summary>
     Private Function ManagementListPDMRebuild(ByVal vPpoData As System.Array, ByVal _riedmGlobalVault As EdmVault5, ByRef Options_myPDMtools As myPDMtools_SaveLoadOptions(Of TaskConfigData)) As Boolean
-        Dim std As Standard = New Standard("FARO2014", Options_myPDMtools.Configuration.General_Language, "")
+        Dim std As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("FARO2014", Options_myPDMtools.Configuration.General_Language, "")
         Try
             std.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
             If Options_myPDMtools.Configuration.General_CreateLog Then
@@ -290,7 +290,7 @@ Partial Public Class Generate
     ''' log, report path and status on the task instance.
     ''' </summary>
     Private Function processTaskPDMRebuild(ByVal _iedmOnCmdVault As EdmVault5, v_ppoData As Array, ByRef Options_General As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of TaskConfigData), ByVal msbComment As String, ByVal riedmtiTaskInstance As EPDM.Interop.epdm.IEdmTaskInstance, ByVal _rtcmTaskConfigMng As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of TaskConfigData)) As Boolean
-        Dim std As Standard = New Standard("FARO2014", Options_General.Configuration.General_Language, "PDMRebuild 2025")
+        Dim std As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("FARO2014", Options_General.Configuration.General_Language, "PDMRebuild 2025")
         std.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
         If Options_General.Configuration.General_CreateLog Then std.oLogFile = std.CreateLogFile("PDMRebuild-Task", Options_General.Configuration.General_Pathlog, Options_General.Configuration.General_DayLogKeep)
 
@@ -370,7 +370,7 @@ Partial Public Class Generate
     ''' Starts DataRecovery.exe from stPathDll for permitted users. Others get a warning.
     ''' </summary>
     Private Sub StartDataRecovery(ByVal vPpoData As System.Array, ByRef _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of TaskConfigData), ByVal poCmd As EPDM.Interop.epdm.EdmCmd, ByVal stPathDll As String)
-        Dim std As Standard = New Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language, "")
+        Dim std As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language, "")
         std.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
         If _rcmConfigManagement.Configuration.General_CreateLog Then

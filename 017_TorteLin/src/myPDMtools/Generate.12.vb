@@ -18,7 +18,7 @@ Partial Public Class Generate
     Private Sub StartDataRecovery_Auto(ByVal vPpoData As Array, ByRef _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal poCmd As EdmCmd, ByVal stPathDll As String, ByVal CmdID As Integer)
         ' Each call builds its own Standard instance. The text XML must be loaded before any
         ' Traduction2 call.
-        Dim _clStandard As New Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
+        Dim _clStandard As New myPDMStandard2013.Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
         _clStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
         ' The log file exists only when logging is enabled in the general configuration. Days to
@@ -125,7 +125,7 @@ Partial Public Class Generate
     ''' <param name="stPathDll"></param>
     ''' <remarks></remarks>
     Private Sub StartPDMViewer(ByVal vPpoData As Array, ByRef _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal poCmd As EdmCmd, ByVal stPathDll As String)
-        Dim _clStandard As New Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
+        Dim _clStandard As New myPDMStandard2013.Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
         _clStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
         Dim iFile As IEdmFile5 = Nothing
@@ -184,7 +184,7 @@ Partial Public Class Generate
     ''' <param name="stPathDll"></param>
     ''' <remarks></remarks>
     Private Sub StartPDMProperties(ByVal vPpoData As Array, ByRef _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal poCmd As EdmCmd, ByVal stPathDll As String)
-        Dim _clStandard As New Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
+        Dim _clStandard As New myPDMStandard2013.Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
         _clStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
         Dim FilesSelection As String = ""
@@ -334,7 +334,7 @@ Partial Public Class Generate
     ''' <param name="stPathDll"></param>
     ''' <remarks></remarks>
     Public Sub StartPdmPropertiesCard(ByVal vPpoData As Array, ByRef rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal poCmd As EdmCmd, ByVal stPathDll As String)
-        Dim _clStandard As New Standard("FARO2014", rcmConfigManagement.Configuration.General_Language)
+        Dim _clStandard As New myPDMStandard2013.Standard("FARO2014", rcmConfigManagement.Configuration.General_Language)
         _clStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
         Dim FilesSelection As String = ""
@@ -382,7 +382,7 @@ Partial Public Class Generate
     ''' <param name="PDMVault"></param>
     ''' <remarks></remarks>
     Public Sub StartDragToPDm(ByRef _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal stPathDll As String, ByVal PDMVault As IEdmVault5)
-        Dim _clStandard As New Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
+        Dim _clStandard As New myPDMStandard2013.Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
         _clStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
         Try
@@ -427,7 +427,7 @@ Partial Public Class Generate
     ''' <param name="ppoData"></param>
     ''' <remarks></remarks>
     Public Sub StartPDMOutsourcing(ByRef _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal stPathDll As String, ByVal PDMVault As IEdmVault5, ByRef poCmd As EdmCmd, ByRef ppoData() As EdmCmdData)
-        Dim _clStandard As New Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
+        Dim _clStandard As New myPDMStandard2013.Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
         _clStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
         ' The licence is checked before anything else, and the usage statistic is sent only once
@@ -479,7 +479,7 @@ Partial Public Class Generate
     ''' it.
     ''' </summary>
     Private Sub WorkPDMReport(ByVal vPpoData As Array, ByVal _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal clRapport As myPDMStandard2013.PDMReport.PDMReportConfigData.clRapport)
-        Dim _clStandard As New Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
+        Dim _clStandard As New myPDMStandard2013.Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language)
         _clStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
         Try

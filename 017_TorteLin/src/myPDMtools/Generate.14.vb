@@ -65,7 +65,7 @@ Partial Public Class Generate
     ''' <param name="ovault"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Friend Function CheckRegistration(ByVal ovault As EPDM.Interop.epdm.EdmVault5, ByVal blShow As Boolean, ByVal _myPDMstandard As Standard) As Boolean
+    Friend Function CheckRegistration(ByVal ovault As EPDM.Interop.epdm.EdmVault5, ByVal blShow As Boolean, ByVal _myPDMstandard As myPDMStandard2013.Standard) As Boolean
         Dim CheckReg As Boolean
         ' The result is cached on the instance. Once valid, later calls skip the dictionary, the
         ' dialog and the registration check. A failed check is retried on every call.
@@ -125,7 +125,7 @@ Partial Public Class Generate
     ''' <param name="_myPDMstandard"></param>
     ''' <param name="AxDictionnaryMgr"></param>
     ''' <remarks></remarks>
-    Private Sub Send30DayEndLicence(ByVal _myPDMstandard As Standard, ByVal AxDictionnaryMgr As Talsaro.ePDMCore.Library.DictionaryManagement)
+    Private Sub Send30DayEndLicence(ByVal _myPDMstandard As myPDMStandard2013.Standard, ByVal AxDictionnaryMgr As Talsaro.ePDMCore.Library.DictionaryManagement)
         Dim boadmin As Boolean
         ' This uses _riedmGlobalVault, not the vault passed to CheckRegistration, so that field
         ' must already be set.
@@ -262,7 +262,7 @@ Partial Public Class Generate
     Private Function WorkCopyLinkPDMMessage(ByVal vPpoData As Array, ByRef _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData), ByVal poCmd As EPDM.Interop.epdm.EdmCmd, advancedLink As TaskConfigData.AdvancedLink) As Boolean
         ' The language is taken from the task configuration so that messages, the log and the
         ' dialogs all use the same language.
-        Dim _myPDMstandard As New Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language, "") : _myPDMstandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
+        Dim _myPDMstandard As New myPDMStandard2013.Standard("FARO2014", _rcmConfigManagement.Configuration.General_Language, "") : _myPDMstandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
         PDMMessageCommon.Language = _rcmConfigManagement.Configuration.General_Language
         EditorCommon.Language = _rcmConfigManagement.Configuration.General_Language
         Try

@@ -21,7 +21,7 @@ Namespace myPDMtools
         ''' options.
         ''' </summary>
         Public Sub GetAddInInfo(ByRef poInfo As EdmAddInInfo, ByVal poVault As IEdmVault5, poCmdMgr As EPDM.Interop.epdm.IEdmCmdMgr5) Implements IEdmAddIn5.GetAddInInfo
-            Dim swStd As Standard = Nothing
+            Dim swStd As myPDMStandard2013.Standard = Nothing
 
             Try
                 poInfo.mbsAddInName = "myPDMtools"
@@ -107,7 +107,7 @@ Namespace myPDMtools
                         ' Activate flag and name used below comes from this object.
                         Dim optmyPDMtools As myPDMtools_SaveLoadOptions(Of TaskConfigData) = myPDMStandard2013.OptionsmPDMtools.LoadmyPDMtoolsOptions(poVault, "2025")
 
-                        swStd = New Standard("FARO2014", optmyPDMtools.Configuration.General_Language)
+                        swStd = New myPDMStandard2013.Standard("FARO2014", optmyPDMtools.Configuration.General_Language)
                         swStd.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
                         ' A log file is only created when General_CreateLog is set.

@@ -160,7 +160,7 @@ Partial Public Class Generate
                         RDAssemblyResolve.AddHandlerToAssemblyResolve(stPathInstallPDM, False)
                         Dim poConfig As myPDMtools_SaveLoadOptions(Of TaskConfigData) = Nothing
                         poConfig = OptionsmPDMtools.LoadmyPDMtoolsOptions(poCmd.mpoVault, "2025")
-                        Dim _pdmStandard As Standard = New Standard("FARO2014", poConfig.Configuration.General_Language)
+                        Dim _pdmStandard As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("FARO2014", poConfig.Configuration.General_Language)
                         _pdmStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
                         Try
                             ' Inside the PDMPropertiesCard process no button action runs. Only the
@@ -225,7 +225,7 @@ Partial Public Class Generate
                     Dim poConfig As myPDMtools_SaveLoadOptions(Of TaskConfigData) = Nothing
                     poConfig = OptionsmPDMtools.LoadmyPDMtoolsOptions(poCmd.mpoVault, "2025")
 
-                    Dim _pdmStandard As Standard = New Standard("FARO2014", poConfig.Configuration.General_Language)
+                    Dim _pdmStandard As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("FARO2014", poConfig.Configuration.General_Language)
                     _pdmStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
                     If CheckRegistration(_riedmGlobalVault, False, _pdmStandard) = True Then
@@ -248,7 +248,7 @@ Partial Public Class Generate
                     Dim poConfig As myPDMtools_SaveLoadOptions(Of TaskConfigData) = Nothing
                     poConfig = OptionsmPDMtools.LoadmyPDMtoolsOptions(poCmd.mpoVault, "2025")
 
-                    Dim _pdmStandard As Standard = New Standard("FARO2014", poConfig.Configuration.General_Language)
+                    Dim _pdmStandard As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("FARO2014", poConfig.Configuration.General_Language)
                     _pdmStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
                     If CheckRegistration(_riedmGlobalVault, False, _pdmStandard) = True Then
@@ -282,7 +282,7 @@ Partial Public Class Generate
     ''' "SerialNumber.Increment.&lt;value&gt;[.silent][.activeconfigonly]". For example,
     ''' "SerialNumber.Increment.Rev.silent" gives splitParams(2) = "Rev" and SilentCode = True.
     ''' </summary>
-    Private Sub StartSerialNumberIncrement(poCmd As EdmCmd, ppoData() As EdmCmdData, _myPDMStandard As Standard, _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData))
+    Private Sub StartSerialNumberIncrement(poCmd As EdmCmd, ppoData() As EdmCmdData, _myPDMStandard As myPDMStandard2013.Standard, _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData))
         Try
             Dim poService As New SerialService() With {._myPDMStandard = _myPDMStandard, ._riedmGlobalVault = _riedmGlobalVault, ._rcmConfigManagement = _rcmConfigManagement}
 
@@ -363,7 +363,7 @@ Partial Public Class Generate
     ''' Uses the same comment format, options and fallbacks as StartSerialNumberIncrement. It calls
     ''' ReloadSerialNumber and passes False instead of True to ReloadFolderSerialNumber.
     ''' </summary>
-    Private Sub StartSerialNumberUpdate(poCmd As EdmCmd, ppoData() As EdmCmdData, _myPDMStandard As Standard, _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData))
+    Private Sub StartSerialNumberUpdate(poCmd As EdmCmd, ppoData() As EdmCmdData, _myPDMStandard As myPDMStandard2013.Standard, _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData))
         Try
             Dim poService As New SerialService() With {._myPDMStandard = _myPDMStandard, ._riedmGlobalVault = _riedmGlobalVault, ._rcmConfigManagement = _rcmConfigManagement}
             'SerialNumber.Increment.selectedvalue
@@ -433,7 +433,7 @@ Partial Public Class Generate
     ''' Expects "myPDMtools.StartTask.&lt;task name&gt;". The name is compared case-insensitively
     ''' with the vault's tasks, and the first match is run.
     ''' </summary>
-    Private Sub StartTaskPDM(poCmd As EdmCmd, ppoData() As EdmCmdData, _myPDMStandard As Standard)
+    Private Sub StartTaskPDM(poCmd As EdmCmd, ppoData() As EdmCmdData, _myPDMStandard As myPDMStandard2013.Standard)
         Try
             ' The task name is splitParams(2), so the comment must have at least three segments.
             Dim splitParams() As String = poCmd.mbsComment.Split(".")

@@ -83,7 +83,7 @@ Partial Public Class Generate
         End Try
     End Function
 
-    Private Function GetVersionToppoData(ByVal myPDMStandard As Standard, ByVal otaskInstance As EPDM.Interop.epdm.IEdmTaskInstance) As List(Of FileAndParentID)
+    Private Function GetVersionToppoData(ByVal myPDMStandard As myPDMStandard2013.Standard, ByVal otaskInstance As EPDM.Interop.epdm.IEdmTaskInstance) As List(Of FileAndParentID)
         Try
 
             Dim sVersionto As String = ""
@@ -125,7 +125,7 @@ Partial Public Class Generate
 
         Try
 
-            Dim myPDMStandard As Standard = New Standard("VELNONOR2014", language, "AddVersionToppoData 2025")
+            Dim myPDMStandard As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("VELNONOR2014", language, "AddVersionToppoData 2025")
             myPDMStandard.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
 
             Dim fileAndParentIDList As List(Of FileAndParentID) = New List(Of FileAndParentID)()
@@ -351,7 +351,7 @@ Partial Public Class Generate
     Private Function LaunchDocBundle(ByVal v_ppoData As Array, ByRef oCmd As EdmCmd, ByVal rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), ByVal OptionGeneral As myPDMtools_SaveLoadOptions(Of TaskConfigData), ByVal riedmtiTaskInstance As EPDM.Interop.epdm.IEdmTaskInstance) As Array
 
         ' Created outside the Try so the Finally can close it on every path.
-        Dim myPDMStandard As Standard = New Standard("VELNONOR2014", OptionGeneral.Configuration.General_Language, MPT_Global.VERSION & MPT_Global.BUILD(True))
+        Dim myPDMStandard As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("VELNONOR2014", OptionGeneral.Configuration.General_Language, MPT_Global.VERSION & MPT_Global.BUILD(True))
 
         Try
 

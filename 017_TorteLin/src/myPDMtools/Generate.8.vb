@@ -13,7 +13,7 @@ Namespace myPDMtools
         Private Sub GetListFileAndFolderWithCSVAnalyse(_riedmOnCmdVault As EdmVault5,
                                                  v_ppoData As Array,
                                                  riedmtiTaskInstance As IEdmTaskInstance,
-                                                 myPDMStandardDocPublication As Standard,
+                                                 myPDMStandardDocPublication As myPDMStandard2013.Standard,
                                                  _gliedmFilesAndParents As List(Of ePDMFile))
             ' Appends to the caller's list instead of returning one. If the version lookup fails,
             ' the list is left unchanged.
@@ -95,7 +95,7 @@ Namespace myPDMtools
         ''' Builds the print list from a stored document list named by stlist, expanding CSV entries
         ''' and carrying each entry's version.
         ''' </summary>
-        Private Function GetFilesAndParentsList(myPDMStandardDocPublication As Standard,
+        Private Function GetFilesAndParentsList(myPDMStandardDocPublication As myPDMStandard2013.Standard,
                                                 riedmtiTaskInstance As IEdmTaskInstance,
                                                 rtcmTaskConfig As myPDMtools_SaveLoadOptions(Of TaskConfigData),
                                                 _riedmOnCmdVault As IEdmVault10,
@@ -167,7 +167,7 @@ Namespace myPDMtools
                                      riedmtiTaskInstance As IEdmTaskInstance,
                                      userToLaunchTaskID As Integer) As Boolean
             Dim stConfig As String = rtcmTaskConfigMng.Configuration.DocPrinter_Options
-            Dim myPDMStandardDocPublication = New Standard("FARO2014", Options_General.Configuration.General_Language, "DocPrinter 2025")
+            Dim myPDMStandardDocPublication = New myPDMStandard2013.Standard("FARO2014", Options_General.Configuration.General_Language, "DocPrinter 2025")
             myPDMStandardDocPublication.mcmyCAD.LoadXml("TorteLin.NLSmyPDMtools.xml")
             'Create a LogFile
             If Options_General.Configuration.General_CreateLog Then

@@ -5,7 +5,7 @@ Namespace myPDMtools
     Partial Friend Class frmTaskOptions
         Inherits System.Windows.Forms.Form
 
-        Public Sub LoadData(_myPDMStandard As Standard)
+        Public Sub LoadData(_myPDMStandard As myPDMStandard2013.Standard)
             Visible = True
             ' The window shows but takes no input until enabled again.
             Enabled = False

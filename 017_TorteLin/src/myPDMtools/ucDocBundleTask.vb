@@ -10,7 +10,7 @@ Friend Class ucDocBundleTask
 
     End Sub
 
-    Public Sub LoadData(rtcmTaskConfigMng As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of TaskConfigData), oVault As EPDM.Interop.epdm.IEdmVault5, myPDMstandard As Standard)
+    Public Sub LoadData(rtcmTaskConfigMng As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of TaskConfigData), oVault As EPDM.Interop.epdm.IEdmVault5, myPDMstandard As myPDMStandard2013.Standard)
 
         vault = oVault
         _myPDMstandard = myPDMstandard
@@ -100,7 +100,7 @@ Friend Class ucDocBundleTask
 
     End Sub
 
-    Public Function StoreData(ByRef rtcmTaskConfigMng As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of TaskConfigData), oVault As EPDM.Interop.epdm.IEdmVault5, myPDMstandard As Standard) As Boolean
+    Public Function StoreData(ByRef rtcmTaskConfigMng As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of TaskConfigData), oVault As EPDM.Interop.epdm.IEdmVault5, myPDMstandard As myPDMStandard2013.Standard) As Boolean
         Dim bError As Boolean = False
 
         rtcmTaskConfigMng.Configuration.DocBundle_Activate_ByTask = swfcbBundleAddContextMenu.Checked

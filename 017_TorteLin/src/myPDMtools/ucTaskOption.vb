@@ -22,7 +22,7 @@ Friend Class ucTaskOption
     ''' handlers ignore changes until then.
     ''' </summary>
     Private blLoad As Boolean  '<-- Status de chargement des données
-    Private mypdmStandard As Standard
+    Private mypdmStandard As myPDMStandard2013.Standard
     Private _rdmDictionaryManagement As Talsaro.ePDMCore.Library.DictionaryManagement
     ''' <summary>
     ''' Structure de configuration de la tache
@@ -60,7 +60,7 @@ Friend Class ucTaskOption
     Public Sub New(v_riedmVault As IEdmVault11,
                    ByRef r_rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData),
                    _spOptionsTools As ucOptionTools, stPathExe As String,
-                   _mypdmStandard As Standard, ucPdmMessageTask As ucPDMmessageTask,
+                   _mypdmStandard As myPDMStandard2013.Standard, ucPdmMessageTask As ucPDMmessageTask,
                    _generalOptions As myPDMtools_SaveLoadOptions(Of TaskConfigData))
         ' Cet appel est requis par le concepteur.
         InitializeComponent()
