@@ -46,7 +46,7 @@ Partial Public Class SelectFilesAndFolders
     End Sub
 
 
-    Public Sub ChangeFilter(ByVal withPart As Boolean, ByVal withAssembly As Boolean, ByVal WithDrawing As Boolean, ByVal withFolder As Boolean, ByVal Other As Boolean, ByVal otherFilter As String)
+    Public Sub ChangeFilter(ByVal withPart As Boolean, ByVal withAssembly As Boolean, ByVal WithDrawing As Boolean, ByVal withFolder As Boolean, ByVal Other As Boolean, Optional ByVal otherFilter As String = "txt;doc;docx;xls;xlsx;pdf")
 
         Dim e As New EventArgs_FilterChange()
         Dim FiTy As New frmType(Me)
@@ -207,8 +207,8 @@ Partial Public Class SelectFilesAndFolders
             Dim l_stFullFilePath As String = e.Item.SubItems(1).Text
             Dim l_epdmFile As IEdmFile5 = myCADEpdm.GetVault.GetFileFromPath(l_stFullFilePath, Nothing)
             If l_epdmFile IsNot Nothing Then
-                Dim l_Variable As [Epdm].IEdmEnumeratorVariable8 = l_epdmFile.GetEnumeratorVariable()
-                Dim l_Bitmap As [Epdm].IEdmBitmap5 = l_Variable.GetThumbnail()
+                Dim l_Variable As IEdmEnumeratorVariable8 = l_epdmFile.GetEnumeratorVariable()
+                Dim l_Bitmap As IEdmBitmap5 = l_Variable.GetThumbnail()
                 If l_Bitmap Is Nothing Then Exit Sub
                 ' The thumbnail is painted straight onto this control's window at x 45, y 220. It
                 ' is not put into swfpbPreview.Image.

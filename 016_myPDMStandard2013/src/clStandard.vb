@@ -10,7 +10,7 @@ Partial Public Class Standard
     ''' <param name="oLanguage"></param>
     ''' <param name="stLogFile"></param>
     ''' <remarks></remarks>
-    Public Sub New(ByVal stPassword As String, ByVal oLanguage As Integer, Optional ByVal stLogFile As String = "")
+    Public Sub New(ByVal stPassword As String, Optional ByVal oLanguage As Integer = -1, Optional ByVal stLogFile As String = "")
         If stPassword <> DecodingText("8tUMXszPjRnP8Mmgi2Pj31s8eEq8lH4O", "OL") Then
             Throw New System.Exception("An exception has occurred. Invalid password")
         End If

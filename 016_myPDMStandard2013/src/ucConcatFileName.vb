@@ -64,6 +64,8 @@ Public Class ucConcatFileName
         VarFirstChild
         Counter
         SysVar
+        ' The name 020 uses: no type pre-selected, as FixValue.
+        NothingByDefault = FixValue
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut

@@ -195,7 +195,13 @@ Namespace EPDM.Interop.epdm
                 e.Add(New XElement("version", New XAttribute("no", n), New XAttribute("user", user), New XAttribute("date", DateTime.Now.ToString("s")), New XAttribute("comment", If(bsComment, ""))))
             End If
             If IO.File.Exists(path) Then Store.ReadCadData(e, path)
-            ClearLock(e)
+            If (lEdmUnlockFlags And EdmUnlockFlag.EdmUnlock_KeepLocked) <> 0 Then
+                ' Checked in and kept checked out: the new version is the base of the next one.
+                e.SetAttributeValue("added", Nothing)
+                e.SetAttributeValue("stamp", stamp)
+            Else
+                ClearLock(e)
+            End If
             Store.Save()
         End Sub
 

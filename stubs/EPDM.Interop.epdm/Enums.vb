@@ -97,8 +97,13 @@ Namespace EPDM.Interop.epdm
     <Flags>
     Public Enum EdmUnlockFlag
         EdmUnlock_Simple = 0
+        EdmUnlock_KeepLocked = 1
+        EdmUnlock_RemoveLocalCopy = 2
+        EdmUnlock_IgnoreCorruptFile = 4
         EdmUnlock_IgnoreRefsOutsideVault = 8
+        EdmUnlock_FailOnRegenerationNeed = 16
         EdmUnlock_IgnoreRefsNotLockedByCaller = 32
+        EdmUnlock_OverwriteLatestVersion = 64
     End Enum
 
     <Flags>
@@ -144,6 +149,7 @@ Namespace EPDM.Interop.epdm
     <Flags>
     Public Enum EdmGetCmdFlags
         Egcf_Nothing = 0
+        Egcf_SkipUnlockedActiveVersion = 1
     End Enum
 
     Public Enum EdmFileType

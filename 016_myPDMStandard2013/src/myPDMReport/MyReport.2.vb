@@ -125,7 +125,7 @@ Namespace myPDMReport
                 clmyReport.SaveItemGroup("Group" & intGroup, intGroup.ToString, stName, "", "", "", 0, stPathXml)
             End If
         End Sub
-        Function AddItem(ByVal stNameFile As String, ByVal stResult As String, ByVal stComment As String, Optional ByVal dbMemory As Double = 0, Optional ByVal inDocID As Integer = 0) As Boolean
+        Function AddItem(ByVal stNameFile As String, ByVal stResult As String, Optional ByVal stComment As String = "", Optional ByVal dbMemory As Double = 0, Optional ByVal inDocID As Integer = 0) As Boolean
             Try
                 '''' Create new item
                 Dim clItem As New MyReportItem

@@ -72,7 +72,7 @@ namespace PDMPropertiesCard.Forms
             var sNumberOfDay = GetArgument(Args.DayLog) != "" ? Convert.ToInt32(GetArgument(Args.DayLog)) : 5;
 
             var epdm = new ePDMConnecteur(Handle.ToInt32());
-            _oVault = epdm.GetVault;
+            _oVault = (IEdmVault15)epdm.GetVault;
 
             // The View argument serves as the vault name for the automatic login.
             if (!_oVault.IsLoggedIn)
@@ -302,7 +302,7 @@ namespace PDMPropertiesCard.Forms
 
                     // Fixed-card mode picks the configured folder or file card id by the kind of
                     // the first item. Null means that card does not exist in the vault.
-                    string viewnamebyid = pdmDataCard1.GetViewbyId(ref swFile, ref swFolder,
+                    var viewnamebyid = pdmDataCard1.GetViewbyId(ref swFile, ref swFolder,
                         isFolder
                             ? _rtOptions.Configuration.PDMPropertiesCard_FolderCard
                             : _rtOptions.Configuration.PDMPropertiesCard_FileCard, ref _oVault);
@@ -374,7 +374,7 @@ namespace PDMPropertiesCard.Forms
             bool bState = false;
 
             if (!_rdStandard.mcmyCAD.RegistrationsPDM("myPDMtools", "PDMPropertiesCard", "2025", oVault.Name,
-                (IEdmVault5)oVault, clmyCAD.enmShowRegistration.InLaunch, ref bState))
+                oVault, clmyCAD.enmShowRegistration.InLaunch, ref bState))
             {
                 MessageBox.Show(_rdStandard.mcmyCAD.Traduction2("pdmdatacard_NoLicence"));
                 Close();
