@@ -33,6 +33,7 @@ Public Class UserPanel
         Rounded = BorderDefault
         Title = AsTitle
         TitleOnly = BorderNoneTitle
+        Line = SingleBorder
         ' Names the forms of 001, 015 and 020 use.
         Curve = BorderDefault
         StdSwExpressColors = BorderDefault

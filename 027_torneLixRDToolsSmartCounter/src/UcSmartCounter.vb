@@ -93,7 +93,7 @@ addcountername:
             ' any other format no counter object is added, while the name still goes into the
             ' combo below.
             If _clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.XML Then
-                _lstCounter.Add(New clTypeCounter(_LightLibrary, strName, Nothing))
+                _lstCounter.Add(New clTypeCounter(_LightLibrary, strName, CType(Nothing, EF_ServicesNew)))
 
             ElseIf (_clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQL) Or (_clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQLITE) Then
 
@@ -711,7 +711,7 @@ modifycountername:
                 ' Every child of the root is expected to carry an "id" attribute. Without one,
                 ' Item returns Nothing, InnerText throws, and the Catch below logs the error and
                 ' ends the scan.
-                Dim strID As String = XmlNode.Attributes.Item("id").InnerText
+                Dim strID As String = XmlNode.Attributes("id").InnerText
                 Dim oCounter As clTypeCounter = _lstCounter.Find(Function(m1 As clTypeCounter) m1.ID = strID)
                 'Delete counter
                 If oCounter Is Nothing Then
