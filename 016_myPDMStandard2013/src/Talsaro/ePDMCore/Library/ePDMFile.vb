@@ -59,5 +59,17 @@ Namespace Talsaro.ePDMCore.Library
             End While
             Return lstParents
         End Function
+
+        ''' <summary>
+        ''' Writes a value of one of the file's variables for one configuration and version straight
+        ''' into the vault's database (clPDM.SetVariableValueWithConfig). False when it fails.
+        ''' </summary>
+        Public Function SetVariableValueWithConfig(ByVal connection As OleDb.OleDbConnection, ByVal variable As ePDMVariable, ByVal version As Integer, ByVal value As String, ByVal configuration As String) As Boolean
+            Try
+                Return New clPDM(Nothing).SetVariableValueWithConfig(connection, variable.VariableId, CStr(version), value, configuration, File.ID)
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
     End Class
 End Namespace
