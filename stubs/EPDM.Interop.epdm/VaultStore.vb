@@ -163,7 +163,7 @@ Namespace EPDM.Interop.epdm
         End Function
 
         Public Function FolderElByRel(rel As String) As XElement
-            Return Section("folders").Elements("folder").FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("path")), rel, StringComparison.OrdinalIgnoreCase))
+            Return Section("folders").Elements("folder").FirstOrDefault(Function(e) e.Attribute("deleted") Is Nothing AndAlso String.Equals(CStr(e.Attribute("path")), rel, StringComparison.OrdinalIgnoreCase))
         End Function
 
         Public Function FileEl(id As Integer) As XElement
@@ -171,8 +171,8 @@ Namespace EPDM.Interop.epdm
         End Function
 
         ''' <summary>The file of this name in this folder (a file may stand in several folders).</summary>
-        Public Function FileElIn(folderId As Integer, name As String) As XElement
-            Return Section("files").Elements("file").FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("name")), name, StringComparison.OrdinalIgnoreCase) AndAlso FileFolders(e).Contains(folderId))
+        Public Function FileElIn(folderId As Integer, name As String, Optional includeDeleted As Boolean = False) As XElement
+            Return Section("files").Elements("file").FirstOrDefault(Function(e) (includeDeleted OrElse e.Attribute("deleted") Is Nothing) AndAlso String.Equals(CStr(e.Attribute("name")), name, StringComparison.OrdinalIgnoreCase) AndAlso FileFolders(e).Contains(folderId))
         End Function
 
         Public Shared Function FileFolders(fileEl As XElement) As List(Of Integer)
