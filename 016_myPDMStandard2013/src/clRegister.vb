@@ -13,8 +13,6 @@ Partial Public Class clRegister
         PerformanceData = 4
         CurrentConfig = 5
         DynData = 6
-        ' The name 010, 015 and 017 use.
-        HKEY_LOCAL_MACHINE = LocalMachine
     End Enum
 
 #Region "Lire la valeur d'une variable dans la registry : Function GetValue(Emplacement As e_RootRegistry, KeyName As String, Value As String) As String"
