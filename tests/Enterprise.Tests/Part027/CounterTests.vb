@@ -72,7 +72,8 @@ Namespace Part027
             Assert.Contains("Listed", Counters.GetAllCounterName())
             Assert.Contains(Counters.GetAllCounter(), Function(c) c.ID = oCounter.ID AndAlso c.Name = "Listed")
             Assert.Null(Counters.GetCounterbyId("IDunknown"))
-            Assert.StartsWith(Library.Traduction2("msg018"), Counters.GetNextValue("IDunknown", New List(Of Tuple(Of String, String))) & "")
+            Library.LoadXml("torneLix.RD.Tools.SmartCounter.NLSSmartCounter.xml")
+            Assert.StartsWith(Library.Traduction2("msg018") & Library.Traduction2("msg021"), Counters.GetNextValue("IDunknown", New List(Of Tuple(Of String, String))) & "")
         End Sub
 
         <Fact>
