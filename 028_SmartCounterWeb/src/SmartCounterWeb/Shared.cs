@@ -37,7 +37,7 @@ namespace SmartCounterWeb
         /// <summary>Enables the control while the property holds the value.</summary>
         public static void AddControlBindingEnabled<T>(Control control, BindingSource source, string property, T value)
         {
-            control.DataBindings.Remove(control.DataBindings["Enabled"]);
+            if (control.DataBindings["Enabled"] != null) control.DataBindings.Remove(control.DataBindings["Enabled"]);
             var binding = new Binding("Enabled", source, property, true, DataSourceUpdateMode.Never);
             binding.Format += (s, e) => e.Value = e.Value is T v && v.Equals(value);
             control.DataBindings.Add(binding);

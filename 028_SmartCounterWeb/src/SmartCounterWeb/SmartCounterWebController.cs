@@ -37,12 +37,12 @@ namespace SmartCounterWeb
         {
             try
             {
-                await SignIn();
+                await SignIn().ConfigureAwait(false);
             }
             catch (ApiException ex) when (ex.StatusCode == 401)
             {
                 RemoveStoredToken();
-                await SignIn();
+                await SignIn().ConfigureAwait(false);
             }
         }
 
@@ -51,12 +51,12 @@ namespace SmartCounterWeb
             var token = ClLightLibrary.GetInstance().GetXMLSetting("Variables", TokenSetting, "", Shared.Version, Shared.AppName);
             if (string.IsNullOrEmpty(token))
             {
-                token = await Send<string>(HttpMethod.Post, "api/token", new { User = Environment.UserName, Machine = Environment.MachineName }, false);
+                token = await Send<string>(HttpMethod.Post, "api/token", new { User = Environment.UserName, Machine = Environment.MachineName }, false).ConfigureAwait(false);
                 ClLightLibrary.GetInstance().SaveXMLSetting("Variables", TokenSetting, token, Shared.Version, Shared.AppName);
             }
             client.DefaultRequestHeaders.Remove("Authorization");
             client.DefaultRequestHeaders.TryAddWithoutValidation("Authorization", "Bearer " + token);
-            LoggedCompany = await Send<Company>(HttpMethod.Get, "api/company");
+            LoggedCompany = await Send<Company>(HttpMethod.Get, "api/company").ConfigureAwait(false);
         }
 
         public static void RemoveStoredToken() =>
@@ -72,14 +72,14 @@ namespace SmartCounterWeb
             Send<string>(HttpMethod.Post, $"api/counters/{Uri.EscapeDataString(id)}/next",
                 new { AutoName = autoName, Preview = preview, Configuration = configuration, Path = path, FileName = fileName, Login = login });
 
-        public async Task<ICollection<SmartCounter>> GetAllCounter() => Loaded(await Send<List<SmartCounter>>(HttpMethod.Get, "api/counters"));
+        public async Task<ICollection<SmartCounter>> GetAllCounter() => Loaded(await Send<List<SmartCounter>>(HttpMethod.Get, "api/counters").ConfigureAwait(false));
 
-        public async Task<SmartCounter> GetCounterById(string id) => Loaded(await Send<SmartCounter>(HttpMethod.Get, $"api/counters/{Uri.EscapeDataString(id)}"));
+        public async Task<SmartCounter> GetCounterById(string id) => Loaded(await Send<SmartCounter>(HttpMethod.Get, $"api/counters/{Uri.EscapeDataString(id)}").ConfigureAwait(false));
 
-        public async Task<SmartCounter> AddSmartCounterWeb(SmartCounter counter) => Loaded(await Send<SmartCounter>(HttpMethod.Post, "api/counters", counter));
+        public async Task<SmartCounter> AddSmartCounterWeb(SmartCounter counter) => Loaded(await Send<SmartCounter>(HttpMethod.Post, "api/counters", counter).ConfigureAwait(false));
 
         public async Task<SmartCounter> UpdateSmartCounterWeb(SmartCounter counter) =>
-            Loaded(await Send<SmartCounter>(HttpMethod.Put, $"api/counters/{Uri.EscapeDataString(counter.Id)}", counter));
+            Loaded(await Send<SmartCounter>(HttpMethod.Put, $"api/counters/{Uri.EscapeDataString(counter.Id)}", counter).ConfigureAwait(false));
 
         public Task DeleteSmartCounterWeb(SmartCounter counter) => Send<object>(HttpMethod.Delete, $"api/counters/{Uri.EscapeDataString(counter.Id)}");
 
@@ -99,7 +99,7 @@ namespace SmartCounterWeb
         }
 
         /// <summary>Adds the counter another company shares under this code.</summary>
-        public async Task<SmartCounter> UseShareCounter(string code) => Loaded(await Send<SmartCounter>(HttpMethod.Post, $"api/shared/{Uri.EscapeDataString(code)}"));
+        public async Task<SmartCounter> UseShareCounter(string code) => Loaded(await Send<SmartCounter>(HttpMethod.Post, $"api/shared/{Uri.EscapeDataString(code)}").ConfigureAwait(false));
 
         public Task<int> GetAutoCounterCount(string id, string search) =>
             Send<int>(HttpMethod.Get, $"api/counters/{Uri.EscapeDataString(id)}/autocounters/count?search={Uri.EscapeDataString(search ?? "")}");

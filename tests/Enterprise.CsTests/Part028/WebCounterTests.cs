@@ -34,11 +34,7 @@ namespace Enterprise.CsTests.Part028
 
         public void Dispose() => server.Dispose();
 
-        private SmartCounter Reloaded(string name)
-        {
-            viewModel.LoadDatas(controller).GetAwaiter().GetResult();
-            return viewModel.SmartCounters.Single(c => c.Name == name);
-        }
+        private SmartCounter Reloaded(string name) => controller.GetAllCounter().Result.Single(c => c.Name == name);
 
         [Fact]
         public void CounterAddedEditedAndSaved_IssuesItsValues()
@@ -144,6 +140,30 @@ namespace Enterprise.CsTests.Part028
                 store._enFormatSmartCounter = format;
                 store.ControllerWeb = previous;
             }
+        }
+
+        [Fact]
+        public void Editor_ShowsTheServiceCounters_AndSavesItsChanges()
+        {
+            viewModel.AddCounter("Edited");
+            using (var form = new System.Windows.Forms.Form())
+            using (var editor = new SmartCounterWeb.Controls.UserControls.ucMain())
+            {
+                form.Controls.Add(editor);
+                form.Show();
+                var loading = editor.LoadDatas(controller, 1, "Edited");
+                var watch = System.Diagnostics.Stopwatch.StartNew();
+                while (!loading.IsCompleted && watch.ElapsedMilliseconds < 20000) System.Windows.Forms.Application.DoEvents();
+                Assert.True(loading.IsCompleted, "The counters did not load.");
+                var list = editor.Controls.Find("swfcbCountersList", true).OfType<System.Windows.Forms.ComboBox>().Single();
+                var current = (SmartCounter)list.SelectedItem;
+                Assert.Equal("Edited", current.Name);
+                Assert.Contains("Edited", list.Text);
+
+                current.StartValue = "55";
+                editor.ProcessUpdates();
+            }
+            Assert.Equal("55", Reloaded("Edited").StartValue);
         }
 
         [Fact]
