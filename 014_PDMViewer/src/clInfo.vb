@@ -12,6 +12,7 @@ Partial Public Class clInfo
     ''' are written to the log rather than raised.
     ''' </summary>
     Private myPDMStandard As myPDMStandard2013.Standard
+    Private myPDMSWdocumentMgr As myPDMSWManager.SWDocumentManager
     ''' <summary>
     ''' Pictures folder under the application's startup folder.
     ''' </summary>
@@ -370,7 +371,7 @@ Partial Public Class clInfo
                             ' The control's VariableID is resolved to the vault variable so that
                             ' its name can label the row and key the value lookup.
                             oVariable = edmVault.GetObject(9, lVarId)
-                            oListView.Items.Add(oVariable.Name, 11).SubItems.Add(oFieldConverter.getFieldValue(oVariable.Name, Nothing))
+                            oListView.Items.Add(oVariable.Name, 11).SubItems.Add(oFieldConverter.getFieldValue(oVariable.Name))
                         Case Else
                             Continue Do
                     End Select

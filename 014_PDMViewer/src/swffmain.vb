@@ -16,7 +16,8 @@ Partial Public Class swffMain
     ''' This is held in a field so that the first copy owns the named mutex for its whole lifetime.
     ''' </summary>
     Private objMutex As System.Threading.Mutex
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
+    Private myPDMSWdocumentMgr As myPDMSWManager.SWDocumentManager
     Private clFunction As clInfo
     Private oFormInfo As swffInfoPart
 
@@ -78,7 +79,7 @@ Partial Public Class swffMain
         Try
 
             ' Val returns 0 when the Language argument is missing or not numeric.
-            myPDMStandard = New Standard("FARO2014", Val(GetArgument("Language")), "PDMViewer")
+            myPDMStandard = New myPDMStandard2013.Standard("FARO2014", Val(GetArgument("Language")), "PDMViewer")
             myPDMSWdocumentMgr = New myPDMSWManager.SWDocumentManager("FARO2014", Nothing, "")
             myPDMStandard.mcmyCAD.LoadXml("PDMViewer.NLSViewer.xml")
 
@@ -168,6 +169,37 @@ Partial Public Class swffMain
 
     End Sub
 
+
+    ''' <summary>
+    ''' Restores what the closing saved (form state, recent files, tab), makes this form the one the
+    ''' single-instance server hands files to, joins the viewer's events and opens the FilePath
+    ''' argument. Started with GetEDRWRef:=true, the viewer is only created and the program ends.
+    ''' </summary>
+    Private Sub swffMain_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Try
+            If GetArgument("GetEDRWRef").ToLower = "true" Then
+                Close()
+                Return
+            End If
+
+            clShared.MainViewForm = Me
+            myPDMStandard.mcControl.GetFormState(Me)
+            GetRegister()
+            swftcTabs.SelectedIndex = CInt(myPDMStandard.mcmyCAD.GetXMLSetting("Variables", "Tab", "0"))
+
+            m_Markup = swfEDrawingView.eDrawingControlWrapper
+            AddHandler swfEDrawingView.eDrawingControlWrapper.OnFinishedLoadingDocument, AddressOf OnFinishedLoadingDocument
+            AddHandler swfEDrawingView.eDrawingControlWrapper.OnComponentSelectionNotify2, AddressOf OnComponentSelectionNotify2EventHandler
+            AddHandler swfEDrawingView.eDrawingControlWrapper.OnComponentMouseOverNotify2, AddressOf OnComponentMouseNotify2EventHandler
+
+            Dim stFile As String = GetArgument("FilePath")
+            If stFile <> "" Then clFunction.AddFileToList(swfcbAddress, stFile)
+        Catch ex As Exception
+            swftTitle.mcShowLog = True
+            myPDMStandard.myCAD_WriteInLog("Error in swffMain_Load")
+            myPDMStandard.myCAD_WriteErrInLog(ex, Err)
+        End Try
+    End Sub
 
     Friend WithEvents swfEDrawingView As eDrawingHostControl.eDrawingControl
 

@@ -5,7 +5,7 @@ Imports System.Text.RegularExpressions
 
 Namespace EPDM.Interop.epdm
 
-    Friend Class EdmSearch
+    Partial Friend Class EdmSearch
         Implements IEdmSearch8
 
         Private ReadOnly _vault As EdmVault5
@@ -72,7 +72,9 @@ Namespace EPDM.Interop.epdm
             _vault.CheckLoggedIn()
             Dim st As VaultStore = _vault.Store
             Dim startId As Integer = If(StartFolderID = 0, _vault.RootFolderID, StartFolderID)
-            Dim startRel As String = CStr(st.FolderEl(startId).Attribute("path"))
+            Dim startEl As XElement = st.FolderEl(startId)
+            If startEl Is Nothing Then Throw EdmVault5.NotFound("folder", startId)
+            Dim startRel As String = CStr(startEl.Attribute("path"))
             Dim folders As List(Of XElement) = st.Section("folders").Elements("folder").Where(Function(f)
                                                                                                   Dim p As String = CStr(f.Attribute("path"))
                                                                                                   If CInt(f.Attribute("id")) = startId Then Return True
@@ -121,7 +123,7 @@ Namespace EPDM.Interop.epdm
         End Function
     End Class
 
-    Friend Class EdmSearchResult
+    Partial Friend Class EdmSearchResult
         Implements IEdmSearchResult5
 
         Private ReadOnly _vault As EdmVault5

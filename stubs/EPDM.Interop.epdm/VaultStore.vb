@@ -2,11 +2,30 @@
 ' (vault.pdm.xml) holds the ids of the folders and files on disk, versions, check-outs,
 ' variable values per file/configuration/version, workflows and states, users and groups,
 ' dictionaries, references, cards, tasks and messages. Every change is written back at once.
+'
+' <vault name="" nextId="" defaultUser="Admin" [language="9"]>
+'   <users><user id name fullName initials email password [data]/></users>
+'   <groups><group id name><member id/></group></groups>
+'   <workflows><workflow id name><state id name/><transition id name from to/></workflow></workflows>
+'   <variables><variable id name type="1 text|2 int|3 float|4 date" flags/></variables>
+'   <cards><card id name extensions="txt;sldprt|.|*"><control id name type variable/></card></cards>
+'   <folders><folder id path="sub\folder"/></folders>
+'   <files><file id name state version revision [lockedBy lockedIn lockedOn] [deleted]>
+'     <in folder/> <version no user date comment/> <event type="state" .../>
+'     <var name cfg="@|configuration" ver>value</var> <ref file folder cfg [custom]/> <configuration name/>
+'   </file></files>
+'   <dictionaries><dictionary id name><entry key>value</entry></dictionary></dictionaries>
+'   <tasks><task id name flags><val name>..</val><menu/><run id status user>..</run></task></tasks>
+'   <messages/> <permissions><permission owner folder rights/></permissions>
+'   <revisions><scheme id name format="%1"><component id name data flags/></scheme></revisions>
+'   <boms><layout id name><column caption variable type/></layout></boms>
+'   <templates><template name><folder path/></template></templates>
+' </vault>
 Imports System.Xml
 
 Namespace EPDM.Interop.epdm
 
-    Friend NotInheritable Class VaultStore
+    Partial Friend NotInheritable Class VaultStore
         Public Const DataFileName As String = "vault.pdm.xml"
         Private Shared ReadOnly _stores As New Dictionary(Of String, VaultStore)(StringComparer.OrdinalIgnoreCase)
 
@@ -27,6 +46,8 @@ Namespace EPDM.Interop.epdm
                     st = New VaultStore(root)
                     st.Load()
                     _stores(root) = st
+                ElseIf Not IO.File.Exists(st.DataFile) Then
+                    st.Load()
                 Else
                     st.ReloadIfChanged()
                 End If
@@ -142,7 +163,7 @@ Namespace EPDM.Interop.epdm
         End Function
 
         Public Function FolderElByRel(rel As String) As XElement
-            Return Section("folders").Elements("folder").FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("path")), rel, StringComparison.OrdinalIgnoreCase))
+            Return Section("folders").Elements("folder").FirstOrDefault(Function(e) e.Attribute("deleted") Is Nothing AndAlso String.Equals(CStr(e.Attribute("path")), rel, StringComparison.OrdinalIgnoreCase))
         End Function
 
         Public Function FileEl(id As Integer) As XElement
@@ -150,8 +171,8 @@ Namespace EPDM.Interop.epdm
         End Function
 
         ''' <summary>The file of this name in this folder (a file may stand in several folders).</summary>
-        Public Function FileElIn(folderId As Integer, name As String) As XElement
-            Return Section("files").Elements("file").FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("name")), name, StringComparison.OrdinalIgnoreCase) AndAlso FileFolders(e).Contains(folderId))
+        Public Function FileElIn(folderId As Integer, name As String, Optional includeDeleted As Boolean = False) As XElement
+            Return Section("files").Elements("file").FirstOrDefault(Function(e) (includeDeleted OrElse e.Attribute("deleted") Is Nothing) AndAlso String.Equals(CStr(e.Attribute("name")), name, StringComparison.OrdinalIgnoreCase) AndAlso FileFolders(e).Contains(folderId))
         End Function
 
         Public Shared Function FileFolders(fileEl As XElement) As List(Of Integer)
@@ -181,9 +202,63 @@ Namespace EPDM.Interop.epdm
             Return e
         End Function
 
+        ''' <summary>
+        ''' Reads what the vault keeps of a CAD document when it is added or checked in: its
+        ''' configurations, the files of the vault it references and the values of its mapped
+        ''' custom properties (the CAD stand-in's XML file).
+        ''' User-defined references stay. Other files are left as they are.
+        ''' </summary>
+        Public Sub ReadCadData(fileEl As XElement, fullPath As String)
+            Select Case IO.Path.GetExtension(fullPath).ToLowerInvariant()
+                Case ".sldprt", ".sldasm", ".slddrw", ".dwg", ".dxf"
+                Case Else
+                    Return
+            End Select
+            Dim doc As XDocument
+            Try
+                doc = XDocument.Load(fullPath)
+            Catch ex As Exception
+                Return
+            End Try
+            If doc.Root Is Nothing OrElse doc.Root.Name.LocalName <> "CadDocument" Then Return
+            fileEl.Elements("configuration").Remove()
+            For Each c As XElement In doc.Root.Elements("Configuration")
+                fileEl.Add(New XElement("configuration", New XAttribute("name", If(CStr(c.Attribute("name")), ""))))
+                ReadProperties(fileEl, c, CStr(c.Attribute("name")))
+            Next
+            ReadProperties(fileEl, doc.Root.Element("Properties"), "@")
+            fileEl.Elements("ref").Where(Function(r) r.Attribute("custom") Is Nothing).Remove()
+            Dim dir As String = IO.Path.GetDirectoryName(fullPath)
+            For Each r As XElement In doc.Root.Elements("Reference")
+                Dim p As String = If(CStr(r.Attribute("path")), "").Replace("\"c, IO.Path.DirectorySeparatorChar).Replace("/"c, IO.Path.DirectorySeparatorChar)
+                If p = "" Then Continue For
+                If Not IO.Path.IsPathRooted(p) Then p = IO.Path.Combine(dir, p)
+                Dim rel As String = RelPath(IO.Path.GetDirectoryName(p))
+                Dim folder As XElement = If(rel Is Nothing, Nothing, FolderElByRel(rel))
+                If folder Is Nothing Then Continue For
+                Dim child As XElement = FileElIn(CInt(folder.Attribute("id")), IO.Path.GetFileName(p))
+                If child Is Nothing Then Continue For
+                fileEl.Add(New XElement("ref", New XAttribute("file", CInt(child.Attribute("id"))), New XAttribute("folder", CInt(folder.Attribute("id"))), New XAttribute("cfg", If(CStr(r.Attribute("configuration")), ""))))
+            Next
+        End Sub
+
+        ''' <summary>A custom property whose name is a variable of the vault sets that variable (the vault's mapping).</summary>
+        Private Sub ReadProperties(fileEl As XElement, holder As XElement, cfg As String)
+            If holder Is Nothing Then Return
+            For Each prop As XElement In holder.Elements("Property")
+                Dim name As String = CStr(prop.Attribute("name"))
+                If String.IsNullOrEmpty(name) OrElse VariableEl(name) Is Nothing Then Continue For
+                Try
+                    VarValues.Write(Me, fileEl, name, cfg, If(CStr(prop.Attribute("value")), ""))
+                Catch ex As COMException
+                End Try
+            Next
+        End Sub
+
         ''' <summary>Brings folders and files that are on disk but not in the data into it (a plain folder becomes a vault).</summary>
         Public Sub Sync()
             Dim changed As Boolean = False
+            Dim added As New List(Of KeyValuePair(Of XElement, String))
             If FolderElByRel("") Is Nothing Then Section("folders").Add(New XElement("folder", New XAttribute("id", NextId()), New XAttribute("path", ""))) : changed = True
             For Each d As String In IO.Directory.GetDirectories(Root, "*", IO.SearchOption.AllDirectories)
                 Dim rel As String = RelPath(d)
@@ -194,8 +269,12 @@ Namespace EPDM.Interop.epdm
                 Dim folder As XElement = FolderElByRel(RelPath(IO.Path.GetDirectoryName(f)))
                 If folder Is Nothing Then Continue For
                 If FileElIn(CInt(folder.Attribute("id")), IO.Path.GetFileName(f)) Is Nothing Then
-                    AddFileRecord(CInt(folder.Attribute("id")), IO.Path.GetFileName(f), Nothing) : changed = True
+                    added.Add(New KeyValuePair(Of XElement, String)(AddFileRecord(CInt(folder.Attribute("id")), IO.Path.GetFileName(f), Nothing), f))
+                    changed = True
                 End If
+            Next
+            For Each a As KeyValuePair(Of XElement, String) In added
+                ReadCadData(a.Key, a.Value)
             Next
             If changed Then Save()
         End Sub
