@@ -41,6 +41,11 @@ Public Class UserPanel
         FrameIn = SingleBorder
         NoLine = BorderNone
         HideBorder = BorderNone
+        ' Names the forms of 024 and 029 use.
+        StyleSky = AsTitle
+        StyleSilver = SingleBorder
+        [Double] = SingleBorder
+        Triple = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -54,6 +59,9 @@ Public Class UserPanel
         MonoColor = Classic
         Grey = Classic
         Color = Classic
+        ' Names the forms of 024 and 029 use.
+        StyleStandard = Classic
+        Flat = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
@@ -713,7 +721,8 @@ Public Class UserPanel
 
     End Sub
 
-    Sub AllControlLocalize()
+    ''' <summary>Restacks the panels of the parent (Tag AUTO); the callers of 017 and 024 pass Localize, which restacks the same way.</summary>
+    Sub AllControlLocalize(Optional Localize As Boolean = True)
         Try
 
             Dim oPanelParent As Control

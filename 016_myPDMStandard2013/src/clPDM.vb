@@ -82,9 +82,10 @@ Public Class clPDM
     ''' not checked in.
     ''' </summary>
     Public Enum StatusTaskPropertiesFiles
-        OK = 0
+        Ok = 0
         KO = 1
         NoUsed = 2
+        [Error] = KO
     End Enum
 
     Public Sub New(_clStandard As Standard)

@@ -227,7 +227,7 @@ Public MustInherit Class StandardShared
     ''' Ajoute une erreur dans le fichier de log
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub myCAD_WriteErrInLog(ByVal ex As Exception, ByVal oErr As ErrObject, Optional ByVal _Olog As System.IO.StreamWriter = Nothing)
+    Public Sub myCAD_WriteErrInLog(ByVal ex As Exception, Optional ByVal oErr As ErrObject = Nothing, Optional ByVal _Olog As System.IO.StreamWriter = Nothing)
 
         Try
             If _Olog Is Nothing Then _Olog = pLogFile

@@ -64,6 +64,9 @@ Public Class ucConcatFileName
         VarFirstChild
         Counter
         SysVar
+        ' Names the forms of 024 and 029 use.
+        AllFile = VarFile
+        NoChecked = FixValue
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut

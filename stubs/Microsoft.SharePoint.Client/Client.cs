@@ -395,7 +395,7 @@ namespace Microsoft.SharePoint.Client
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
-    public class Folder : ClientObject
+    public partial class Folder : ClientObject
     {
         internal Folder(ClientContext context, string serverRelativeUrl) : base(context)
         {

@@ -891,5 +891,8 @@ namespace Publish.Controls
         private System.Windows.Forms.Button swfbTestConnexion;
         private System.Windows.Forms.Button swfbSharePointLink;
         private System.Windows.Forms.TextBox swftxbFolderRootPath;
+        private myPDMStandard2013.ucConcatFileName cfnSourceFileLocation;
+        private myPDMStandard2013.ucConcatFileName cfnSourceFileName;
+        private myPDMStandard2013.ucConcatFileName cfnSharePointLocation;
     }
 }

@@ -360,7 +360,7 @@ namespace Publish.Controls
         /// </summary>
         public string StoreData()
         {
-            TaskOptions.Configuration.PublishType = swfrbPublishToSharePoint.Checked ? PublishType.Sharepoint : PublishType.my3DViewer;
+            TaskOptions.Configuration.PublishType = swfrbPublishToSharePoint.Checked ? PublishType.SharePoint : PublishType.my3DViewer;
             TaskOptions.Configuration.My3DViewerCredsValidated = my3DViewerCredsValidated;
 
             string serializedSetting = "";

@@ -50,7 +50,8 @@ namespace Enterprise.CsTests.Part024
             standard.mcStandard = new clStandard(standard.mcRegister);
             standard.mcIO = new clIO(standard.mcRegister);
             standard.mcPdm = new clPDM(standard);
-            standard.mcmyCAD = new clmyCAD(standard.mcRegister, standard.mcStrings, standard.mcStandard, standard.mcIO, standard.mcMath, standard.mcPdm, Standard.VERSION, 0);
+            string version = Standard.VERSION;
+            standard.mcmyCAD = new clmyCAD(standard.mcRegister, standard.mcStrings, standard.mcStandard, standard.mcIO, standard.mcMath, standard.mcPdm, ref version, 0);
             return standard;
         }
 
