@@ -46,6 +46,8 @@ Public Class UserPanel
         StyleSilver = SingleBorder
         [Double] = SingleBorder
         Triple = SingleBorder
+        ' The name the form of 014 uses.
+        LineTop = SingleBorder
     End Enum
 
     Public Enum inColorStyle
