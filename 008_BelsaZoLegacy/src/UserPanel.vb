@@ -48,6 +48,9 @@ Public Class UserPanel
         Triple = SingleBorder
         ' The name the form of 014 uses.
         LineTop = SingleBorder
+        ' Names the message task panel of 016 uses.
+        Flat3 = SingleBorder
+        Flat4 = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -64,6 +67,7 @@ Public Class UserPanel
         ' Names the forms of 024 and 029 use.
         StyleStandard = Classic
         Flat = Classic
+        Default1 = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
