@@ -1,7 +1,6 @@
 using System;
 using System.IO;
 using System.Linq;
-using System.Reflection;
 using System.Security.Cryptography.X509Certificates;
 using System.Text;
 using System.Text.RegularExpressions;
@@ -74,14 +73,22 @@ namespace Publish
             return new ClientContext(url);
         }
 
-        /// <summary>The settings file of that name beside this library; null when there is none or it can't be read.</summary>
+        /// <summary>
+        /// The tools' settings file of that name, as the library keeps it in the user's data folder
+        /// (taken from the library's own copy when it isn't there yet); null when it can't be read.
+        /// </summary>
         public static XmlDocument GetXMLSettings(string fileName)
         {
-            string path = Path.Combine(Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location), fileName);
-            if (!System.IO.File.Exists(path))
-                return null;
             try
             {
+                StreamWriter log = null;
+                string folder = Standard.mcIO.GetUserDataFolderPath2(string.Empty, "myCADpassport", ref log);
+                string path = Path.Combine(folder, fileName);
+                if (!System.IO.File.Exists(path))
+                {
+                    Directory.CreateDirectory(folder);
+                    Standard.mcmyCAD.ExtractXmlFromRessources(folder);
+                }
                 XmlDocument doc = new XmlDocument();
                 doc.Load(path);
                 return doc;
