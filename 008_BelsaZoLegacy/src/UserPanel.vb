@@ -81,6 +81,11 @@ Public Class UserPanel
         HideBorder = BorderNone
         ' The name the form of 014 uses.
         LineTop = SingleBorder
+        ' Names the forms of 024 and 029 use.
+        StyleSky = AsTitle
+        StyleSilver = SingleBorder
+        [Double] = SingleBorder
+        Triple = SingleBorder
         ' Names the message task panel of 016 uses.
         Flat3 = SingleBorder
         Flat4 = SingleBorder
@@ -119,6 +124,9 @@ Public Class UserPanel
         MonoColor = Classic
         Grey = Classic
         Color = Classic
+        ' Names the forms of 024 and 029 use.
+        StyleStandard = Classic
+        Flat = Classic
         Default1 = Classic
     End Enum
 
@@ -779,7 +787,8 @@ Public Class UserPanel
 
     End Sub
 
-    Sub AllControlLocalize()
+    ''' <summary>Restacks the panels of the parent (Tag AUTO); the callers of 017 and 024 pass Localize, which restacks the same way.</summary>
+    Sub AllControlLocalize(Optional Localize As Boolean = True)
         Try
 
             Dim oPanelParent As Control
