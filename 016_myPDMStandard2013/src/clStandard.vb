@@ -10,7 +10,7 @@ Partial Public Class Standard
     ''' <param name="oLanguage"></param>
     ''' <param name="stLogFile"></param>
     ''' <remarks></remarks>
-    Public Sub New(ByVal stPassword As String, ByVal oLanguage As Integer, Optional ByVal stLogFile As String = "")
+    Public Sub New(ByVal stPassword As String, Optional ByVal oLanguage As Integer = -1, Optional ByVal stLogFile As String = "")
         If stPassword <> DecodingText("8tUMXszPjRnP8Mmgi2Pj31s8eEq8lH4O", "OL") Then
             Throw New System.Exception("An exception has occurred. Invalid password")
         End If
@@ -227,7 +227,7 @@ Public MustInherit Class StandardShared
     ''' Ajoute une erreur dans le fichier de log
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub myCAD_WriteErrInLog(ByVal ex As Exception, ByVal oErr As ErrObject, Optional ByVal _Olog As System.IO.StreamWriter = Nothing)
+    Public Sub myCAD_WriteErrInLog(ByVal ex As Exception, Optional ByVal oErr As ErrObject = Nothing, Optional ByVal _Olog As System.IO.StreamWriter = Nothing)
 
         Try
             If _Olog Is Nothing Then _Olog = pLogFile

@@ -64,9 +64,15 @@ Public Class ucConcatFileName
         VarFirstChild
         Counter
         SysVar
-        zreather
-        NotChecked
-        Numérique
+        ' The name 020 uses: no type pre-selected, as FixValue.
+        NothingByDefault = FixValue
+        ' Names the forms of 024 and 029 use.
+        AllFile = VarFile
+        NoChecked = FixValue
+        ' Names the option dialogs of 005 use.
+        zreather = FixValue
+        NotChecked = FixValue
+        Numérique = FixValue
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut
