@@ -44,6 +44,8 @@ Public Class UserPanel
         ' Names the message task panel of 016 uses.
         Flat3 = SingleBorder
         Flat4 = SingleBorder
+        ' The name the form of 014 uses.
+        LineTop = SingleBorder
     End Enum
 
     Public Enum inColorStyle

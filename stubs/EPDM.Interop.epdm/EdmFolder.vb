@@ -75,7 +75,7 @@ Namespace EPDM.Interop.epdm
             Dim prefix As String = If(rel = "", "", rel & "\")
             Return Store.Section("folders").Elements("folder").Where(Function(e)
                                                                          Dim p As String = CStr(e.Attribute("path"))
-                                                                         Return p <> "" AndAlso p.StartsWith(prefix, StringComparison.OrdinalIgnoreCase) AndAlso p.Length > prefix.Length AndAlso p.IndexOf("\"c, prefix.Length) < 0 AndAlso IO.Directory.Exists(Store.FullPath(p))
+                                                                         Return p <> "" AndAlso e.Attribute("deleted") Is Nothing AndAlso p.StartsWith(prefix, StringComparison.OrdinalIgnoreCase) AndAlso p.Length > prefix.Length AndAlso p.IndexOf("\"c, prefix.Length) < 0 AndAlso IO.Directory.Exists(Store.FullPath(p))
                                                                      End Function).ToList()
         End Function
 
@@ -104,7 +104,7 @@ Namespace EPDM.Interop.epdm
         Public Function GetFile(bsFileName As String) As IEdmFile5 Implements IEdmFolder5.GetFile
             _vault.CheckLoggedIn()
             Dim e As XElement = Store.FileElIn(_id, bsFileName)
-            If e Is Nothing OrElse e.Attribute("deleted") IsNot Nothing Then Return Nothing
+            If e Is Nothing Then Return Nothing
             Return New EdmFile(_vault, CInt(e.Attribute("id")))
         End Function
 
@@ -120,7 +120,7 @@ Namespace EPDM.Interop.epdm
             Dim name As String = If(String.IsNullOrEmpty(bsNewName), IO.Path.GetFileName(src), bsNewName)
             If String.IsNullOrEmpty(name) Then Throw New COMException("No file name to add.", &H80040000 Or 7)
             Dim dest As String = IO.Path.Combine(LocalPath, name)
-            Dim existing As XElement = Store.FileElIn(_id, name)
+            Dim existing As XElement = Store.FileElIn(_id, name, True)
             If existing IsNot Nothing AndAlso existing.Attribute("deleted") Is Nothing Then Throw New COMException("The file '" & name & "' is already in the folder.", &H80040000 Or 8)
             If src <> "" AndAlso Not String.Equals(VaultStore.NormalizePath(src), VaultStore.NormalizePath(dest), StringComparison.OrdinalIgnoreCase) Then
                 IO.File.Copy(src, dest, True)
@@ -208,6 +208,7 @@ Namespace EPDM.Interop.epdm
             Next
             Dim path As String = sub5.LocalPath
             If IO.Directory.Exists(path) Then IO.Directory.Delete(path, True)
+            Store.FolderEl(lFolderID).SetAttributeValue("deleted", DateTime.Now.ToString("s"))
             Store.Save()
         End Sub
 
@@ -241,7 +242,7 @@ Namespace EPDM.Interop.epdm
             Dim ext As String = If(bsExtension, "").TrimStart("."c).ToLowerInvariant()
             If bsExtension = "." Then ext = "."
             For Each c As XElement In Store.Section("cards").Elements("card")
-                Dim exts() As String = CStr(c.Attribute("extensions")).ToLowerInvariant().Split(New Char() {";"c, ","c, " "c}, StringSplitOptions.RemoveEmptyEntries)
+                Dim exts() As String = If(CStr(c.Attribute("extensions")), "").ToLowerInvariant().Split(New Char() {";"c, ","c, " "c}, StringSplitOptions.RemoveEmptyEntries)
                 If exts.Contains(ext) OrElse (ext <> "." AndAlso exts.Contains("*")) Then Return CInt(c.Attribute("id"))
             Next
             Return 0
@@ -275,6 +276,8 @@ Namespace EPDM.Interop.epdm
                 done.Add(New EdmFileInfo With {.mlFileID = CInt(e.Attribute("id")), .mlFolderID = inFolder, .mbsPath = IO.Path.Combine(New EdmFolder(_vault, inFolder).LocalPath, CStr(e.Attribute("name"))), .mhResult = 0})
                 e.Remove()
             Next
+            Store.Section("folders").Elements("folder").Where(Function(f) f.Attribute("deleted") IsNot Nothing AndAlso folders.Contains(CInt(f.Attribute("id"))) AndAlso
+                                                                 Not Store.Section("files").Elements("file").Any(Function(x) VaultStore.FileFolders(x).Contains(CInt(f.Attribute("id"))))).Remove()
             Store.Save()
             ppoFiles = done.ToArray()
             ppoErrors = New EdmBatchDelErrInfo() {}
