@@ -91,14 +91,12 @@ Public Class UserPanel
         Flat4 = SingleBorder
         ' Names the option dialogs of 005 use.
         BasStyle = BorderDefault
-        Rectangle = SingleBorder
         RectRounded = BorderDefault
         Trait = SingleBorder
         DottedVertical = SingleBorder
         DottedHorizontal = SingleBorder
         SolidThickVertical = SingleBorder
         PanelLine_Bar_Down = SingleBorder
-        NoBorder = BorderNone
         ThickPlate = BorderDefault
         Only3Side = SingleBorder
     End Enum
