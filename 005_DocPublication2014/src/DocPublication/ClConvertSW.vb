@@ -88,9 +88,10 @@ Namespace DocPublication
                 For Each stFormat As String In lstFormatExport
                     Dim stTypes As String = stFormat.Split("¤"c).Last
                     If stTypes <> stFormat.Split("¤"c).First AndAlso Not stTypes.Contains(CInt(lgType).ToString) Then Continue For
+                    ' "Dxf (*.dxf)" names its extension; a bare "PDF" is one.
                     Dim m = Text.RegularExpressions.Regex.Match(stFormat, "\(\*\.([^);]+)")
-                    If Not m.Success Then Continue For
-                    Dim stExt As String = m.Groups(1).Value
+                    Dim stExt As String = If(m.Success, m.Groups(1).Value, stFormat.Split("¤"c).First.Split(" "c).First.ToLower)
+                    If stExt = "" Then Continue For
                     If stFormat.Contains("*.sldprt;") Then stExt = Path.GetExtension(stPath).TrimStart("."c)
                     For Each stLayer In lstLayers
                         Dim stTarget As String = Path.Combine(Path.GetDirectoryName(sTempFullPath), Path.GetFileNameWithoutExtension(sTempFullPath) & If(stLayer Is Nothing, "", "_" & stLayer) & "." & stExt)

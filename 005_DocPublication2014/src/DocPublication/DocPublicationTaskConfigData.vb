@@ -577,7 +577,7 @@ Namespace DocPublication
             Replace
             Move
             Delete
-            Overwrite
+            Overwrite = None
         End Enum
         <Serializable()> Public Enum enmFormatExtension
             Majuscule

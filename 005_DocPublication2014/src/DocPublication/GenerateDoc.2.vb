@@ -264,7 +264,7 @@ Partial Public Class GenerateDoc
                 ' Destinations must match both the source type and one of the requested export
                 ' types. When none match, the file fails here, before any conversion, so nothing
                 ' is generated without somewhere to copy it.
-                lstDestinationPath = TaskConfigMngDocPublication.Configuration.lstExportPath.FindAll(Function(x) x.Path_TypeSource = TypeFileSourceEnable And lstExportFile.Contains(x.Path_TypeFormat))
+                lstDestinationPath = TaskConfigMngDocPublication.Configuration.lstExportPath.FindAll(Function(x) (x.Path_TypeSource = DocPublicationTaskConfigData.enmTypeFileSource.All Or x.Path_TypeSource = TypeFileSourceEnable) And (x.Path_TypeFormat = "*" Or lstExportFile.Contains(x.Path_TypeFormat)))
                 If lstDestinationPath.Count = 0 Then
                     myPDMStandard.myCAD_WriteInLog(FilePath & ":    " & myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg114"))
                     GroupReportError.AddItem(FilePath, myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg020"), myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg114"), GetMemoryValue)
@@ -376,7 +376,7 @@ Partial Public Class GenerateDoc
                             lstExportFile.Add(strexportFile.Split(" "c)(0))
                         Next
 
-                        lstDestinationPath = TaskConfigMngDocPublication.Configuration.lstExportPath.FindAll(Function(x) x.Path_TypeSource = TypeFileSourceEnable And lstExportFile.Contains(x.Path_TypeFormat))
+                        lstDestinationPath = TaskConfigMngDocPublication.Configuration.lstExportPath.FindAll(Function(x) (x.Path_TypeSource = DocPublicationTaskConfigData.enmTypeFileSource.All Or x.Path_TypeSource = TypeFileSourceEnable) And (x.Path_TypeFormat = "*" Or lstExportFile.Contains(x.Path_TypeFormat)))
                         If lstDestinationPath.Count = 0 Then
                             myPDMStandard.myCAD_WriteInLog(FilePath & ":    " & myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg114"))
                             GroupReportError.AddItem(FilePath, myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg020"), myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg114"), GetMemoryValue)

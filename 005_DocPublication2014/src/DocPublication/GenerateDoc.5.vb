@@ -26,7 +26,7 @@ Partial Public Class GenerateDoc
         Dim ILstFileAdded As New List(Of String)
         For Each gftmpGeneratedFile As GenerateDoc.GeneratedFile In glsFiles
           ' Settings that eQualOptions judges equal are processed only once for this file.
-          For Each ignore As DocPublicationTaskConfigData.SettingsExportPath In lstExport.FindAll(Function(x) String.Equals(x.Path_TypeFormat, gftmpGeneratedFile.extension, StringComparison.OrdinalIgnoreCase)).Distinct(New eQualOptions)
+          For Each ignore As DocPublicationTaskConfigData.SettingsExportPath In lstExport.FindAll(Function(x) x.Path_TypeFormat = "*" OrElse String.Equals(x.Path_TypeFormat, gftmpGeneratedFile.extension, StringComparison.OrdinalIgnoreCase)).Distinct(New eQualOptions)
             Call myPDMStandard.myCAD_WriteInLog("---------------------------------------------", False)
             Call myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg035-2", ignore.Path_Directory, ignore.Path_FileName, "", "", "", ""), False)
 
