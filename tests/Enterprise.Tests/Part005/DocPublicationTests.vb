@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Linq
 Imports System.Runtime.Serialization
 Imports EPDM.Interop.epdm
 Imports myPDMStandard2013
@@ -30,13 +31,38 @@ Namespace Part005
         ''' <summary>The engine as 003 makes it; its CAD helper, behind 013's password check, as 013's tests make it.</summary>
         Function NewEngine(ByVal vault As EdmVault5, ByVal settings As String) As GenerateDoc
             Part013.Cad013.Dir()
-            Dim std = Part016.Std016.Create()
-            Dim engine As New GenerateDoc(vault, std, New myPDMtools_SaveLoadOptions(Of TaskConfigData)(), settings)
+            Dim engine As New GenerateDoc(vault, Part016.Std016.Create(), New myPDMtools_SaveLoadOptions(Of TaskConfigData)(), settings)
             Dim sw = CType(FormatterServices.GetUninitializedObject(GetType(myPDMSWManager.myPDMSolidWorks.SolidWorks)), myPDMSWManager.myPDMSolidWorks.SolidWorks)
             sw.mcSolidWorks = New myPDMSWManager.myPDMSolidWorks.Application
             GetType(GenerateDoc).GetField("myPDMSW", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(engine, sw)
             engine.SetOptions = settings
             Return engine
+        End Function
+
+        ''' <summary>Converts the file to outName in a new folder beside the program; gives the PDFs written there.</summary>
+        Function ConvertAndList(ByVal source As String, ByVal outName As String, ByVal settings As String) As String()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim file = AddFile(vault, source)
+            ' A folder beside the program: the engine reads "/" in a folder as a character a name may not hold.
+            Dim outDir = "pub005-" & Guid.NewGuid().ToString("N")
+            Dim engine = NewEngine(vault, settings)
+            ' The run's report is behind 016's password check, which this engine's caller passes;
+            ' the files are written before the report.
+            engine.Convert(file, Path.Combine(outDir, outName))
+            engine.Dispose()
+            If Not Directory.Exists(outDir) Then Return New String() {}
+            Dim found = Directory.GetFiles(outDir).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray()
+            For Each f In Directory.GetFiles(outDir)
+                Assert.StartsWith("%PDF", IO.File.ReadAllText(f))
+            Next
+            Directory.Delete(outDir, True)
+            Return found
+        End Function
+
+        ''' <summary>A drawing of two sheets.</summary>
+        Function Dwg() As String
+            Return Part013.Cad013.Write("plan" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".dwg",
+                "<Sheet name=""Sheet1"" width=""0.42"" height=""0.297""/><Sheet name=""Sheet2"" width=""0.297"" height=""0.21""/>")
         End Function
     End Module
 
@@ -44,18 +70,31 @@ Namespace Part005
 
         <Fact>
         Public Sub ACadPartIsConvertedToPdfAtTheGivenPath()
-            Dim vault = Part016.Vault016.NewVault()
-            Dim file = Pub005.AddFile(vault, Part013.Cad013.Part())
-            ' A folder beside the program: the engine reads "/" in a folder as a character a name may not hold.
-            Dim outDir = "pub005-" & Guid.NewGuid().ToString("N")
-            Dim engine = Pub005.NewEngine(vault, Pub005.Options(Sub(c) c.blGenerateSW = True))
-            ' The run's report is behind 016's password check, which this engine's caller passes;
-            ' the file is written before the report.
-            engine.Convert(file, Path.Combine(outDir, "bracket.pdf"))
-            engine.Dispose()
-            Dim text = IO.File.ReadAllText(Path.Combine(outDir, "bracket.pdf"))
-            Directory.Delete(outDir, True)
-            Assert.StartsWith("%PDF", text)
+            Dim files = Pub005.ConvertAndList(Part013.Cad013.Part(), "bracket.pdf", Pub005.Options(Sub(c) c.blGenerateSW = True))
+            Assert.Equal({"bracket.PDF"}, files)
+        End Sub
+
+        <Fact>
+        Public Sub ADrawingIsPlottedSheetBySheetThroughAutoCad()
+            Dim files = Pub005.ConvertAndList(Pub005.Dwg(), "plan.pdf", Pub005.Options(Sub(c)
+                                                                                          c.blGenerateDrafsight = True
+                                                                                          c.PDF_DWG_ToolsConvert = DocPublicationTaskConfigData.ConvertDWGType.AutoCAD
+                                                                                          c.SeparateSheet = True
+                                                                                          c.PDF_Drafsight_NoExportModel = True
+                                                                                      End Sub))
+            Assert.Equal({"plan-01.PDF", "plan-02.PDF"}, files)
+        End Sub
+
+        <Fact>
+        Public Sub AWordDocumentIsExportedToPdf()
+            Dim docx = Path.Combine(Part016.Std016.NewFolder(), "note.docx")
+            Using zip = IO.Compression.ZipFile.Open(docx, IO.Compression.ZipArchiveMode.Create)
+                Using w As New StreamWriter(zip.CreateEntry("word/document.xml").Open())
+                    w.Write("<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t>Note</w:t></w:r></w:p></w:body></w:document>")
+                End Using
+            End Using
+            Dim files = Pub005.ConvertAndList(docx, "note.pdf", Pub005.Options(Sub(c) c.blGenerateOffice = True))
+            Assert.Equal({"note.PDF"}, files)
         End Sub
 
     End Class
