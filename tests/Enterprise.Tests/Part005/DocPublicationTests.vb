@@ -59,6 +59,17 @@ Namespace Part005
             Return found
         End Function
 
+        ''' <summary>A one-paragraph Word document.</summary>
+        Function Docx(ByVal name As String) As String
+            Dim path = IO.Path.Combine(Part016.Std016.NewFolder(), name)
+            Using zip = IO.Compression.ZipFile.Open(path, IO.Compression.ZipArchiveMode.Create)
+                Using w As New StreamWriter(zip.CreateEntry("word/document.xml").Open())
+                    w.Write("<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t>Note</w:t></w:r></w:p></w:body></w:document>")
+                End Using
+            End Using
+            Return path
+        End Function
+
         ''' <summary>A drawing of two sheets.</summary>
         Function Dwg() As String
             Return Part013.Cad013.Write("plan" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".dwg",
@@ -87,14 +98,20 @@ Namespace Part005
 
         <Fact>
         Public Sub AWordDocumentIsExportedToPdf()
-            Dim docx = Path.Combine(Part016.Std016.NewFolder(), "note.docx")
-            Using zip = IO.Compression.ZipFile.Open(docx, IO.Compression.ZipArchiveMode.Create)
-                Using w As New StreamWriter(zip.CreateEntry("word/document.xml").Open())
-                    w.Write("<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t>Note</w:t></w:r></w:p></w:body></w:document>")
-                End Using
-            End Using
-            Dim files = Pub005.ConvertAndList(docx, "note.pdf", Pub005.Options(Sub(c) c.blGenerateOffice = True))
+            Dim files = Pub005.ConvertAndList(Pub005.Docx("note.docx"), "note.pdf", Pub005.Options(Sub(c) c.blGenerateOffice = True))
             Assert.Equal({"note.PDF"}, files)
+        End Sub
+
+        <Fact>
+        Public Sub ASeparatorSheetKeptInTheVaultIsPrintedToPdf()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim template = Pub005.AddFile(vault, Pub005.Docx("separator.docx"))
+            Dim part = Pub005.AddFile(vault, Part013.Cad013.Part())
+            Dim pdf = Path.Combine(Part016.Std016.NewFolder(), "separator.pdf")
+            Dim engine = Pub005.NewEngine(vault, Pub005.Options(Sub(c) c.blGenerateOffice = True))
+            Assert.True(engine.CreatePDFtabs(template.File.GetLocalPath(template.ParentFolder.ID), CType(part.File, IEdmFile10), part.ParentFolder, pdf))
+            engine.Dispose()
+            Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf))
         End Sub
 
     End Class
