@@ -670,6 +670,10 @@ Namespace myPDMtools
 		' Names 021 uses: the "@" or first configuration, the configuration named in the options.
 		ActiveConfiguration = First
 		ConfigurationName = Specify
+		' Names 017 uses.
+		UseAllConfigurations = All
+		UseSpecificConfiguration = Specify
+		UseFirstConfiguration = First
 	End Enum
 
 	<System.Serializable()>

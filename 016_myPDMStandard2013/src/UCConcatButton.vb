@@ -24,6 +24,9 @@ Public Class UCConcatButton
         Counter
         Sys
         FirstSon
+        ' Names 017 uses for a file variable.
+        FIXVar = VarFile
+        Variable = VarFile
     End Enum
     Public Event ButtonC_Click(ByRef sender As Object)
     Public Event DeleteButton()

@@ -27,6 +27,8 @@ Partial Public Class clStandard
         explorer = 6
         PDMAdmin = 7
         AutoCadLicense = 8
+        ' The name 002 uses.
+        eExcel = Excel
     End Enum
 
     Public Enum e_RootRegistry

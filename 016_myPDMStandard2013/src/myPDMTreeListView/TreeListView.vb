@@ -73,6 +73,10 @@ Public Class TreeListView
     Enum e_ListType As Short
         Tree = 0
         List = 1
+        ' Names the tools' forms use.
+        Tree_ListView = Tree
+        Details = List
+        Standard = List
     End Enum
 
     Private oProgressBar As System.Windows.Forms.ProgressBar
