@@ -99,6 +99,18 @@ Namespace Part016
         End Sub
 
         <Fact>
+        Public Sub SettingsOfThePreviousVersionAreReadUntilTheNewOneHasItsOwn()
+            Dim s = Std016.Create()
+            Dim product = "Tests-" & Guid.NewGuid().ToString("N")
+            s.mcmyCAD.SaveXMLSetting("Settings", "swfcbStatTools.Checked", "False", "2024", product)
+            Assert.Equal("False", s.mcmyCAD.GetXMLSetting("Settings", "swfcbStatTools.Checked", "True", "2025", product))
+            s.mcmyCAD.SaveXMLSetting("Settings", "swfcbStatTools.Checked", "True", "2025", product)
+            Assert.Equal("True", s.mcmyCAD.GetXMLSetting("Settings", "swfcbStatTools.Checked", "", "2025", product))
+            Directory.Delete(Path.GetDirectoryName(s.mcmyCAD.GetXMLSettingPath("2025", product)), True)
+            Directory.Delete(Path.GetDirectoryName(s.mcmyCAD.GetXMLSettingPath("2024", product)), True)
+        End Sub
+
+        <Fact>
         Public Sub WindowPlaceIsKept()
             Dim s = Std016.Create()
             Dim folder = Std016.NewFolder()
