@@ -83,3 +83,31 @@ Namespace Part016
     End Class
 
 End Namespace
+
+Namespace Part016
+
+    Public Class EnvironmentTests
+
+        <Fact>
+        Public Sub ProgramArgumentsAreReadAsKeyValuePairs()
+            Dim s = Std016.Create()
+            Dim args = s.mcmyCAD.GetArguments({"DocBundle.exe", "PathLoadFile:=C:\Temp\List.xml", "SettingMode:=true"})
+            Assert.Equal("c:\temp\list.xml", args.PathLoadFile)
+            Assert.True(args.SettingMode)
+            Assert.False(args.Visible)
+            Assert.Equal("None", s.mcmyCAD.GetArguments({"DocBundle.exe"}).PathLoadFile)
+        End Sub
+
+        <Fact>
+        Public Sub OfferedAndInstalledVersionsAreCompared()
+            Dim s = Std016.Create()
+            Assert.Equal(-1, s.mcmyCAD.CompareVersion("2025.2", "2025.1"))
+            Assert.Equal(1, s.mcmyCAD.CompareVersion("2025.1", "2025.2"))
+            Assert.Equal(0, s.mcmyCAD.CompareVersion("2025.1.0", "2025.1"))
+            Assert.Equal(-1, s.mcmyCAD.CompareVersion("2025.1.3", "2025.1"))
+            Assert.Equal(0, s.mcmyCAD.CompareVersion("2025 SP1", "2025 SP1"))
+        End Sub
+
+    End Class
+
+End Namespace
