@@ -103,18 +103,24 @@ Namespace Part027
             End Using
         End Sub
 
+        ''' <summary>Reserves values as the range form does when its OK is pressed.</summary>
+        Private Shared Function Reserve(oCounter As clTypeCounter, stName As String, iCount As Integer, ByRef stValues As String) As String
+            Dim stScxml As String = Path.Combine(Folder, stName & ".scxml")
+            Using frm As New frmRangeCounter(Library, Counters.GetAllCounter(), Counters._ovault, oCounter.Name, Counters)
+                frm.NumericUpDown1.Value = iCount
+                frm.swftbReserveName.Text = stName
+                frm.swftbUserID.Text = "Admin"
+                frm.swftbComment.Text = "for " & stName
+                Assert.True(Counters.CreateReservRange(frm, Counters.GetCounterbyId(oCounter.ID), stScxml, Counters, Library, stValues))
+            End Using
+            Return stScxml
+        End Function
+
         <Fact>
         Public Sub ReservedRange_IsWrittenToScxmlAndCsv_AndReadBack()
             Dim oCounter = NewCounter("Reserved", clTypeCounter.enmTypeCounter._Number, "1", "")
-            Dim stScxml As String = Path.Combine(Folder, "Batch1.scxml")
             Dim stValues As String = ""
-            Using frm As New frmRangeCounter(Library, Counters.GetAllCounter(), Counters._ovault, "Reserved", Counters)
-                frm.NumericUpDown1.Value = 3
-                frm.swftbReserveName.Text = "Batch1"
-                frm.swftbUserID.Text = "Admin"
-                frm.swftbComment.Text = "three"
-                Assert.True(Counters.CreateReservRange(frm, Counters.GetCounterbyId(oCounter.ID), stScxml, Counters, Library, stValues))
-            End Using
+            Dim stScxml As String = Reserve(oCounter, "Batch1", 3, stValues)
             Assert.Equal("0001;0002;0003", stValues)
             Assert.Equal("3", Counters.GetCounterbyId(oCounter.ID).ValueCounter)
             Assert.Equal("Batch1", Counters.GetCounterbyId(oCounter.ID)._lstRangeCounter.Single().Name)
@@ -127,6 +133,21 @@ Namespace Part027
             Counters.CreateRangeValuesCSV("Reserved", "", "Batch1", 3, "Admin", "three", Date.Today, stValues, Folder, True)
             Dim lines = File.ReadAllLines(Path.Combine(Folder, "Batch1.csv"))
             Assert.Equal({"Reserved0001", "Reserved0002", "Reserved0003"}, lines.Skip(4).ToArray())
+        End Sub
+
+        <Fact>
+        Public Sub Reservations_AreListedAndSearched()
+            Dim oCounter = NewCounter("Watched", clTypeCounter.enmTypeCounter._Number, "1", "")
+            Reserve(oCounter, "First", 2, "")
+            Reserve(oCounter, "Second", 5, "")
+            Using frm As New frmWatchReservations(Counters.GetCounterbyId(oCounter.ID), Library, Counters)
+                frm.Show()
+                Dim list = CType(frm.Controls.Find("swflvReserv", True).Single(), ListView)
+                Assert.Equal({"First", "Second"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray())
+                Assert.Equal("0007", list.Items(1).SubItems(4).Text)
+                frm.Controls.Find("swftbSearch", True).Single().Text = "SECOND"
+                Assert.Equal("Second", list.Items.Cast(Of ListViewItem).Single().SubItems(1).Text)
+            End Using
         End Sub
 
     End Class
