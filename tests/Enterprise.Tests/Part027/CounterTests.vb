@@ -77,6 +77,22 @@ Namespace Part027
         End Sub
 
         <Fact>
+        Public Sub Editor_ListsTheCounters_AndSavesAnEditedOne()
+            Dim oCounter = NewCounter("EditedHere", clTypeCounter.enmTypeCounter._Number, "1", "")
+            Using frm As New Form, editor As New UcSmartCounter
+                frm.Controls.Add(editor)
+                frm.Show()
+                Assert.True(editor.LoadData(Library, CType(Counters._ovault, EPDM.Interop.epdm.EdmVault5), Counters))
+                Dim combo = CType(editor.Controls.Find("swfcbCounter", True).Single(), ComboBox)
+                Assert.Contains("EditedHere", combo.Items.Cast(Of String))
+                combo.SelectedItem = "EditedHere"
+                editor.Controls.Find("swftbValueStart", True).Single().Text = "500"
+                Assert.True(editor.SaveData())
+            End Using
+            Assert.Equal("500", Counters.GetCounterbyId(oCounter.ID).StartCounter)
+        End Sub
+
+        <Fact>
         Public Sub AutoCounter_KeepsOneValuePerName()
             Dim oCounter = New clTypeCounter(Library, "PerProject", clTypeCounter.enmTypeCounter._Number, "1", "", "1", "0#", "", "") With {
                 .Auto = clTypeCounter.enmAuto._True, .AutoName = "P-<And><EPDM:Project>"}
