@@ -93,6 +93,18 @@ Namespace Part027
         End Sub
 
         <Fact>
+        Public Sub SettingsWindow_OpensOnTheStoreOfTheVault()
+            NewCounter("InSettings", clTypeCounter.enmTypeCounter._Number, "1", "")
+            Using frm As New swffSettingsCounter()
+                frm.Traduction(Library)
+                frm.LoadData(Library, Counters._ovault, Nothing, "", "")
+                frm.Show()
+                Dim combo = CType(frm.Controls.Find("swfcbCounter", True).Single(), ComboBox)
+                Assert.Contains("InSettings", combo.Items.Cast(Of String))
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub AutoCounter_KeepsOneValuePerName()
             Dim oCounter = New clTypeCounter(Library, "PerProject", clTypeCounter.enmTypeCounter._Number, "1", "", "1", "0#", "", "") With {
                 .Auto = clTypeCounter.enmAuto._True, .AutoName = "P-<And><EPDM:Project>"}
