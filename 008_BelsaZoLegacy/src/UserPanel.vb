@@ -34,6 +34,44 @@ Public Class UserPanel
         Title = AsTitle
         TitleOnly = BorderNoneTitle
         Line = SingleBorder
+        ' Names the forms of 017 use.
+        NoBorder = BorderNone
+        No_Border = BorderNone
+        none = BorderNone
+        UseNoBorder = BorderNone
+        Top = AsTitle
+        OnlyTop1 = AsTitle
+        Border_et_Title = AsTitle
+        All = SingleBorder
+        Complet = SingleBorder
+        FullBorder = SingleBorder
+        Square = SingleBorder
+        Squar = SingleBorder
+        Square_Line = SingleBorder
+        Rectangle = SingleBorder
+        Solid = SingleBorder
+        OneLine = SingleBorder
+        InnerBorder = SingleBorder
+        BottomBorder = SingleBorder
+        BorderBottom = SingleBorder
+        Border_et_Background = SingleBorder
+        Border_et_Step_Line = SingleBorder
+        DefaultStyle = BorderDefault
+        Standard = BorderDefault
+        Normal = BorderDefault
+        WinForm = BorderDefault
+        Round = BorderDefault
+        RoundBorder = BorderDefault
+        Round_Line = BorderDefault
+        Style_1_round = BorderDefault
+        Circle_Top_down = BorderDefault
+        UseMicrosoftsStyleBoder = BorderDefault
+        UseMicrosoftsStyleBoderGradiant = BorderDefault
+        Highlite = BorderDefault
+        RaisedInner = BorderDefault
+        Flat = BorderDefault
+        Stretch = BorderDefault
+        _2 = BorderDefault
         ' Names the forms of 001, 015 and 020 use.
         Curve = BorderDefault
         StdSwExpressColors = BorderDefault
@@ -43,6 +81,14 @@ Public Class UserPanel
         HideBorder = BorderNone
         ' The name the form of 014 uses.
         LineTop = SingleBorder
+        ' Names the forms of 024 and 029 use.
+        StyleSky = AsTitle
+        StyleSilver = SingleBorder
+        [Double] = SingleBorder
+        Triple = SingleBorder
+        ' Names the message task panel of 016 uses.
+        Flat3 = SingleBorder
+        Flat4 = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -50,12 +96,38 @@ Public Class UserPanel
         Classic = 0
         [Default] = Classic
         Standard = Classic
+        ' Names the forms of 017 use.
+        _0 = Classic
+        BackColor = Classic
+        BackColors = Classic
+        BlackStyle = Classic
+        ByVAsp = Classic
+        ColorTitle1_Title2_RemplissageHorizontal = Classic
+        Gradient = Classic
+        interne = Classic
+        L2H = Classic
+        Normal = Classic
+        OneColorScheme = Classic
+        PanelStyle = Classic
+        Plain = Classic
+        Style5 = Classic
+        Style_1_color = Classic
+        System = Classic
+        SystemColor = Classic
+        Systeme = Classic
+        UseColorSolid = Classic
+        WinForm = Classic
+        Withe = Classic
         ' Names the forms of 001, 015 and 020 use.
         None = Classic
         NoColor = Classic
         MonoColor = Classic
         Grey = Classic
         Color = Classic
+        ' Names the forms of 024 and 029 use.
+        StyleStandard = Classic
+        Flat = Classic
+        Default1 = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
@@ -715,7 +787,8 @@ Public Class UserPanel
 
     End Sub
 
-    Sub AllControlLocalize()
+    ''' <summary>Restacks the panels of the parent (Tag AUTO); the callers of 017 and 024 pass Localize, which restacks the same way.</summary>
+    Sub AllControlLocalize(Optional Localize As Boolean = True)
         Try
 
             Dim oPanelParent As Control
