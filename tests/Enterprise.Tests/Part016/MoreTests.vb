@@ -111,3 +111,33 @@ Namespace Part016
     End Class
 
 End Namespace
+
+Namespace Part016
+
+    Public Class RenameTests
+
+        <Fact>
+        Public Sub FilesAreRenamedFromAVariableWithAnIncrementWhenTheNameIsTaken()
+            Dim s = Std016.Create()
+            Dim vault = Vault016.NewVault()
+            Dim files As New List(Of ePDMFile)
+            For Each name In {"A.txt", "B.txt", "C.txt"}
+                Dim f = Vault016.AddFile(vault, name)
+                If name <> "C.txt" Then
+                    Dim vars As EPDM.Interop.epdm.IEdmEnumeratorVariable5 = f.File.GetEnumeratorVariable()
+                    vars.SetVar("Number", "@", "N-1")
+                    vars.CloseFile(True)
+                End If
+                files.Add(f)
+            Next
+            Assert.True(s.mcPdm.RenameFiles(vault, files, "Number", True, False))
+            Assert.Equal("N-1.txt", files(0).File.Name)
+            Assert.Equal("N-1-1.txt", files(1).File.Name)
+            ' No value to take the name from.
+            Assert.Equal("C.txt", files(2).File.Name)
+            Assert.Equal(clPDM.StatusTaskPropertiesFiles.KO, files(2).Status)
+        End Sub
+
+    End Class
+
+End Namespace
