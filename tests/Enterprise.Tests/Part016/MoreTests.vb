@@ -141,3 +141,25 @@ Namespace Part016
     End Class
 
 End Namespace
+
+Namespace Part016
+
+    Public Class PublicationListTests
+
+        <Fact>
+        Public Sub FilesAreListedOnceForPublicationAndTakenOff()
+            Dim s = Std016.Create()
+            Dim vault = Vault016.NewVault()
+            Dim a As New myPDMtools.TaskListDocPublication.FileList("A.pdf", "10", "2", 1, "Admin", "")
+            Dim b As New myPDMtools.TaskListDocPublication.FileList("B.pdf", "11", "2", 1, "Admin", "")
+            s.mcPdm.AddFileToTaskList(vault, "Workshop", New List(Of myPDMtools.TaskListDocPublication.FileList) From {a})
+            s.mcPdm.AddFileToTaskList(vault, "Workshop", New List(Of myPDMtools.TaskListDocPublication.FileList) From {a, b})
+            Assert.Equal({"10", "11"}, s.mcPdm.LoadListDocPublication(vault, "Workshop").Configuration.DocPublication_ListFile.Select(Function(f) f.EpdmFileID).ToArray())
+            s.mcPdm.DeleteFileToListDocPublication(vault, "Workshop", New List(Of myPDMtools.TaskListDocPublication.FileList) From {a})
+            Assert.Equal({"11"}, s.mcPdm.LoadListDocPublication(vault, "Workshop").Configuration.DocPublication_ListFile.Select(Function(f) f.EpdmFileID).ToArray())
+            Assert.True(s.mcPdm.GetAllListDocPublication(vault).ContainsKey("Workshop"))
+        End Sub
+
+    End Class
+
+End Namespace
