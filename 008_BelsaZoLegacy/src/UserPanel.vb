@@ -79,6 +79,8 @@ Public Class UserPanel
         FrameIn = SingleBorder
         NoLine = BorderNone
         HideBorder = BorderNone
+        ' The name the form of 014 uses.
+        LineTop = SingleBorder
     End Enum
 
     Public Enum inColorStyle
