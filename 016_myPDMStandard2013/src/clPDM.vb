@@ -82,7 +82,7 @@ Public Class clPDM
     ''' not checked in.
     ''' </summary>
     Public Enum StatusTaskPropertiesFiles
-        OK = 0
+        Ok = 0
         KO = 1
         NoUsed = 2
         ' Names the tools use: done, failed, and the steps a file goes through.
