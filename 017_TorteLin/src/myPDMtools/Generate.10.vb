@@ -39,7 +39,7 @@ Partial Public Class Generate
                     Try
                         ' Match on file and folder together, so an entry recorded for the same
                         ' file under a different parent folder is not used.
-                        Dim FileAndParentIDfind As FileAndParentID = lsFileVersion.Find(Function(id) id.fileID = File.ID And id.ParentFolderID = curFolder.ID)
+                        Dim FileAndParentIDfind As FileAndParentID = lsFileVersion.Find(Function(id) id.IDFile = File.ID And id.IDFolder = curFolder.ID)
                         If FileAndParentIDfind IsNot Nothing Then
                             ePDMFile.Version = FileAndParentIDfind.Version
                         Else

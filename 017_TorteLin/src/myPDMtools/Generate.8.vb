@@ -58,7 +58,7 @@ Namespace myPDMtools
                                 myPDMStandardDocPublication.mcPdm.AddCSVFileToList(fa, fb, _gliedmFilesAndParents)
                             Else
                                 Dim rfb As FileAndParentID = _gliedmAdditionnalFilesAndParents.Find(Function(n As FileAndParentID)
-                                                                                                        Return (n.ParentFolderID = lFolderID And n.FileID = lFileID)
+                                                                                                        Return (n.IDFolder = lFolderID And n.IDFile = lFileID)
                                                                                                     End Function)
                                 Dim ver As Integer
                                 If rfb IsNot Nothing Then
@@ -226,7 +226,7 @@ Namespace myPDMtools
 
                                 If Not ff Is Nothing AndAlso Not fdr Is Nothing Then
                                     Dim rff As FileAndParentID = _gliedmAdditionnalFilesAndParents.Find(Function(n As FileAndParentID)
-                                                                                                            Return (n.ParentFolderID = lFolderID And n.FileID = lFileID)
+                                                                                                            Return (n.IDFolder = lFolderID And n.IDFile = lFileID)
                                                                                                         End Function)
                                     Dim ver As Integer
                                     If rff IsNot Nothing Then
