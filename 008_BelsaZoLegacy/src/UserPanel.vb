@@ -79,13 +79,13 @@ Public Class UserPanel
         FrameIn = SingleBorder
         NoLine = BorderNone
         HideBorder = BorderNone
+        ' The name the form of 014 uses.
+        LineTop = SingleBorder
         ' Names the forms of 024 and 029 use.
         StyleSky = AsTitle
         StyleSilver = SingleBorder
         [Double] = SingleBorder
         Triple = SingleBorder
-        ' The name the form of 014 uses.
-        LineTop = SingleBorder
         ' Names the message task panel of 016 uses.
         Flat3 = SingleBorder
         Flat4 = SingleBorder

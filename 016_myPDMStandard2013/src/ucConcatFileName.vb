@@ -64,6 +64,8 @@ Public Class ucConcatFileName
         VarFirstChild
         Counter
         SysVar
+        ' The name 020 uses: no type pre-selected, as FixValue.
+        NothingByDefault = FixValue
         ' Names the forms of 024 and 029 use.
         AllFile = VarFile
         NoChecked = FixValue
