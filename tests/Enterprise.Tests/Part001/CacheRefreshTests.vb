@@ -33,12 +33,12 @@ Namespace Part001
             BobFile = Vault.GetObject(EdmObjectType.EdmObject_File, sub1.AddFile(0, src))
             BobFile.UnlockFile(0, "added")
             Dim asBob As New EdmVault5
-            asBob.Login("bob", "b0b", Vault.Name)
+            asBob.Login("bob", "b0b", Vault.RootFolderPath)
             CType(asBob.GetObject(EdmObjectType.EdmObject_File, BobFile.ID), IEdmFile5).LockFile(sub1.ID, 0)
             File.WriteAllText(BobFile.GetLocalPath(sub1.ID), "v2")
             Options.Configuration.CacheRefresh_lstUsers = New Dictionary(Of String, String) From {{"bob", bobPassword}, {"Admin", ""}}
             ' The service login, as cuOptions stores it: encoded in the settings file.
-            Std.mcmyCAD.SaveXMLSetting("Options", "Vault", Std.mcStandard.EncodingText(Vault.Name, "OL"))
+            Std.mcmyCAD.SaveXMLSetting("Options", "Vault", Std.mcStandard.EncodingText(Vault.RootFolderPath, "OL"))
             Std.mcmyCAD.SaveXMLSetting("Options", "User", Std.mcStandard.EncodingText("Admin", "OL"))
             Std.mcmyCAD.SaveXMLSetting("Options", "Password", Std.mcStandard.EncodingText("", "OL"))
             Std.mcmyCAD.LoadXmlFromPath(Resource("CacheRefresh.NLSCacheRefresh.xml"))
