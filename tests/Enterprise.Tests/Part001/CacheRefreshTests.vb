@@ -165,6 +165,28 @@ Namespace Part001
             Assert.Single(Directory.GetFiles(r.Options.Configuration.General_PathReport, My.Computer.Name.ToUpper & " - CacheRefresh *.html"))
         End Sub
 
+        <Fact>
+        Public Sub TheOptionsControlKeepsMachinesFoldersPasswordsAndTheServiceLogin()
+            Dim r As New Run001()
+            Dim exeFolder = Part016.Std016.NewFolder()
+            r.Options.Configuration.CacheRefresh_FolderExe = exeFolder
+            r.Options.Configuration.CacheRefresh_ListComputer = New List(Of TaskConfigData.TaskComputer) From {
+                New TaskConfigData.TaskComputer("pc*", New List(Of String) From {"\A"}, New List(Of String) From {"\B"}, New List(Of String) From {"\C"},
+                                                New List(Of String) From {"\D"}, New List(Of String) From {"\E"})}
+            Dim page As New cuOptions()
+            page.loadData(r.Vault, r.Options, r.Std)
+            Dim stored As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            Assert.True(page.storeData(stored))
+            Dim pc = stored.Configuration.CacheRefresh_ListComputer.Single()
+            Assert.Equal("pc*", pc.ComputerName)
+            Assert.Equal({"\A", "\B", "\C", "\D", "\E"}, {pc.lstClearCache.Single(), pc.lstGetLastVersion.Single(), pc.lstLockFile.Single(), pc.lstLockFile_2.Single(), pc.lstDestroyFiles.Single()})
+            Assert.Equal("b0b", stored.Configuration.CacheRefresh_lstUsers("bob"))
+            Assert.Equal(exeFolder, stored.Configuration.CacheRefresh_FolderExe)
+            ' The service login goes, encoded, into the settings file of the program's folder.
+            Assert.Equal(r.Vault.Name, r.Std.mcStandard.DecodingText(r.Std.mcmyCAD.GetXMLSetting("Options", "Vault", "", "", "", exeFolder), "OL"))
+            Assert.Equal("Admin", r.Std.mcStandard.DecodingText(r.Std.mcmyCAD.GetXMLSetting("Options", "User", "", "", "", exeFolder), "OL"))
+        End Sub
+
     End Class
 
 End Namespace
