@@ -66,6 +66,9 @@ Public Class ucConcatFileName
         SysVar
         ' The name 020 uses: no type pre-selected, as FixValue.
         NothingByDefault = FixValue
+        ' Names the forms of 024 and 029 use.
+        AllFile = VarFile
+        NoChecked = FixValue
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut
