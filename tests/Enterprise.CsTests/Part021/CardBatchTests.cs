@@ -1,5 +1,12 @@
+using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Runtime.Serialization;
+using System.Windows.Forms;
+using myPDMStandard2013;
+using myPDMStandard2013.myPDMReport;
+using PDMPropertiesCard.Controls;
+using telnoLia;
 using System.Xml.Linq;
 using EPDM.Interop.epdm;
 using PDMPropertiesCard.Models;
@@ -19,7 +26,9 @@ namespace Enterprise.CsTests.Part021
             var data = Path.Combine(vault.RootFolderPath, "vault.pdm.xml");
             var x = XDocument.Load(data);
             if (x.Root.Element("cards") == null) x.Root.Add(new XElement("cards"));
-            x.Root.Element("cards").Add(new XElement("card", new XAttribute("id", 700), new XAttribute("name", "Text"), new XAttribute("extensions", "txt")),
+            x.Root.Element("variables").Add(new XElement("variable", new XAttribute("id", 60), new XAttribute("name", "Number"), new XAttribute("type", 1), new XAttribute("flags", 0)));
+            x.Root.Element("cards").Add(new XElement("card", new XAttribute("id", 700), new XAttribute("name", "Text"), new XAttribute("extensions", "txt"),
+                                            new XElement("control", new XAttribute("id", 701), new XAttribute("name", "Number"), new XAttribute("type", 4), new XAttribute("variable", "Number"))),
                                         new XElement("card", new XAttribute("id", 900), new XAttribute("name", "Part"), new XAttribute("extensions", "sldprt")));
             x.Save(data);
             return (IEdmVault15)vault;
@@ -33,6 +42,55 @@ namespace Enterprise.CsTests.Part021
             var file = (IEdmFile5)vault.GetObject(EdmObjectType.EdmObject_File, root.AddFile(0, src, name));
             file.UnlockFile(0, "added");
             return file.GetLocalPath(root.ID);
+        }
+
+        /// <summary>The library's facade as the program builds it, from behind its password check.</summary>
+        private static Standard NewStandard()
+        {
+            var s = (Standard)FormatterServices.GetUninitializedObject(typeof(Standard));
+            s.mcMath = new clMath();
+            s.mcDisplay = new clDisplay();
+            s.mcStrings = new clStrings();
+            s.mcRegister = new clRegister();
+            s.mcStandard = new clStandard(s.mcRegister);
+            s.mcIO = new clIO(s.mcRegister);
+            s.mcPdm = new clPDM(s);
+            var version = Standard.VERSION;
+            s.mcmyCAD = new clmyCAD(s.mcRegister, s.mcStrings, s.mcStandard, s.mcIO, s.mcMath, s.mcPdm, ref version, 1);
+            s.mcControl = new clControl(s.mcmyCAD);
+            return s;
+        }
+
+        [Fact]
+        public void TheCardFilledOnceIsWrittenToEveryFileOfItsType()
+        {
+            var vault = NewVault(out _);
+            var paths = new[] { Add(vault, "one.txt"), Add(vault, "two.txt") };
+            var card = new PdmDataCard();
+            card.CreateControl();
+            card.Init(NewStandard());
+            card.RequestLabelTextChange += t => { };
+            card.RequestProgressBarMaxChange += v => { };
+            card.RequestProgressBarIncValueChange += v => { };
+            var first = (IEdmFile11)vault.GetFileFromPath(paths[0], out IEdmFolder5 folder);
+            Assert.NotNull(card.GetView(ref first, Path.GetDirectoryName(paths[0]), ref vault));
+            // The user types the value into the card's edit box.
+            card.Controls.OfType<Control>().SelectMany(c => c.Controls.OfType<TextBox>()).Single().Text = "N-7";
+            var done = new MyReportGroup("", 0, "done", null);
+            var failed = new MyReportGroup("", 1, "failed", null);
+            card.SaveCardVariables(vault, paths.Select(p => new InfoFile { stFileName = p }).ToList(), 1, false, "card values", 0, done, failed);
+
+            Assert.Empty(failed.GetItems);
+            Assert.Equal(2, done.GetItems.Count);
+            foreach (var p in paths)
+            {
+                var f = vault.GetFileFromPath(p, out _);
+                Assert.False(f.IsLocked);
+                var vars = (IEdmEnumeratorVariable5)f.GetEnumeratorVariable("");
+                object value = null;
+                Assert.True(vars.GetVar("Number", "@", ref value));
+                Assert.Equal("N-7", value);
+            }
         }
 
         [Fact]
