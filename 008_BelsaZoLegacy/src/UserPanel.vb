@@ -41,8 +41,15 @@ Public Class UserPanel
         FrameIn = SingleBorder
         NoLine = BorderNone
         HideBorder = BorderNone
+<<<<<<< HEAD
         ' The name the form of 014 uses.
         LineTop = SingleBorder
+||||||| merged common ancestors
+=======
+        ' Names the message task panel of 016 uses.
+        Flat3 = SingleBorder
+        Flat4 = SingleBorder
+>>>>>>> std
     End Enum
 
     Public Enum inColorStyle
@@ -56,6 +63,7 @@ Public Class UserPanel
         MonoColor = Classic
         Grey = Classic
         Color = Classic
+        Default1 = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
