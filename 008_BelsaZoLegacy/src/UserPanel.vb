@@ -41,15 +41,11 @@ Public Class UserPanel
         FrameIn = SingleBorder
         NoLine = BorderNone
         HideBorder = BorderNone
-<<<<<<< HEAD
         ' The name the form of 014 uses.
         LineTop = SingleBorder
-||||||| merged common ancestors
-=======
         ' Names the message task panel of 016 uses.
         Flat3 = SingleBorder
         Flat4 = SingleBorder
->>>>>>> std
     End Enum
 
     Public Enum inColorStyle
