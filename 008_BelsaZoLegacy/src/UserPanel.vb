@@ -41,6 +41,11 @@ Public Class UserPanel
         FrameIn = SingleBorder
         NoLine = BorderNone
         HideBorder = BorderNone
+        ' Names the forms of 024 and 029 use.
+        StyleSky = AsTitle
+        StyleSilver = SingleBorder
+        [Double] = SingleBorder
+        Triple = SingleBorder
         ' The name the form of 014 uses.
         LineTop = SingleBorder
         ' Names the message task panel of 016 uses.
@@ -60,6 +65,9 @@ Public Class UserPanel
         Grey = Classic
         Color = Classic
         Default1 = Classic
+        ' Names the forms of 024 and 029 use.
+        StyleStandard = Classic
+        Flat = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
@@ -719,7 +727,8 @@ Public Class UserPanel
 
     End Sub
 
-    Sub AllControlLocalize()
+    ''' <summary>Restacks the panels of the parent (Tag AUTO); the callers of 017 and 024 pass Localize, which restacks the same way.</summary>
+    Sub AllControlLocalize(Optional Localize As Boolean = True)
         Try
 
             Dim oPanelParent As Control
