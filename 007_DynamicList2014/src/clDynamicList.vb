@@ -484,4 +484,50 @@ Public Class clDynamicList
         poCmd = _poCmd
     End Sub
 
+    ''' <summary>
+    ''' Shows the group's cascading lists over the card of the selected file and, on OK, writes the
+    ''' chosen values into the card's variables: in the card's configuration, or in every
+    ''' configuration of the file unless only the active one is to be updated.
+    ''' </summary>
+    Public Function DynamicList_Work(ByVal edmEnum As IEdmEnumeratorVariable5, ByVal lParentWnd As Integer, ByVal blCheckedOutByCardAction As Boolean) As Boolean
+        Dim edmFile As IEdmFile5 = Nothing
+        If ppoData IsNot Nothing AndAlso ppoData.Length > 0 Then
+            Dim oData As EdmCmdData = CType(ppoData.GetValue(0), EdmCmdData)
+            If oData.mlObjectID2 <> 0 Then PathFolder = CType(edmVault.GetObject(EdmObjectType.EdmObject_Folder, oData.mlObjectID2), IEdmFolder5).LocalPath
+            If oData.mlObjectID1 <> 0 Then edmFile = CType(edmVault.GetObject(EdmObjectType.EdmObject_File, oData.mlObjectID1), IEdmFile5)
+        End If
+        myPDMStandard.myCAD_WriteInLog("    -Groupe: " & dnGroup.Name)
+
+        Using frmShow As New swffShow(edmVault, myPDMStandard, dnGroup, edmEnum)
+            ' The card of a file that is not checked out keeps no value: the dialog says so.
+            frmShow.IsLock = edmFile IsNot Nothing AndAlso Not edmFile.IsLocked AndAlso Not blCheckedOutByCardAction
+            Dim result As DialogResult
+            If lParentWnd <> 0 Then
+                result = frmShow.ShowDialog(New myPDMStandard2013.FolderSelect.WindowWrapper(New IntPtr(lParentWnd)))
+            Else
+                result = frmShow.ShowDialog()
+            End If
+            If result <> DialogResult.OK Then Return False
+
+            Dim lstValues As List(Of swffShow.NameValue) = frmShow.GetVarAndValuesControls()
+            If lstValues Is Nothing Then Return False
+            Dim lstConfig As New List(Of String) From {""}
+            If Not blOnlyActiveConfig AndAlso edmFile IsNot Nothing Then
+                Dim cfgs As EdmStrLst5 = edmFile.GetConfigurations()
+                Dim pos As IEdmPos5 = cfgs.GetHeadPosition()
+                While Not pos.IsNull
+                    lstConfig.Add(cfgs.GetNext(pos))
+                End While
+            End If
+            For Each nv As swffShow.NameValue In lstValues
+                myPDMStandard.myCAD_WriteInLog("    -" & nv.name & " = " & nv.value)
+                For Each stConfig As String In lstConfig
+                    edmEnum.SetVar(nv.name, stConfig, nv.value, True)
+                Next
+            Next
+        End Using
+        RefreshExplorer = PathFolder <> ""
+        Return True
+    End Function
+
 End Class

@@ -795,7 +795,7 @@ Public Class swffAddGroup
     ''' <summary>
     ''' clGroup is read only when _blModify is True.
     ''' </summary>
-    Public Sub New(ByVal _Vault As IEdmVault5, ByVal _lsNameGroup As List(Of String), ByVal _myEpdmStandard As Standard, ByVal _blModify As Boolean, ByVal _clGroup As DynamicListGroup)
+    Public Sub New(ByVal _Vault As IEdmVault5, ByVal _lsNameGroup As List(Of String), ByVal _myEpdmStandard As Standard, ByVal _blModify As Boolean, Optional ByVal _clGroup As DynamicListGroup = Nothing)
         MyBase.New()
         InitializeComponent()
         Me.edmVault = _Vault

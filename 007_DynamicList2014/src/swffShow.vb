@@ -1,6 +1,5 @@
 Imports myPDMStandard2013.StandardShared
 Imports System.Collections.Generic
-Imports System.Text.ASCIIEncoding
 Imports System.IO
 Imports System.IO.StreamReader
 Imports System.Text

@@ -51,6 +51,17 @@ Public Class UserPanel
         ' Names the message task panel of 016 uses.
         Flat3 = SingleBorder
         Flat4 = SingleBorder
+        ' Names the forms of 007 and 018 use.
+        Aucun = BorderNone
+        No_Border = BorderNone
+        RoundedRectangle = BorderDefault
+        RoundedDiagonals = BorderDefault
+        Style1 = BorderDefault
+        Bottom = SingleBorder
+        Bottom_Middle_and_Top = SingleBorder
+        Full = SingleBorder
+        inFull = SingleBorder
+        LeftRigth = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -68,6 +79,11 @@ Public Class UserPanel
         ' Names the forms of 024 and 029 use.
         StyleStandard = Classic
         Flat = Classic
+        ' Names the forms of 007 and 018 use.
+        Blue = Classic
+        Degrade = Classic
+        Office2003 = Classic
+        Title1 = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

@@ -654,6 +654,14 @@ Namespace myPDMtools
 	Public Enum Type_DynamiqueList
 		Texte
 		Base
+		' Names 007 uses: a text, Excel or CSV file; a database query.
+		Text = Texte
+		TextExcel = Texte
+		Macro_S = Texte
+		OleDB = Base
+		base_OleDB = Base
+		MacroOLE_DB = Base
+		_SQL = Base
 	End Enum
 
 	<System.Serializable()>
@@ -677,6 +685,12 @@ Namespace myPDMtools
 		OleDB
 		ODBC
 		Pilote_ODBC
+		' Names 007 uses: a connection string for OleDb or ODBC; a system DSN with user and password.
+		_OLEDB = OleDB
+		Database_Connexion = OleDB
+		File_DSN_ODBC = ODBC
+		PiloteODBC = Pilote_ODBC
+		Connection_System_DSN_ODBC = Pilote_ODBC
 	End Enum
 End Namespace
 

@@ -12,13 +12,13 @@ Partial Public Class cuControlPDMCheck
     ''' all of them.
     ''' </summary>
     Shared edmVault As EdmVault5
-    Dim myPDMstandard As Standard
+    Dim myPDMstandard As myPDMStandard2013.Standard
     Dim ComboBoxParent As System.Windows.Forms.ComboBox
     Dim ComboBoxChild As System.Windows.Forms.ComboBox
     Dim ComboBoxValid As System.Windows.Forms.ComboBox
     Dim ComboBoxValidAsm As System.Windows.Forms.ComboBox
 
-    Public Sub loadData(ByVal _edmVault As EdmVault5, r_rtcmTaskConfigMng As myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMtools.TaskConfigData), ByVal _myPDMStandard As Standard)
+    Public Sub loadData(ByVal _edmVault As EdmVault5, r_rtcmTaskConfigMng As myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMtools.TaskConfigData), ByVal _myPDMStandard As myPDMStandard2013.Standard)
 
         Try
             ' Both fields must be set before any Checked assignment below, because the
@@ -217,7 +217,7 @@ Partial Public Class cuControlPDMCheck
     ''' when creating the SQL view fails. Fields assigned before the failing step have already been
     ''' written to the configuration.
     ''' </summary>
-    Public Function storeData(ByRef r_rtcmTaskConfigMng As myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMtools.TaskConfigData), ByVal myPDMStandard As Standard) As Boolean
+    Public Function storeData(ByRef r_rtcmTaskConfigMng As myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMtools.TaskConfigData), ByVal myPDMStandard As myPDMStandard2013.Standard) As Boolean
 
         Try
 

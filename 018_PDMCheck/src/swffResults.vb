@@ -10,7 +10,7 @@ Public Class swffResults
     Dim PDMCheckResult As swffSelection.PDMCheckResult
     Dim PDMCheckOptions As swffSelection.PDMCheckOptions
     Dim lstPreview As List(Of String)
-    Dim edmVault As IEdmVault5
+    Dim edmVault As EdmVault5
     Dim rcmConfigManagement As myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMtools.TaskConfigData)
     ''' <summary>
     ''' Set once the user has confirmed leaving through a button, so that FormClosing does not ask a

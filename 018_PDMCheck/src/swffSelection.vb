@@ -133,7 +133,7 @@ Public Class swffSelection
     ''' <summary>
     ''' FolderID 0 opens the dialog without a preselected folder.
     ''' </summary>
-    Public Sub New(ByVal _oVault As IEdmVault5, ByVal _blOptionActivate As Boolean, ByVal _lstPreview As List(Of String), ByVal _sPassWord As String, ByVal _sSQLUser As String, ByVal _myPDMStandard As Standard, ByRef _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData), ByVal _FolderID As Integer)
+    Public Sub New(ByVal _oVault As IEdmVault5, ByVal _blOptionActivate As Boolean, ByVal _lstPreview As List(Of String), ByVal _sPassWord As String, ByVal _sSQLUser As String, ByVal _myPDMStandard As myPDMStandard2013.Standard, ByRef _rcmConfigManagement As myPDMtools_SaveLoadOptions(Of TaskConfigData), ByVal _FolderID As Integer)
         ' Cet appel est requis par le concepteur.
         InitializeComponent()
         ' Ajoutez une initialisation quelconque après l'appel InitializeComponent().
@@ -159,7 +159,7 @@ Public Class swffSelection
     End Sub
 
     Private cVault As EdmVault5
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
 
     Private Sub swffSelection_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try

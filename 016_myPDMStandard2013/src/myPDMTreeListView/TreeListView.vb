@@ -73,6 +73,8 @@ Public Class TreeListView
     Enum e_ListType As Short
         Tree = 0
         List = 1
+        ' The name the results of 018 use.
+        Standard = Tree
     End Enum
 
     Private oProgressBar As System.Windows.Forms.ProgressBar
