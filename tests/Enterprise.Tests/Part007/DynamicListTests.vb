@@ -1,0 +1,95 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports CardActions
+Imports DynamicList_2014
+Imports EPDM.Interop.epdm
+Imports myPDMStandard2013.myPDMtools
+Imports myPDMStandard2013.myPDMtools.TaskConfigData
+Imports Xunit
+
+Namespace Part007
+
+    ''' <summary>A card's file in a stand-in vault, and the pick dialog answered as a user would.</summary>
+    Friend Class Card007
+        Public ReadOnly Root As String = Part016.Std016.NewFolder()
+        Public ReadOnly Vault As New EdmVault5
+        Public ReadOnly Data(0) As EdmCmdData
+        Public ReadOnly File As IEdmFile5
+
+        Public Sub New()
+            Vault.Login("Admin", "", Root)
+            Dim source As String = Path.Combine(Part016.Std016.NewFolder(), "A100.sldprt")
+            IO.File.WriteAllText(source, "part")
+            Data(0).mlObjectID1 = Vault.RootFolder.AddFile(0, source)
+            Data(0).mlObjectID2 = Vault.RootFolderID
+            File = CType(Vault.GetObject(EdmObjectType.EdmObject_File, Data(0).mlObjectID1), IEdmFile5)
+        End Sub
+
+        Public Function Value(name As String) As Object
+            Dim v As Object = Nothing
+            File.GetEnumeratorVariable().GetVar(name, "@", v)
+            Return v
+        End Function
+
+        ''' <summary>Once the dialog has filled its lists: picks each value in turn (a level left by itself keeps its single value), then presses OK or Cancel.</summary>
+        Public Shared Function Answer(picks As String(), Optional ok As Boolean = True, Optional seen As List(Of String) = Nothing) As Timer
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of swffShow)().FirstOrDefault()
+                                   If f Is Nothing OrElse Not f.Visible OrElse Not Find(f, "swfcbValue001").Parent.Enabled Then Return
+                                   t.Stop()
+                                   For i As Integer = 0 To picks.Length - 1
+                                       Dim cb = CType(Find(f, "swfcbValue" & Format(i + 1, "00#")), ComboBox)
+                                       seen?.Add(String.Join(",", cb.Items.Cast(Of Object)))
+                                       If picks(i) IsNot Nothing Then cb.SelectedItem = picks(i)
+                                   Next
+                                   CType(Find(f, If(ok, "OK_Button", "Cancel_Button")), Button).PerformClick()
+                               End Sub
+            t.Start()
+            Return t
+        End Function
+
+        Public Shared Function Find(f As Control, name As String) As Control
+            Return f.Controls.Find(name, True).FirstOrDefault()
+        End Function
+    End Class
+
+    Public Class DynamicListTests
+
+        Private Shared Function Group(source As String) As DynamicListGroup
+            Return New DynamicListGroup("Materials", "Choose the material", "", Type_DynamiqueList.Text, source, "",
+                                        "Material=Material=True=False=False;Grade=Grade=True=False=False", ";", False, ";", Type_Query.OleDB, "", "", "")
+        End Function
+
+        Private Shared Function TextSource() As String
+            Dim p = Path.Combine(Part016.Std016.NewFolder(), "materials.txt")
+            File.WriteAllText(p, "Steel" & vbLf & vbTab & "S235" & vbLf & vbTab & "S355" & vbLf & "Aluminium" & vbLf & vbTab & "6061" & vbLf)
+            Return p
+        End Function
+
+        <Fact>
+        Public Sub CardActionFillsTheCardFromATextList()
+            Dim card As New Card007
+            Dim buttons As New Dictionary(Of String, List(Of CardAction))(StringComparer.OrdinalIgnoreCase)
+            buttons.Add("Release", New List(Of CardAction) From {New CardAction With {.Command = ECardActionsCommands.DynamicList, .Name = "Materials",
+                                                                                          .SerializedActionSetting = [Shared].SerializeObject(Group(TextSource()))}})
+            Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            config.Configuration.CardActions_Datas = [Shared].SerializeObject(buttons)
+            config.Configuration.DynamicList_OnlyActiveConfig = True
+            Dim model As New CardActionsModel(card.Vault, Part016.Std016.Create(), config, New List(Of ICardActionsCommand) From {New CardActionsCommandDynamicList}, 0)
+            Dim cmd As New EdmCmd With {.mpoVault = card.Vault, .mbsComment = "myPDMtools.CardActions.Release", .mpoExtra = card.File.GetEnumeratorVariable()}
+            Dim seen As New List(Of String)
+
+            Dim answer = Card007.Answer({"Steel", "S355"}, True, seen)
+            Assert.True(model.RunCommands(cmd, card.Data, cmd.mpoExtra))
+            answer.Dispose()
+
+            Assert.Equal({"Steel,Aluminium", "S235,S355"}, seen.ToArray())
+            Assert.Equal(ActionStatus.Executed, model.CardButtons("Release")(0).ActionStatus)
+            ' The host keeps the card's values when the card is saved.
+            CType(cmd.mpoExtra, IEdmEnumeratorVariable5).Flush()
+            Assert.Equal("Steel", card.Value("Material"))
+            Assert.Equal("S355", card.Value("Grade"))
+        End Sub
+    End Class
+End Namespace
