@@ -102,7 +102,7 @@ Partial Public Class Generate
                 _myPDMStandard.myCAD_WriteInLog(_myPDMStandard.mcmyCAD.Traduction2("myPDMtools.msg023", "", "", "", "", ""))
                 Exit Sub
             Else
-                Dim DynamicListGroup As myPDMStandard2013.myPDMtools.TaskConfigData.DynamicListGroup = _rcmConfigManagement.Configuration.DynamicList_GroupList.Find(Function(p) p.NameTaskAssemble = lNameTaskAssemble)
+                Dim DynamicListGroup As myPDMStandard2013.myPDMtools.TaskConfigData.DynamicListGroup = _rcmConfigManagement.Configuration.DynamicList_GroupList.Find(Function(p) p.Name = lNameTaskAssemble)
 
                 If DynamicListGroup IsNot Nothing Then
                     Dim rcmDDLID As New DynamicList_2014.clDynamicList(DynamicListGroup, poVault, ppoData, _myPDMStandard, _rcmConfigManagement.Configuration.DynamicList_OnlyActiveConfig, poCmd)

@@ -25,10 +25,17 @@ Namespace Part007
             File = CType(Vault.GetObject(EdmObjectType.EdmObject_File, Data(0).mlObjectID1), IEdmFile5)
         End Sub
 
-        Public Function Value(name As String) As Object
+        Public Function Value(name As String, Optional cfg As String = "@") As Object
             Dim v As Object = Nothing
-            File.GetEnumeratorVariable().GetVar(name, "@", v)
+            File.GetEnumeratorVariable().GetVar(name, cfg, v)
             Return v
+        End Function
+
+        ''' <summary>The card button as the add-in runs it: the group's list on the card of the file.</summary>
+        Public Function Button(group As DynamicListGroup, onlyActiveConfig As Boolean, card As IEdmEnumeratorVariable5) As clDynamicList
+            Dim cmd As New EdmCmd With {.mpoVault = Vault, .mbsComment = "myPDMtools.DynamicList." & group.Name, .mpoExtra = card}
+            Dim list As New clDynamicList(group, Vault, Data, Part016.Std016.Create(), onlyActiveConfig, cmd)
+            Return list
         End Function
 
         ''' <summary>Once the dialog has filled its lists: picks each value in turn (a level left by itself keeps its single value), then presses OK or Cancel.</summary>
@@ -90,6 +97,64 @@ Namespace Part007
             CType(cmd.mpoExtra, IEdmEnumeratorVariable5).Flush()
             Assert.Equal("Steel", card.Value("Material"))
             Assert.Equal("S355", card.Value("Grade"))
+        End Sub
+
+        <Fact>
+        Public Sub CardButtonFillsEveryConfigurationFromAnExcelListInTheVault()
+            Dim card As New Card007
+            Dim enumVar = card.File.GetEnumeratorVariable()
+            enumVar.SetVar("Material", "Default", "none")
+            enumVar.Flush()
+            Dim xlsx = Path.Combine(Part016.Std016.NewFolder(), "materials.xlsx")
+            Using p As New OfficeOpenXml.ExcelPackage(New FileInfo(xlsx))
+                Dim ws = p.Workbook.Worksheets.Add("List")
+                ws.Cells("A1").Value = "Steel" : ws.Cells("B1").Value = "S235"
+                ws.Cells("A2").Value = "Steel" : ws.Cells("B2").Value = "S355"
+                ws.Cells("A3").Value = "Aluminium" : ws.Cells("B3").Value = "6061"
+                p.Save()
+            End Using
+            card.Vault.RootFolder.AddFolder(0, "lists").AddFile(0, xlsx)
+            ' The last level is hidden when it has a single value, which is then taken.
+            Dim group As New DynamicListGroup("Excel", "", "", Type_DynamiqueList.TextExcel, "\lists\materials.xlsx", "",
+                                              "Material=Material=True=False=False;Grade=Grade=True=False=True", ";", False, ";", Type_Query.OleDB, "", "", "")
+            Dim seen As New List(Of String)
+
+            Dim answer = Card007.Answer({"Aluminium", Nothing}, True, seen)
+            Dim list = card.Button(group, False, enumVar)
+            Assert.True(list.DynamicList_Work(enumVar, 0, False))
+            answer.Dispose()
+
+            Assert.Equal({"Steel,Aluminium", "6061"}, seen.ToArray())
+            enumVar.Flush()
+            For Each cfg In {"@", "Default"}
+                Assert.Equal("Aluminium", card.Value("Material", cfg))
+                Assert.Equal("6061", card.Value("Grade", cfg))
+            Next
+            Assert.True(list.RefreshExplorer)
+            Assert.Equal(card.Vault.RootFolderPath, list.PathFolder)
+        End Sub
+
+        <Fact>
+        Public Sub CancelledPickWritesNothingAndACheckedInCardIsFlagged()
+            Dim card As New Card007
+            card.File.UnlockFile(0, "in")
+            Dim enumVar = card.File.GetEnumeratorVariable()
+            Dim flagged As Boolean
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of swffShow)().FirstOrDefault()
+                                   If f Is Nothing OrElse Not f.Visible OrElse Not Card007.Find(f, "swfcbValue001").Parent.Enabled Then Return
+                                   flagged = Card007.Find(f, "swflCheckIn").Visible
+                               End Sub
+            t.Start()
+            Dim answer = Card007.Answer({"Steel", "S235"}, False)
+
+            Assert.False(card.Button(Group(TextSource()), True, enumVar).DynamicList_Work(enumVar, 0, False))
+            t.Dispose() : answer.Dispose()
+
+            Assert.True(flagged)
+            enumVar.Flush()
+            Assert.Null(card.Value("Material"))
         End Sub
     End Class
 End Namespace
