@@ -156,5 +156,38 @@ Namespace Part007
             enumVar.Flush()
             Assert.Null(card.Value("Material"))
         End Sub
+
+        <Fact>
+        Public Sub CardActionIsConfiguredWithItsGroup()
+            Dim card As New Card007
+            Dim enumVar = card.File.GetEnumeratorVariable()
+            enumVar.SetVar("Material", "@", "")
+            enumVar.SetVar("Grade", "@", "")
+            enumVar.Flush()
+            Dim source = TextSource()
+            Dim action As New CardAction With {.Command = ECardActionsCommands.DynamicList, .Name = "Materials"}
+            Dim form = New CardActionsCommandDynamicList().Config(action, Part016.Std016.Create(), card.Vault)
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   If Not form.Visible Then Return
+                                   t.Stop()
+                                   Dim editor = CType(form, swffAddGroup)
+                                   CType(Card007.Find(form, "swfrbTypeText"), RadioButton).Checked = True
+                                   editor.CreateComboWithFile2(source)
+                                   Dim grid = CType(Card007.Find(form, "swfdvgComboFile"), DataGridView)
+                                   grid(1, 0).Value = "Material" : grid(2, 0).Value = "Matter" : grid(3, 0).Value = True
+                                   grid(1, 1).Value = "Grade"
+                                   CType(Card007.Find(form, "OK_Button"), Button).PerformClick()
+                               End Sub
+            t.Start()
+            form.ShowDialog()
+            t.Dispose()
+
+            Dim group = CType([Shared].DeserializeObject(action.SerializedActionSetting), DynamicListGroup)
+            Assert.Equal("Materials", action.Name)
+            Assert.Equal(Type_DynamiqueList.Text, group.Type)
+            Assert.Equal(source, group.PathName)
+            Assert.Equal("Material=Matter=True=False=False;Grade==False=False=False", group.Var)
+        End Sub
     End Class
 End Namespace
