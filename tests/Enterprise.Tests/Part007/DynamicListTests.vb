@@ -63,8 +63,8 @@ Namespace Part007
 
     Public Class DynamicListTests
 
-        Private Shared Function Group(source As String) As DynamicListGroup
-            Return New DynamicListGroup("Materials", "Choose the material", "", Type_DynamiqueList.Text, source, "",
+        Private Shared Function Group(source As String, Optional name As String = "Materials") As DynamicListGroup
+            Return New DynamicListGroup(name, "Choose the material", "", Type_DynamiqueList.Text, source, "",
                                         "Material=Material=True=False=False;Grade=Grade=True=False=False", ";", False, ";", Type_Query.OleDB, "", "", "")
         End Function
 
@@ -188,6 +188,29 @@ Namespace Part007
             Assert.Equal(Type_DynamiqueList.Text, group.Type)
             Assert.Equal(source, group.PathName)
             Assert.Equal("Material=Matter=True=False=False;Grade==False=False=False", group.Var)
+        End Sub
+
+        <Fact>
+        Public Sub OptionsPageReordersTheGroupsAndKeepsThem()
+            Dim card As New Card007
+            Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            config.Configuration.DynamicList_GroupList = New List(Of DynamicListGroup) From {Group("a.txt"), Group("b.txt", "Finishes")}
+            config.Configuration.DynamicList_OnlyActiveConfig = True
+            Using host As New Form
+                Dim page As New cuGroup With {.Dock = DockStyle.Fill}
+                host.Controls.Add(page)
+                host.Show()
+                page.loadData(card.Vault, config, Part016.Std016.Create())
+                Dim groups = CType(Card007.Find(page, "swflvGroup"), ListView)
+                groups.Items(1).Selected = True
+                CType(Card007.Find(page, "btnUpItem"), Button).PerformClick()
+
+                Dim saved As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+                Assert.True(page.storeData(saved))
+                Assert.Equal({"Finishes", "Materials"}, saved.Configuration.DynamicList_GroupList.Select(Function(g) g.Name).ToArray())
+                Assert.Equal("b.txt", saved.Configuration.DynamicList_GroupList(0).PathName)
+                Assert.True(saved.Configuration.DynamicList_OnlyActiveConfig)
+            End Using
         End Sub
     End Class
 End Namespace
