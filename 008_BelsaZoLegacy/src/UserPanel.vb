@@ -99,6 +99,16 @@ Public Class UserPanel
         PanelLine_Bar_Down = SingleBorder
         ThickPlate = BorderDefault
         Only3Side = SingleBorder
+        ' Names the forms of 007 and 018 use.
+        Aucun = BorderNone
+        RoundedRectangle = BorderDefault
+        RoundedDiagonals = BorderDefault
+        Style1 = BorderDefault
+        Bottom = SingleBorder
+        Bottom_Middle_and_Top = SingleBorder
+        Full = SingleBorder
+        inFull = SingleBorder
+        LeftRigth = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -145,6 +155,10 @@ Public Class UserPanel
         BlueStyle = Classic
         Gradient2 = Classic
         DefaultColor = Classic
+        ' Names the forms of 007 and 018 use.
+        Degrade = Classic
+        Office2003 = Classic
+        Title1 = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
