@@ -16,7 +16,7 @@ Imports System.Drawing.Printing
 Public Class ClPrintSW
     Public Property g_swApp As SldWorks
     Private oProcessSW As Process
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
     Private myCADSolidWorks As myPDMSWManager.myPDMSolidWorks.SolidWorks
     Private blModeBatch As Boolean = True
     Public Property AllSettings As DocPrintTaskConfigData.SettingsPrintSW
@@ -44,7 +44,7 @@ Public Class ClPrintSW
     ''' <summary>
     ''' Keeps the settings and vault. SolidWorks itself is started only by InitSW.
     ''' </summary>
-    Public Sub New(ByVal _myPDmstandard As Standard, ByVal _AllSettings As DocPrintTaskConfigData.SettingsPrintSW, ByVal _edmVault As EPDM.Interop.epdm.IEdmVault10, ByVal SwVersion As String)
+    Public Sub New(ByVal _myPDmstandard As myPDMStandard2013.Standard, ByVal _AllSettings As DocPrintTaskConfigData.SettingsPrintSW, ByVal _edmVault As EPDM.Interop.epdm.IEdmVault10, ByVal SwVersion As String)
         Me.AllSettings = _AllSettings
         myPDMStandard = _myPDmstandard
         edmVault = _edmVault
@@ -161,7 +161,7 @@ Public Class ClPrintSW
     ''' for the crash marker. If an exception occurs after a successful open, the document is still
     ''' returned.
     ''' </summary>
-    Public Function OpenDocSW(ByVal stPath As String, ByRef stCommentConvert As String, ByRef blRestart As Boolean) As ModelDoc
+    Public Function OpenDocSW(ByVal stPath As String, ByRef stCommentConvert As String, ByRef blRestart As Boolean) As Global.SolidWorks.Interop.sldworks.ModelDoc
         Dim swModelDoc As ModelDoc2 = Nothing
         blRestart = False
         Try

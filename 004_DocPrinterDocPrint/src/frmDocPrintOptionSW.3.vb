@@ -348,11 +348,11 @@ Partial Public Class frmDocPrintOptionSW
         End Try
     End Sub
 
-    Private Sub swfMain_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub swfMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         myPDMStandard.myCAD_WriteInLog("Close application")
     End Sub
 
-    Public Function loadData(_myPDMStandard As Standard, _rtcmTaskConfigMng As DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)) As Boolean
+    Public Function loadData(_myPDMStandard As myPDMStandard2013.Standard, _rtcmTaskConfigMng As DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)) As Boolean
         Try
             myPDMStandard = _myPDMStandard
             rtcmTaskConfigMng = _rtcmTaskConfigMng
@@ -377,7 +377,7 @@ Partial Public Class frmDocPrintOptionSW
 
     End Function
 
-    Private Sub swfMain_Load(sender As Object, e As EventArgs)
+    Private Sub swfMain_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
 
             'Dimensionneur des différents groupes

@@ -3,7 +3,7 @@ Imports myPDMStandard2013
 Public Class frmMappingSizes
 
     Private FormatsDS As Data.DataSet
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
     Private _rtcmTaskConfigMng As DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)
 
     ''' <summary>
@@ -104,7 +104,7 @@ Public Class frmMappingSizes
         Me.Close()
     End Sub
 
-    Public Sub New(ByVal _myPDMStandard As Standard, rtcmTaskConfigMng As DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData))
+    Public Sub New(ByVal _myPDMStandard As myPDMStandard2013.Standard, rtcmTaskConfigMng As DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData))
         MyBase.New()
 
         ' Cet appel est requis par le concepteur.

@@ -3,7 +3,7 @@ Public Class frmProperty
 
 #Region "Variables"
 
-    Dim myPDMStandard As Standard
+    Dim myPDMStandard As myPDMStandard2013.Standard
 
 #End Region
 
@@ -184,7 +184,7 @@ Public Class frmProperty
     ''' Initialisation du formulaire
     ''' </summary>
     ''' <param name="_myPDMStandard"></param>
-    Public Sub New(_myPDMStandard As Standard)
+    Public Sub New(_myPDMStandard As myPDMStandard2013.Standard)
         MyBase.New
         InitializeComponent()
 

@@ -33,7 +33,7 @@ Public Class ucDocPrintOptions
     Private _ValidatedFont As Font
     Private _DefautFont As Font
 
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
     Private edmVault As EPDM.Interop.epdm.EdmVault5
 
     Private blLoad As Boolean
@@ -47,7 +47,7 @@ Public Class ucDocPrintOptions
 
     End Sub
 
-    Public Sub LoadData(ByVal stLoadConfig As String, ByVal _edmVault As EPDM.Interop.epdm.EdmVault5, ByVal _myPDMStandard As Standard, ByVal _stNameTask As String)
+    Public Sub LoadData(ByVal stLoadConfig As String, ByVal _edmVault As EPDM.Interop.epdm.EdmVault5, ByVal _myPDMStandard As myPDMStandard2013.Standard, ByVal _stNameTask As String)
         Try
             Me.myPDMStandard = _myPDMStandard
             Me.edmVault = _edmVault

@@ -99,6 +99,12 @@ Public Class UserPanel
         PanelLine_Bar_Down = SingleBorder
         ThickPlate = BorderDefault
         Only3Side = SingleBorder
+        ' Names the option pages of 004 and 011 use.
+        Style1 = BorderDefault
+        Style2 = AsTitle
+        Style4 = SingleBorder
+        Tab = AsTitle
+        Only_Top = AsTitle
     End Enum
 
     Public Enum inColorStyle
@@ -145,6 +151,10 @@ Public Class UserPanel
         BlueStyle = Classic
         Gradient2 = Classic
         DefaultColor = Classic
+        ' Names the option pages of 004 and 011 use.
+        Title1 = Classic
+        Blue_Light = Classic
+        Simple = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

@@ -42,7 +42,8 @@ Namespace SolidWorks.Interop.sldworks
             Dim all = File.Sheets()
             If all.Count = 0 Then Return
             Dim i = all.FindIndex(Function(s) String.Equals(CStr(s.Attribute("name")), File.ActiveSheetName, StringComparison.OrdinalIgnoreCase))
-            File.ActiveSheetName = CStr(all((i + delta + all.Count) Mod all.Count).Attribute("name"))
+            ' The first and the last sheet are ends: the move stops there.
+            File.ActiveSheetName = CStr(all(Math.Max(0, Math.Min(all.Count - 1, i + delta))).Attribute("name"))
         End Sub
 
         ''' <summary>The active sheet's own view; the sheet's drawing views follow it.</summary>

@@ -575,7 +575,7 @@ Public Class clRevisionTable
                 Else
                     ' A field with no value yields an empty cell rather than Nothing, so the
                     ' positions in the list stay aligned with the columns.
-                    stDataValue = oFieldConverter.getFieldValue(stVar, Nothing)
+                    stDataValue = oFieldConverter.getFieldValue(stVar, EnumVar:=Nothing)
                     If stDataValue Is Nothing Then stDataValue = ""
                     stDataValue = stDataValue.Replace("<br>", vbCrLf)
                     oListStringData.Add(stDataValue)
@@ -817,6 +817,34 @@ Public Class clRevisionTable
 
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Error in AddRevision", False, Nothing)
+            myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+        End Try
+    End Function
+
+    ' The following subroutine permits to update the current revision (the last one added) of the revision table
+    Private Function UpdateRevision(ByVal oRevisionTable As RevisionTableAnnotation, ByVal lstProperties As List(Of String))
+        Dim oTableAnnotation As TableAnnotation = oRevisionTable
+        Dim iRowIndex As Integer = -1
+        Dim iLastRevIndex As Integer = 0
+        Try
+            For iRow As Integer = 0 To oTableAnnotation.RowCount - 1
+                If oRevisionTable.GetIdForRowNumber(iRow) > iLastRevIndex Then
+                    iLastRevIndex = oRevisionTable.GetIdForRowNumber(iRow)
+                    iRowIndex = iRow
+                End If
+            Next
+            ' A table without revision gets its first one.
+            If iRowIndex = -1 Then Return AddRevision(oRevisionTable, lstProperties)
+            For iCount As Integer = 0 To lstProperties.Count - 1
+                If lstProperties(iCount) <> "#KeepSOLIDWORKSInformation" Then
+                    CType(oRevisionTable, Object).Text(iRowIndex, iCount) = lstProperties(iCount)
+                End If
+            Next
+            If TaskOptions.Configuration.IsRowHeight Then
+                CType(oRevisionTable, Object).SetRowHeight(iRowIndex, TaskOptions.Configuration.RowHeight, 0)
+            End If
+        Catch ex As Exception
+            myPDMStandard.myCAD_WriteInLog("Error in UpdateRevision", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
     End Function

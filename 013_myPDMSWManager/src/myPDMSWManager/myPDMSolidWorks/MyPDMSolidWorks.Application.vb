@@ -60,6 +60,8 @@ Public Class Application
         sw2024
         sw2025
         sw2026
+        ' No version given: the value the optional version parameters default to.
+        swV_Undefined = -1
     End Enum
 
     Public Enum e_SolidWorks_Folders
