@@ -740,7 +740,7 @@ Public Class ClPrintSW
             Dim FormSizeNumber As Integer = GetInfosByPrinter(stPrinterName, inFormatSize)
             If AllSettings.PrintToFormat Then
                 '2013.02.07 - Déplace le code ci-dessous seulement for impression standard
-                inFormatSize = CType(AllSettings.PrintToFormat, frmDocPrintOptionSW.enFormatSize) + 1
+                inFormatSize = CType(AllSettings.PrintToFormatIndex + 1, frmDocPrintOptionSW.enFormatSize)
 
                 ' With PrintToFormat, the paper size comes from the target format instead of the
                 ' sheet's own format.
@@ -816,7 +816,7 @@ Public Class ClPrintSW
             ' convert-width check state reads 0. With ReducePrinter, the target format is returned
             ' without looking at the sheet size.
             If AllSettings.PrintToFormat Then
-                inFormatImpression = CType(AllSettings.PrintToFormat, frmDocPrintOptionSW.enFormatSize) + 1
+                inFormatImpression = CType(AllSettings.PrintToFormatIndex + 1, frmDocPrintOptionSW.enFormatSize)
                 'récupération imprimante 2013.02.07 - Déplacement de l'appel à GetInfosByPrinter avant la gestion de la numérisation
                 If CInt(myPDMStandard.mcmyCAD.GetXMLSetting("Options", "swfcbConvertWidth.CheckState", "" & 1, "", "")) = 0 Then
                     SetThickness(swSheet, inFormatPlan, inFormatImpression)
@@ -1140,7 +1140,7 @@ Public Class ClPrintSW
                 ' Commas and dashes both become separators, and the text is padded with spaces. So
                 ' "1,3" becomes " 1 ; 3 ", page 3 matches " 3 ", and the padding keeps page 1 from
                 ' matching inside 13.
-                If InStr(Replace(Replace(Replace(" " & AllSettings.PrintNumberSheet & " ", ",", ";"), "-", ";"), ";", " ; "), " " & inPage.ToString & " ", CompareMethod.Text) > 0 Then
+                If InStr(Replace(Replace(Replace(" " & AllSettings.PrintValueNumberSheet & " ", ",", ";"), "-", ";"), ";", " ; "), " " & inPage.ToString & " ", CompareMethod.Text) > 0 Then
                     Return True
 
                 End If
@@ -1275,7 +1275,8 @@ Public Class ClPrintSW
                 stResultat = stResultat & stDynamicValue
             End If
 
-            If stValue <> "" Then stResultat = stResultat & stValue
+            ' Plain text is taken as it is; an expression gives the value it resolves to.
+            If stResultat = "" Then stResultat = stValue
 
 
             Return stResultat

@@ -80,7 +80,7 @@ Partial Public Class frmDocPrintOptionSW
             rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.PrintAllSheets = swfrbPrintAllSheets.Checked
             rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.PrintActiveSheet = swfrbPrintActiveSheet.Checked
             rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.PrintNumberSheet = swfrbPrintNumberSheet.Checked
-            rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.PrintValueNumberSheet = swfrbPrintNumberSheet.Text
+            rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.PrintValueNumberSheet = swftbPrintNumberSheet.Text
             rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.PrintScaleAuto = swfrbPrintScaleAuto.Checked
             rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.PrintToFormat = swfrbPrintToFormat.Checked
             ' The format is saved by position, so the order of the translated format list must

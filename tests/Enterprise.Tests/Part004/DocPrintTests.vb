@@ -1,0 +1,122 @@
+Imports System.IO
+Imports System.Runtime.Serialization
+Imports DocPrinter.DocPrint
+Imports SolidWorks.Interop.sldworks
+Imports Xunit
+
+Namespace Part004
+
+    ''' <summary>
+    ''' The print engine as PrintDoc.DoWork makes it, from behind the password checks of 013 and 016:
+    ''' the task's settings, the shared Standard and a CAD program of the stand-in already running.
+    ''' </summary>
+    Friend Class Print004
+        Public ReadOnly App As New SldWorks
+        Public ReadOnly Settings As New DocPrintTaskConfigData.SettingsPrintSW
+        Public ReadOnly Engine As ClPrintSW
+
+        Sub New()
+            Part013.Cad013.Dir()
+            Dim sw = CType(FormatterServices.GetUninitializedObject(GetType(myPDMSWManager.myPDMSolidWorks.SolidWorks)), myPDMSWManager.myPDMSolidWorks.SolidWorks)
+            sw.mcSolidWorks = New myPDMSWManager.myPDMSolidWorks.Application
+            sw.mcDrawing = New myPDMSWManager.myPDMSolidWorks.Drawing
+            Engine = CType(FormatterServices.GetUninitializedObject(GetType(ClPrintSW)), ClPrintSW)
+            SetField("myPDMStandard", Part016.Std016.Create())
+            SetField("myCADSolidWorks", sw)
+            Engine.AllSettings = Settings
+            Engine.g_swApp = App
+        End Sub
+
+        Sub SetField(ByVal name As String, ByVal value As Object)
+            GetType(ClPrintSW).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Engine, value)
+        End Sub
+
+        ''' <summary>A drawing whose sheets have the given paper sizes and sides in metres.</summary>
+        Function Drawing(ParamArray sheets() As String) As String
+            Dim body = String.Join("", sheets.Select(Function(s, i) "<Sheet name=""Sheet" & (i + 1) & """ " & s & "/>"))
+            Return Part013.Cad013.Write("plan" & Guid.NewGuid().ToString("N") & ".slddrw", body)
+        End Function
+    End Class
+
+    Public Class DocPrintTests
+
+        <Fact>
+        Public Sub The_task_panel_keeps_its_choices_and_the_print_settings_and_names_the_context_menu_after_the_task()
+            Dim config As New DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)
+            config.Configuration.AddMenuEntry = True
+            config.Configuration.GetRefVersion = True
+            config.Configuration.oOptionsPrintSolidWorks.PrintersListOne = "PDF"
+            config.Configuration.oOptionsPrintSolidWorks.PrinterSetting = New MemoryStream(Text.Encoding.UTF8.GetBytes("<Printers/>"))
+            Dim stored = ""
+            Assert.True(config.SaveConfigurationToConfigString(stored))
+
+            Dim panel As New ucDocPrintOptions
+            panel.LoadData(stored, Part016.Vault016.NewVault(), Part016.Std016.Create(), "Plans")
+            Assert.True(panel.IsContextMenuActive)
+            Assert.Equal("DocPrinter-Plans", panel.getNameContextMenu)
+
+            Dim back As New DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)
+            Assert.True(back.LoadConfigurationFromConfigString(panel.StoreData()))
+            Assert.True(back.Configuration.GetRefVersion)
+            Assert.True(back.Configuration.blGenerateSW)
+            Assert.Equal("PDF", back.Configuration.oOptionsPrintSolidWorks.PrintersListOne)
+            Assert.Equal("<Printers/>", New StreamReader(back.Configuration.oOptionsPrintSolidWorks.PrinterSetting).ReadToEnd())
+        End Sub
+
+        <Fact>
+        Public Sub A_part_gets_its_properties_updated_before_it_is_printed_and_closed()
+            Dim p As New Print004()
+            Dim part = Part013.Cad013.Part()
+            Dim doc = CType(p.App.OpenDoc6(part, 1, 0, "", 0, 0), ModelDoc2)
+            p.Settings.UpdateProperties = True
+            p.Settings.UpdatePropertiesList = New List(Of String()) From {({"Material copy", "$Material"}), ({"Name", "07@Windows"}), ({"Checked", "OK"})}
+            Assert.True(p.Engine.SWGenerate(part, "", ""))
+            Assert.Equal("Steel", doc.CustomInfo2("", "Material copy"))
+            Assert.Equal("bracket", doc.CustomInfo2("", "Name"))
+            Assert.Equal("OK", doc.CustomInfo2("", "Checked"))
+            Assert.Null(p.App.ActiveDoc)
+        End Sub
+
+        <Fact>
+        Public Sub Sheets_are_chosen_by_the_numbers_given_all_or_the_active_one()
+            Dim s = New Print004().Settings
+            s.PrintAllSheets = False
+            s.PrintNumberSheet = True
+            s.PrintValueNumberSheet = "1,3"
+            Dim engine = New Print004().Engine
+            engine.AllSettings = s
+            Assert.True(engine.GetPrintThisSheet(3, "Sheet1", "Sheet3"))
+            Assert.False(engine.GetPrintThisSheet(13, "Sheet1", "Sheet13"))
+            Assert.False(engine.GetPrintThisSheet(2, "Sheet1", "Sheet2"))
+            s.PrintActiveSheet = True
+            Assert.True(engine.GetPrintThisSheet(2, "Sheet2", "Sheet2"))
+        End Sub
+
+        <Fact>
+        Public Sub A_sheet_of_its_own_size_takes_the_format_of_the_mapping_and_a_reduction_thickens_the_lines()
+            Dim p As New Print004()
+            Dim drw = CType(p.App.OpenDoc6(p.Drawing("paper=""12"" width=""0.421"" height=""0.296""", "paper=""12"" width=""0.297"" height=""0.420""",
+                                                     "paper=""12"" width=""0.5"" height=""0.5""", "paper=""10"" width=""0.841"" height=""0.594"""), 3, 0, "", 0, 0), DrawingDoc)
+            Dim sheet = Function(n As String) As Sheet
+                            drw.ActivateSheet(n)
+                            Return CType(drw.GetCurrentSheet(), Sheet)
+                        End Function
+            Dim weight = Function(n As Integer) As Double
+                             Dim low, current, high As Double
+                             drw.Extension.GetUserPreferenceDoubleValueRange(n, low, current, high)
+                             Return current
+                         End Function
+            Assert.Equal(frmDocPrintOptionSW.enFormatSize.A3, p.Engine.GetFormatSizeName(sheet("Sheet1")))
+            Assert.Equal(frmDocPrintOptionSW.enFormatSize.A3, p.Engine.GetFormatSizeName(sheet("Sheet2")))
+            Assert.Equal(frmDocPrintOptionSW.enFormatSize.Other, p.Engine.GetFormatSizeName(sheet("Sheet3")))
+            ' An A1 sheet printed on A3 (the second format of the list).
+            p.Settings.PrintToFormat = True
+            p.Settings.PrintToFormatIndex = 1
+            p.Engine.SetThickness(sheet("Sheet4"), frmDocPrintOptionSW.enFormatSize.A1, frmDocPrintOptionSW.enFormatSize.A3)
+            Assert.Equal(0.00036, weight(48), 6)
+            Assert.Equal(0.004, weight(55), 6)
+            p.Settings.ReducePrinter = True
+            Assert.Equal(frmDocPrintOptionSW.enFormatSize.A3, p.Engine.GetFormatSizeName(sheet("Sheet4")))
+        End Sub
+    End Class
+End Namespace
