@@ -109,6 +109,11 @@ Public Class UserPanel
         Full = SingleBorder
         inFull = SingleBorder
         LeftRigth = SingleBorder
+        ' Names the option pages of 004 and 011 use.
+        Style2 = AsTitle
+        Style4 = SingleBorder
+        Tab = AsTitle
+        Only_Top = AsTitle
     End Enum
 
     Public Enum inColorStyle
@@ -159,6 +164,9 @@ Public Class UserPanel
         Degrade = Classic
         Office2003 = Classic
         Title1 = Classic
+        ' Names the option pages of 004 and 011 use.
+        Blue_Light = Classic
+        Simple = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
