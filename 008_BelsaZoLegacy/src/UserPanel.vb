@@ -34,6 +34,13 @@ Public Class UserPanel
         Title = AsTitle
         TitleOnly = BorderNoneTitle
         Line = SingleBorder
+        ' Names the forms of 022 and 023 use.
+        Gradient_B = BorderDefault
+        SizeHeight = BorderDefault
+        SizeAll = BorderDefault
+        dégradé = BorderDefault
+        Lowered2 = SingleBorder
+        Panel = BorderDefault
         ' Names the forms of 017 use.
         NoBorder = BorderNone
         No_Border = BorderNone
@@ -96,6 +103,12 @@ Public Class UserPanel
         Classic = 0
         [Default] = Classic
         Standard = Classic
+        ' Names the forms of 022 and 023 use.
+        Control = Classic
+        BackWhite = Classic
+        ActiveCaption = Classic
+        GradientHorizontal = Classic
+        GradientColor = Classic
         ' Names the forms of 017 use.
         _0 = Classic
         BackColor = Classic

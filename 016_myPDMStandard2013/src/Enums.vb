@@ -660,6 +660,15 @@ Namespace myPDMtools
 	Public Enum Type_SearchMode
 		eDefaut
 		eStruct
+		' The names the search window of 023 uses: by folder path, or in a file's structure.
+		SearchPath = eDefaut
+		SearchFile = eStruct
+		ByPath = eDefaut
+		ByFile = eStruct
+		Path = eDefaut
+		File = eStruct
+		PATH_SEARCH = eDefaut
+		FILE_SEARCH = eStruct
 	End Enum
 
 	<System.Serializable()>
@@ -689,6 +698,8 @@ Namespace PDMReport
 	Public Enum enType
 		EXCEL
 		CSV
+		' The name the task run of 017 uses for an export through an Excel model.
+		ModelRep = EXCEL
 	End Enum
 
 	''' <summary>
@@ -699,5 +710,8 @@ Namespace PDMReport
 	Public Enum enHistoryMode
 		CRUSH
 		KEEP
+		' The names the report task page of 022 uses.
+		Overwrite = CRUSH
+		History = KEEP
 	End Enum
 End Namespace

@@ -60,6 +60,8 @@ Public Class ucConcatFileName
     Public Enum enCheckedDefaut
         FixValue
         VarFile
+        ' The name the report task page of 022 uses.
+        Variable = VarFile
         VarFolderParent
         VarFirstChild
         Counter

@@ -28,7 +28,7 @@ Partial Public Class ProcessPDMReport
     ''' Checks each naming rule in Query._lstVerifyNames against files below the start folder. A
     ''' file is reported when its name differs from the name built from the rule's sConcat formula.
     ''' </summary>
-    Private Sub BuildAndExecuteVerifyNamesQuery(ByVal lstVariables As List(Of String), ByVal Query As clQuery, Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing, Optional ByRef e As System.ComponentModel.DoWorkEventArgs = Nothing)
+    Private Sub BuildAndExecuteVerifyNamesQuery(ByVal lstVariables As List(Of String), ByVal Query As PDMReportConfigData.clQuery, Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing, Optional ByRef e As System.ComponentModel.DoWorkEventArgs = Nothing)
         Try
 
             Dim oStartFolder As IEdmFolder5
@@ -181,7 +181,7 @@ Partial Public Class ProcessPDMReport
     ''' lstParam(0) must parse as Boolean and selects first-level-only checking, and lstParam(1)
     ''' holds the extension filter.
     ''' </summary>
-    Private Sub BuildAndExecuteBomBadStatusQuery(ByVal lstVariables As List(Of String), ByVal Query As clQuery, Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing, Optional ByRef e As System.ComponentModel.DoWorkEventArgs = Nothing)
+    Private Sub BuildAndExecuteBomBadStatusQuery(ByVal lstVariables As List(Of String), ByVal Query As PDMReportConfigData.clQuery, Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing, Optional ByRef e As System.ComponentModel.DoWorkEventArgs = Nothing)
 
         Try
 
@@ -328,7 +328,7 @@ Partial Public Class ProcessPDMReport
     ''' in _lstBomBadStatus. Each file is checked with PDMCheck_3Din3D.sql and kept when the check
     ''' returns at most one row.
     ''' </summary>
-    Private Sub BuildAndExecute3Din3DQuery(ByVal lstVariables As List(Of String), ByVal Query As clQuery, Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing, Optional ByRef e As System.ComponentModel.DoWorkEventArgs = Nothing)
+    Private Sub BuildAndExecute3Din3DQuery(ByVal lstVariables As List(Of String), ByVal Query As PDMReportConfigData.clQuery, Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing, Optional ByRef e As System.ComponentModel.DoWorkEventArgs = Nothing)
         Try
 
             Dim oStartFolder As IEdmFolder5
@@ -443,7 +443,7 @@ Partial Public Class ProcessPDMReport
     ''' Same flow as BuildAndExecute3Din3DQuery, using the same 3D file search. Each file is checked
     ''' with PDMCheck_Drw3D.sql and reported when the check returns at most one row.
     ''' </summary>
-    Private Sub BuildAndExecuteDrw3DQuery(ByVal lstVariables As List(Of String), ByVal Query As clQuery, Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing, Optional ByRef e As System.ComponentModel.DoWorkEventArgs = Nothing)
+    Private Sub BuildAndExecuteDrw3DQuery(ByVal lstVariables As List(Of String), ByVal Query As PDMReportConfigData.clQuery, Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing, Optional ByRef e As System.ComponentModel.DoWorkEventArgs = Nothing)
         Try
 
             Dim oStartFolder As IEdmFolder5
@@ -554,7 +554,7 @@ Partial Public Class ProcessPDMReport
     ''' Runs one query for file names containing any character from the semicolon list in
     ''' lstParam(0). Progress therefore goes from 0 to 1.
     ''' </summary>
-    Private Sub BuildAndExecuteCharProhibitedQuery(ByVal lstVariables As List(Of String), ByVal Query As clQuery, Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing, Optional ByRef e As System.ComponentModel.DoWorkEventArgs = Nothing)
+    Private Sub BuildAndExecuteCharProhibitedQuery(ByVal lstVariables As List(Of String), ByVal Query As PDMReportConfigData.clQuery, Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing, Optional ByRef e As System.ComponentModel.DoWorkEventArgs = Nothing)
         Try
 
             If frmReportResult IsNot Nothing Then frmReportResult.InitPb(0, 1, myPDMStandard.mcmyCAD.Traduction2("PDMReport.msg090-9", "", "", "", "", "", ""))

@@ -103,7 +103,7 @@ Partial Public Class ProcessPDMReport
                 Case ""
                     ' Drops the first character and keeps up to the first ")", e.g. "xF(a)rest"
                     ' gives "F(a)". With no ")", pos is -1 and the result is empty.
-                    Dim result As String = GetspecialValue(Tableau(0), myPDMStandard, True).Substring(1)
+                    Dim result As String = Service.GetspecialValue(Tableau(0), myPDMStandard, True).Substring(1)
                     Dim pos As Integer = result.IndexOf(")")
                     stQuery = stQuery.Replace("'MaVar'", result.Substring(0, pos + 1))
                 Case Else
@@ -488,9 +488,9 @@ Partial Public Class ProcessPDMReport
 
                             ' Folder must carry leading and trailing backslashes, e.g. "C:\Vault"
                             ' & "\Projects\A\" & "p.sldprt" gives "C:\Vault\Projects\A\p.sldprt".
-                            Dim stFullName As String = cVault.RootFolderPath & stLIne.Split(CChar("§")).Item(2) & stLIne.Split(CChar("§")).Item(1)
-                            Dim CurStateName As String = stLIne.Split(CChar("§")).Item(9)
-                            Dim dtModified As Date = Convert.ToDateTime(stLIne.Split(CChar("§")).Item(6))
+                            Dim stFullName As String = cVault.RootFolderPath & stLIne.Split(CChar("§"))(2) & stLIne.Split(CChar("§"))(1)
+                            Dim CurStateName As String = stLIne.Split(CChar("§"))(9)
+                            Dim dtModified As Date = Convert.ToDateTime(stLIne.Split(CChar("§"))(6))
                             Dim tuSheck = GetPreviewStateTuple(stFullName, cVault, myPDMStandard)
                             If Not tuSheck Is Nothing Then
                                 If Not Query.lstParam(0) & "." & Query.lstParam(2) = tuSheck.Item1 Then
@@ -523,7 +523,7 @@ Partial Public Class ProcessPDMReport
                         If ii = 0 Then
                             ii += 1
                         Else
-                            Dim nbMonthLine As String = stLIne.Split(CChar("§")).Item(7)
+                            Dim nbMonthLine As String = stLIne.Split(CChar("§"))(7)
                             If IsNumeric(nbMonthLine) Then
                                 If Convert.ToInt32(nbMonthLine) < nbreMonth Then
                                     lstKeyRes.Remove(stLIne)

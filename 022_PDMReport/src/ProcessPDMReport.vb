@@ -16,7 +16,7 @@ Partial Public Class ProcessPDMReport
 
 
     Dim cVault As IEdmVault5
-    Dim myPDMStandard As Standard
+    Dim myPDMStandard As myPDMStandard2013.Standard
 
     Public PDMReport_rcmConfigManagement As PDMReportConfigurationManagement(Of PDMReportConfigData)
     Dim clRapport As PDMReportConfigData.clRapport
@@ -300,7 +300,7 @@ Partial Public Class ProcessPDMReport
                 ' adds extends it before it replaces the placeholder. If the SQL file lacks
                 ' "[Trouve_dans]", no variable columns are added.
                 Dim retHaving As String = "[Trouve_dans]"
-                Service.AddVarInQuery(lstvar, retHaving, myPDMStandard)
+                Service.AddVarInQuery(lstvar, retHaving, myPDMStandard, False)
                 stQuery = stQuery.Replace("[Trouve_dans]", retHaving)
             End If
 

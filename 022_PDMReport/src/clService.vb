@@ -13,7 +13,7 @@ Public NotInheritable Class clService
     ''' <param name="edmVault">The EDM vault.</param>
     ''' <param name="myPDMStandard">The PDMStandard object.</param>
     ''' <returns>The list of users name.</returns>
-  Public Shared Function GetAllUsersName(ByVal edmVault As IEdmVault5, ByVal myPDMStandard As Standard) As List(Of String)
+  Public Shared Function GetAllUsersName(ByVal edmVault As IEdmVault5, ByVal myPDMStandard As myPDMStandard2013.Standard) As List(Of String)
     ' Whatever was collected before an exception is still returned, so on failure the caller gets
     ' a partial or empty list, not Nothing.
     Dim lstUserName As New List(Of String)
@@ -43,7 +43,7 @@ Public NotInheritable Class clService
     ''' <param name="UserName">The user name.</param>
     ''' <param name="edmVault">The EDM vault.</param>
     ''' <param name="myPDMStandard">The PDMStandard object.</param>
-  Public Shared Function GetUserId(ByVal UserName As String, ByVal edmVault As IEdmVault5, ByVal myPDMStandard As Standard) As Integer
+  Public Shared Function GetUserId(ByVal UserName As String, ByVal edmVault As IEdmVault5, ByVal myPDMStandard As myPDMStandard2013.Standard) As Integer
     Try
       ' The vault object is cast directly to the user manager interface; a failed cast falls into
       ' the Catch and also yields 0.
@@ -68,7 +68,7 @@ Public NotInheritable Class clService
     ''' <param name="GroupName">The group name.</param>
     ''' <param name="edmVault">The EDM vault.</param>
     ''' <param name="myPDMStandard">The PDMStandard object.</param>
-  Public Shared Function GetGroupId(ByVal GroupName As String, ByVal edmVault As IEdmVault5, ByVal myPDMStandard As Standard) As Integer
+  Public Shared Function GetGroupId(ByVal GroupName As String, ByVal edmVault As IEdmVault5, ByVal myPDMStandard As myPDMStandard2013.Standard) As Integer
     Try
       ' Same contract as GetUserId: the group ID, or 0 when the group is not found or any call
       ' fails.
@@ -91,7 +91,7 @@ Public NotInheritable Class clService
     ''' <param name="FilePath">The file path.</param>
     ''' <param name="edmVault">The EDM vault.</param>
     ''' <param name="myPDMStandard">The PDMStandard object.</param>
-  Public Shared Function GetPreviewState(ByVal FilePath As String, ByVal edmVault As IEdmVault5, ByVal myPDMStandard As Standard) As String
+  Public Shared Function GetPreviewState(ByVal FilePath As String, ByVal edmVault As IEdmVault5, ByVal myPDMStandard As myPDMStandard2013.Standard) As String
     ' Empty is the result whenever an exception is caught.
     Dim strState As String = String.Empty
     Try
@@ -120,7 +120,7 @@ Public NotInheritable Class clService
     ''' <param name="FilePath">The file path.</param>
     ''' <param name="edmVault">The EDM vault.</param>
     ''' <param name="myPDMStandard">The PDMStandard object.</param>
-  Public Shared Function GetPreviewStateTuple(ByVal FilePath As String, ByVal edmVault As IEdmVault5, ByVal myPDMStandard As Standard) As Tuple(Of String, String, Date)
+  Public Shared Function GetPreviewStateTuple(ByVal FilePath As String, ByVal edmVault As IEdmVault5, ByVal myPDMStandard As myPDMStandard2013.Standard) As Tuple(Of String, String, Date)
     Dim strState As String = String.Empty
     Try
       Dim objEdmHistory As IEdmHistory = edmVault.CreateUtility(EdmUtility.EdmUtil_History)

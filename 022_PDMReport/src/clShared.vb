@@ -23,7 +23,7 @@ Public Class clShared
     ''' Initializes a new instance of the <see cref="clShared"/> class.
     ''' </summary>
     ''' <param name="_myPDMStandard">The PDMStandard.</param>
-    Public Sub New(ByVal _myPDMStandard As Standard)
+    Public Sub New(ByVal _myPDMStandard As myPDMStandard2013.Standard)
         ' This must be set before the two initializers run, because both read mcmyCAD through it.
         myPDMStandard = _myPDMStandard
         InitializeDcQuery()

@@ -17,7 +17,7 @@ Partial Public Class ucAddQuery2
     '*********************************************************************
     ' Chargement des valeurs dans les ComboBox et dans le ListView
     '*********************************************************************
-    Public Sub LoadData(_edmVault As EdmVault5, _myPDMStandard As Standard, lstQueries As List(Of PDMReportConfigData.clQuery), _
+    Public Sub LoadData(_edmVault As EdmVault5, _myPDMStandard As myPDMStandard2013.Standard, lstQueries As List(Of PDMReportConfigData.clQuery), _
         _rtcmTaskConfigMng As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData))
 
         ' These fields must be set before the loaders run: LoadTasksNames reads rtcmTaskConfigMng

@@ -98,7 +98,7 @@ Partial Public Class ucAddQuery2
     ''' A class-level Dim declares a Private field, so this field and the vault, connection and
     ''' shared-data fields around it are visible only inside this class.
     ''' </summary>
-    Dim myPDMStandard As Standard
+    Dim myPDMStandard As myPDMStandard2013.Standard
 
     'SQL
 

@@ -14,7 +14,7 @@ Imports System.Data.OleDb
 Public Class ucPDMReport
 
     Private oConnection As New OleDbConnection()
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
     ''' <summary>
     ''' Tools-wide configuration. It holds the SQL login and an older list of reports that LoadData
     ''' moves into the PDMReport configuration.
@@ -70,7 +70,7 @@ Public Class ucPDMReport
     ''' The tools configuration is kept by reference and changed in place. Its report list is
     ''' emptied, and PDMReport_Options may be rewritten.
     ''' </summary>
-    Public Sub LoadData(_edmVault As EdmVault5, ByRef r_rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), _myPDMStandard As Standard)
+    Public Sub LoadData(_edmVault As EdmVault5, ByRef r_rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), _myPDMStandard As myPDMStandard2013.Standard)
 
         myPDMStandard = _myPDMStandard
 
@@ -189,7 +189,7 @@ Public Class ucPDMReport
     End Sub
 
     'Sauvegarder la commande
-    Public Function StoreData(ByRef r_rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), myPDMStandard As Standard, ByRef setting As String) As Boolean
+    Public Function StoreData(ByRef r_rtcmTaskConfigMng As myPDMtools_SaveLoadOptions(Of TaskConfigData), myPDMStandard As myPDMStandard2013.Standard, ByRef setting As String) As Boolean
 
         Try
 

@@ -33,7 +33,7 @@ Public Class ucTaskPDMReport
     ''' <remarks></remarks>
     Public Sub LoadData(ByVal _stLoadConfig As String,
                         ByVal _edmVault As EdmVault5,
-                        ByVal _myPDMStandard As Standard,
+                        ByVal _myPDMStandard As myPDMStandard2013.Standard,
                         ByVal _stNameTask As String,
                         ByRef _GeneralOptions As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData))
 

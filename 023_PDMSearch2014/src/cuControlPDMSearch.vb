@@ -8,13 +8,13 @@ Public Class cuControlPDMSearch
 
     Private oConnection As New System.Data.OleDb.OleDbConnection
     Private edmVault As EdmVault5
-    Private pdmStandard As Standard
+    Private pdmStandard As myPDMStandard2013.Standard
 
 #End Region
 
 #Region "Initialisation du contrôle"
 
-    Public Sub loadData(ByVal _edmVault As EdmVault5, ByVal r_rtcmTaskConfigMng As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal _myEpdmStandard As Standard)
+    Public Sub loadData(ByVal _edmVault As EdmVault5, ByVal r_rtcmTaskConfigMng As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal _myEpdmStandard As myPDMStandard2013.Standard)
 
         'on charge les informations du coffre
         edmVault = _edmVault
@@ -251,7 +251,7 @@ Public Class cuControlPDMSearch
     ''' Copies the page into the configuration. Returns True only when every step succeeds,
     ''' including the SQL setup check when the tool is on.
     ''' </summary>
-    Public Function storeData(ByRef r_rtcmTaskConfigMng As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal myPDMStandard As Standard) As Boolean
+    Public Function storeData(ByRef r_rtcmTaskConfigMng As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal myPDMStandard As myPDMStandard2013.Standard) As Boolean
         Try
 #Region "Ajouter les Favoris "
 
@@ -279,6 +279,8 @@ Public Class cuControlPDMSearch
                 Rights = ListViewItem.Tag
                 Dim PDMSearch_AddPublicSearch As Boolean = IIf(Rights.swfcbAddPublicSearch = False, False, True)
                 Dim PDMSearch_Rights As New myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchGroupRights(PDMSearch_NameOfGroup, PDMSearch_SeePDMSearch, PDMSearch_SeePublicFavorites, PDMSearch_AddPublicSearch)
+                PDMSearch_Rights.GroupID = CType(edmVault, IEdmUserMgr5).GetUserGroup(PDMSearch_NameOfGroup).ID
+                PDMSearch_Rights.GroupID = CType(edmVault, IEdmUserMgr5).GetUserGroup(PDMSearch_NameOfGroup).ID
                 If r_rtcmTaskConfigMng.Configuration.PDMSearch_GroupRights Is Nothing Then
                     r_rtcmTaskConfigMng.Configuration.PDMSearch_GroupRights = New List(Of myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchGroupRights)
                 End If

@@ -25,7 +25,7 @@ Public Class swffCriteres
     Private blOptionWatchValue As Boolean
 
     Private oFormPDMSearch As swffPDMSearch
-    Private myPDMStandard As Standard
+    Private myPDMStandard As myPDMStandard2013.Standard
 
 
     ''' <summary>
@@ -34,7 +34,7 @@ Public Class swffCriteres
     ''' </summary>
     Public Sub New(ByVal _Vault As EPDM.Interop.epdm.IEdmVault5, ByRef _oConnection As OleDbConnection, ByVal _stConnectionString As String, _
                    ByVal _iIndex As Integer, ByVal _blModif As Boolean, ByVal _oFormPDMSearch As swffPDMSearch, _
-                    ByVal _myPDMStandard As Standard, ByVal _blOptionCase As Boolean, ByVal _blOptionWatchValue As Boolean)
+                    ByVal _myPDMStandard As myPDMStandard2013.Standard, ByVal _blOptionCase As Boolean, ByVal _blOptionWatchValue As Boolean)
 
         Me.InitializeComponent()
         Me.oFormPDMSearch = _oFormPDMSearch
@@ -51,7 +51,7 @@ Public Class swffCriteres
     ''' This constructor leaves the vault and connection unset. Only the SQL builders and
     ''' Diplay_Operators can work without them.
     ''' </summary>
-    Public Sub New(ByVal _myPDMStandard As Standard, ByVal _blOptionCase As Boolean, ByVal _blOptionWatchValue As Boolean)
+    Public Sub New(ByVal _myPDMStandard As myPDMStandard2013.Standard, ByVal _blOptionCase As Boolean, ByVal _blOptionWatchValue As Boolean)
 
         Me.InitializeComponent()
         Me.myPDMStandard = _myPDMStandard
@@ -120,7 +120,7 @@ Public Class swffCriteres
 
             ' The first item is the variable name, item 1 the operator text, item 2 the value and
             ' item 3 the all-versions flag.
-            For Each val In SearchLevelsChild.lstCriteres
+            For Each val As List(Of String) In SearchLevelsChild.lstCriteres
                 Dim nVar As EPDM.Interop.epdm.IEdmVariableMgr5
                 Dim oVar As EPDM.Interop.epdm.IEdmVariable5
 
@@ -142,7 +142,7 @@ Public Class swffCriteres
                 lstQuery.Add(stTempQuery)
             Next
 
-            For Each val In lstQuery
+            For Each val As String In lstQuery
                 Query += val
             Next
 
@@ -200,7 +200,7 @@ Public Class swffCriteres
             stPathQuery = stPathQuery.Replace("*", "%")
             lstQuery.Add("select DocumentID from Ax_DocumentsProjects where FullName like '" & stPathQuery)
 
-            For Each val In SearchLevelsChild.lstCriteres
+            For Each val As List(Of String) In SearchLevelsChild.lstCriteres
                 Dim nVar As EPDM.Interop.epdm.IEdmVariableMgr5
                 Dim oVar As EPDM.Interop.epdm.IEdmVariable5
 
@@ -218,7 +218,7 @@ Public Class swffCriteres
                 lstQuery.Add(stTempQuery)
             Next
 
-            For Each val In lstQuery
+            For Each val As String In lstQuery
                 Query += val
             Next
 

@@ -177,7 +177,7 @@ Partial Public Class swffPDMSearch
 
                 Me.swfpbProgress.Refresh()
                 For Each res As List(Of String) In lstQuery
-                    Dim stID As String = res.Item(2).Split(CChar(";")).Item(1)
+                    Dim stID As String = res.Item(2).Split(CChar(";"))(1)
                     If vault.GetFolderFromPath(vault.RootFolderPath + stID).HasRightsEx(1, 0) Then
                         Call DisplayResultTreeListView2(res, Nothing)
                         i = i + 1

@@ -7,7 +7,7 @@ Partial Public Class swffPDMSearch
     Inherits System.Windows.Forms.Form
 
 #Region "Classes"
-    Private Class clFoundValues
+    Partial Private Class clFoundValues
         Public ID As String
         Public clCrit As New TaskConfigData.clPDMSearchLevels
     End Class

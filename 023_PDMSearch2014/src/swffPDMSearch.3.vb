@@ -426,7 +426,7 @@ Partial Public Class swffPDMSearch
                                 lstRefValues = GetRefVariablesValues(lstResult, item.ID)
 
                                 lstCurentList = TreeListView1.mcListTreeView.Items.Add(file5.Name)
-                                lstCurentList.ForeColor = Drawing.Color.Blue
+                                lstCurentList.ForeColor = System.Drawing.Color.Blue
                                 lstCurentList.IndentCount = 1
                                 lstCurentList.Tag = cVault.RootFolderPath & clRef.sPath & file5.Name
                                 lstCurentList.ToolTipText = item.clCrit.stNiveau

@@ -1,6 +1,6 @@
 #Region "Imports directives"
 Imports myPDMStandard2013.myPDMTreeListView
-Imports ePDM = EPDM.Interop.epdm
+Imports EPDM.Interop.epdm
 Imports System.Runtime.InteropServices
 Imports myPDMStandard2013
 Imports System.IO
@@ -211,15 +211,15 @@ Partial Public Class swffPDMSearch
             ' -------------------------------
             ' Creates file elements for adding
             ' -------------------------------
-            Dim user As ePDM.IEdmUser5 = CType(cVault, ePDM.IEdmUserMgr5).GetLoggedInUser()
+            Dim user As IEdmUser5 = CType(cVault, IEdmUserMgr5).GetLoggedInUser()
 
             Dim lstFile As New List(Of TaskListDocPublication.FileList)
             For Each FileName As String In selectedFiles
-                Dim ppoRetParentFolder As ePDM.IEdmFolder5 = Nothing
+                Dim ppoRetParentFolder As IEdmFolder5 = Nothing
                 Dim ppoRetfil As EPDM.Interop.epdm.IEdmFile5 = cVault.GetFileFromPath(FileName, ppoRetParentFolder)
-                Dim LastFolder As ePDM.IEdmFolder5 = Nothing
+                Dim LastFolder As IEdmFolder5 = Nothing
                 '** Get last folder
-                Dim wfFolderPosition As ePDM.IEdmPos5 = ppoRetfil.GetFirstFolderPosition
+                Dim wfFolderPosition As IEdmPos5 = ppoRetfil.GetFirstFolderPosition
                 ' Walks every folder holding this file and keeps the last one returned. If the
                 ' position is null from the start, LastFolder stays Nothing and LastFolder.ID
                 ' below raises, so the Catch aborts the whole batch and no file is added.

@@ -210,10 +210,6 @@ Partial Public Class swffPDMSearch
 
 
 
-    Private Enum eSysCrit
-        Etat
-        Nom_du_fichier
-    End Enum
 
 
 #Region "Systeme de Construction Dynamique des valeurs possibles"

@@ -213,7 +213,7 @@ Partial Public Class swffPDMSearch
                 ' Public favourites are listed only when the user holds the SeePublic right. Every
                 ' other favourite is listed only when it belongs to the current UserID. Names are
                 ' added as they come, so two favourites with the same name show up as two entries.
-                For Each search In rcmConfigManagement.Configuration.PDMSearch_lstFavorite
+                For Each search As TaskConfigData.PDMSearchFavorite In rcmConfigManagement.Configuration.PDMSearch_lstFavorite
                     If search.SeachType = "Public" Then
                         'identifier si l'utiisateur à le droit de consulter les publications ajout Public à la liste
                         If blrightsPublic = True Then swftsbFavorites.Items.Add(search.NameSearch)

@@ -31,6 +31,11 @@ Public Class SWDocumentManager
         If oLogFile IsNot Nothing Then pLogFile = oLogFile
     End Sub
 
+    ''' <summary>The document manager the helpers share, as 022's reference scan asks for it.</summary>
+    Public Function GetDataManager() As SwDMApplication
+        Return swDataManager
+    End Function
+
     ''' <summary>
     ''' Only drops the references, as SolidWorks.Close does.
     ''' </summary>

@@ -73,6 +73,9 @@ Public Class TreeListView
     Enum e_ListType As Short
         Tree = 0
         List = 1
+        ' The flat result lists of 022 and 023.
+        swVaultResult = List
+        DocumentManagment = List
     End Enum
 
     Private oProgressBar As System.Windows.Forms.ProgressBar

@@ -1147,6 +1147,15 @@ Namespace myPDMtools
                 _blSeePublicFavorites = blSeePublicFavorites
                 _blAddPublicSearch = blAddPublicSearch
             End Sub
+
+            ''' <summary>The vault ID of the group NameOfGroup, set when the options are stored.</summary>
+            Public Property GroupID As Integer
+
+            Public ReadOnly Property ID As Integer
+                Get
+                    Return GroupID
+                End Get
+            End Property
         End Class
         Public PDMSearch_GroupRights As List(Of PDMSearchGroupRights)
 
