@@ -77,6 +77,9 @@ Public Class TreeListView
         Tree_ListView = Tree
         Details = List
         Standard = List
+        ' The flat result lists of 022 and 023.
+        swVaultResult = List
+        DocumentManagment = List
     End Enum
 
     Private oProgressBar As System.Windows.Forms.ProgressBar
