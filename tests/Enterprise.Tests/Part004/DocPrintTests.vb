@@ -118,5 +118,31 @@ Namespace Part004
             p.Settings.ReducePrinter = True
             Assert.Equal(frmDocPrintOptionSW.enFormatSize.A3, p.Engine.GetFormatSizeName(sheet("Sheet4")))
         End Sub
+
+        <Fact>
+        Public Sub Each_file_of_the_task_is_printed_by_its_kind_and_reported_in_its_group()
+            Dim p As New Print004()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim part = Part016.Vault016.AddFile(vault, "bracket.sldprt")
+            Dim text = Part016.Vault016.AddFile(vault, "notes.txt")
+            Dim std = Part016.Std016.Create()
+            Dim options As New myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData)
+            ' The task as 017 builds it; its start stops at 013's password check and the test goes on behind it.
+            Dim task As New PrintDoc(vault, New EPDM.Interop.epdm.EdmCmd, std, "", "", options, options)
+            Dim config As New DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)
+            GetType(PrintDoc).GetField("_getOptions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(task, config)
+            Dim printFile = GetType(PrintDoc).GetMethod("PrintFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim ok As New myPDMStandard2013.myPDMReport.MyReportGroup("", 0, "ok", Nothing)
+            Dim failed As New myPDMStandard2013.myPDMReport.MyReportGroup("", 1, "failed", Nothing)
+            Dim other As New myPDMStandard2013.myPDMReport.MyReportGroup("", 2, "other", Nothing)
+            Dim run = Function(f As myPDMStandard2013.Talsaro.ePDMCore.Library.ePDMFile) CBool(printFile.Invoke(task, {f, p.Engine, ok, failed, other}))
+            Assert.True(run(part))
+            Assert.True(run(text))
+            config.Configuration.blGenerateSW = False
+            Assert.False(run(part))
+            Assert.Equal(1, ok.GetItems.Count)
+            Assert.Equal(1, other.GetItems.Count)
+            Assert.Equal(1, failed.GetItems.Count)
+        End Sub
     End Class
 End Namespace

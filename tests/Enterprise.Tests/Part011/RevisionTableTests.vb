@@ -53,7 +53,7 @@ Namespace Part011
             Try
                 Return task.ApplyRevisionTable(Drawing, Root, 0, Nothing, comment)
             Finally
-                cad.Kill()
+                If Not cad.HasExited Then cad.Kill()
             End Try
         End Function
 
