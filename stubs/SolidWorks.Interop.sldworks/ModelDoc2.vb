@@ -504,10 +504,22 @@ Namespace SolidWorks.Interop.sldworks
         End Function
 
         ''' <summary>Prints the document; with a print file name, the pages go to that file as a
-        ''' PDF, else to the named printer, which the stand-in has none of.</summary>
+        ''' PDF, else that PDF goes to the system's print queue named Printer (lp), Copies times.</summary>
         Public Function PrintOut2(PageArray As Object, Copies As Integer, Collate As Boolean, Printer As String, PrintFileName As String) As Boolean
-            If String.IsNullOrEmpty(PrintFileName) Then Return True
-            Return SaveAs(PrintFileName, 0, 0, Nothing, 0, 0)
+            If Not String.IsNullOrEmpty(PrintFileName) Then Return SaveAs(PrintFileName, 0, 0, Nothing, 0, 0)
+            Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".pdf")
+            If Not SaveAs(pdf, 0, 0, Nothing, 0, 0) Then Return False
+            Try
+                Dim args = If(String.IsNullOrEmpty(Printer), "", "-d """ & Printer & """ ") & "-n " & Math.Max(1, Copies) & " """ & pdf & """"
+                Using lp = Process.Start(New ProcessStartInfo("lp", args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+                    lp.WaitForExit()
+                    Return lp.ExitCode = 0
+                End Using
+            Catch ex As Exception
+                Return False
+            Finally
+                IO.File.Delete(pdf)
+            End Try
         End Function
 
         ''' <summary>Saves the document under Name. A CAD document's extension writes the XML; .pdf
