@@ -654,12 +654,29 @@ Namespace myPDMtools
 	Public Enum Type_DynamiqueList
 		Texte
 		Base
+		' Names 007 uses: a text, Excel or CSV file; a database query.
+		Text = Texte
+		TextExcel = Texte
+		Macro_S = Texte
+		OleDB = Base
+		base_OleDB = Base
+		MacroOLE_DB = Base
+		_SQL = Base
 	End Enum
 
 	<System.Serializable()>
 	Public Enum Type_SearchMode
 		eDefaut
 		eStruct
+		' The names the search window of 023 uses: by folder path, or in a file's structure.
+		SearchPath = eDefaut
+		SearchFile = eStruct
+		ByPath = eDefaut
+		ByFile = eStruct
+		Path = eDefaut
+		File = eStruct
+		PATH_SEARCH = eDefaut
+		FILE_SEARCH = eStruct
 	End Enum
 
 	<System.Serializable()>
@@ -670,6 +687,10 @@ Namespace myPDMtools
 		' Names 021 uses: the "@" or first configuration, the configuration named in the options.
 		ActiveConfiguration = First
 		ConfigurationName = Specify
+		' Names 017 uses.
+		UseAllConfigurations = All
+		UseSpecificConfiguration = Specify
+		UseFirstConfiguration = First
 	End Enum
 
 	<System.Serializable()>
@@ -677,6 +698,12 @@ Namespace myPDMtools
 		OleDB
 		ODBC
 		Pilote_ODBC
+		' Names 007 uses: a connection string for OleDb or ODBC; a system DSN with user and password.
+		_OLEDB = OleDB
+		Database_Connexion = OleDB
+		File_DSN_ODBC = ODBC
+		PiloteODBC = Pilote_ODBC
+		Connection_System_DSN_ODBC = Pilote_ODBC
 	End Enum
 End Namespace
 
@@ -689,6 +716,8 @@ Namespace PDMReport
 	Public Enum enType
 		EXCEL
 		CSV
+		' The name the task run of 017 uses for an export through an Excel model.
+		ModelRep = EXCEL
 	End Enum
 
 	''' <summary>
@@ -699,5 +728,8 @@ Namespace PDMReport
 	Public Enum enHistoryMode
 		CRUSH
 		KEEP
+		' The names the report task page of 022 uses.
+		Overwrite = CRUSH
+		History = KEEP
 	End Enum
 End Namespace
