@@ -143,6 +143,7 @@ Partial Public Class GenerateDoc
                                 IncludeDocProperties:=True, IgnorePrintAreas:=TaskConfigMngDocPublication.Configuration.Excel_IgnoreZonePrint)
 
                             MultipleSheet = New GeneratedFile(stMultiplePdfFilPath)
+                            MultipleSheet.SuffixeName = stSeparator_MultiSheet & sheet.Name
                             lstGeneratedFile.Add(MultipleSheet)
                         Else
                             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg121") & sheet.Name)

@@ -103,6 +103,22 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub AWorkbookGivesOnePdfForEachVisibleSheet()
+            Dim xlsx = Path.Combine(Part016.Std016.NewFolder(), "book.xlsx")
+            Using pkg As New OfficeOpenXml.ExcelPackage(New FileInfo(xlsx))
+                pkg.Workbook.Worksheets.Add("Costs").Cells("A1").Value = 1
+                pkg.Workbook.Worksheets.Add("Hidden").Hidden = OfficeOpenXml.eWorkSheetHidden.Hidden
+                pkg.Workbook.Worksheets.Add("Prices").Cells("A1").Value = 2
+                pkg.Save()
+            End Using
+            Dim files = Pub005.ConvertAndList(xlsx, "book.pdf", Pub005.Options(Sub(c)
+                                                                                  c.blGenerateOffice = True
+                                                                                  c.PDF_MultipleSheets_Excel = eTaskGenerateMultiSheetMethodePDF.GeneratePDF_MultiSheet_MultipleFile
+                                                                              End Sub))
+            Assert.Equal({"book-Costs.PDF", "book-Prices.PDF"}, files)
+        End Sub
+
+        <Fact>
         Public Sub ASeparatorSheetKeptInTheVaultIsPrintedToPdf()
             Dim vault = Part016.Vault016.NewVault()
             Dim template = Pub005.AddFile(vault, Pub005.Docx("separator.docx"))
