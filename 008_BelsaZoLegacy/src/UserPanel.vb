@@ -34,6 +34,13 @@ Public Class UserPanel
         Title = AsTitle
         TitleOnly = BorderNoneTitle
         Line = SingleBorder
+        ' Names the forms of 022 and 023 use.
+        Gradient_B = BorderDefault
+        SizeHeight = BorderDefault
+        SizeAll = BorderDefault
+        dégradé = BorderDefault
+        Lowered2 = SingleBorder
+        Panel = BorderDefault
         ' Names the forms of 017 use.
         NoBorder = BorderNone
         No_Border = BorderNone
@@ -99,6 +106,21 @@ Public Class UserPanel
         PanelLine_Bar_Down = SingleBorder
         ThickPlate = BorderDefault
         Only3Side = SingleBorder
+        ' Names the forms of 007 and 018 use.
+        Aucun = BorderNone
+        RoundedRectangle = BorderDefault
+        RoundedDiagonals = BorderDefault
+        Style1 = BorderDefault
+        Bottom = SingleBorder
+        Bottom_Middle_and_Top = SingleBorder
+        Full = SingleBorder
+        inFull = SingleBorder
+        LeftRigth = SingleBorder
+        ' Names the option pages of 004 and 011 use.
+        Style2 = AsTitle
+        Style4 = SingleBorder
+        Tab = AsTitle
+        Only_Top = AsTitle
     End Enum
 
     Public Enum inColorStyle
@@ -106,6 +128,12 @@ Public Class UserPanel
         Classic = 0
         [Default] = Classic
         Standard = Classic
+        ' Names the forms of 022 and 023 use.
+        Control = Classic
+        BackWhite = Classic
+        ActiveCaption = Classic
+        GradientHorizontal = Classic
+        GradientColor = Classic
         ' Names the forms of 017 use.
         _0 = Classic
         BackColor = Classic
@@ -145,6 +173,13 @@ Public Class UserPanel
         BlueStyle = Classic
         Gradient2 = Classic
         DefaultColor = Classic
+        ' Names the forms of 007 and 018 use.
+        Degrade = Classic
+        Office2003 = Classic
+        Title1 = Classic
+        ' Names the option pages of 004 and 011 use.
+        Blue_Light = Classic
+        Simple = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
