@@ -6,7 +6,7 @@ Imports myPDMStandard2013
 ''' </summary>
 Public Class Files_Modeles
     Private oVault As IEdmVault8
-    Private myCADstandard As Standard
+    Private myCADstandard As myPDMStandard2013.Standard
     Private clTag As clDeclare.FilesTemplatesOptions
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
@@ -123,7 +123,7 @@ Public Class Files_Modeles
         AddTemplate(Nothing)
     End Sub
 
-    Public sub New(_Vault As IEdmVault8,_myCADstandard As Standard, _Tag As clDeclare.FilesTemplatesOptions)
+    Public sub New(_Vault As IEdmVault8,_myCADstandard As myPDMStandard2013.Standard, _Tag As clDeclare.FilesTemplatesOptions)
 
         ' Cet appel est requis par le concepteur.
         InitializeComponent()

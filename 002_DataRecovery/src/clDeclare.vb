@@ -34,6 +34,7 @@ Public Class clDeclare
         eAllConfig
         eDefinedConfig
         eFoundInSearch
+        eCurrent = eAllConfig
     End Enum
 
     <Serializable>
@@ -52,6 +53,7 @@ Public Class clDeclare
     Public Enum ExtractionType
         eFiles
         eFolders
+        eAllFiles = eFiles
     End Enum
 
     <Serializable>

@@ -7,7 +7,7 @@ Imports Microsoft.Office.Interop
 Public Class clExtract
     Private oVault As EPDM.Interop.epdm.IEdmVault11
     Private oForm As Talsaro.EPDM.DataRecovery.frmDataRecovery
-    Private myCADStandard As Standard
+    Private myCADStandard As myPDMStandard2013.Standard
     Private _ssSheetName As String
     Private stExcelFile As String
     Private _ssExcelTemplateFile As String
@@ -1209,7 +1209,7 @@ Public Class clExtract
     ''' lstFilesExtracted is required despite being Optional. The same list object the caller passed
     ''' receives every processed key, which is what a later resume checks against.
     ''' </summary>
-    Public Sub New(ByVal _myCADstandard As Standard, ByVal _oform As Talsaro.EPDM.DataRecovery.frmDataRecovery, ByVal _oVault As EPDM.Interop.epdm.IEdmVault11, ByVal v_iedmfFolderToProcess As EPDM.Interop.epdm.IEdmFolder6, ByVal v_ssExcelTemplateFile As String, ByVal v_ssExcelDestFile As String, ByVal v_ssSheetName As String, ByVal _Watch As Stopwatch, Optional ByRef _lstFilesExtracted As List(Of String) = Nothing, Optional ByVal _StopDefined As Boolean = False, Optional ByVal _TimeToStop As String = "", Optional ByRef _blStopedAction As Boolean = False, Optional ByVal _TimeToProcess As DataRecoveryConfigData.enTimeProcess = 0)
+    Public Sub New(ByVal _myCADstandard As myPDMStandard2013.Standard, ByVal _oform As Talsaro.EPDM.DataRecovery.frmDataRecovery, ByVal _oVault As EPDM.Interop.epdm.IEdmVault11, ByVal v_iedmfFolderToProcess As EPDM.Interop.epdm.IEdmFolder6, ByVal v_ssExcelTemplateFile As String, ByVal v_ssExcelDestFile As String, ByVal v_ssSheetName As String, ByVal _Watch As Stopwatch, Optional ByRef _lstFilesExtracted As List(Of String) = Nothing, Optional ByVal _StopDefined As Boolean = False, Optional ByVal _TimeToStop As String = "", Optional ByRef _blStopedAction As Boolean = False, Optional ByVal _TimeToProcess As DataRecoveryConfigData.enTimeProcess = 0)
         sLastInfo = ""
         myCADStandard = _myCADstandard
         oForm = _oform

@@ -8,7 +8,7 @@ Imports System.Collections.Generic
 Imports System.IO
 
 Public Class clImport
-    Private myCADstandard As Standard
+    Private myCADstandard As myPDMStandard2013.Standard
 
     Private _oForm As Global.DataRecovery.Talsaro.EPDM.DataRecovery.frmDataRecovery
 
@@ -292,7 +292,7 @@ Public Class clImport
             For Each stPairLine As clDeclare.stPairValues In loPropertiesFromWorkSheet 'For each file in Excel sheet
                 ' itemCurrent rises for every row, skipped ones included. With the free licence,
                 ' at most 51 rows are handled before the loop ends.
-                If Standard.IsFreeLicence And itemCurrent > 50 Then 'Free version: test
+                If myPDMStandard2013.Standard.IsFreeLicence And itemCurrent > 50 Then 'Free version: test
                     Exit Sub
                 End If
                 ' Together with the key, stCurentConfigToProcess forms the done-key "Key-config"
@@ -616,7 +616,7 @@ NoFound:
             TraverseFolder_ToProcessAttribut(r_iedmFolder, loPropertiesFromWorkSheet, lstPropertiesFromWorkSheetAll)
 
             For Each stPairLine As clDeclare.stPairValues In lstPropertiesFromWorkSheetAll 'For each file in Excel sheet
-                If Standard.IsFreeLicence AndAlso itemCurrent > 50 Then 'Free version: test
+                If myPDMStandard2013.Standard.IsFreeLicence AndAlso itemCurrent > 50 Then 'Free version: test
                     Exit Sub
                 End If
                 Dim stCurentConfigToProcess As String
@@ -2901,7 +2901,7 @@ Setting:
     ''' without a null check, so lstFilesUpdate, lstFilesRevision and lstFolders must be passed.
     ''' clSettings is not set here; it must be assigned before ExecuteFillcard.
     ''' </summary>
-    Public Sub New(ByVal v_myCADstandard As Standard,
+    Public Sub New(ByVal v_myCADstandard As myPDMStandard2013.Standard,
                     ByVal oform As Global.DataRecovery.Talsaro.EPDM.DataRecovery.frmDataRecovery,
                     ByVal v_iedmGlobalVault As IEdmVault8,
                     ByVal v_iedmfFolderToProcess As IEdmFolder6,

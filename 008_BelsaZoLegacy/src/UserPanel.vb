@@ -89,6 +89,10 @@ Public Class UserPanel
         ' Names the message task panel of 016 uses.
         Flat3 = SingleBorder
         Flat4 = SingleBorder
+        PanelWhithTitleAndEdge = AsTitle
+        eRectangle = SingleBorder
+        TopBottom = SingleBorder
+        _2007Style = BorderDefault
     End Enum
 
     Public Enum inColorStyle
@@ -128,6 +132,10 @@ Public Class UserPanel
         StyleStandard = Classic
         Flat = Classic
         Default1 = Classic
+        Title = Classic
+        eGradient = Classic
+        Office = Classic
+        _2007Style = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

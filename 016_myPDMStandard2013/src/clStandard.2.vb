@@ -27,6 +27,7 @@ Partial Public Class clStandard
         explorer = 6
         PDMAdmin = 7
         AutoCadLicense = 8
+        FARO = 9
         ' The name 002 uses.
         eExcel = Excel
     End Enum

@@ -41,11 +41,16 @@ Public Class DataRecoveryConfigData
     Public Enum enType
         Normal
         Defined
+        Time
     End Enum
     <Serializable>
     Public Enum enTimeProcess
         UntilHour
         WhileTime
+        ' The names 002 uses: a clock time, a duration, a clock time each day.
+        Diurne = UntilHour
+        Nocturne = WhileTime
+        Everyday = UntilHour
     End Enum
     Public lstClMenu As New List(Of clMenu)
     Public Sub New()

@@ -77,6 +77,7 @@ Public Class TreeListView
         Tree_ListView = Tree
         Details = List
         Standard = List
+        None = Tree
     End Enum
 
     Private oProgressBar As System.Windows.Forms.ProgressBar

@@ -47,7 +47,7 @@ Public Class ServiceDependencies
     Public Property ReportError As MyReportGroup
 
 
-    Private myCADstandard As Standard
+    Private myCADstandard As myPDMStandard2013.Standard
     Dim myCADSolidWorks As myPDMSolidWorks.SolidWorks
     Private g_swApp As SldWorks
 
@@ -71,7 +71,7 @@ Public Class ServiceDependencies
     '------------------------------------------------------
     ' Constructor and destructor
     '------------------------------------------------------
-    Public Sub New(_myCADstandard As Standard, _edmVault As IEdmVault8, _oFormDataRevovery As frmDataRecovery, SWversion As String)
+    Public Sub New(_myCADstandard As myPDMStandard2013.Standard, _edmVault As IEdmVault8, _oFormDataRevovery As frmDataRecovery, SWversion As String)
         myCADstandard = _myCADstandard
         myCADSolidWorks = New myPDMSolidWorks.SolidWorks("CLIENTX2014", Nothing, "")
         Dim intVersion As myPDMSolidWorks.Application.e_swVersion
@@ -490,7 +490,7 @@ suivant:
             Dim lIdx As Integer = 0
             For Each oFileAndParent As FileAndParent In commands
                 ' Watch licence limitation if necessary
-                If Standard.IsFreeLicence = True AndAlso lIdx > 50 Then Exit For
+                If myPDMStandard2013.Standard.IsFreeLicence = True AndAlso lIdx > 50 Then Exit For
                 AnalyseFileDependencies(oFileAndParent, commands, newCommand)
                 lIdx += 1
             Next
@@ -498,7 +498,7 @@ suivant:
 
             Do
                 ' Watch licence limitation if necessary
-                If Standard.IsFreeLicence = True AndAlso lIdx > 50 Then Exit Do
+                If myPDMStandard2013.Standard.IsFreeLicence = True AndAlso lIdx > 50 Then Exit Do
                 ' Init form
                 InitialiseForm(newCommand.Count + 1)
                 Dim processFile As New List(Of FileAndParent)

@@ -44,7 +44,7 @@ Partial Public Class frmDataRecovery
         ' references, before the existence check below. A failed fetch only warns.
         If oSettingsExtract.TemplateExcelExtract.ToLower.StartsWith(oVault.RootFolderPath.ToLower) Then
             Try
-                myCADstandard.mcPdm.GetCopyFileFromVault(oVault, oSettingsExtract.TemplateExcelExtract, 0, EdmGetFlag.EdmGet_Refs)
+                myCADstandard.mcPdm.GetCopyFileFromVault(CType(oVault, EdmVault5), oSettingsExtract.TemplateExcelExtract, 0, EdmGetFlag.EdmGet_Refs)
             Catch ex As Exception
                 MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("msg228", oSettingsExtract.TemplateExcelExtract, "", "", "", "", ""), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
@@ -151,7 +151,6 @@ Partial Public Class frmDataRecovery
 #End Region
 
 #Region "Properties"
-    Public Property ProcessStoped As Boolean
 
 #End Region
 

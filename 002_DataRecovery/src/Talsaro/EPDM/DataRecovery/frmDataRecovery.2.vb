@@ -6,7 +6,6 @@ Namespace Talsaro.EPDM.DataRecovery
 Partial Public Class frmDataRecovery
     Inherits System.Windows.Forms.Form
 
-    Public Property ProcessStoped As Boolean
 
     ''' <summary>Lors de la fermeture du rapport</summary>
     Private Sub frmDataRecovery_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -107,7 +106,7 @@ Partial Public Class frmDataRecovery
             Language = -1
             If Not String.IsNullOrEmpty(sLanguage) Then Language = Val(sLanguage)
 
-            myCADstandard = New Standard("FARO2014", 0, "")
+            myCADstandard = New myPDMStandard2013.Standard("FARO2014", 0, "")
 
             If Not String.IsNullOrEmpty(GetArgument(Args.PassWord)) Then
                 PassWordEPDM = myCADstandard.mcStandard.DecodingText(GetArgument(Args.PassWord), "OL")
@@ -163,12 +162,12 @@ Partial Public Class frmDataRecovery
 
             If rtOptions IsNot Nothing Then
                 Language = Val(rtOptions.Configuration.General_Language)
-                myCADstandard = New Standard("FARO2014", Language, "")
+                myCADstandard = New myPDMStandard2013.Standard("FARO2014", Language, "")
                 If rtOptions.Configuration.General_CreateLog = "1" Then
                     myCADstandard.CreateLogFile(stToolsName, rtOptions.Configuration.General_Pathlog, Val(rtOptions.Configuration.General_DayLogKeep))
                 End If
             Else
-                myCADstandard = New Standard("FARO2014", Language, "")
+                myCADstandard = New myPDMStandard2013.Standard("FARO2014", Language, "")
             End If
 
             Title1.mcLanguage = Language

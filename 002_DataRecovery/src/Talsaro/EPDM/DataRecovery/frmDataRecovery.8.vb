@@ -81,7 +81,7 @@ Partial Public Class frmDataRecovery
             End If
             Dim GroupGeneral As myPDMStandard2013.myPDMReport.MyReportGeneral = myPDMReport.AddGroupGeneral()
             GroupGeneral.addItem(myCADstandard.mcmyCAD.Traduction2("msg230", "", "", "", "", "", ""), "2025 SP1.1", "")
-            If Standard.IsFreeLicence = True Then
+            If myPDMStandard2013.Standard.IsFreeLicence = True Then
                 GroupGeneral.addItem(myCADstandard.mcmyCAD.Traduction2("msg230", "", "", "", "", "", ""), myCADstandard.mcmyCAD.Traduction2("msgfreeTrial", (50).ToString(), "", "", "", "", ""), "")
             End If
             If iChoiceindex = 4 Then

@@ -199,7 +199,7 @@ Namespace Talsaro.EPDM.DataRecovery
                             ' If registration fails or throws, oVault is cleared and the tab stays
                             ' at 0. The next click on Next has to connect again.
                             If myCADstandard.mcmyCAD.RegistrationsPDM("myPDMtools", "DataRecovery", stToolsVersion, oVault.Name, CType(oVault, IEdmVault11), clmyCAD.enmShowRegistration.ShowIfNotRegistered, False) Then
-                                If Standard.IsFreeLicence Then
+                                If myPDMStandard2013.Standard.IsFreeLicence Then
                                     MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("msgfreeTrial", (50).ToString(), "", "", "", "", ""), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 End If
                             Else
