@@ -1,0 +1,80 @@
+Imports System.IO
+Imports DataRecovery
+Imports EPDM.Interop.epdm
+Imports myPDMStandard2013.myPDMReport
+Imports Xunit
+
+Namespace Part002
+
+    ''' <summary>
+    ''' The import/export program's workers as its wizard starts them, from behind Standard's
+    ''' password check, on a new vault of the stand-in; the form itself hosts a WPF title and is
+    ''' not built here.
+    ''' </summary>
+    Friend Class Run002
+        Public ReadOnly Vault As EdmVault5 = Part016.Vault016.NewVault()
+        Public ReadOnly Std As myPDMStandard2013.Standard = Part016.Std016.Create()
+        Public ReadOnly Report As New MyReport("test", "DataRecovery", Nothing, "", 1)
+
+        Function NewCopy(ByVal settings As clSettingsCopy) As clCopy
+            Dim c As New clCopy(Std, Nothing, Vault, Stopwatch.StartNew(), settings.lstFilesCopied)
+            c.clSettings = settings
+            c.ReportOk = Report.AddGroup("ok")
+            c.ReportAlreadyExist = Report.AddGroup("exists")
+            c.ReportError = Report.AddGroup("error")
+            c.ReportFiler = Report.AddGroup("filtered")
+            c.ReportInfo = Report.AddGroup("info")
+            Return c
+        End Function
+
+        ''' <summary>A Windows folder with the given files, each holding its own name.</summary>
+        Shared Function Source(ParamArray names() As String) As String
+            Dim d = Path.Combine(Part016.Std016.NewFolder(), "Projects", "Drawings")
+            For Each n In names
+                Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(d, n)))
+                File.WriteAllText(Path.Combine(d, n), n)
+            Next
+            Return d
+        End Function
+    End Class
+
+    Public Class DataRecoveryTests
+
+        ' The run itself (clCopy.ExecuteCopy and the other workers) reaches the main form, whose WPF
+        ' title can't be loaded here: the copy is followed up to its list of folders to copy.
+        <Fact>
+        Public Sub AListedFolderGoesBelowItsPathFromTheStartFolderAndMissingLinesAreKept()
+            Dim r As New Run002()
+            Dim src = Run002.Source("a.txt", "Sub\c.txt")
+            Dim list = Path.Combine(Part016.Std016.NewFolder(), "list.txt")
+            File.WriteAllText(list, src & "\" & vbCrLf & vbCrLf & Path.Combine(src, "missing") & vbCrLf)
+            Dim settings As New clSettingsCopy With {.stxtFolderEPDM = r.Vault.RootFolderPath, .blRecurcive = True, .TypeCopy = clDeclare.CopyType.eFile,
+                .blAddFolderInPDM = True, .FolderStartToCopyInPDM = Path.GetDirectoryName(Path.GetDirectoryName(src)) & "/"}
+            Dim parent = CType(r.Vault.RootFolder, IEdmFolder5).AddFolder(0, "Projects")
+            Dim copy = r.NewCopy(settings)
+            Dim folders As New List(Of clDeclare.FolderEPDM)
+            Dim notFound As Boolean
+            Assert.True(copy.GetFoldersToCopy_TxtFile(list, folders, notFound))
+            Dim f = folders.Single()
+            Assert.Equal(parent.ID, f.cFolderEPDMParentID)
+            Assert.Equal(Path.Combine(src, "Sub"), f.cFolderChilds.Single().cFolderWindows)
+            Assert.True(notFound)
+            Assert.Equal({Path.Combine(src, "missing")}, settings.lstFolderOrFileNotFound)
+        End Sub
+
+        <Fact>
+        Public Sub AnUnattendedRunStopsAtItsDurationButNotBeforeItsClockTime()
+            Dim watch = Stopwatch.StartNew()
+            Assert.True(clShared.CheckCloseAuto("00:00", myPDMStandard2013.DataRecovery.DataRecoveryConfigData.enTimeProcess.Nocturne, watch))
+            Assert.False(clShared.CheckCloseAuto("23:59", myPDMStandard2013.DataRecovery.DataRecoveryConfigData.enTimeProcess.Nocturne, watch))
+            If Date.Now.Hour < 23 Then
+                Dim later = (Date.Now.Hour + 1).ToString("00") & ":00"
+                Assert.False(clShared.CheckCloseAuto(later, myPDMStandard2013.DataRecovery.DataRecoveryConfigData.enTimeProcess.Diurne, watch))
+            End If
+            ' A stop time that can't be read never stops the run.
+            Assert.False(clShared.CheckCloseAuto("", myPDMStandard2013.DataRecovery.DataRecoveryConfigData.enTimeProcess.Nocturne, watch))
+        End Sub
+
+    End Class
+
+End Namespace
