@@ -80,6 +80,7 @@ Public Class TreeListView
         ' The flat result lists of 022 and 023.
         swVaultResult = List
         DocumentManagment = List
+        None = Tree
     End Enum
 
     Private oProgressBar As System.Windows.Forms.ProgressBar
