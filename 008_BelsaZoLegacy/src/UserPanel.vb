@@ -89,6 +89,16 @@ Public Class UserPanel
         ' Names the message task panel of 016 uses.
         Flat3 = SingleBorder
         Flat4 = SingleBorder
+        ' Names the option dialogs of 005 use.
+        BasStyle = BorderDefault
+        RectRounded = BorderDefault
+        Trait = SingleBorder
+        DottedVertical = SingleBorder
+        DottedHorizontal = SingleBorder
+        SolidThickVertical = SingleBorder
+        PanelLine_Bar_Down = SingleBorder
+        ThickPlate = BorderDefault
+        Only3Side = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -128,6 +138,13 @@ Public Class UserPanel
         StyleStandard = Classic
         Flat = Classic
         Default1 = Classic
+        ' Names the option dialogs of 005 use.
+        inStandard = Classic
+        PrimaryColor = Classic
+        Blue = Classic
+        BlueStyle = Classic
+        Gradient2 = Classic
+        DefaultColor = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

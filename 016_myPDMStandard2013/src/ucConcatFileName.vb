@@ -69,6 +69,10 @@ Public Class ucConcatFileName
         ' Names the forms of 024 and 029 use.
         AllFile = VarFile
         NoChecked = FixValue
+        ' Names the option dialogs of 005 use.
+        zreather = FixValue
+        NotChecked = FixValue
+        Numérique = FixValue
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut
