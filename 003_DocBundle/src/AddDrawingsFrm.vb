@@ -12,10 +12,10 @@ Public Class AddDrawingsFrm
         Try
 
             'Traduction 
-            Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
+            _Shared.Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
             'Paramètres du formulaire
-            Standard.mcControl.GetFormState3(Me, False, "", "", "", "", False)
-            AddHandler FormClosed, Sub() Standard.mcControl.SaveFormState2(Me, False, "", "", "", "")
+            _Shared.Standard.mcControl.GetFormState3(Me, False, "", "", "", "", False)
+            AddHandler FormClosed, Sub() _Shared.Standard.mcControl.SaveFormState2(Me, False, "", "", "", "")
 
             'Chargement 
             StartPosition = FormStartPosition.CenterParent
@@ -27,7 +27,7 @@ Public Class AddDrawingsFrm
 
         Catch ex As Exception
             ' Errors are logged, not rethrown, so the form still opens.
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -44,7 +44,7 @@ Public Class AddDrawingsFrm
             RaiseEvent DocumentsAdded()
 
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
 
         End Try
     End Sub
@@ -53,7 +53,7 @@ Public Class AddDrawingsFrm
         Try
             Me.Close()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
 
         End Try
     End Sub
@@ -61,7 +61,7 @@ Public Class AddDrawingsFrm
     Private Sub swfbAddSection_Click(sender As Object, e As EventArgs) Handles swfbAddSection.Click
         Try
 
-            Dim SectionName As String = WindowsFormTools.GetWindowsFormTools.ShowPrompt(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg015", "", "", "", "", "", ""), "")
+            Dim SectionName As String = WindowsFormTools.GetWindowsFormTools.ShowPrompt(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg015", "", "", "", "", "", ""), "")
 
             ' An empty name adds no section.
             If (Not String.IsNullOrEmpty(SectionName)) Then
@@ -73,7 +73,7 @@ Public Class AddDrawingsFrm
             End If
 
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
 
         End Try
     End Sub

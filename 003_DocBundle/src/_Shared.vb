@@ -32,7 +32,7 @@ Public Class _Shared
 #Region "---- GLOBAL VAR ----"
 
     'SW
-    Private Shared _Standard As Standard
+    Private Shared _Standard As myPDMStandard2013.Standard
     Public Shared Property GeneralOptionmyPDMtools As myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMtools.TaskConfigData)
 
     'Log
@@ -119,13 +119,13 @@ Public Class _Shared
 #Region "---- Property ----"
 
     'SW
-    Public Shared Property Standard As Standard
+    Public Shared Property Standard As myPDMStandard2013.Standard
         Get
             'Init
             If _Standard Is Nothing Then
                 ' Built once from the Language value at first read. Later changes to Language,
                 ' NLS_PATH, LogPath or NumDay do not reach it unless Standard is replaced.
-                _Standard = New Standard(_Shared.RD_PASSWORD, Language)
+                _Standard = New myPDMStandard2013.Standard(_Shared.RD_PASSWORD, Language)
 
                 ' A missing translation file is skipped without error.
                 If System.IO.File.Exists(NLS_PATH) Then _Standard.mcmyCAD.LoadXmlFromPath(NLS_PATH)
@@ -135,7 +135,7 @@ Public Class _Shared
             End If
             Return _Standard
         End Get
-        Set(value As Standard)
+        Set(value As myPDMStandard2013.Standard)
             _Standard = value
         End Set
     End Property
@@ -163,11 +163,11 @@ Public Class _Shared
         End Set
     End Property
 
-    Private Shared _pdfMgr As PdfMgr
-    Public Shared ReadOnly Property PDF_mgr As PdfMgr
+    Private Shared _pdfMgr As Tools.Pdf.PdfMgr
+    Public Shared ReadOnly Property PDF_mgr As Tools.Pdf.PdfMgr
         Get
             ' Created on first use and never replaced, since the property has no setter.
-            If _pdfMgr Is Nothing Then _pdfMgr = New PdfMgr
+            If _pdfMgr Is Nothing Then _pdfMgr = New Tools.Pdf.PdfMgr
 
             Return _pdfMgr
         End Get

@@ -14,5 +14,13 @@ Public Class DocBundleException
         Me.Args = args
     End Sub
 
+    ''' <summary>
+    ''' Several values for the message: Args holds them as an array.
+    ''' </summary>
+    Public Sub New(ByVal code As DocBundleErrorCode, ByVal ParamArray args() As Object)
+        Me.Code = code
+        Me.Args = args
+    End Sub
+
 End Class
 End Namespace

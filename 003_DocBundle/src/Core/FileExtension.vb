@@ -87,5 +87,7 @@ Namespace Core
         VSSX
         VSTX
         UNKOWN
+        ' No conversion target: the document is taken as the merged PDF needs it.
+        NONE
     End Enum
 End Namespace

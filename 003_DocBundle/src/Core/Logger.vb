@@ -15,7 +15,7 @@ Public MustInherit Class Logger
     ''' before Log runs.
     ''' </summary>
     Protected Shared _IsTaskMode As Boolean
-    Protected Shared _Standard As Standard
+    Protected Shared _Standard As myPDMStandard2013.Standard
     Protected Shared _EdmVault As IEdmVault11
 
 #End Region

@@ -4,7 +4,7 @@ Imports System.Runtime.Serialization
 Imports DocBundle.Core
 Imports DocBundle.Core.Extension
 Imports DocBundle.Tools
-Imports DocBundle.Tools.Serialize
+Imports myPDMStandard2013.PDMMessage.Common.Data.Serializer
 Imports DocBundle.Tools.PDM
 Imports _Shared.Standard
 Imports System.IO
@@ -253,7 +253,7 @@ Public Class Context
             .Id = GetSectionId(),
             .BundleId = bundleId,
             .IsGenerated = True,
-            .Name = mcmyCAD.Traduction2("DocBundle.msg003", "", "", "", "", "", "")
+            .Name = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg003", "", "", "", "", "", "")
         }
         Data.Sections.Add(section)
         Return section
@@ -309,7 +309,7 @@ Public Class Context
                     }
             Data.Sections.Add(s)
         End If
-        s.Name = mcmyCAD.Traduction2("DocBundle.msg112", "", "", "", "", "", "")
+        s.Name = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg112", "", "", "", "", "", "")
         Dim nbAdvancedDocument As Integer = 0
         Dim document As Document = Nothing
         For Each adv In advSettings

@@ -31,12 +31,12 @@ Public Class AdvancedAddFrm
 
     Private Sub AdvancedAddFrm_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
-            Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
-            Standard.mcControl.GetFormState3(Me, False, "", "", "", "", True)
+            _Shared.Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
+            _Shared.Standard.mcControl.GetFormState3(Me, False, "", "", "", "", True)
 
             Me.TopMost = False
             ' State is saved on every close, including Cancel and the close done by Apply.
-            AddHandler Me.FormClosed, Sub() Standard.mcControl.SaveFormState2(Me, False, "", "", "", "")
+            AddHandler Me.FormClosed, Sub() _Shared.Standard.mcControl.SaveFormState2(Me, False, "", "", "", "")
             Me.StartPosition = FormStartPosition.CenterParent
 
 
@@ -46,7 +46,7 @@ Public Class AdvancedAddFrm
 
             Dim viewPresenter As New Presenter.AdvancedAddPresenter(Me)
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -54,13 +54,13 @@ Public Class AdvancedAddFrm
         Try
             Me.Close()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
     Private Sub SwfbDestinationFolder_Click(sender As Object, e As EventArgs) Handles swfbDestinationFolder.Click
         Try
-            Dim filter As Object = Extension.FileExtensionBuilder.Filter3(Standard.mcmyCAD.Traduction2("DocBundle.msg004", "", "", "", "", "", ""), True)
+            Dim filter As Object = Extension.FileExtensionBuilder.Filter3(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg004", "", "", "", "", "", ""), True)
             Dim FolderPath As String = ""
             Try
                 FolderPath = IO.Path.GetDirectoryName(PdmMgr.Instance.GetFilePath(EdmVault, EdmFileId, EdmFolderId))
@@ -75,7 +75,7 @@ Public Class AdvancedAddFrm
                 RaiseEvent AddAsmCmd(edmfiles)
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -83,7 +83,7 @@ Public Class AdvancedAddFrm
         Try
             EnableDisable()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -98,7 +98,7 @@ Public Class AdvancedAddFrm
         Try
             DeleteSelectedItems()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -106,7 +106,7 @@ Public Class AdvancedAddFrm
         Try
             ShowConditionForm(Nothing)
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -131,15 +131,15 @@ Public Class AdvancedAddFrm
 
     Private Sub swftsbHelp_Click(sender As Object, e As EventArgs) Handles swftsbHelp.Click
         Try
-            Standard.mcmyCAD.ShowHelp(sender.tag, "", Nothing)
+            _Shared.Standard.mcmyCAD.ShowHelp(sender.tag, "", Nothing)
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
     Private Sub swftsbAddFavorite_Click(sender As Object, e As EventArgs) Handles swftsbAddFavorite.Click
         Try
-            Dim favoriteName As String = WindowsFormTools.GetWindowsFormTools.ShowPrompt(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg005", "", "", "", "", "", ""), "")
+            Dim favoriteName As String = WindowsFormTools.GetWindowsFormTools.ShowPrompt(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg005", "", "", "", "", "", ""), "")
 
             ' An empty name saves nothing.
             If Not String.IsNullOrEmpty(favoriteName) Then
@@ -147,15 +147,15 @@ Public Class AdvancedAddFrm
                     RaiseEvent SaveFavoriteCmd(favoriteName, False, False)
                 Catch ex As DocBundleException When ex.Code = DocBundleErrorCode.FAVORITE_NAME_EXISTS
                     ' The name is taken: ask, and on OK raise again with overwrite True.
-                    If CType(Me.Invoke(Function() MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg052", favoriteName, "", "", "", "", ""), "DocBundle", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)), DialogResult) = DialogResult.OK Then
+                    If CType(Me.Invoke(Function() MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg052", favoriteName, "", "", "", "", ""), "DocBundle", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)), DialogResult) = DialogResult.OK Then
                         RaiseEvent SaveFavoriteCmd(favoriteName, True, False)
                     End If
                 Catch ex2 As DocBundleException When ex2.Code = DocBundleErrorCode.EmptyConditionList
-                    Me.Invoke(Function() MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg189", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Exclamation))
+                    Me.Invoke(Function() MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg189", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Exclamation))
                 End Try
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -188,7 +188,7 @@ Public Class AdvancedAddFrm
 
             RaiseEvent ApplyAdvancedAddSettingsCmd()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -231,7 +231,7 @@ Public Class AdvancedAddFrm
             RaiseEvent SectionAdded()
         Catch ex As DocBundleException When ex.Code = DocBundleErrorCode.PARAMS_EXIST
             Try
-                Select Case WindowsFormTools.GetWindowsFormTools.ShowPrompt(Standard.mcmyCAD.Traduction2("DocBundle.msg010", "", "", "", "", "", ""), Standard.mcmyCAD.Traduction2("DocBundle.msg011", "", "", "", "", "", ""), Standard.mcmyCAD.Traduction2("DocBundle.msg012", "", "", "", "", "", ""), Standard.mcmyCAD.Traduction2("DocBundle.msg013", "", "", "", "", "", ""), Standard.mcmyCAD.Traduction2("DocBundle.msg014", "", "", "", "", "", ""))
+                Select Case WindowsFormTools.GetWindowsFormTools.ShowPrompt(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg010", "", "", "", "", "", ""), _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg011", "", "", "", "", "", ""), _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg012", "", "", "", "", "", ""), _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg013", "", "", "", "", "", ""), _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg014", "", "", "", "", "", ""))
                     Case DialogResult.Yes
                         RaiseEvent OverWriteFavoriteCmd(False)
                         RaiseEvent SectionAdded()
@@ -240,10 +240,10 @@ Public Class AdvancedAddFrm
                         RaiseEvent SectionAdded()
                 End Select
             Catch ex2 As Exception
-                FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex2)
+                FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex2)
             End Try
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -254,7 +254,7 @@ Public Class AdvancedAddFrm
         Try
             ShowConditionEditForm()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -262,7 +262,7 @@ Public Class AdvancedAddFrm
         Try
             ShowConditionEditForm()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -277,11 +277,11 @@ Public Class AdvancedAddFrm
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         Try
             ' Nothing is asked or deleted when no favourite is shown in the combo.
-            If swftscbFavoritesStep.Text <> "" AndAlso Me.Invoke(Function() MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg074", swftscbFavoritesStep.Text, "", "", "", "", ""), "DocBundle", MessageBoxButtons.YesNo, MessageBoxIcon.Question)) = DialogResult.Yes Then
+            If swftscbFavoritesStep.Text <> "" AndAlso Me.Invoke(Function() MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg074", swftscbFavoritesStep.Text, "", "", "", "", ""), "DocBundle", MessageBoxButtons.YesNo, MessageBoxIcon.Question)) = DialogResult.Yes Then
                 RaiseEvent DeleteFavorite()
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -291,7 +291,7 @@ Public Class AdvancedAddFrm
                 DeleteSelectedItems()
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -314,7 +314,7 @@ Public Class AdvancedAddFrm
                 Me.Location = New Point(Me.Owner.Location.X + Me.Owner.Width / 2 - Me.Width / 2, Me.Owner.Location.Y + Me.Owner.Height / 2 - Me.Height / 2)
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -325,7 +325,7 @@ Public Class AdvancedAddFrm
             ' CheckedChanged is raised.
             Me.AddUsedInFiles = AddUsedInFiles
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -349,23 +349,23 @@ Public Class AdvancedAddFrm
             upFile.AllControlLocalize(False)
             RaiseEvent AnalyseModeChanged(Me, EventArgs.Empty)
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
     Private Sub swfbFolder_Click(sender As Object, e As EventArgs) Handles swfbFolder.Click
         Try
-            Dim select_folder = Standard.mcControl.OpenFolderDialog()
+            Dim select_folder = _Shared.Standard.mcControl.OpenFolderDialog()
 
             select_folder.InitialDirectory = EdmVault.RootFolder.LocalPath
-            select_folder.Title = Standard.mcmyCAD.Traduction2("DocBundle.msg111", "", "", "", "", "", "")
+            select_folder.Title = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg111", "", "", "", "", "", "")
 
             ' A cancelled dialog or an empty path raises nothing.
             If select_folder.ShowDialog(Handle) = DialogResult.OK AndAlso Not String.IsNullOrEmpty(select_folder.SelectedPath) Then
                 RaiseEvent FolderSelected(select_folder.SelectedPath)
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -388,11 +388,11 @@ Public Class AdvancedAddFrm
                 Try
                     RaiseEvent SaveFavoriteCmd(swftscbFavoritesStep.Text, True, False)
                 Catch ex2 As DocBundleException When ex2.Code = DocBundleErrorCode.EmptyConditionList
-                    Me.Invoke(Function() MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg189", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Exclamation))
+                    Me.Invoke(Function() MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg189", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Exclamation))
                 End Try
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -453,7 +453,7 @@ Public Class AdvancedAddFrm
                     ' the extensions when OnlyExtensions is set, else blank. The third column
                     ' stays blank for all-document-type conditions. The row's Tag holds its
                     ' Condition, which the edit and delete paths cast back.
-                    Dim item As New ListViewItem({section.GetName(context, False), If(condition.AllDocumentType, Standard.mcmyCAD.Traduction2("DocBundle.msg006", "", "", "", "", "", ""), If(condition.OnlyExtensions, condition.Extensions, "")), If(Not condition.AllDocumentType, GetPropertyCondition(condition), "")}, "Folder.png") With {.Tag = condition}
+                    Dim item As New ListViewItem({section.GetName(context, False), If(condition.AllDocumentType, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg006", "", "", "", "", "", ""), If(condition.OnlyExtensions, condition.Extensions, "")), If(Not condition.AllDocumentType, GetPropertyCondition(condition), "")}, "Folder.png") With {.Tag = condition}
 
                     swflvExportFormats.Items.Add(item)
                 Next

@@ -18,7 +18,7 @@ Public Class FormLogger
     ''' <param name="isTaskMode">Indicate whether action happens in a SolidWorks Workflow Task</param>
     ''' <param name="standard">Current recorded instance of Standard class</param>
     ''' <param name="edmVault">Current recorded instance of IEdmVault11 class</param>
-    Public Shared ReadOnly Property Instance(ByVal isTaskMode As Boolean, ByVal standard As Standard, ByVal edmVault As IEdmVault11) As FormLogger
+    Public Shared ReadOnly Property Instance(ByVal isTaskMode As Boolean, ByVal standard As myPDMStandard2013.Standard, ByVal edmVault As IEdmVault11) As FormLogger
         Get
             ' Rebuilds the instance whenever any argument differs from the stored state. The
             ' standard and vault are compared by reference, so a different but equal object still
@@ -33,7 +33,7 @@ Public Class FormLogger
     ''' <summary>
     ''' Private, so instances are only created through Instance.
     ''' </summary>
-    Private Sub New(ByVal isTaskMode As Boolean, ByVal standard As Standard, ByVal edmVault As IEdmVault11)
+    Private Sub New(ByVal isTaskMode As Boolean, ByVal standard As myPDMStandard2013.Standard, ByVal edmVault As IEdmVault11)
         _IsTaskMode = isTaskMode
         _Standard = standard
         _EdmVault = edmVault

@@ -179,7 +179,7 @@ Partial Public Class MainFrm
         treeNode.SelectedImageIndex = imageIndex
         Select Case imageIndex
             Case ImageIndex.PDF_GENERATION_IMPOSSIBLE, ImageIndex.OTHER_FORMAT_GENERATION_IMPOSSIBLE, ImageIndex.PDF_GENERATION_IMPOSSIBLE_ADV, ImageIndex.OTHER_FORMAT_GENERATION_IMPOSSIBLE_ADV
-                treeNode.ToolTipText = Standard.mcmyCAD.Traduction2("DocBundle.msg046", "", "", "", "", "", "")
+                treeNode.ToolTipText = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg046", "", "", "", "", "", "")
             Case Else
                 treeNode.ToolTipText = String.Empty
         End Select
@@ -245,22 +245,22 @@ Partial Public Class MainFrm
             ucTitle.mcShowHelp = True
             ucTitle.mcTitle = "DocBundle"
             ucTitle.mcVersion = "2025 SP1.1"
-            Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
-            Standard.mcmyCAD.TraductionsForm(ContextMenuStrip1, Me, Nothing)
+            _Shared.Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
+            _Shared.Standard.mcmyCAD.TraductionsForm(ContextMenuStrip1, Me, Nothing)
             ' This assumes Settings holds at least one entry.
             Text &= "-" & G_context.Data.Settings(0).BundleName
-            Standard.mcControl.GetFormState3(Me, False, "", "", "", "", False)
+            _Shared.Standard.mcControl.GetFormState3(Me, False, "", "", "", "", False)
             AddHandler FormClosed, AddressOf hk
             TreeView1.Nodes.Clear()
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
     Private Sub MainFrm_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         If reloadTranslate Then
-            Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
-            Standard.mcmyCAD.TraductionsForm(ContextMenuStrip1, Me, Nothing)
+            _Shared.Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
+            _Shared.Standard.mcmyCAD.TraductionsForm(ContextMenuStrip1, Me, Nothing)
             Me.Text += "-" & G_context.Data.Settings(0).BundleName
         End If
         ' ForceLoadContext is read only here, so it must be set before the form is first shown.
@@ -321,7 +321,7 @@ Partial Public Class MainFrm
             TreeView1.SelectedNode = Nothing
             AddSection()
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -329,7 +329,7 @@ Partial Public Class MainFrm
         Try
             ShowSectionSettingsFrm(False)
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -337,7 +337,7 @@ Partial Public Class MainFrm
         Try
             AddFiles()
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -345,7 +345,7 @@ Partial Public Class MainFrm
         Try
             ShowAdvancedAddForm()
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -353,7 +353,7 @@ Partial Public Class MainFrm
         Try
             AddParentReferences()
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -361,13 +361,13 @@ Partial Public Class MainFrm
         Try
             RaiseEvent NumberingChanged(ToolStripButton8.Checked)
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
     Private Sub swftsbAddFavorite_Click(sender As Object, e As EventArgs) Handles swftsbAddFavorite.Click
         Try
-            Dim name As String = WindowsFormTools.GetWindowsFormTools().ShowPrompt(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg005", "", "", "", "", "", ""), "")
+            Dim name As String = WindowsFormTools.GetWindowsFormTools().ShowPrompt(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg005", "", "", "", "", "", ""), "")
             If String.IsNullOrEmpty(name) Then
                 Return
             End If
@@ -377,7 +377,7 @@ Partial Public Class MainFrm
             If G_context.Data.Documents.Count > 0 Then
                 ' When documents exist, save is True only if the user answers No. With no
                 ' documents it is always True.
-                save = CType(Me.Invoke(Function() MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg108", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.YesNo, MessageBoxIcon.Question)), DialogResult) = DialogResult.No
+                save = CType(Me.Invoke(Function() MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg108", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.YesNo, MessageBoxIcon.Question)), DialogResult) = DialogResult.No
             Else
                 save = True
             End If
@@ -385,7 +385,7 @@ Partial Public Class MainFrm
             Try
                 RaiseEvent SaveFavoriteCmd(name, False, save)
             Catch ex As DocBundleException When ex.Code = DocBundleErrorCode.FAVORITE_NAME_EXISTS
-                If Me.Invoke(Function() MessageBox.Show(Standard.mcmyCAD.Traduction2("DocBundle.msg006", "", "", "", "", "", ""), Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Error)) = DialogResult.OK Then
+                If Me.Invoke(Function() MessageBox.Show(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg006", "", "", "", "", "", ""), Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Error)) = DialogResult.OK Then
                     RaiseEvent SaveFavoriteCmd(name, True, save)
                 End If
             Finally
@@ -393,7 +393,7 @@ Partial Public Class MainFrm
                 TreeView1.Select()
             End Try
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -403,7 +403,7 @@ Partial Public Class MainFrm
             If aThread IsNot Nothing Then aThread = Nothing
             RaiseEvent ShowSettingsFrmCmd()
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -411,7 +411,7 @@ Partial Public Class MainFrm
         Try
             SaveBundle()
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -440,7 +440,7 @@ Partial Public Class MainFrm
             aThread.SetApartmentState(ApartmentState.STA)
             aThread.Start()
         Catch ex As System.Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -466,11 +466,11 @@ Partial Public Class MainFrm
     ''' </summary>
     Private Sub CatchDocumentNotFoundException(ex As DocBundleException, ByRef ignoreNotFoundFiles As Boolean, ByRef ignoreNotPossibleConversion As Boolean, ByRef ignoreDeletedDocuments As Boolean)
         Dim lNames As List(Of String) = ex.Args
-        Dim message As String = Standard.mcmyCAD.Traduction2("DocBundle.msg043", "", "", "", "", "", "")
+        Dim message As String = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg043", "", "", "", "", "", "")
         For Each lnames_ In lNames
             message &= vbCr & lnames_
         Next
-        message &= vbCr & Standard.mcmyCAD.Traduction2("DocBundle.msg044", "", "", "", "", "", "")
+        message &= vbCr & _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg044", "", "", "", "", "", "")
 
         If CType(Me.Invoke(Function() MessageBox.Show(Me, message, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question)), DialogResult) = DialogResult.Yes Then
             ignoreNotFoundFiles = True
@@ -504,7 +504,7 @@ Partial Public Class MainFrm
                     ' the inner filters do not match falls through to the outer handlers.
                     RaiseEvent GenerateBundleCmd(ignoreNotFoundFiles, False, ignoreNotPossibleConversion, ignoreDeletedDocuments)
                 Catch ex1 As DocBundleException When ex1.Code = DocBundleErrorCode.NOT_POSSIBLE_GENERATION
-                    If CType(Me.Invoke(Function() MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg077", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.YesNo, MessageBoxIcon.Question)), DialogResult) = DialogResult.Yes Then
+                    If CType(Me.Invoke(Function() MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg077", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.YesNo, MessageBoxIcon.Question)), DialogResult) = DialogResult.Yes Then
                         Try
                             ignoreNotPossibleConversion = True
                             RaiseEvent GenerateBundleCmd(ignoreNotFoundFiles, False, ignoreNotPossibleConversion, ignoreDeletedDocuments)
@@ -516,22 +516,22 @@ Partial Public Class MainFrm
                     CatchDocumentNotFoundException(exDOcNotFound, ignoreNotFoundFiles, ignoreNotPossibleConversion, ignoreDeletedDocuments)
                 End Try
             Catch ex10 As DocBundleException When ex10.Code = DocBundleErrorCode.EMPTY_INTERCALAIRE_WORD
-                Me.Invoke(Sub() MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg151", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Error))
+                Me.Invoke(Sub() MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg151", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Error))
             Catch ex8 As DocBundleException When ex8.Code = DocBundleErrorCode.DIRECTORY_EXISTS
-                ConfirmDelete(Standard.mcmyCAD.Traduction2("DocBundle.msg058", ex8.Args, "", "", "", "", ""), ignoreNotFoundFiles, ignoreNotPossibleConversion, ignoreDeletedDocuments)
+                ConfirmDelete(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg058", ex8.Args, "", "", "", "", ""), ignoreNotFoundFiles, ignoreNotPossibleConversion, ignoreDeletedDocuments)
             Catch ex5 As DocBundleException When ex5.Code = DocBundleErrorCode.HTML_FILE_EXISTS
-                ConfirmDelete(Standard.mcmyCAD.Traduction2("DocBundle.msg061", ex5.Args, "", "", "", "", ""), ignoreNotFoundFiles, ignoreNotPossibleConversion, ignoreDeletedDocuments)
+                ConfirmDelete(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg061", ex5.Args, "", "", "", "", ""), ignoreNotFoundFiles, ignoreNotPossibleConversion, ignoreDeletedDocuments)
             Catch ex6 As DocBundleException When ex6.Code = DocBundleErrorCode.ZIP_FILE_EXISTS
-                ConfirmDelete(Standard.mcmyCAD.Traduction2("DocBundle.msg060", ex6.Args, "", "", "", "", ""), ignoreNotFoundFiles, ignoreNotPossibleConversion, ignoreDeletedDocuments)
+                ConfirmDelete(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg060", ex6.Args, "", "", "", "", ""), ignoreNotFoundFiles, ignoreNotPossibleConversion, ignoreDeletedDocuments)
             Catch ex7 As DocBundleException When ex7.Code = DocBundleErrorCode.PDF_BUNDLE_FILE_EXISTS
-                ConfirmDelete(Standard.mcmyCAD.Traduction2("DocBundle.msg061", ex7.Args, "", "", "", "", ""), ignoreNotFoundFiles, ignoreNotPossibleConversion, ignoreDeletedDocuments)
+                ConfirmDelete(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg061", ex7.Args, "", "", "", "", ""), ignoreNotFoundFiles, ignoreNotPossibleConversion, ignoreDeletedDocuments)
             End Try
 
             ' After a handled case, including a declined prompt, execution still reaches this
             ' point, so a report is always requested. When DocBundleGenerateError is set, the user
             ' chooses whether to generate the report with True.
             If DocBundleGenerateError Then
-                If CType(Me.Invoke(Function() MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg119", "", "", "", "", "", "") & System.Environment.NewLine & Standard.mcmyCAD.Traduction2("DocBundle.msg119-1", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.YesNo, MessageBoxIcon.Question)), DialogResult) = DialogResult.Yes Then
+                If CType(Me.Invoke(Function() MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg119", "", "", "", "", "", "") & System.Environment.NewLine & _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg119-1", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.YesNo, MessageBoxIcon.Question)), DialogResult) = DialogResult.Yes Then
                     RaiseEvent GenerateReport(True)
                 End If
             Else
@@ -542,9 +542,9 @@ Partial Public Class MainFrm
             ' COM and DocBundle exceptions are only logged, with no message box. This includes
             ' DocBundle codes not matched above, such as a second NOT_POSSIBLE_GENERATION.
             If (Not TypeOf (ex) Is System.Runtime.InteropServices.COMException) AndAlso (Not TypeOf (ex) Is DocBundleException) Then
-                Me.Invoke(Sub() MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg119", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Error))
+                Me.Invoke(Sub() MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg119", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Error))
             End If
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         Finally
             RemovePresenterHandlers()
             DisableFrmDuringGeneration(True)

@@ -15,7 +15,7 @@ Partial Public Class MainFrm
 
     Public Event AddSectionCmd As Action(Of String, Integer) Implements IMainView.AddSectionCmd
 
-    Public Property Bundle(context As Context) As Bundle
+    Public Property Bundle(context As Context) As Bundle Implements IMainView.Bundle
         Get
             ' The bundle comes from the Context held in the tree's Tag, not from the context
             ' argument. Only the first bundle is returned, so the Tag must hold a Context with at

@@ -70,59 +70,12 @@ Partial Public Class MainFrm
 #End Region
 
 #Region "Events"
-    ''' <summary>
-    ''' These events are the view's side of IMainView. Raising one that has no subscriber does
-    ''' nothing, so the form never needs to check for a listener.
-    ''' </summary>
-    Public Event AddDocumentCmd As Action(Of List(Of String), Integer) Implements View.IMainView.AddDocumentCmd
-    Public Event AddSectionCmd As Action(Of String, Integer) Implements View.IMainView.AddSectionCmd
-    Public Event NumberingChanged As Action(Of Boolean) Implements View.IMainView.NumberingChanged
-    Public Event ExpandCmd As Action(Of Core.Node, Boolean) Implements View.IMainView.ExpandCmd
-    ''' <summary>
-    ''' The signature comes from the DOnGenerateBundleCmd delegate declared in IMainView, not from a
-    ''' generic Action.
-    ''' </summary>
-    Public Event GenerateBundleCmd As View.IMainView.DOnGenerateBundleCmd Implements View.IMainView.GenerateBundleCmd
-    Public Event MoveCmd As Action(Of List(Of Core.Node), Core.Node, Boolean) Implements View.IMainView.MoveCmd
-    Public Event RemoveCmd As Action(Of List(Of Core.Node), Boolean, Boolean, Boolean) Implements View.IMainView.RemoveCmd
-    Public Event RenameCmd As Action(Of Core.Node, String) Implements View.IMainView.RenameCmd
-    Public Event SaveBundleCmd As Action Implements View.IMainView.SaveBundleCmd
-    Public Event GenerateReport As Action(Of Boolean) Implements View.IMainView.GenerateReport
-    Public Event ShowSettingsFrmCmd As Action Implements View.IMainView.ShowSettingsFrmCmd
     Private _EdmFolderId As Integer
     Private _EdmVault As EPDM.Interop.epdm.EdmVault5
     Private _EdmFileId As Integer
     Private _Id As Integer
-    Public Event Displayed As Action(Of Boolean) Implements View.IMainView.Displayed
-    Public Event AddParentReferencesCmd As Action(Of EPDM.Interop.epdm.EdmStrLst5, Integer) Implements View.IMainView.AddParentReferencesCmd
-    Public Event ApplyAdvancedAddSettingsCmd As Action(Of Integer) Implements View.IMainView.ApplyAdvancedAddSettingsCmd
-    Public Event SaveFavoriteCmd As Action(Of String, Boolean, Boolean) Implements View.IMainView.SaveFavoriteCmd
-    Public Event LoadFavoriteCmd As Action Implements View.IMainView.LoadFavoriteCmd
-    Public Event ShowHelpCmd As Action Implements View.IMainView.ShowHelpCmd
-    Public Event AddFavoriteCmd As Action Implements View.IMainView.AddFavoriteCmd
-    Public Event OverWriteFavoriteCmd As Action(Of Boolean) Implements View.IMainView.OverWriteFavoriteCmd
-    Public Event AddFilesCmd As Action(Of String(), Integer) Implements View.IMainView.AddFilesCmd
-    Public Event CloseCmd As Action Implements View.IMainView.CloseCmd
     Private _IsTaskMode As Boolean
-    Public Event DeleteFavorite As Action Implements View.IMainView.DeleteFavorite
-    Public Event RenameCvdFile As Action Implements View.IMainView.RenameCvdFile
     Private lastAddedSection As Core.Section
-    Public Event UpdateViewForSection As Action(Of Integer, Boolean) Implements View.IMainView.UpdateViewForSection
-    Public Event GoToCmd As Action(Of Integer) Implements View.IMainView.GoToCmd
-    Public Event UnlockCvdFileCmd As Action Implements View.IMainView.UnlockCvdFileCmd
-    ''' <summary>
-    ''' The delegate type is declared in IMainView. Its parameter list is defined there, and any
-    ''' handler has to match it.
-    ''' </summary>
-    Public Event SaveAdvancedAddSettingsCmd As View.IMainView.SaveAdvancedAddSettingsCmdEventHandler Implements View.IMainView.SaveAdvancedAddSettingsCmd
-    Public Event ApplyAllAdvancedAddCmd As Action(Of Boolean) Implements View.IMainView.ApplyAllAdvancedAddCmd
-    ''' <summary>
-    ''' The generic EventHandler(Of Boolean) hands handlers the sender plus the Boolean. A plain
-    ''' Boolean is accepted as the argument type here because the target framework does not require
-    ''' an EventArgs subclass.
-    ''' </summary>
-    Public Event SortSections As EventHandler(Of Boolean) Implements View.IMainView.SortSections
-    Public Event SortDocuments As EventHandler(Of Boolean) Implements View.IMainView.SortDocuments
 
 #End Region
 

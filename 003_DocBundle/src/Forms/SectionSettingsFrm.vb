@@ -51,8 +51,8 @@ Partial Public Class SectionSettingsFrm
 
             ' Runs before the title is set below, so the section title assigned afterwards is the
             ' one kept.
-            Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
-            Standard.mcControl.GetFormState3(Me, False, "", "", "", "", False)
+            _Shared.Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
+            _Shared.Standard.mcControl.GetFormState3(Me, False, "", "", "", "", False)
 
             ' Pairs with GetFormState3 above, so the state is written back whenever the form
             ' closes, by any button.
@@ -68,8 +68,8 @@ Partial Public Class SectionSettingsFrm
             oPresenterLoaderThread.Start()
 
 
-            Me.Text = Standard.mcmyCAD.Traduction2("DocBundle.msg051", SectionName, "", "", "", "", "")
-            Me.UserPanel8.Text = Standard.mcmyCAD.Traduction2("DocBundle.msg051", SectionName, "", "", "", "", "")
+            Me.Text = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg051", SectionName, "", "", "", "", "")
+            Me.UserPanel8.Text = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg051", SectionName, "", "", "", "", "")
 
             'Qd on crée une section de groupe manuellement, il ne faut pas qu'il y ait le regroupement auto
             Me.AutoGrouping = False
@@ -81,17 +81,17 @@ Partial Public Class SectionSettingsFrm
             ' unsynced.
             AutoGroupingCheckBox_CheckedChanged(Me, EventArgs.Empty)
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
 
     End Sub
 
     Private Sub LoadAllConcatFileNameControls()
-        UcConcatFileName2.loadData(EdmVault, Standard.iLanguage)
-        UcConcatFileName3.loadData(EdmVault, Standard.iLanguage)
-        UcConcatFileName5.loadData(EdmVault, Standard.iLanguage)
-        UcConcatFileName1.loadData(EdmVault, Standard.iLanguage)
-        GroupingAttributeUcConcatFileName.loadData(EdmVault, Standard.iLanguage)
+        UcConcatFileName2.loadData(EdmVault, _Shared.Standard.iLanguage)
+        UcConcatFileName3.loadData(EdmVault, _Shared.Standard.iLanguage)
+        UcConcatFileName5.loadData(EdmVault, _Shared.Standard.iLanguage)
+        UcConcatFileName1.loadData(EdmVault, _Shared.Standard.iLanguage)
+        GroupingAttributeUcConcatFileName.loadData(EdmVault, _Shared.Standard.iLanguage)
     End Sub
 
     Private Sub swfbCancel_Click(sender As Object, e As EventArgs) Handles swfbCancel.Click
@@ -111,7 +111,7 @@ Partial Public Class SectionSettingsFrm
             End If
             Me.Close()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
 
     End Sub
@@ -131,7 +131,7 @@ Partial Public Class SectionSettingsFrm
             RadioButton1.Checked = Not bValue
             VisibleInVisible()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         Finally
             _InterExecution = False
         End Try
@@ -146,7 +146,7 @@ Partial Public Class SectionSettingsFrm
             RadioButton1.Checked = Not bValue
             VisibleInVisible()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         Finally
             _InterExecution = False
         End Try
@@ -161,7 +161,7 @@ Partial Public Class SectionSettingsFrm
             RadioButton3.Checked = Not bValue
             VisibleInVisible()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         Finally
             _InterExecution = False
         End Try
@@ -197,7 +197,7 @@ Partial Public Class SectionSettingsFrm
             Try
                 RaiseEvent ValidateCmd()
             Catch ex As DocBundleException When ex.Code = DocBundleErrorCode.CannotAutoGroupingSectionWithSubFolders
-                MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg147", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg147", "", "", "", "", "", ""), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return
             End Try
 
@@ -206,7 +206,7 @@ Partial Public Class SectionSettingsFrm
             ' Raised only after ValidateCmd succeeded, and after the form is closed.
             RaiseEvent ValidateCmdEnded()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -221,7 +221,7 @@ Partial Public Class SectionSettingsFrm
             ' format is picked again.
             EnableSaving(ComboBox1.SelectedIndex >= 0)
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -234,7 +234,7 @@ Partial Public Class SectionSettingsFrm
         End If
     End Sub
     Private Sub SaveFormState(sender As Object, e As FormClosedEventArgs)
-        Standard.mcControl.SaveFormState2(Me, False, "", "", "", "")
+        _Shared.Standard.mcControl.SaveFormState2(Me, False, "", "", "", "")
     End Sub
 
     Public Sub New()

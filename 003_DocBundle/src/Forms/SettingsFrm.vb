@@ -72,7 +72,7 @@ Public Class SettingsFrm
             NoSave = False
             'If file is not locked
             If (EdmFileId > 0 AndAlso Not settignsSvc.IsFileLocked(EdmFileId, EdmVault)) Then
-                Dim Res = Invoke(New Func(Of DialogResult)(Function() MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg041"), "DocBundle", MessageBoxButtons.YesNo, MessageBoxIcon.Question)))
+                Dim Res = Invoke(New Func(Of DialogResult)(Function() MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg041"), "DocBundle", MessageBoxButtons.YesNo, MessageBoxIcon.Question)))
                 If Res = DialogResult.Yes Then
                     settignsSvc.LockFile(EdmFileId, EdmFolderId, EdmVault)
                 Else
@@ -81,12 +81,12 @@ Public Class SettingsFrm
             End If
 
             ComboBoxLanguage.Items.Clear()
-            ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("DocBundle.language"))
-            ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("FR"))
-            ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("EN"))
-            ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("DE"))
-            ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("CN"))
-            ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("PL"))
+            ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("DocBundle.language"))
+            ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("FR"))
+            ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("EN"))
+            ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("DE"))
+            ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("CN"))
+            ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("PL"))
 
             'Load metadata
             LoadPdmData()
@@ -99,17 +99,17 @@ Public Class SettingsFrm
                 ShowMainFrm(True, False, ChangeLanguage)
             End If
             If ComboBoxLanguage.SelectedIndex = 0 Then
-                Standard = Nothing
-                Standard.mcmyCAD.TraductionsForm(Me, Me)
-                swfbSetting.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
+                _Shared.Standard = Nothing
+                _Shared.Standard.mcmyCAD.TraductionsForm(Me, Me)
+                swfbSetting.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
 
             End If
 
             LoadPdmData()
             'Language translation
-            Standard.iLanguage = _Shared.Language
+            _Shared.Standard.iLanguage = _Shared.Language
 
-            Standard.mcmyCAD.TraductionsForm(Me, Me)
+            _Shared.Standard.mcmyCAD.TraductionsForm(Me, Me)
 
             AddHandler Me.FormClosed, Sub()
                                       End Sub
@@ -129,7 +129,7 @@ Public Class SettingsFrm
                 UserPanel1.Enabled = False
             End If
 
-            swfbSetting.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
+            swfbSetting.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
 
             ' Set last, so ComboBoxLanguage_SelectedIndexChanged ignores index changes made during
             ' loading.
@@ -137,7 +137,7 @@ Public Class SettingsFrm
         Catch ex As Exception
             ' Any failure during loading, including a bad command line, is logged and the form is
             ' then closed.
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
             InvokeClose()
         End Try
     End Sub
@@ -238,14 +238,14 @@ Public Class SettingsFrm
             If (Me.Visible = True) Then
 
                 If RadioButton1.Checked Then
-                    infoLiasse.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.infoLiassePDF.Text")
+                    infoLiasse.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.infoLiassePDF.Text")
                 Else
-                    infoLiasse.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.infoLiasseFolder.Text")
+                    infoLiasse.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.infoLiasseFolder.Text")
                 End If
 
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
 
         End Try
     End Sub
@@ -269,7 +269,7 @@ Public Class SettingsFrm
                         Dim EdmFile As EPDM.Interop.epdm.IEdmFile5 = EdmVault.GetFileFromPath(System.IO.Path.Combine(ofolder.LocalPath, BundleName & ".mptdb"), Nothing)
 
                         If EdmFile IsNot Nothing Then
-                            MessageBox.Show(Me, Standard.mcmyCAD.Traduction2("DocBundle.msg174", BundleName & ".mptdb", ofolder.LocalPath), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            MessageBox.Show(Me, _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg174", BundleName & ".mptdb", ofolder.LocalPath), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             TextBox1.SelectAll()
                             TextBox1.Focus()
                             Exit Sub
@@ -279,22 +279,22 @@ Public Class SettingsFrm
                     swftDocBundle.SelectedIndex = 1
                     ' The "swfbSetting1" caption is shown while another step follows, the
                     ' "swfbSetting" caption on the last step.
-                    swfbSetting.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
+                    swfbSetting.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
                     swfbPrevious.Enabled = True
                     ' Called with Nothing to refresh infoLiasse now that the form is visible.
                     RadioButton1_CheckedChanged(Nothing, Nothing)
                 Case 1
                     swftDocBundle.SelectedIndex = 2
-                    swfbSetting.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting.Text")
+                    swfbSetting.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting.Text")
                     ' Option captions differ between a single PDF bundle and a folder bundle.
                     If RadioButton1.Checked Then
-                        swfcbAddIntercalaire.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.swfcbAddIntercalaire.Text")
-                        DoubleFilesMgmntCheckBox.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.DoubleFilesMgmntCheckBox.Text")
-                        CheckBox5.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.CheckBox5.Text")
+                        swfcbAddIntercalaire.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.swfcbAddIntercalaire.Text")
+                        DoubleFilesMgmntCheckBox.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.DoubleFilesMgmntCheckBox.Text")
+                        CheckBox5.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.CheckBox5.Text")
                     Else
-                        swfcbAddIntercalaire.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.swfcbAddIntercalairePDF.Text")
-                        DoubleFilesMgmntCheckBox.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.DoubleFilesMgmntCheckBoxPDF.Text")
-                        CheckBox5.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.CheckBox5PDF.Text")
+                        swfcbAddIntercalaire.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.swfcbAddIntercalairePDF.Text")
+                        DoubleFilesMgmntCheckBox.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.DoubleFilesMgmntCheckBoxPDF.Text")
+                        CheckBox5.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.CheckBox5PDF.Text")
                     End If
                     swfbPrevious.Enabled = True
                     EnablePdfBundleType()
@@ -311,7 +311,7 @@ Public Class SettingsFrm
                     AddHandler Me.FormClosed, Sub() RaiseEvent JustCreatedBundleClosing()
             End Select
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
             Me.Enabled = True
 
         End Try
@@ -330,7 +330,7 @@ Public Class SettingsFrm
 
             Case 2
                 swftDocBundle.SelectedIndex = 1
-                swfbSetting.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
+                swfbSetting.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
 
         End Select
     End Sub
@@ -354,7 +354,7 @@ Public Class SettingsFrm
                 Close()
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
 
         End Try
 
@@ -364,7 +364,7 @@ Public Class SettingsFrm
         Try
             EnableTxtWaterMark()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
 
         End Try
 
@@ -374,7 +374,7 @@ Public Class SettingsFrm
         Try
             EnableTxtWaterMark()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
@@ -383,7 +383,7 @@ Public Class SettingsFrm
         Try
             EnableFlyLeaf()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
 
     End Sub
@@ -392,14 +392,14 @@ Public Class SettingsFrm
         Try
             EnableWaterMark()
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
     Private Sub flyleafBtn_Click(sender As Object, e As EventArgs) Handles flyleafBtn.Click
 
         Try
-            Dim filter = FileExtensionBuilder.Filter1(Standard.mcmyCAD.Traduction2("DocBundle.msg018"), Standard.mcmyCAD.Traduction2("DocBundle.msg019"), Standard.mcmyCAD.Traduction2("DocBundle.msg020"), Standard.mcmyCAD.Traduction2("DocBundle.msg021"), False, False)
+            Dim filter = FileExtensionBuilder.Filter1(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg018"), _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg019"), _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg020"), _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg021"), False, False)
             Dim strPath As String = ""
             If EdmFileId > 0 Then
                 strPath = Path.GetDirectoryName(PdmMgr.Instance.GetFilePath(EdmVault, EdmFileId, EdmFolderId))
@@ -410,7 +410,7 @@ Public Class SettingsFrm
                 RaiseEvent AddFlyLeafCmd(lst)
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
 
 
@@ -418,7 +418,7 @@ Public Class SettingsFrm
 
     Private Sub imageWaterMarkBtn_Click(sender As Object, e As EventArgs) Handles imageWaterMarkBtn.Click
         Try
-            Dim filter As String = FileExtensionBuilder.Filter2(Standard.mcmyCAD.Traduction2("DocBundle.msg022"), False)
+            Dim filter As String = FileExtensionBuilder.Filter2(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg022"), False)
             Dim strPath As String = ""
             If EdmFileId > 0 Then
                 strPath = Path.GetDirectoryName(PdmMgr.Instance.GetFilePath(EdmVault, EdmFileId, EdmFolderId))
@@ -429,7 +429,7 @@ Public Class SettingsFrm
                 RaiseEvent AddWaterMarkImageCmd(lst)
             End If
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
 
 
@@ -518,8 +518,8 @@ Public Class SettingsFrm
 
     Private Sub LoadPdmData()
 
-        UcConcatFileName1.loadData(EdmVault, Standard.iLanguage)
-        UcConcatFileName2.loadData(EdmVault, Standard.iLanguage)
+        UcConcatFileName1.loadData(EdmVault, _Shared.Standard.iLanguage)
+        UcConcatFileName2.loadData(EdmVault, _Shared.Standard.iLanguage)
     End Sub
 
 
@@ -615,9 +615,9 @@ Public Class SettingsFrm
             End If
             swftDocBundle.SelectedIndex = 0
             swfbPrevious.Enabled = False
-            swfbSetting.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
+            swfbSetting.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
 
         End Try
     End Sub
@@ -626,16 +626,16 @@ Public Class SettingsFrm
         Try
             swfcbAddReference.Enabled = RadioButton1.Checked OrElse Zip
         Catch ex As Exception
-            FormLogger.Instance(IsTaskMode, Standard, EdmVault).Log(Me, ex)
+            FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
         End Try
     End Sub
 
     Private Sub SwfbGenerateLocation_Click(sender As Object, e As EventArgs) Handles SwfbGenerateLocation.Click
 
-        Dim myFolderSelectDialog As FolderSelectDialog = Standard.mcControl.OpenFolderDialog()
+        Dim myFolderSelectDialog As FolderSelectDialog = _Shared.Standard.mcControl.OpenFolderDialog()
 
         myFolderSelectDialog.InitialDirectory = EdmVault.RootFolder.LocalPath
-        myFolderSelectDialog.Title = Standard.mcmyCAD.Traduction2("DocBundle.msg111")
+        myFolderSelectDialog.Title = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg111")
 
         Dim lecture As DialogResult = myFolderSelectDialog.ShowDialog(Me.Handle)
 
@@ -837,11 +837,11 @@ Public Class SettingsFrm
 
             ' Standard is set to Nothing and read again at once; the calls below depend on it
             ' giving an instance for the language just set.
-            Standard = Nothing
-            Standard.mcmyCAD.TraductionsForm(Me, Me)
+            _Shared.Standard = Nothing
+            _Shared.Standard.mcmyCAD.TraductionsForm(Me, Me)
             LoadPdmData()
 
-            swfbSetting.Text = Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
+            swfbSetting.Text = _Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.swfbSetting1.Text")
 
 
             ' ChangeLanguage is later passed to ShowMainFrm as reloadTranslate, so MainFrm is told
@@ -1012,20 +1012,20 @@ Public Class SettingsFrm
 
     Public Sub ShowDocPublicationOptions() Implements ISettingsView.ShowDocPublicationOptions
         Dim frm As FormAction = New FormAction()
-        Standard.mcmyCAD.TraductionsForm(frm, frm)
+        _Shared.Standard.mcmyCAD.TraductionsForm(frm, frm)
 
-        frm.ucDocPublicationOptions.LoadData(Me.DocPublicationOptions, Me.EdmVault, Standard, "DocPublication", GeneralOptionmyPDMtools.Configuration.General_VersionSWUsed)
+        frm.ucDocPublicationOptions.LoadData(Me.DocPublicationOptions, Me.EdmVault, _Shared.Standard, "DocPublication", GeneralOptionmyPDMtools.Configuration.General_VersionSWUsed)
         frm.ucDocPublicationOptions.Visible = True
         frm.ucDocPublicationOptions.DocBundle = True
         frm.ucDocPublicationOptions.Tag = ""
 
-        Standard.mcmyCAD.TraductionsForm(frm.ucDocPublicationOptions, frm.ucDocPublicationOptions)
+        _Shared.Standard.mcmyCAD.TraductionsForm(frm.ucDocPublicationOptions, frm.ucDocPublicationOptions)
 
         frm.UserControlTitle1.mcTitle = "DocPublication"
         frm.UserControlTitle1.blShowVersion = False
         frm.UserControlTitle1.mcVersion = "2025 SP1.1"
         frm.UserControlTitle1.blShowHelp = True
-        frm.UserControlTitle1.mcLanguage = Standard.iLanguage
+        frm.UserControlTitle1.mcLanguage = _Shared.Standard.iLanguage
         ' New options are stored and CashOfConversions cleared only on OK; a cancelled dialog
         ' leaves both untouched.
         If frm.ShowDialog() = DialogResult.OK Then
@@ -1114,18 +1114,18 @@ Public Class SettingsFrm
                 ComboBoxLanguage.SelectedIndex = value
                 If value > 0 Then
                     _Shared.Language = value - 1
-                    Standard = Nothing
+                    _Shared.Standard = Nothing
 
                     ' Items.Clear drops the selection, so the list is rebuilt with names in the
                     ' new language and the index is set again. A value of 0 keeps the current list
                     ' and _Shared.Language.
                     ComboBoxLanguage.Items.Clear()
-                    ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("DocBundle.language"))
-                    ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("FR"))
-                    ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("EN"))
-                    ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("DE"))
-                    ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("CN"))
-                    ComboBoxLanguage.Items.Add(Standard.mcmyCAD.Traduction("PL"))
+                    ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("DocBundle.language"))
+                    ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("FR"))
+                    ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("EN"))
+                    ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("DE"))
+                    ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("CN"))
+                    ComboBoxLanguage.Items.Add(_Shared.Standard.mcmyCAD.Traduction("PL"))
                     ComboBoxLanguage.SelectedIndex = value
                 End If
             End If

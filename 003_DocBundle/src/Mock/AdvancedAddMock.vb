@@ -89,7 +89,7 @@ Public Class AdvancedAddMock
     Public Property RefFolderId As Integer Implements View.IAdvancedAddView.RefFolderId
 
     Private _conditions As List(Of Condition)
-    Public Property Conditions(context As Context) As List(Of Condition)
+    Public Property Conditions(context As Context) As List(Of Condition) Implements View.IAdvancedAddView.Conditions
         Get
             Return _conditions
         End Get
@@ -118,7 +118,7 @@ Public Class AdvancedAddMock
 
     Public Event SectionAdded As Action Implements View.IAdvancedAddView.SectionAdded
 
-    Public Event DeleteFavoriteCmd As Action
+    Public Event DeleteFavoriteCmd As Action Implements View.IAdvancedAddView.DeleteFavoriteCmd
 
     Public Property CanExecuteVaidateCmd As Boolean Implements View.IAdvancedAddView.CanExecuteVaidateCmd
 
@@ -153,7 +153,7 @@ Public Class AdvancedAddMock
     Public Property DrawSameReferencedConfiguration As Boolean Implements View.IAdvancedAddView.DrawSameReferencedConfiguration
 
     Private _IsAllSectionConditionIsTrue As Boolean
-    Public Property ISAllSectionConditionIsTrue As Boolean
+    Public Property ISAllSectionConditionIsTrue As Boolean Implements View.IAdvancedAddView.ISAllSectionConditionIsTrue
         Get
             Return _IsAllSectionConditionIsTrue
         End Get

@@ -67,7 +67,7 @@ Public Class MainMock
     ''' The context argument is ignored. Every context reads and writes the same single bundle
     ''' field. This property is not part of IMainView.
     ''' </summary>
-    Public Property Bundle(ByVal context As Data.Context) As Core.Bundle
+    Public Property Bundle(ByVal context As Data.Context) As Core.Bundle Implements View.IMainView.Bundle
         Get
             Return _bundle
         End Get

@@ -290,22 +290,22 @@ Namespace Presenter
             ' Deletions are reported before additions, and updates come last. Sorting runs only
             ' after the view has been told about every change.
             If deletedDocumentIds IsNot Nothing Then
-                _View.DocumentsDeleted(deletedDocumentIds, _Service.Context)
+                _View.DocumentsDeleted(deletedDocumentIds, _Service.Context, True)
             End If
             If deletedSectionIds IsNot Nothing Then
-                _View.SectionsDeleted(deletedSectionIds, _Service.Context)
+                _View.SectionsDeleted(deletedSectionIds, _Service.Context, True)
             End If
             If addedSections IsNot Nothing Then
-                _View.SectionsAdded(addedSections, _Service.Context)
+                _View.SectionsAdded(addedSections, _Service.Context, True)
             End If
             If addedDocuments IsNot Nothing Then
-                _View.DocumentsAdded(addedDocuments, _Service.Context)
+                _View.DocumentsAdded(addedDocuments, _Service.Context, True)
             End If
             If updatedSectionIds IsNot Nothing Then
-                _View.SectionsUpdated(updatedSectionIds, _Service.Context)
+                _View.SectionsUpdated(updatedSectionIds, _Service.Context, True)
             End If
             If updatedDocumentIds IsNot Nothing Then
-                _View.DocumentsUpdated(updatedDocumentIds, _Service.Context)
+                _View.DocumentsUpdated(updatedDocumentIds, _Service.Context, True)
             End If
             If sortDocuments Then
                 _Service.SortDocuments()

@@ -26,9 +26,9 @@ Namespace Presenter
             ' context is opened for the folder.
             If _View.EdmFileId > 0 Then
                 If Not forceLoadContext Then
-                    _Service.LoadContext(_View.EdmVault, _View.EdmFolderId, _View.EdmFileId)
+                    _Service.LoadContext(_View.EdmVault, _View.EdmFolderId, _View.EdmFileId, _View.IsTaskMode)
                 Else
-                    _Service.ForceLoadContext(_View.EdmVault, _View.EdmFolderId, _View.EdmFileId)
+                    _Service.ForceLoadContext(_View.EdmVault, _View.EdmFolderId, _View.EdmFileId, _View.IsTaskMode)
                 End If
             Else
                 _Service.LoadEmptyContext(_View.EdmVault, _View.EdmFolderId)

@@ -94,7 +94,7 @@ Namespace Services
             End If
         End Sub
 
-        Public Overloads Sub UpdateViewFromContext(updateBundle As Boolean)
+        Public Overloads Sub UpdateViewFromContext(Optional updateBundle As Boolean = True)
             _UpdateBundle = updateBundle
             Dim bundle As Bundle = GetBundle()
             UpdateViewFromContext(bundle)

@@ -136,7 +136,7 @@ Namespace Services
                     Throw New Core.DocBundleException(Core.DocBundleErrorCode.FAVORITE_NAME_EXISTS)
                 End If
             End If
-            Dim sMgr As New Tools.Serialize.SerializerMgr(Of ToSerialize)
+            Dim sMgr As New myPDMStandard2013.PDMMessage.Common.Data.Serializer.SerializerMgr(Of ToSerialize)
             Dim serialized = sMgr.SerializeAsXmlToString(ObjectToSerialize)
             ' Adding a favourite reloads the list because a new name appears. Editing keeps the
             ' same names, so the list stays as it is.
@@ -157,7 +157,7 @@ Namespace Services
             Dim edmDictionary As IEdmDictionary5 = GetDictionary.GetEdmDictionary
             If Not edmDictionary Is Nothing Then
                 Dim serialized = GetDictionary.GetItem(edmDictionary, StartFavoriteName & _View.Favorite)
-                Dim sMgr As New Tools.Serialize.SerializerMgr(Of ToSerialize)
+                Dim sMgr As New myPDMStandard2013.PDMMessage.Common.Data.Serializer.SerializerMgr(Of ToSerialize)
                 Return sMgr.DeserializeFromString(serialized)
             End If
         End Function

@@ -64,7 +64,7 @@ Namespace Services
         ''' </summary>
         Private Function LoadFileExtension(ByVal sectionId As Integer) As List(Of Core.FileExtension)
             Dim documents As List(Of Core.Document) = Nothing
-            GetAllDocuments(_Context.Data.Sections.FirstOrDefault(Function(s) s.Id = sectionId), _Context, documents)
+            SectionExtension.GetAllDocuments(_Context.Data.Sections.FirstOrDefault(Function(s) s.Id = sectionId), _Context, documents)
             Dim fileExtensions As List(Of Core.FileExtension) = Nothing
             If documents Is Nothing Then
                 fileExtensions = New List(Of Core.FileExtension)([Enum].GetValues(GetType(Core.FileExtension)))

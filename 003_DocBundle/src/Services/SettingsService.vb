@@ -57,7 +57,7 @@ Namespace Services
             If GetEdmFile(uploadFileName) IsNot Nothing Then Throw New Core.DocBundleException(Core.DocBundleErrorCode.CVD_FILE_NAME_EXISTS, uploadFileName)
             '-----------------------------------------------------------------------------------
             ' Error message: label1.text field contains invalid character.  Character: '€'
-            CheckSpecialChars(Standard.mcmyCAD.Traduction2("SettingsFrm.Label1.Text", "", "", "", "", "", ""), uploadFileName)
+            CheckSpecialChars(_Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.Label1.Text", "", "", "", "", "", ""), uploadFileName)
             ' Returns the id that AddFile gives for the new file.
             Return _Context.EdmParentFolder.AddFile(Nothing, "", uploadFileName, Nothing)
         End Function
@@ -74,7 +74,7 @@ Namespace Services
             End If
 
             ' Error message: label3.text field contains invalid character.  Character: '€'
-            CheckSpecialChars(Standard.mcmyCAD.Traduction2("SettingsFrm.Label3.Text", "", "", "", "", "", ""), uploadFileName)
+            CheckSpecialChars(_Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.Label3.Text", "", "", "", "", "", ""), uploadFileName)
         End Sub
         '----------------------------------------------------
         Private Function GetEdmFileNameWithExtension() As String
@@ -98,7 +98,7 @@ Namespace Services
 
             ElseIf _file Is Nothing Then
                 ' Error message: label1.text field contains invalid character.  Character: '€'
-                CheckSpecialChars(Standard.mcmyCAD.Traduction2("SettingsFrm.Label1.Text", "", "", "", "", "", ""), uploadFileName)
+                CheckSpecialChars(_Shared.Standard.mcmyCAD.Traduction2("SettingsFrm.Label1.Text", "", "", "", "", "", ""), uploadFileName)
                 ' Characters are checked only when a rename will really take place.
                 _Context.EdmFile.Rename(Nothing, uploadFileName, True)
             End If

@@ -8,6 +8,10 @@ Namespace Tools
             Return str1.Equals(str2)
         End Function
         'Compare 2 collections
+        Public Shared Function AreEqual(Of T)(ByVal obj1 As T, ByVal obj2 As T) As Boolean
+            Return Object.Equals(obj1, obj2)
+        End Function
+
         Public Shared Function CollectionsAreEquals(Of T)(ByVal lst1 As ICollection(Of T), ByVal lst2 As ICollection(Of T)) As Boolean
             If lst1 Is Nothing Then Return lst2 Is Nothing
             ' Nothing and an empty collection are not equal.

@@ -14,6 +14,9 @@ Namespace View
 
         Event AddConditionCmd As Action(Of Condition)
         Event DeleteConditionCmd As Action(Of Integer)
+        Event DeleteFavoriteCmd As Action
+        Default Property Conditions(context As DocBundle.Data.Context) As List(Of Condition)
+        Property ISAllSectionConditionIsTrue As Boolean
 
         Event ValidateAdvancedAddSettingsCmd As Action
 

@@ -9,6 +9,7 @@ Namespace View
         Event SaveAdvancedAddSettingsCmd(ByRef advancedAddId As Integer, advName As String)
 
         Property Id() As Integer
+        Default Property Bundle(context As Context) As Bundle
 
         Event AddDocumentCmd As Action(Of List(Of String), Integer)
         Event AddFilesCmd As Action(Of String(), Integer)

@@ -92,5 +92,7 @@ Namespace View
     Public Enum PreviwMode
         DoubleFiles
         Intercalaire
+        ' Shown to look at, without the options panel.
+        View
     End Enum
 End Namespace

@@ -758,7 +758,7 @@ Namespace Core.Extension
 
             Dim documents = section.GetDocumentChildren(context)
             Dim sectionSettings = section.GetSettings(context)
-            If sectionSettings IsNot Nothing AndAlso sectionSettings.ExportFormat = ExportFormat.PDF AndAlso sectionSettings.MergePdfs Then
+            If sectionSettings IsNot Nothing AndAlso sectionSettings.ExportFormat = FileExtension.PDF AndAlso sectionSettings.MergePdfs Then
                 MergeDocumentsAndCopy(bundle, context, section, path, documents, settings)
             Else
                 ConvertDocuments(bundle, context, path, documents, generatedFiles, settings, OutPath)

@@ -193,7 +193,7 @@ Public Module DocumentExtension
                     If Not bundle.IgnoreNotFoundFiles Then
                         Throw New DocBundleException(DocBundleErrorCode.DOCUMENT_NOT_FOUND, tempPath)
                     End If
-                    convertionComment = Standard.mcmyCAD.Traduction2("DocBundle.msg091", tempPath)
+                    convertionComment = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg091", tempPath)
                     ignored = True
                     Return String.Empty
                 End If
@@ -204,7 +204,7 @@ Public Module DocumentExtension
                     If Not bundle.IgnoreNotFoundFiles Then
                         Throw New DocBundleException(DocBundleErrorCode.DOCUMENT_NOT_FOUND, tempPath)
                     End If
-                    convertionComment = Standard.mcmyCAD.Traduction2("DocBundle.msg091", tempPath)
+                    convertionComment = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg091", tempPath)
                     ignored = True
                     Return String.Empty
                 End If
@@ -329,12 +329,12 @@ Public Module DocumentExtension
                                 OnCopy(convertedDoc, pathOut)
                                 File.Copy(convertedDoc, pathOut, True)
                             End If
-                            convertionComment &= "<BR>" & Standard.mcmyCAD.Traduction2("DocBundle.msg164-1", pathOut)
+                            convertionComment &= "<BR>" & _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg164-1", pathOut)
                         Catch ex As Exception
-                            Standard.myCAD_WriteInLog("GetResult ->" & Standard.mcmyCAD.Traduction2("DocBundle.msg164", convertedDoc, pathOut))
-                            Standard.myCAD_WriteErrInLog(ex, Err())
+                            _Shared.Standard.myCAD_WriteInLog("GetResult ->" & _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg164", convertedDoc, pathOut))
+                            _Shared.Standard.myCAD_WriteErrInLog(ex, Err())
                             isOk = False
-                            convertionComment &= "<BR>" & Standard.mcmyCAD.Traduction2("DocBundle.msg164", convertedDoc, pathOut) & "<BR>" & ex.Message
+                            convertionComment &= "<BR>" & _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg164", convertedDoc, pathOut) & "<BR>" & ex.Message
                             pathOut = ""
                         End Try
                     End If
@@ -357,19 +357,19 @@ Public Module DocumentExtension
             ' case. Ignored and failed documents get AlreadyAnalyse so later calls skip them.
             If Not bResultDone Then
                 If ignored Then
-                    _Shared.ReportIgnored.AddItem(tempPath, Standard.mcmyCAD.Traduction("DocBundle.msg172", "", "", "", "", ""), Standard.mcmyCAD.Traduction("DocBundle.msg161") & document.GetEdmFile(context).GetLocalVersionNo(document.EdmParentFolderId) & "<BR>" & convertionComment)
+                    _Shared.ReportIgnored.AddItem(tempPath, _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg172", "", "", "", "", ""), _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg161") & document.GetEdmFile(context).GetLocalVersionNo(document.EdmParentFolderId) & "<BR>" & convertionComment)
                     'add grid
                     document.AlreadyAnalyse = True
                 ElseIf isOk Then
-                    _Shared.ReportOk.AddItem(tempPath, Standard.mcmyCAD.Traduction("DocBundle.msg160"), Standard.mcmyCAD.Traduction("DocBundle.msg161") & document.GetEdmFile(context).GetLocalVersionNo(document.EdmParentFolderId) & "<BR>" & Standard.mcmyCAD.Traduction("DocPublication.msg024") & "<BR>" & convertionComment)
+                    _Shared.ReportOk.AddItem(tempPath, _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg160"), _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg161") & document.GetEdmFile(context).GetLocalVersionNo(document.EdmParentFolderId) & "<BR>" & _Shared.Standard.mcmyCAD.Traduction("DocPublication.msg024") & "<BR>" & convertionComment)
                 Else
                     _Shared.DocBundleGenerateError = True
-                    _Shared.ReportEchec.AddItem(tempPath, Standard.mcmyCAD.Traduction("DocBundle.msg159"), Standard.mcmyCAD.Traduction("DocBundle.msg161") & document.GetEdmFile(context).GetLocalVersionNo(document.EdmParentFolderId) & "<BR>" & Standard.mcmyCAD.Traduction("DocBundle.msg037-1") & "<BR>" & convertionComment)
+                    _Shared.ReportEchec.AddItem(tempPath, _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg159"), _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg161") & document.GetEdmFile(context).GetLocalVersionNo(document.EdmParentFolderId) & "<BR>" & _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg037-1") & "<BR>" & convertionComment)
                     'add grid
                     document.AlreadyAnalyse = True
                 End If
             End If
-            context.RaiseProgressStepEvent(Standard.mcmyCAD.Traduction2("DocBundle.msg090", tempPath))
+            context.RaiseProgressStepEvent(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg090", tempPath))
         End Try
 
         Return result
@@ -413,7 +413,7 @@ Public Module DocumentExtension
 
         'Crate PDF with template
         Dim htmlErrror As String = PdmMgr.Instance.GetValue(
-            _Shared.DefaultErrrorHtml.Replace("DocBundle.msg165", Standard.mcmyCAD.Traduction("DocBundle.msg165")),
+            _Shared.DefaultErrrorHtml.Replace("DocBundle.msg165", _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg165")),
             document.GetEdmFile(context),
             document.GetEdmParentFolder(context), document.FieldConverter)
 
@@ -814,7 +814,7 @@ Public Module DocumentExtension
         Dim bundle = document.GetBundle(context)
         Dim allDoc As List(Of Document)
         bundle.GetAllDocuments(context, allDoc)
-        Dim pageCount As Integer = bundle.GetSummaryPageCount(context)
+        Dim pageCount As Integer = bundle.GetSummaryPageCount(context, False, Nothing)
         Dim flyLeafPageCount As Integer = bundle.GetFlyLeafPageCount(context)
         ' Document pages start after the summary and fly-leaf pages, counted from 1.
         Dim page As Integer = pageCount + flyLeafPageCount + 1
@@ -867,18 +867,18 @@ Public Module DocumentExtension
     Public Sub SummaryItem(document As Document, context As Context, pdfGrid As PdfGrid, predict As Boolean, settings As Settings)
 
         Dim pdfRow As PdfGridRow = pdfGrid.Rows.Add()
-        Dim font As PdfFont = PdfSettings.DocumentTitlesFont
+        Dim font As PdfFont = _Shared.PdfSettings.DocumentTitlesFont
         Dim str As String = If(document.GetBundle(context).Numbering, document.GetPrefixName(context), "")
         ' Example: prefix "2.3" and name "Plan" give "2.3 Plan". Without numbering, only the name
         ' appears.
         FillAndFomatCell(pdfRow.Cells(0), str + If(Not String.IsNullOrEmpty(str), " ", "") + document.GetName(context), font, New PdfPaddings With {.Left = 0.5F})
         ' These style properties are set after FillAndFomatCell because it replaces the cell's
         ' whole Style. Setting them earlier would discard them.
-        pdfRow.Cells(0).Style.TextPen = PdfSettings.DocumentTitlesPen
-        pdfRow.Cells(0).Style.TextBrush = PdfSettings.DocumentTitlesBrush
+        pdfRow.Cells(0).Style.TextPen = _Shared.PdfSettings.DocumentTitlesPen
+        pdfRow.Cells(0).Style.TextBrush = _Shared.PdfSettings.DocumentTitlesBrush
         ' The indent grows one step per tree level. Example: level 1 gives SummaryLeftPadding + 2
         ' × SummaryStep.
-        pdfRow.Cells(0).Style.CellPadding = New PdfPaddings With {.Left = PdfSettings.SummaryLeftPadding + PdfSettings.SummaryStep * (document.GetLevel(context) + 1)}
+        pdfRow.Cells(0).Style.CellPadding = New PdfPaddings With {.Left = _Shared.PdfSettings.SummaryLeftPadding + _Shared.PdfSettings.SummaryStep * (document.GetLevel(context) + 1)}
         Dim pageNumber As Integer = -1
         If settings.BundleCreationType = BundleCreationType.PDF Then
             If Not predict Then
@@ -945,7 +945,7 @@ Public Module DocumentExtension
         .Font = font,
         .StringFormat = pdfStringFormat,
         .CellPadding = pdfPaddings,
-        .Borders = New PdfBorders With {.All = PdfSettings.SummaryBorderPen}}
+        .Borders = New PdfBorders With {.All = _Shared.PdfSettings.SummaryBorderPen}}
     End Sub
 
     ''' <summary>
@@ -1008,7 +1008,7 @@ Public Module DocumentExtension
             Try
                 document.EdmFile = DirectCast(context.EdmVault.GetObject(EdmObjectType.EdmObject_File, document.EdmId), IEdmFile5)
             Catch ex2 As Exception
-                Standard.myCAD_WriteInLog("enable to get file ID " & document.EdmId & " message -> " & ex2.Message)
+                _Shared.Standard.myCAD_WriteInLog("enable to get file ID " & document.EdmId & " message -> " & ex2.Message)
             End Try
 
             ' FieldConverter is dropped after any reload attempt.

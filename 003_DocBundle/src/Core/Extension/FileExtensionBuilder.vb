@@ -14,7 +14,7 @@ Namespace Core.Extension
 
             If AllFiles = True Then
                 If AllFilesInfirst = True Then
-                    filter += mcmyCAD.Traduction2("DocBundle.msg001", "", "", "", "", "", "") + " (*.*)|*.*"
+                    filter += _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg001", "", "", "", "", "", "") + " (*.*)|*.*"
                 End If
             End If
 
@@ -32,7 +32,7 @@ Namespace Core.Extension
 
             If AllFiles = True Then
                 If AllFilesInfirst = False Then
-                    filter += "|" + mcmyCAD.Traduction2("DocBundle.msg001", "", "", "", "", "", "") + " (*.*)|*.*"
+                    filter += "|" + _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg001", "", "", "", "", "", "") + " (*.*)|*.*"
                 End If
             End If
 
@@ -52,7 +52,7 @@ Namespace Core.Extension
             ' Image, presentation, PUB and VSD types appear only in this combined entry and have
             ' no group of their own. The Excel and Word subsets below must list the same members
             ' as this entry.
-            formatGroups.Add(New Tuple(Of String, FileExtension())(mcmyCAD.Traduction2("DocBundle.msg001-1", "", "", "", "", "", ""), {FileExtension.PDF, FileExtension.PRT, FileExtension.ASM, FileExtension.DRW,
+            formatGroups.Add(New Tuple(Of String, FileExtension())(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg001-1", "", "", "", "", "", ""), {FileExtension.PDF, FileExtension.PRT, FileExtension.ASM, FileExtension.DRW,
                                                                                                        FileExtension.SLDPRT, FileExtension.SLDASM, FileExtension.SLDDRW,
                                                                                                        FileExtension.XL, FileExtension.XLSX, FileExtension.XLSM, FileExtension.XLSB, FileExtension.XLAM, FileExtension.XLTX, FileExtension.XLTM, FileExtension.XLS, FileExtension.XLA, FileExtension.XLT, FileExtension.XLM, FileExtension.XLW, FileExtension.HTM, FileExtension.HTML, FileExtension.MHT, FileExtension.MHTML, FileExtension.XML, FileExtension.ODC, FileExtension.UXDC, FileExtension.ODS, FileExtension.CSV,
                                                                                                        FileExtension.DOCX, FileExtension.DOCM, FileExtension.DOTX, FileExtension.DOTM, FileExtension.DOC, FileExtension.DOT, FileExtension.RTF, FileExtension.TXT, FileExtension.WPS, FileExtension.WPD, FileExtension.LOG,

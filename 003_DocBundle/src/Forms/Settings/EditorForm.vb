@@ -61,11 +61,11 @@ Public Class EditorForm
     End Sub
 
     Private Sub EditorForm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        mcmyCAD.TraductionsForm(Me, Me, Nothing)
-        mcControl.GetFormState3(Me, False, "", "", "", "", True)
+        _Shared.Standard.mcmyCAD.TraductionsForm(Me, Me, Nothing)
+        _Shared.Standard.mcControl.GetFormState3(Me, False, "", "", "", "", True)
         ' Subscribed at load so the state saved on every close, Apply or Cancel, pairs with the
         ' one just restored.
-        AddHandler Me.FormClosed, Sub() mcControl.SaveFormState2(Me, False, "", "", "", "")
+        AddHandler Me.FormClosed, Sub() _Shared.Standard.mcControl.SaveFormState2(Me, False, "", "", "", "")
     End Sub
 End Class
 End Namespace

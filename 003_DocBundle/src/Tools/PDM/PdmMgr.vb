@@ -97,18 +97,18 @@ Namespace Tools.PDM
             If extensions Is Nothing Then Return Nothing
 
             If (vault Is Nothing) Then
-                Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault Is Nothing ", False)
+                _Shared.Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault Is Nothing ", False)
                 Throw New ArgumentNullException("vault")
             End If
 
             ' Zero and negative IDs are rejected before any vault call.
             If (fileId <= 0) Then
-                Standard.myCAD_WriteInLog("  GetReferencedFiles->  fileId = 0 ", False)
+                _Shared.Standard.myCAD_WriteInLog("  GetReferencedFiles->  fileId = 0 ", False)
                 Throw New InvalidOperationException("edmFileId must be greater than zero")
             End If
 
             If Not vault.IsLoggedIn Then
-                Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault IsLoggedIn = false", False)
+                _Shared.Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault IsLoggedIn = false", False)
                 Throw New InvalidOperationException("You must connect to the vault")
             End If
             Dim res As New List(Of Object)
@@ -117,7 +117,7 @@ Namespace Tools.PDM
             Try
                 edmFile = vault.GetObject(EdmObjectType.EdmObject_File, fileId)
             Catch ex As Exception
-                Standard.myCAD_WriteInLog("      GetReferencedFiles -> impossible to get file " & fileId & "  -> " & ex.Message, False)
+                _Shared.Standard.myCAD_WriteInLog("      GetReferencedFiles -> impossible to get file " & fileId & "  -> " & ex.Message, False)
                 Return res
             End Try
 
@@ -135,7 +135,7 @@ Namespace Tools.PDM
                     filename = filename.Replace(".", "").ToLower
                     For Each ext As String In extensions
                         ext = ext.ToLower
-                        If Standard.mcStrings.CheckEgalityWithJoker(filename, ext) Then
+                        If _Shared.Standard.mcStrings.CheckEgalityWithJoker(filename, ext) Then
                             If iRef.Folder IsNot Nothing Then
                                 res.Add(New With {.FileId = iRef.FileID, .File = iRef.File, .FolderId = iRef.Folder.ID, .FoundPath = iRef.FoundPath, .RefConfiguration = iRef.RefConfiguration})
                                 If (extensionstoResult IsNot Nothing) Then
@@ -155,7 +155,7 @@ Namespace Tools.PDM
                 Catch ex As Exception
                     ' A failure on one reference is logged and that parent is skipped, and the
                     ' walk goes on with the next.
-                    Standard.myCAD_WriteInLog("      GetFirstParentPosition2  -> " & ex.Message & " -> " & iRef.FoundPath, False)
+                    _Shared.Standard.myCAD_WriteInLog("      GetFirstParentPosition2  -> " & ex.Message & " -> " & iRef.FoundPath, False)
                 End Try
             End While
 
@@ -165,17 +165,17 @@ Namespace Tools.PDM
         Public Function GetReferencedFiles(vault As EdmVault5, fileId As Integer, folderId As Integer, projectName As String, configName As String, Optional onlyTopLevel As Boolean = False, Optional Parentextensions() As String = Nothing) As List(Of Object) Implements IPdmMgr.GetReferencedFiles
 
             If (vault Is Nothing) Then
-                Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault Is Nothing ", False)
+                _Shared.Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault Is Nothing ", False)
                 Throw New ArgumentNullException("vault")
             End If
 
             If (fileId <= 0) Then
-                Standard.myCAD_WriteInLog("  GetReferencedFiles->  fileId = 0 ", False)
+                _Shared.Standard.myCAD_WriteInLog("  GetReferencedFiles->  fileId = 0 ", False)
                 Throw New InvalidOperationException("fileId must be greater than zero")
             End If
 
             If Not vault.IsLoggedIn Then
-                Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault IsLoggedIn = false", False)
+                _Shared.Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault IsLoggedIn = false", False)
                 Throw New InvalidOperationException("You must connect to the vault")
             End If
             Dim result As New List(Of Object)
@@ -188,17 +188,17 @@ Namespace Tools.PDM
         Private Sub GetReferencedFiles(vault As EdmVault5, fileId As Integer, folderId As Integer, projectName As String, top As Boolean, configName As String, ByRef result As List(Of Object), Optional onlyTopLevel As Boolean = False, Optional ParentExtensions() As String = Nothing)
 
             If (vault Is Nothing) Then
-                Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault Is Nothing ", False)
+                _Shared.Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault Is Nothing ", False)
                 Throw New ArgumentNullException("vault")
             End If
 
             If (fileId <= 0) Then
-                Standard.myCAD_WriteInLog("  GetReferencedFiles->  fileId = 0 ", False)
+                _Shared.Standard.myCAD_WriteInLog("  GetReferencedFiles->  fileId = 0 ", False)
                 Throw New InvalidOperationException("fileId must be greater than zero")
             End If
 
             If Not vault.IsLoggedIn Then
-                Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault IsLoggedIn = false", False)
+                _Shared.Standard.myCAD_WriteInLog("  GetReferencedFiles->  vault IsLoggedIn = false", False)
                 Throw New InvalidOperationException("You must connect to the vault")
             End If
 
@@ -206,7 +206,7 @@ Namespace Tools.PDM
             Try
                 edmFile = vault.GetObject(EdmObjectType.EdmObject_File, fileId)
             Catch ex As Exception
-                Standard.myCAD_WriteInLog("      GetReferencedFiles -> impossible to get file " & fileId & "  -> " & ex.Message, False)
+                _Shared.Standard.myCAD_WriteInLog("      GetReferencedFiles -> impossible to get file " & fileId & "  -> " & ex.Message, False)
                 ' A file that cannot be loaded ends this branch quietly, and what was collected so
                 ' far stays in result.
                 Return
@@ -253,7 +253,7 @@ Namespace Tools.PDM
                     End If
                 Else
                     ' A reference with no folder is neither added nor descended into.
-                    Standard.myCAD_WriteInLog("      GetReferencedFiles -> File no add result because folder is nothing " & iRef.FoundPath, False)
+                    _Shared.Standard.myCAD_WriteInLog("      GetReferencedFiles -> File no add result because folder is nothing " & iRef.FoundPath, False)
                 End If
 
             End While
@@ -277,7 +277,7 @@ Namespace Tools.PDM
             Dim result As New List(Of Object)
 
             ' file must not be Nothing, since file.Name is read before any check.
-            Standard.myCAD_WriteInLog("Traverse references and search Drawings of -> " & file.Name, False)
+            _Shared.Standard.myCAD_WriteInLog("Traverse references and search Drawings of -> " & file.Name, False)
 
 
             Dim docName As String = Path.GetFileNameWithoutExtension(file.Name).ToLower
@@ -290,21 +290,21 @@ Namespace Tools.PDM
             End If
             'draw as parent of the head file
             If insertHeadFile Then
-                Standard.myCAD_WriteInLog("      Search Drawings of -> " & file.Name, False)
+                _Shared.Standard.myCAD_WriteInLog("      Search Drawings of -> " & file.Name, False)
                 ' Passing extensions as extensionstoResult makes the drawing search climb through
                 ' further parents when extensions is non-empty.
                 Dim dessins = obj.GetParentReferences(vault, file.ID, parentFolderId, {"slddrw"}, extensions)
                 If dessins IsNot Nothing Then
-                    For Each drawing In dessins
-                        Standard.myCAD_WriteInLog("            Drawing found -> " & Path.GetFileName(drawing.foundpath), False)
+                    For Each drawing As Object In dessins
+                        _Shared.Standard.myCAD_WriteInLog("            Drawing found -> " & Path.GetFileName(drawing.foundpath), False)
                         If DrawSameNamed3D AndAlso Path.GetFileNameWithoutExtension(drawing.foundpath).ToLower <> docName Then
-                            Standard.myCAD_WriteInLog("            Not analyse because the 3D name is different -> " & Path.GetFileName(drawing.foundpath), False)
+                            _Shared.Standard.myCAD_WriteInLog("            Not analyse because the 3D name is different -> " & Path.GetFileName(drawing.foundpath), False)
                             Continue For
                         ElseIf DrawSameFolder3D AndAlso drawing.FolderId <> parentFolderId Then
-                            Standard.myCAD_WriteInLog("            Not analyse because the 3D folder ID is different -> " & drawing.FolderId & "<>" & parentFolderId, False)
+                            _Shared.Standard.myCAD_WriteInLog("            Not analyse because the 3D folder ID is different -> " & drawing.FolderId & "<>" & parentFolderId, False)
                             Continue For
                         ElseIf DrawingsSameReferencedConfiguration AndAlso Not isDrawingsSameReferencedConfiguration(vault, drawing.foundpath, configName, file.Name) Then
-                            Standard.myCAD_WriteInLog("            Not analyse because the 3D configuration name is different used in draw-> " & Path.GetFileName(drawing.foundpath) & " -> " & configName, False)
+                            _Shared.Standard.myCAD_WriteInLog("            Not analyse because the 3D configuration name is different used in draw-> " & Path.GetFileName(drawing.foundpath) & " -> " & configName, False)
                             Continue For
                         ElseIf Not result.Exists(Function(ref) ref.FileId = drawing.FileId AndAlso ref.FolderId = drawing.FolderId) Then
                             result.Add(drawing)
@@ -321,20 +321,20 @@ Namespace Tools.PDM
                     ' docName is reset for each referenced file so the same-name filter compares
                     ' each drawing with its own 3D file.
                     docName = Path.GetFileNameWithoutExtension(refFile.FoundPath).ToLower
-                    Standard.myCAD_WriteInLog("      Search Drawings of -> " & Path.GetFileName(refFile.FoundPath), False)
+                    _Shared.Standard.myCAD_WriteInLog("      Search Drawings of -> " & Path.GetFileName(refFile.FoundPath), False)
                     Dim dessins = obj.GetParentReferences(vault, refFile.FileId, refFile.FolderId, {"slddrw"}, extensions)
 
                     If dessins IsNot Nothing Then
-                        For Each drawing In dessins
-                            Standard.myCAD_WriteInLog("            Drawing found -> " & Path.GetFileName(drawing.foundpath), False)
+                        For Each drawing As Object In dessins
+                            _Shared.Standard.myCAD_WriteInLog("            Drawing found -> " & Path.GetFileName(drawing.foundpath), False)
                             If DrawSameNamed3D AndAlso Path.GetFileNameWithoutExtension(drawing.foundpath).ToLower <> docName Then
-                                Standard.myCAD_WriteInLog("            Not analyse because the 3D name is different -> " & Path.GetFileName(drawing.foundpath), False)
+                                _Shared.Standard.myCAD_WriteInLog("            Not analyse because the 3D name is different -> " & Path.GetFileName(drawing.foundpath), False)
                                 Continue For
                             ElseIf DrawSameFolder3D AndAlso drawing.FolderId <> refFile.FolderId Then
-                                Standard.myCAD_WriteInLog("            Not analyse because the 3D folder ID is different -> " & drawing.FolderId & "<>" & refFile.FolderId, False)
+                                _Shared.Standard.myCAD_WriteInLog("            Not analyse because the 3D folder ID is different -> " & drawing.FolderId & "<>" & refFile.FolderId, False)
                                 Continue For
                             ElseIf DrawingsSameReferencedConfiguration AndAlso Not isDrawingsSameReferencedConfiguration(vault, drawing.foundpath, refFile.RefConfiguration, refFile.foundpath) Then
-                                Standard.myCAD_WriteInLog("            Not analyse because the 3D configuration name is different used in draw-> " & Path.GetFileName(drawing.foundpath) & " -> " & refFile.RefConfiguration, False)
+                                _Shared.Standard.myCAD_WriteInLog("            Not analyse because the 3D configuration name is different used in draw-> " & Path.GetFileName(drawing.foundpath) & " -> " & refFile.RefConfiguration, False)
                                 Continue For
                             ElseIf Not result.Exists(Function(ref) ref.FileId = drawing.FileId AndAlso ref.FolderId = drawing.FolderId) Then
 
@@ -354,7 +354,7 @@ Namespace Tools.PDM
         Private Function isDrawingsSameReferencedConfiguration(vault As EdmVault5, foundpath As Object, configName As String, Doc3DName As String) As Boolean
             ' The drawing is copied locally first so the document manager can open it from
             ' foundpath.
-            Standard.mcPdm.GetCopyFileFromVault(vault, foundpath)
+            _Shared.Standard.mcPdm.GetCopyFileFromVault(vault, foundpath)
             Return swDocMgr.mcDrawing.IsConfigIsUsedInDraw(foundpath, configName, Doc3DName)
         End Function
 
@@ -398,7 +398,7 @@ Namespace Tools.PDM
                     allDessins = obj.GetParentReferences(vault, refFile.FileId, refFile.FolderId, {"slddrw"}, Nothing)
 
                     If allDessins IsNot Nothing Then
-                        For Each drawing In allDessins
+                        For Each drawing As Object In allDessins
                             ' Direct drawings of the head file are not checked against each other.
                             ' Only those found through referenced files are deduplicated.
                             If Not result.Exists(Function(ref) ref.FileId = drawing.FileId AndAlso ref.FolderId = drawing.FolderId) Then

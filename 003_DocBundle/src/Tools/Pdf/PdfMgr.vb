@@ -47,7 +47,7 @@ Namespace Tools.Pdf
             Dim cote As Integer = 400                 ' Size of the link rectangle
 
             Dim finalDoc As New PdfDocument()
-            finalDoc.PageSettings.Size = PdfSettings.PdfPagesSize
+            finalDoc.PageSettings.Size = _Shared.PdfSettings.PdfPagesSize
 
             Dim doubledDocumentInfos As New List(Of DoubledDocumentInfo)
             Dim serializer As New SerializerMgr(Of DoubledDocumentInfo)()
@@ -104,7 +104,7 @@ Namespace Tools.Pdf
             End If
             ' gotoPage is a zero-based index into the merged document, while the reader sees
             ' one-based numbers. For example, gotoPage 4 prints "5" on the link page.
-            Return GenerateTargetPage(htmlContent, Convert.ToString(doubledDocumentInfo.gotoPage + 1))
+            Return GenerateTargetPage(htmlContent, System.Convert.ToString(doubledDocumentInfo.gotoPage + 1))
         End Function
 
         ''' <summary>
@@ -223,8 +223,8 @@ Namespace Tools.Pdf
                 loadedDocument.Save()
                 loadedDocument.Close(True)
             Catch ex As Exception
-                Standard.myCAD_WriteInLog("RenameBookmarks : " & ex.Message, False, Nothing)
-                Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                _Shared.Standard.myCAD_WriteInLog("RenameBookmarks : " & ex.Message, False, Nothing)
+                _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
             End Try
         End Sub
 
@@ -264,8 +264,8 @@ Namespace Tools.Pdf
                     finalDoc.Pages.Item(documentInfo.pageNumber).Annotations.Add(link)
                 Next
             Catch ex As Exception
-                Standard.myCAD_WriteInLog("DrawLinkRectangles : " & ex.Message, False, Nothing)
-                Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                _Shared.Standard.myCAD_WriteInLog("DrawLinkRectangles : " & ex.Message, False, Nothing)
+                _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
             End Try
         End Sub
 
@@ -302,8 +302,8 @@ Namespace Tools.Pdf
                     ' Moving the origin to the page centre makes the rotation pivot there. Drawing
                     ' at minus half the size then centres the mark.
                     graphics.TranslateTransform(graphics.ClientSize.Width / 2, graphics.ClientSize.Height / 2)
-                    graphics.SetTransparency(PdfSettings.WaterMarkTransparency)
-                    graphics.RotateTransform(PdfSettings.WaterMarkAngleOfRotation)
+                    graphics.SetTransparency(_Shared.PdfSettings.WaterMarkTransparency)
+                    graphics.RotateTransform(_Shared.PdfSettings.WaterMarkAngleOfRotation)
 
                     ' An existing file path is drawn as an image, and any other string as text.
                     ' The image and the text size are each computed once and reused on every page.
@@ -314,9 +314,9 @@ Namespace Tools.Pdf
                         graphics.DrawImage(image, New PointF(CSng((-(image.Width) / 2)), CSng((-(image.Height) / 2))))
                     Else
                         If waterMarkSize = Nothing Then
-                            waterMarkSize = PdfSettings.WaterMarkTextFont.MeasureString(waterMarkTextOrImagePath)
+                            waterMarkSize = _Shared.PdfSettings.WaterMarkTextFont.MeasureString(waterMarkTextOrImagePath)
                         End If
-                        graphics.DrawString(waterMarkTextOrImagePath, PdfSettings.WaterMarkTextFont, PdfSettings.WaterMarkTextPen, PdfSettings.WaterMarkTextBrush, New PointF(-waterMarkSize.Width / 2, -waterMarkSize.Height / 2))
+                        graphics.DrawString(waterMarkTextOrImagePath, _Shared.PdfSettings.WaterMarkTextFont, _Shared.PdfSettings.WaterMarkTextPen, _Shared.PdfSettings.WaterMarkTextBrush, New PointF(-waterMarkSize.Width / 2, -waterMarkSize.Height / 2))
                     End If
 
                     graphics.Restore()
@@ -338,11 +338,11 @@ Namespace Tools.Pdf
 
                 result = tmpResultPath
             Catch ex As Exception
-                Standard.myCAD_WriteInLog("AddWaterMark : " & ex.Message, False, Nothing)
-                Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                _Shared.Standard.myCAD_WriteInLog("AddWaterMark : " & ex.Message, False, Nothing)
+                _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
                 DocBundleGenerateError = True
-                If Not MessageReport.Contains(Standard.mcmyCAD.Traduction("DocBundle.msg166", "", "", "", "", "")) Then
-                    MessageReport &= "<BR>" & Standard.mcmyCAD.Traduction("DocBundle.msg166", "", "", "", "", "")
+                If Not MessageReport.Contains(_Shared.Standard.mcmyCAD.Traduction("DocBundle.msg166", "", "", "", "", "")) Then
+                    MessageReport &= "<BR>" & _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg166", "", "", "", "", "")
                 End If
                 ' On failure the unstamped input path is returned, so the build goes on. The
                 ' report message is added only once.
@@ -354,7 +354,7 @@ Namespace Tools.Pdf
 
         Public Sub CreateDocument(path As String, pdfGrid As Syncfusion.Pdf.Grid.PdfGrid) Implements IPdfMgr.CreateDocument
             Dim finalDoc As New PdfDocument()             ' We create a new doc
-            finalDoc.PageSettings.Size = PdfSettings.PdfPagesSize
+            finalDoc.PageSettings.Size = _Shared.PdfSettings.PdfPagesSize
 
             ' One blank page is saved and loaded again, and the grid is drawn on that page.
             ' Paginate adds pages as the grid overflows.
@@ -370,17 +370,17 @@ Namespace Tools.Pdf
 
             Dim page As PdfPage = finalDoc.Pages(0)
             Dim pageClientSize As SizeF = page.GetClientSize()
-            pageClientSize.Height -= PdfSettings.FooterHeight
+            pageClientSize.Height -= _Shared.PdfSettings.FooterHeight
 
             ' Every page keeps HeaderHeight above the grid and FooterHeight below it.
             Dim layoutFormat As New PdfGridLayoutFormat With {
                     .Layout = PdfLayoutType.Paginate,
                     .Break = PdfLayoutBreakType.FitPage,
-                    .PaginateBounds = New RectangleF(New PointF(0, PdfSettings.HeaderHeight), pageClientSize)
+                    .PaginateBounds = New RectangleF(New PointF(0, _Shared.PdfSettings.HeaderHeight), pageClientSize)
                 }
             pageClientSize = Nothing
             ' With no grid, the file keeps its single blank page.
-            pdfGrid?.Draw(page, New PointF(0, PdfSettings.HeaderHeight), layoutFormat)
+            pdfGrid?.Draw(page, New PointF(0, _Shared.PdfSettings.HeaderHeight), layoutFormat)
 
             page = Nothing
             layoutFormat = Nothing
@@ -432,7 +432,7 @@ Namespace Tools.Pdf
             If pageCount > 0 Then
                 Dim finalDoc As New PdfDocument()             ' We create a new doc
 
-                finalDoc.PageSettings.Size = PdfSettings.PdfPagesSize
+                finalDoc.PageSettings.Size = _Shared.PdfSettings.PdfPagesSize
 
                 For i As Integer = 0 To pageCount - 1
                     finalDoc.Pages.Add()
@@ -455,16 +455,16 @@ Namespace Tools.Pdf
 
             Dim page As PdfPage = finalDocument.Pages(pageNum)
             Dim pageClientSize As SizeF = page.GetClientSize()
-            pageClientSize.Height -= PdfSettings.FooterHeight
+            pageClientSize.Height -= _Shared.PdfSettings.FooterHeight
 
 
             Dim layoutFormat As New PdfGridLayoutFormat With {
                     .Layout = PdfLayoutType.Paginate,
                     .Break = PdfLayoutBreakType.FitElement,
-                    .PaginateBounds = New RectangleF(New PointF(0, PdfSettings.HeaderHeight), pageClientSize)
+                    .PaginateBounds = New RectangleF(New PointF(0, _Shared.PdfSettings.HeaderHeight), pageClientSize)
                 }
             pageClientSize = Nothing
-            result = pdfGrid.Draw(page, New PointF(0, PdfSettings.HeaderHeight), layoutFormat)
+            result = pdfGrid.Draw(page, New PointF(0, _Shared.PdfSettings.HeaderHeight), layoutFormat)
 
             page = Nothing
             pdfGrid = Nothing
@@ -526,11 +526,11 @@ Namespace Tools.Pdf
                 finalDoc.Save(outPath)
 
             Catch ex As Exception
-                Standard.myCAD_WriteInLog("AddHyperLinksAndBookmarks : " & ex.Message, False, Nothing)
-                Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                _Shared.Standard.myCAD_WriteInLog("AddHyperLinksAndBookmarks : " & ex.Message, False, Nothing)
+                _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
                 DocBundleGenerateError = True
-                If Not MessageReport.Contains(Standard.mcmyCAD.Traduction("DocBundle.msg167", "", "", "", "", "")) Then
-                    MessageReport &= "<BR>" & Standard.mcmyCAD.Traduction("DocBundle.msg167", "", "", "", "", "")
+                If Not MessageReport.Contains(_Shared.Standard.mcmyCAD.Traduction("DocBundle.msg167", "", "", "", "", "")) Then
+                    MessageReport &= "<BR>" & _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg167", "", "", "", "", "")
                 End If
             End Try
             finalDoc.Close()
@@ -585,7 +585,7 @@ Namespace Tools.Pdf
                 ' pageClientSize here is the full client height, so the footer is subtracted in
                 ' this test. RECTCORRECTOR is a small extra margin so that a row touching the
                 ' limit also breaks.
-                If (top + yOffst) >= pageClientSize.Height - PdfSettings.FooterHeight - bounds.Height - RECTCORRECTOR Then
+                If (top + yOffst) >= pageClientSize.Height - _Shared.PdfSettings.FooterHeight - bounds.Height - RECTCORRECTOR Then
                     top = result.Bounds.Location.Y
                     pageForAnnotationsIndex = pageForAnnotationsIndex + 1
                     startRowIndex = i + 1
@@ -609,7 +609,7 @@ Namespace Tools.Pdf
                 Dim pagetoadd = document.Pages.Item(page)
                 link.Destination = New PdfDestination(pagetoadd)
                 pagetoadd = Nothing
-                link.Color = New PdfColor(PdfSettings.HyperLinkRectangleColor)
+                link.Color = New PdfColor(_Shared.PdfSettings.HyperLinkRectangleColor)
 
                 document.Pages(pageForAnnotationsIndex).Annotations.Add(link)
             Else
@@ -652,7 +652,7 @@ Namespace Tools.Pdf
 
         Private Shared Function AddBookMarkForSummary(ByVal document As PdfDocument, ByVal headerBookmarks As PdfBookmark, setting As Core.Settings) As PdfBookmark
             If setting.AddSummaryPage Then
-                headerBookmarks = If(headerBookmarks, document.Bookmarks).Add(Standard.mcmyCAD.Traduction2("DocBundle.msg146", "", "", "", "", "", ""))
+                headerBookmarks = If(headerBookmarks, document.Bookmarks).Add(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg146", "", "", "", "", "", ""))
                 ' The summary starts right after the flyleaf pages. With 2 flyleaf pages it is at
                 ' index 2, the third page.
                 Dim page As PdfPage = document.Pages(setting.FlyLeafPageCount)
@@ -663,7 +663,7 @@ Namespace Tools.Pdf
 
         Private Shared Function AddBookmarkForFlyLeaf(ByVal document As PdfDocument, setting As Core.Settings) As PdfBookmark
             If setting.AddFlyLeaf Then
-                Dim header = document.Bookmarks.Add(Standard.mcmyCAD.Traduction2("DocBundle.msg145", "", "", "", "", "", ""))
+                Dim header = document.Bookmarks.Add(_Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg145", "", "", "", "", "", ""))
                 Dim page As PdfPage = document.Pages(0)
                 header.Destination = New PdfDestination(page)
                 Return header
@@ -734,8 +734,8 @@ Namespace Tools.Pdf
                     Next
 
                 Catch ex As Exception
-                    Standard.myCAD_WriteInLog("CreateBookmark : " & ex.Message, False, Nothing)
-                    Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                    _Shared.Standard.myCAD_WriteInLog("CreateBookmark : " & ex.Message, False, Nothing)
+                    _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
                 End Try
 
@@ -762,8 +762,8 @@ Namespace Tools.Pdf
                     removeOneBookmarkName(document.Bookmarks)
                 Next
             Catch ex As Exception
-                Standard.myCAD_WriteInLog("CreateBookmark : " & ex.Message, False, Nothing)
-                Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                _Shared.Standard.myCAD_WriteInLog("CreateBookmark : " & ex.Message, False, Nothing)
+                _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
             End Try
         End Sub
 
@@ -792,8 +792,8 @@ Namespace Tools.Pdf
 
                 Return True
             Catch ex As Exception
-                Standard.myCAD_WriteInLog("removeOneBookmarkName : " & ex.Message, False, Nothing)
-                Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                _Shared.Standard.myCAD_WriteInLog("removeOneBookmarkName : " & ex.Message, False, Nothing)
+                _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
                 Return False
             End Try
         End Function
@@ -829,8 +829,8 @@ Namespace Tools.Pdf
                 Loop While i <= oOriginalChildbookmark.Count - 1
 
             Catch ex As Exception
-                Standard.myCAD_WriteInLog("AddExistChildBookmark : " & ex.Message, False, Nothing)
-                Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                _Shared.Standard.myCAD_WriteInLog("AddExistChildBookmark : " & ex.Message, False, Nothing)
+                _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
 
             End Try
         End Sub
@@ -1077,8 +1077,8 @@ Namespace Tools.Pdf
 
                 result = True
             Catch ex As Exception
-                Standard.myCAD_WriteInLog("ConvertImagetoPDF : " & ex.Message, False, Nothing)
-                Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                _Shared.Standard.myCAD_WriteInLog("ConvertImagetoPDF : " & ex.Message, False, Nothing)
+                _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
                 message = ex.Message
                 result = False
             End Try
@@ -1117,7 +1117,7 @@ Namespace Tools.Pdf
                         End Try
                     Next
                     If signAlredySigns Then
-                        comment &= Standard.mcmyCAD.Traduction("DocBundle.msg162", "", "", "", "", "") & "<BR>"
+                        comment &= _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg162", "", "", "", "", "") & "<BR>"
 
                         'IMPORT A REMOVE SIGN IN DOCUMENT
                         Dim PathOut As String = GetTempFile()
@@ -1144,9 +1144,9 @@ Namespace Tools.Pdf
                 ' A file without a form is returned as it is.
                 Return PathIn
             Catch ex As Exception
-                comment &= Standard.mcmyCAD.Traduction("DocBundle.msg163", "", "", "", "", "") & ex.Message
-                Standard.myCAD_WriteInLog(PathIn & " -> " & Standard.mcmyCAD.Traduction("DocBundle.msg163", "", "", "", "", "") & ex.Message, False, Nothing)
-                Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                comment &= _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg163", "", "", "", "", "") & ex.Message
+                _Shared.Standard.myCAD_WriteInLog(PathIn & " -> " & _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg163", "", "", "", "", "") & ex.Message, False, Nothing)
+                _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
                 ' The empty string signals failure, and the reason is appended to comment.
                 Return String.Empty
             End Try
