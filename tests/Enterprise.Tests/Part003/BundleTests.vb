@@ -1,11 +1,40 @@
 Imports System.IO
 Imports DocBundle.Core
+Imports DocBundle.Core.Extension
 Imports DocBundle.Services
 Imports EPDM.Interop.epdm
 Imports Enterprise.Tests.Part016
 Imports Xunit
 
 Namespace Part003
+
+    ''' <summary>A vault with a new bundle file made by the settings wizard, and a folder of documents.</summary>
+    Friend Module Bundle003
+        Function NewBundle(ByVal vault As EdmVault5, ByRef fileId As Integer) As IEdmFolder5
+            Dim root As IEdmFolder5 = vault.RootFolder
+            DocBundle._Shared.Standard = Std016.Create()
+            Dim view As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID}
+            view.LoadPresenter()
+            ' The name typed once the wizard shows the new bundle's defaults.
+            view.BundleName = "Plans"
+            view.RaiseValidateCmd(True)
+            fileId = view.EdmFileId
+            Return root
+        End Function
+
+        Function NewDocFolder(ByVal vault As EdmVault5, ParamArray names() As String) As IEdmFolder5
+            Dim folder As IEdmFolder5 = CType(vault.RootFolder, IEdmFolder5).AddFolder(0, "Docs")
+            For Each name In names
+                Dim src = Path.Combine(Std016.NewFolder(), name)
+                Dim pdf As New PdfSharp.Pdf.PdfDocument()
+                pdf.AddPage()
+                pdf.Save(src)
+                Dim f As IEdmFile5 = vault.GetObject(EdmObjectType.EdmObject_File, folder.AddFile(0, src))
+                f.UnlockFile(0, "added")
+            Next
+            Return folder
+        End Function
+    End Module
 
     Public Class BundleTests
 
@@ -27,18 +56,33 @@ Namespace Part003
         <Fact>
         Public Sub SettingsWizardCreatesTheBundleFileInTheVault()
             Dim vault = Vault016.NewVault()
-            Dim root As IEdmFolder5 = vault.RootFolder
-            DocBundle._Shared.Standard = Std016.Create()
-            Dim view As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID}
-            view.LoadPresenter()
-            ' The name typed once the wizard shows the new bundle's defaults.
-            view.BundleName = "Plans"
-            view.RaiseValidateCmd(True)
-            Assert.True(view.EdmFileId > 0)
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Assert.True(fileId > 0)
             Dim pos = root.GetFirstFilePosition()
             Dim f As IEdmFile5 = root.GetNextFile(pos)
             Assert.Equal("Plans.mptdb", f.Name)
             Assert.True(New FileInfo(f.GetLocalPath(root.ID)).Length > 0)
+        End Sub
+
+        <Fact>
+        Public Sub TaskAnalyseModeFillsTheBundleFromAFolderWithAConditionsFavourite()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf", "B.pdf")
+            Dim favourite As New List(Of FavoriteItem) From {New FavoriteItem With {
+                .Condition = New Condition With {.AllDocumentType = True},
+                .Section = New Section With {.Name = "All"}, .SectionSettings = New SectionSettings()}}
+            Dim xml = New myPDMStandard2013.PDMMessage.Common.Data.Serializer.SerializerMgr(Of List(Of FavoriteItem))().SerializeAsXmlToString(favourite)
+            Call New AdvancedAddService().AddFavoriteSerialized(vault, "Everything", xml)
+            Dim user As IEdmUser5 = CType(vault, IEdmUserMgr5).GetLoggedInUser()
+            Call New BundleService().TaskGenerateBundle(vault, fileId, root.ID, "Everything", New List(Of myPDMStandard2013.Talsaro.ePDMCore.Library.ePDMFile),
+                New List(Of IEdmFolder5) From {docs}, user.ID, False, AnalyseMode.FOLDER, False, False, False, False, False)
+            Dim service As New BundleService()
+            service.LoadContext(vault, root.ID, fileId, True)
+            Dim section = service.Context.Data.Sections.Single(Function(s) s.Name = "All")
+            Assert.Equal({"A.pdf", "B.pdf"}, service.Context.Data.Documents.Where(Function(d) d.SectionId = section.Id).Select(Function(d) d.GetEdmFile(service.Context).Name).OrderBy(Function(n) n))
         End Sub
 
     End Class
