@@ -73,7 +73,7 @@ Namespace Part003
             Dim docs = Bundle003.NewDocFolder(vault, "A.pdf", "B.pdf")
             Dim favourite As New List(Of FavoriteItem) From {New FavoriteItem With {
                 .Condition = New Condition With {.AllDocumentType = True},
-                .Section = New Section With {.Name = "All"}, .SectionSettings = New SectionSettings()}}
+                .Section = New Section With {.Name = "All", .BundleId = 1}, .SectionSettings = New SectionSettings()}}
             Dim xml = New myPDMStandard2013.PDMMessage.Common.Data.Serializer.SerializerMgr(Of List(Of FavoriteItem))().SerializeAsXmlToString(favourite)
             Call New AdvancedAddService().AddFavoriteSerialized(vault, "Everything", xml)
             Dim user As IEdmUser5 = CType(vault, IEdmUserMgr5).GetLoggedInUser()
