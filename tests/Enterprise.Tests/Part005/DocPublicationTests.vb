@@ -86,6 +86,32 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub ATaskActionPublishesEachFileAndStopsOnCancel()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim files As New List(Of ePDMFile) From {Pub005.AddFile(vault, Part013.Cad013.Part()), Pub005.AddFile(vault, Pub005.Docx("note.docx"))}
+            Dim outDir = "pub005-" & Guid.NewGuid().ToString("N")
+            Dim settings = Pub005.Options(Sub(c)
+                                              c.blGenerateSW = True
+                                              c.blGenerateOffice = True
+                                              c.PDFDirectory = outDir
+                                              c.PDFFileName = "|I#name|"
+                                          End Sub)
+            Dim task As New EdmTaskInstance(vault, "Publish")
+            Dim engine = Pub005.NewEngine(vault, settings)
+            engine.TaskAction = True
+            engine.DoWork(files, "", task, Nothing)
+            Dim written = Directory.GetFiles(outDir).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray()
+            Directory.Delete(outDir, True)
+            Assert.Equal({"bracket.PDF", "note.PDF"}, written)
+
+            task.SetStatus(EdmTaskStatus.EdmTaskStat_CancelPending)
+            engine = Pub005.NewEngine(vault, settings)
+            engine.TaskAction = True
+            engine.DoWork(files, "", task, Nothing)
+            Assert.False(Directory.Exists(outDir))
+        End Sub
+
+        <Fact>
         Public Sub ADrawingIsPlottedSheetBySheetThroughAutoCad()
             Dim files = Pub005.ConvertAndList(Pub005.Dwg(), "plan.pdf", Pub005.Options(Sub(c)
                                                                                           c.blGenerateDrafsight = True
