@@ -212,5 +212,31 @@ Namespace Part007
                 Assert.True(saved.Configuration.DynamicList_OnlyActiveConfig)
             End Using
         End Sub
+
+        <Fact>
+        Public Sub LastLevelAsAListGivesItsCheckedValuesJoined()
+            Dim card As New Card007
+            Dim enumVar = card.File.GetEnumeratorVariable()
+            Dim group As New DynamicListGroup("Materials", "", "", Type_DynamiqueList.Text, TextSource(),
+                                              "", "Material;Grade", ";", True, ",", Type_Query.OleDB, "", "", "")
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of swffShow)().FirstOrDefault()
+                                   If f Is Nothing OrElse Not f.Visible OrElse Not Card007.Find(f, "swfcbValue001").Parent.Enabled Then Return
+                                   t.Stop()
+                                   CType(Card007.Find(f, "swfcbValue001"), ComboBox).SelectedItem = "Steel"
+                                   For Each item As ListViewItem In CType(Card007.Find(Card007.Find(f, "swfcbValue002"), "swflbItems"), ListView).Items
+                                       item.Checked = True
+                                   Next
+                                   CType(Card007.Find(f, "OK_Button"), Button).PerformClick()
+                               End Sub
+            t.Start()
+            Assert.True(card.Button(group, True, enumVar).DynamicList_Work(enumVar, 0, False))
+            t.Dispose()
+
+            enumVar.Flush()
+            Assert.Equal("Steel", card.Value("Material"))
+            Assert.Equal("S235,S355", card.Value("Grade"))
+        End Sub
     End Class
 End Namespace
