@@ -20,8 +20,9 @@ Partial Public Class ProcessPDMReport
         clRapport = _clRapport
         clRapportTask = _clRapportTask
         frmReportResult = _frmReportResult
+        ' The queries run on the vault database with the SQL login of the tools' options.
         Dim sServer As String = "", sDbName As String = ""
-        If myPDMStandard.mcPdm.GetDbServerAndDbName(sServer, sDbName, cVault) Then
+        If Not String.IsNullOrEmpty(rcmConfigManagement.Configuration.General_UserSQL) AndAlso myPDMStandard.mcPdm.GetDbServerAndDbName(sServer, sDbName, cVault) Then
             stConnectionSQL = myPDMStandard.mcPdm.FormatConnexionString(sServer, sDbName, rcmConfigManagement.Configuration.General_UserSQL, rcmConfigManagement.Configuration.General_SQLPassWord)
             oConnection = New OleDbConnection
         End If
