@@ -121,6 +121,10 @@ Public Class UserPanel
         Style4 = SingleBorder
         Tab = AsTitle
         Only_Top = AsTitle
+        PanelWhithTitleAndEdge = AsTitle
+        eRectangle = SingleBorder
+        TopBottom = SingleBorder
+        _2007Style = BorderDefault
     End Enum
 
     Public Enum inColorStyle
@@ -180,6 +184,10 @@ Public Class UserPanel
         ' Names the option pages of 004 and 011 use.
         Blue_Light = Classic
         Simple = Classic
+        Title = Classic
+        eGradient = Classic
+        Office = Classic
+        _2007Style = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"
