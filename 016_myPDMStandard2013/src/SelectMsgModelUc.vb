@@ -30,10 +30,13 @@ Public Class SelectMsgModelUc
     End Sub
 
     ''' <summary>The model chosen, or Nothing.</summary>
-    Public ReadOnly Property SelectedValue As Object
+    Public Property SelectedValue As Object
         Get
             Return ComboboxSelectedValue
         End Get
+        Set(value As Object)
+            ComboboxSelectedValue = TryCast(value, MsgModel)
+        End Set
     End Property
 
     ''' <summary>Chooses the model of this ID; False when there is none.</summary>
@@ -91,6 +94,16 @@ Public Class SelectMsgModelUc
     End Property
 
     Public Property AfterChildViewApply As Action(Of MsgModel) Implements IHasApplyChildView(Of MsgModel).AfterChildViewApply
+
+    ''' <summary>The name 017's task pages use for AfterChildViewApply.</summary>
+    Public Property OnSubViewApply As Action(Of MsgModel)
+        Get
+            Return AfterChildViewApply
+        End Get
+        Set(value As Action(Of MsgModel))
+            AfterChildViewApply = value
+        End Set
+    End Property
 
     Public Event AddComboboxItemFired As EventHandler Implements ICrudComboboxView(Of MsgModel).AddComboboxItemFired
     Public Event UpdateComboboxItemFired As EventHandler Implements ICrudComboboxView(Of MsgModel).UpdateComboboxItemFired

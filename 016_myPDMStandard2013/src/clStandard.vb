@@ -177,7 +177,7 @@ Public MustInherit Class StandardShared
     ''' <param name="_pLogFile"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function myCAD_WriteInLog(ByVal stValue As String, Optional ByVal OnSameLine As Boolean = False, Optional ByVal _pLogFile As IO.StreamWriter = Nothing) As Boolean
+    Public Function myCAD_WriteInLog(Optional ByVal stValue As String = "", Optional ByVal OnSameLine As Boolean = False, Optional ByVal _pLogFile As IO.StreamWriter = Nothing) As Boolean
         Try
             If _pLogFile Is Nothing Then _pLogFile = pLogFile
             If _pLogFile Is Nothing Then
@@ -227,7 +227,9 @@ Public MustInherit Class StandardShared
     ''' Ajoute une erreur dans le fichier de log
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub myCAD_WriteErrInLog(ByVal ex As Exception, Optional ByVal oErr As ErrObject = Nothing, Optional ByVal _Olog As System.IO.StreamWriter = Nothing)
+    Public Sub myCAD_WriteErrInLog(ByVal ex As Exception, Optional ByVal oErr As ErrObject = Nothing, Optional ByVal Log As Object = Nothing)
+        ' 017's tasks pass False here: no log of their own, so the add-in's log.
+        Dim _Olog As System.IO.StreamWriter = TryCast(Log, System.IO.StreamWriter)
 
         Try
             If _Olog Is Nothing Then _Olog = pLogFile

@@ -75,6 +75,15 @@ Public Class ucConcatFileName
         zreather = FixValue
         NotChecked = FixValue
         Numérique = FixValue
+        ' Names the task pages of 017 use: no type pre-selected, as FixValue.
+        None = FixValue
+        All = FixValue
+        Checked = FixValue
+        Unchecked = FixValue
+        DefautNoCheck = FixValue
+        FullFileName = FixValue
+        IDmyPDM = FixValue
+        V0 = FixValue
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut

@@ -52,7 +52,7 @@ Partial Public Class Generate
                     End Try
                     ' Files are kept unique by FileID only. When the same file turns up again in
                     ' another folder, the first entry and its version are kept.
-                    If lstePDMFile.Exists(Function(ID) ID.FileID = File.ID) = False Then
+                    If lstePDMFile.Exists(Function(ID) ID.File.ID = File.ID) = False Then
                         lstePDMFile.Add(ePDMFile)
                     End If
                 Catch vError As Exception

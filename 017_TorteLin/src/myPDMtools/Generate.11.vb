@@ -249,7 +249,7 @@ Partial Public Class Generate
     ''' Adds an item only when no entry has the same IdFile. The result is always True.
     ''' </summary>
     Private Function addFileToList(ByVal item As TaskConfigData.EPMRebuildFileList, ByRef List As List(Of TaskConfigData.EPMRebuildFileList)) As Boolean
-        If List.Find(Function(s) s.IdFile = item.IdFile) Is Nothing Then
+        If List.Find(Function(s) s.EpdmFileID = item.EpdmFileID) Is Nothing Then
             List.Add(item)
         End If
         Return True

@@ -31,7 +31,7 @@ Partial Public Class Generate
 
         ' When no menu entry has this CmdID, _clMenu is Nothing. The first use of it then fails
         ' inside the Try, which reports msg049.
-        Dim _clMenu As myPDMStandard2013.DataRecovery.DataRecoveryConfigData.clMenu = _clConfigurationManagement.Configuration.lstClMenu.Find(Function(m) m.ID = CmdID)
+        Dim _clMenu As myPDMStandard2013.DataRecovery.DataRecoveryConfigData.clMenu = _clConfigurationManagement.Configuration.lstClMenu.Find(Function(m) m.sID = CmdID)
 
         Try
             ' A failed licence check leaves silently here. The other tools write msg006 to the log

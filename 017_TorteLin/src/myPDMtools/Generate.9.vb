@@ -122,7 +122,7 @@ Namespace myPDMtools
                             ' Only a recorded version of zero or more is accepted. Otherwise -1 is
                             ' logged and stored, so later steps can tell that no version was
                             ' captured.
-                            Dim myFileAndParent = _lsFileVersion.Find(Function(fp) fp.ID_File = _lFileID AndAlso fp.ID_Folder = _lFolderID AndAlso fp.Version >= 0)
+                            Dim myFileAndParent = _lsFileVersion.Find(Function(fp) fp.IDFile = _lFileID AndAlso fp.IDFolder = _lFolderID AndAlso fp.Version >= 0)
                             If Not myFileAndParent Is Nothing Then
                                 _Version = myFileAndParent.Version
                             Else
@@ -397,7 +397,7 @@ Namespace myPDMtools
                             Try
                                 ' Unlike the add-file task, this lookup does not filter out
                                 ' negative versions, so a stored negative value is copied as is.
-                                Dim myFileAndParent = lsFileVersion.Find(Function(fp) fp.ID_File = _lFileID AndAlso fp.ID_Folder = _lFolderID)
+                                Dim myFileAndParent = lsFileVersion.Find(Function(fp) fp.IDFile = _lFileID AndAlso fp.IDFolder = _lFolderID)
                                 If Not myFileAndParent Is Nothing Then
                                     myFPoPDMFile.Version = myFileAndParent.Version
                                 Else
