@@ -355,6 +355,7 @@ Namespace PDMMessage.Services
 		ePDM = SEND
 		vault = SEND
 		CopyToClipboard = COPY
+		ToUser = SEND
 	End Enum
 End Namespace
 

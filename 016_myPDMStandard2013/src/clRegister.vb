@@ -24,7 +24,7 @@ Partial Public Class clRegister
     ''' <param name="Value">Nom de la variable (Ne prends pas en compte la casse)</param>
     ''' <returns>valeur en cours de la variable</returns>
     ''' <remarks></remarks>
-    Public Function GetValue(Emplacement As e_RootRegistry, KeyName As String, Value As String) As String
+    Public Function GetValue(Emplacement As e_RootRegistry, KeyName As String, Optional Value As String = "") As String
 
         Try
             Dim root As RegistryKey = Nothing

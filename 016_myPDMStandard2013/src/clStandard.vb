@@ -177,7 +177,7 @@ Public MustInherit Class StandardShared
     ''' <param name="_pLogFile"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function myCAD_WriteInLog(ByVal stValue As String, Optional ByVal OnSameLine As Boolean = False, Optional ByVal _pLogFile As IO.StreamWriter = Nothing) As Boolean
+    Public Function myCAD_WriteInLog(Optional ByVal stValue As String = "", Optional ByVal OnSameLine As Boolean = False, Optional ByVal _pLogFile As IO.StreamWriter = Nothing) As Boolean
         Try
             If _pLogFile Is Nothing Then _pLogFile = pLogFile
             If _pLogFile Is Nothing Then

@@ -732,6 +732,13 @@ Namespace myPDMtools
             FirstConfig
             NamedConfig
             AllConfiguration
+            ' Names the tools use: the first configuration, one value taken from the named
+            ' configuration for all, one value per configuration.
+            first = FirstConfig
+            specific = NamedConfig
+            all = AllConfiguration
+            CommonValueAllConfig = NamedConfig
+            MultiplevalueOnePerConifig = AllConfiguration
         End Enum
 
         ''' <summary>

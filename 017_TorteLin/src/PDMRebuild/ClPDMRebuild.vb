@@ -39,6 +39,7 @@ Class ClPDMrebuild
     Dim GroupReportError As MyReportGroup
     Dim myPDMSW As myPDMSWManager.myPDMSolidWorks.SolidWorks
     Private oProcessSW As Process
+    Private oversionSW As myPDMSWManager.myPDMSolidWorks.Application.e_swVersion = myPDMSWManager.myPDMSolidWorks.Application.e_swVersion.Unknow
     Dim rtcmTaskConfigMngGeneral As myPDMtools_SaveLoadOptions(Of TaskConfigData)
     Dim rtcmTaskConfigMngTask As myPDMtools_SaveLoadOptions(Of TaskConfigData)
     ''' <summary>

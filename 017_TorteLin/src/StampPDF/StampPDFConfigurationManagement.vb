@@ -74,4 +74,13 @@ Namespace StampPDF
         ''' </summary>
         Public Property Transparency As Integer
     End Class
+    ''' <summary>Where the stamp goes on the page.</summary>
+    <Serializable()> Friend Enum enmPosition
+        OrigineSheet
+        Center
+        RightDown
+        RightUp
+        LeftUP
+    End Enum
+
 End Namespace

@@ -76,19 +76,19 @@ Namespace StampPDF
                     Case enmPosition.Center
                         PDFmgr_.postionType = PDFmgr.StampPostion.Center
                     Case enmPosition.OrigineSheet
-                        PDFmgr_.postionType = PDFmgr.StampPostion.OrigineSheet
+                        PDFmgr_.postionType = PDFmgr.StampPostion.left
                         PDFmgr_.postionX = OptionStampPDF.Configuration.InsertImageLeft
                         PDFmgr_.postionY = OptionStampPDF.Configuration.InsertImageTop
                     Case enmPosition.RightDown
-                        PDFmgr_.postionType = PDFmgr.StampPostion.RightDown
+                        PDFmgr_.postionType = PDFmgr.StampPostion.Right
                         PDFmgr_.postionX = OptionStampPDF.Configuration.InsertImageLeft
                         PDFmgr_.postionY = OptionStampPDF.Configuration.InsertImageTop
                     Case enmPosition.RightUp
-                        PDFmgr_.postionType = PDFmgr.StampPostion.RightUp
+                        PDFmgr_.postionType = PDFmgr.StampPostion.TopRight
                         PDFmgr_.postionX = OptionStampPDF.Configuration.InsertImageLeft
                         PDFmgr_.postionY = OptionStampPDF.Configuration.InsertImageTop
                     Case enmPosition.LeftUP
-                        PDFmgr_.postionType = PDFmgr.StampPostion.LeftUp
+                        PDFmgr_.postionType = PDFmgr.StampPostion.TopLeft
                         PDFmgr_.postionX = OptionStampPDF.Configuration.InsertImageLeft
                         PDFmgr_.postionY = OptionStampPDF.Configuration.InsertImageTop
                     ' Any other position falls back to center and overrides the configured

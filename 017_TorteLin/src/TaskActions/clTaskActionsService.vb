@@ -324,14 +324,14 @@ Friend Class clTaskActionsService
 
                         ' A PublishType other than these two does nothing and the run moves on to
                         ' the next action.
-                        If oPublish.TaskOptions.Configuration.PublishType = Publish.PublishType.PublishAction Then
+                        If oPublish.TaskOptions.Configuration.PublishType = Publish.PublishType.SharePoint Then
                             If Not (oPublish.ProcessPublishSPAction(l)) Then
                                 ' The report is written before returning so file statuses set so
                                 ' far still reach the report and notifications.
                                 CreateReport(lstePDMFile, lstFolder)
                                 Return False
                             End If
-                        ElseIf oPublish.TaskOptions.Configuration.PublishType = Publish.PublishType.PublishM3DVAction Then
+                        ElseIf oPublish.TaskOptions.Configuration.PublishType = Publish.PublishType.my3DViewer Then
                             If Not (oPublish.ProcessPublishM3DVAction(l)) Then
                                 CreateReport(lstePDMFile, lstFolder)
                                 Return False
@@ -656,7 +656,7 @@ Friend Class clTaskActionsService
 
             ' Hour, minute and second are not zero-padded: 9:07:03 gives "9.7.3". Two reports
             ' written in the same second get the same name.
-            Dim stReportFileName As String = My.Computer.Name.ToUpper & "-TaskActions " & Format(Date.Now.Date, "yyyy-MM-dd ") & Date.Now.Hour & "." & Date.Now.Minute & "." & Date.Now.Second & ".html"
+            Dim stReportFileName As String = My.Computer.Name.ToUpper & "-TaskActions " & Strings.Format(Date.Now.Date, "yyyy-MM-dd ") & Date.Now.Hour & "." & Date.Now.Minute & "." & Date.Now.Second & ".html"
 
             ' If no report path is configured, or creating the folder throws, cFileName stays
             ' empty.

@@ -48,6 +48,18 @@ Namespace Talsaro.ePDMCore.Library
             End Get
         End Property
 
+        ''' <summary>Names of the file's configurations (empty when it is not in the vault).</summary>
+        Public Function GetConfigurations() As List(Of String)
+            Dim lstConfig As New List(Of String)
+            If File Is Nothing Then Return lstConfig
+            Dim oConfigs As EdmStrLst5 = File.GetConfigurations()
+            Dim oPos As IEdmPos5 = oConfigs.GetHeadPosition()
+            While Not oPos.IsNull
+                lstConfig.Add(oConfigs.GetNext(oPos))
+            End While
+            Return lstConfig
+        End Function
+
         ''' <summary>Full paths of the files that use this one (where-used, one level).</summary>
         Public Function GetStringParents() As List(Of String)
             Dim lstParents As New List(Of String)
