@@ -73,6 +73,11 @@ Public Class ucConcatFileName
         NoChecked = FixValue
         ' Names the option dialogs of 005 use.
         zreather = FixValue
+        ' Names the pages of 017 use: nothing pre-selected, or the system values (file name, ID).
+        None = FixValue
+        DefautNoCheck = FixValue
+        IDmyPDM = SysVar
+        FullFileName = SysVar
         NotChecked = FixValue
         Numérique = FixValue
     End Enum

@@ -87,11 +87,12 @@ Friend Class CardActionsCommandStampPDF
     End Function
 
     Public Function Config(action As CardAction, standard As myPDMStandard2013.Standard, vault As EPDM.Interop.epdm.EdmVault5) As Form Implements CardActions.ICardActionsCommand.Config
-        Dim frm As New ucStampPDF(vault, standard)
-        frm.LoadData(action.SerializedActionSetting)
+        Dim uc As New ucStampPDF With {.vault = vault}
+        uc.LoadData(action.SerializedActionSetting, standard)
+        Dim frm As New CardActions.Forms.CommandConfigForm(uc, action)
         ' The setting is written back whenever the form is disposed, however it was closed.
         AddHandler frm.Disposed, Sub(s, e)
-                                     action.SerializedActionSetting = frm.StoreData
+                                     action.SerializedActionSetting = uc.StoreData
                                  End Sub
         Return frm
     End Function

@@ -199,6 +199,14 @@ Class CardActionsCommandTaskPropertiesFree
 
     End Function
 
+    Public Function Config(action As CardAction, standard As myPDMStandard2013.Standard, vault As EdmVault5) As Form Implements ICardActionsCommand.Config
+        Dim uc As New ucTaskProperties()
+        uc.LoadData(vault, action.SerializedActionSetting, standard)
+        Dim frm As New CardActions.Forms.CommandConfigForm(uc, action)
+        AddHandler frm.OkButton.Click, Sub() action.SerializedActionSetting = uc.StoreData()
+        Return frm
+    End Function
+
 End Class
 
 
@@ -369,6 +377,14 @@ Class CardActionsCommandTaskProperties
             Throw
         End Try
 
+    End Function
+
+    Public Function Config(action As CardAction, standard As myPDMStandard2013.Standard, vault As EdmVault5) As Form Implements ICardActionsCommand.Config
+        Dim uc As New ucTaskProperties()
+        uc.LoadData(vault, action.SerializedActionSetting, standard)
+        Dim frm As New CardActions.Forms.CommandConfigForm(uc, action)
+        AddHandler frm.OkButton.Click, Sub() action.SerializedActionSetting = uc.StoreData()
+        Return frm
     End Function
 
 End Class
