@@ -73,16 +73,17 @@ Public Class ucConcatFileName
         NoChecked = FixValue
         ' Names the option dialogs of 005 use.
         zreather = FixValue
+        ' Names the pages of 017 use: nothing pre-selected, or the system values (file name, ID).
+        None = FixValue
+        DefautNoCheck = FixValue
+        IDmyPDM = SysVar
+        FullFileName = SysVar
         NotChecked = FixValue
         Numérique = FixValue
-        ' Names the task pages of 017 use: no type pre-selected, as FixValue.
-        None = FixValue
+        ' Other names the task pages of 017 use: no type pre-selected, as FixValue.
         All = FixValue
         Checked = FixValue
         Unchecked = FixValue
-        DefautNoCheck = FixValue
-        FullFileName = FixValue
-        IDmyPDM = FixValue
         V0 = FixValue
     End Enum
 
