@@ -66,7 +66,7 @@ Namespace Part003
         End Sub
 
         <Fact>
-        Public Sub TaskAnalyseModeFillsTheBundleFromAFolderWithAConditionsFavourite()
+        Public Sub TaskAnalyseModeBuildsTheBundleFromAFolderAndMergesItIntoOnePdf()
             Dim vault = Vault016.NewVault()
             Dim fileId As Integer
             Dim root = Bundle003.NewBundle(vault, fileId)
@@ -83,6 +83,18 @@ Namespace Part003
             service.LoadContext(vault, root.ID, fileId, True)
             Dim section = service.Context.Data.Sections.Single(Function(s) s.Name = "All")
             Assert.Equal({"A.pdf", "B.pdf"}, service.Context.Data.Documents.Where(Function(d) d.SectionId = section.Id).Select(Function(d) d.GetEdmFile(service.Context).Name).OrderBy(Function(n) n))
+            ' The merged PDF, as the task's generation assembles it; the report's groups begin behind its password check.
+            service.taskInstance = New EdmTaskInstance(vault, "DocBundle")
+            DocBundle._Shared.ReportOk = New myPDMStandard2013.myPDMReport.MyReportGroup("", 0, "OK", Nothing)
+            DocBundle._Shared.MessageReport = ""
+            Dim outPath = Path.Combine(root.LocalPath, "Plans.pdf")
+            Dim result = service.GetBundle().GenerateAsPdf(service.Context, outPath, True, service)
+            Assert.Equal("", DocBundle._Shared.MessageReport)
+            ' The summary page, then the two documents; the file is checked into the vault folder.
+            Assert.Equal(3, PdfSharp.Pdf.IO.PdfReader.Open(result, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).PageCount)
+            Dim folder As IEdmFolder5 = Nothing
+            Dim added As IEdmFile5 = vault.GetFileFromPath(outPath, folder)
+            Assert.False(added.IsLocked)
         End Sub
 
     End Class
