@@ -99,6 +99,19 @@ Public Class UserPanel
         PanelLine_Bar_Down = SingleBorder
         ThickPlate = BorderDefault
         Only3Side = SingleBorder
+        ' Names the forms of 003 use.
+        Radio = SingleBorder
+        Group = SingleBorder
+        Version2 = BorderDefault
+        Both = SingleBorder
+        BorderStyle_4 = SingleBorder
+        BorderStyle_3 = SingleBorder
+        W2000 = BorderDefault
+        VsNetStyle = BorderDefault
+        RoundedBorder = BorderDefault
+        No_StandardSingle = BorderNone
+        FlatBorder = SingleBorder
+        All_Border_StandardSingleWithHighlight = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -145,6 +158,13 @@ Public Class UserPanel
         BlueStyle = Classic
         Gradient2 = Classic
         DefaultColor = Classic
+        ' Names the forms of 003 use.
+        Title_defaut = Classic
+        Office = Classic
+        ColorStyle_1 = Classic
+        myDefault = Classic
+        Gradient3 = Classic
+        Color1 = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

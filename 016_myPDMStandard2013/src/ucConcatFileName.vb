@@ -73,6 +73,12 @@ Public Class ucConcatFileName
         zreather = FixValue
         NotChecked = FixValue
         Numérique = FixValue
+        ' Names the forms of 003 use.
+        None = FixValue
+        V0 = FixValue
+        Checked = VarFile
+        [False] = FixValue
+        All = VarFile
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut
