@@ -125,6 +125,19 @@ Public Class UserPanel
         eRectangle = SingleBorder
         TopBottom = SingleBorder
         _2007Style = BorderDefault
+        ' Names the forms of 003 use.
+        Radio = SingleBorder
+        Group = SingleBorder
+        Version2 = BorderDefault
+        Both = SingleBorder
+        BorderStyle_4 = SingleBorder
+        BorderStyle_3 = SingleBorder
+        W2000 = BorderDefault
+        VsNetStyle = BorderDefault
+        RoundedBorder = BorderDefault
+        No_StandardSingle = BorderNone
+        FlatBorder = SingleBorder
+        All_Border_StandardSingleWithHighlight = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -188,6 +201,12 @@ Public Class UserPanel
         eGradient = Classic
         Office = Classic
         _2007Style = Classic
+        ' Names the forms of 003 use.
+        Title_defaut = Classic
+        ColorStyle_1 = Classic
+        myDefault = Classic
+        Gradient3 = Classic
+        Color1 = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

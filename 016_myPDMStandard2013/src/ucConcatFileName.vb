@@ -80,11 +80,13 @@ Public Class ucConcatFileName
         FullFileName = SysVar
         NotChecked = FixValue
         Numérique = FixValue
-        ' Other names the task pages of 017 use: no type pre-selected, as FixValue.
-        All = FixValue
-        Checked = FixValue
+        ' Another name the task pages of 017 use: no type pre-selected, as FixValue.
         Unchecked = FixValue
+        ' Names the forms of 003 use.
         V0 = FixValue
+        Checked = VarFile
+        [False] = FixValue
+        All = VarFile
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut
