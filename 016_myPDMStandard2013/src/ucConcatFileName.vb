@@ -73,8 +73,20 @@ Public Class ucConcatFileName
         NoChecked = FixValue
         ' Names the option dialogs of 005 use.
         zreather = FixValue
+        ' Names the pages of 017 use: nothing pre-selected, or the system values (file name, ID).
+        None = FixValue
+        DefautNoCheck = FixValue
+        IDmyPDM = SysVar
+        FullFileName = SysVar
         NotChecked = FixValue
         Numérique = FixValue
+        ' Another name the task pages of 017 use: no type pre-selected, as FixValue.
+        Unchecked = FixValue
+        ' Names the forms of 003 use.
+        V0 = FixValue
+        Checked = VarFile
+        [False] = FixValue
+        All = VarFile
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut
