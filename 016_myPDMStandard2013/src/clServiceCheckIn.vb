@@ -17,6 +17,11 @@ Public Class clServiceCheckIn
         _language = language
     End Sub
 
+    ''' <summary>The options as the options page stores them (ucCheckinOptions.StoreData); empty gives the defaults.</summary>
+    Public Sub New(ByVal settings As String, ByVal vault As IEdmVault5, ByVal language As Integer)
+        Me.New(If(String.IsNullOrEmpty(settings), Nothing, CType(ucCheckinOptions.DeSerialize(settings, GetType(ucCheckinOptions)), SettingCheckIn)), vault, language)
+    End Sub
+
     ''' <summary>The unlock flags the options stand for.</summary>
     Public ReadOnly Property UnlockFlags As Integer
         Get

@@ -69,6 +69,8 @@ Public Class ucConcatFileName
         ' Names the forms of 024 and 029 use.
         AllFile = VarFile
         NoChecked = FixValue
+        ' The name 006 uses.
+        None = FixValue
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut

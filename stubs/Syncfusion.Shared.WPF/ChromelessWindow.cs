@@ -7,7 +7,7 @@ using System.Windows.Markup;
 
 namespace Syncfusion.Windows.Shared
 {
-    public class ChromelessWindow : Window
+    public partial class ChromelessWindow : Window
     {
         public ChromelessWindow()
         {

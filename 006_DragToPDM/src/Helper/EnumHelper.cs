@@ -13,7 +13,7 @@ namespace DragToPDM.Helper
         /// Maps each enum value's translated description to its integer; only the three handled
         /// enum types fill the dictionary, others give it empty.
         /// </summary>
-        public static Dictionary<string, int> GetEnumAsDictionary(Type enumtype, Standard rdStandard)
+        public static Dictionary<string, int> GetEnumAsDictionary(Type enumtype, myPDMStandard2013.Standard rdStandard)
         {
             Dictionary<string, int> dict = new Dictionary<string, int>();
 

@@ -7,8 +7,8 @@ using System.Text.RegularExpressions;
 using System.Windows.Controls;
 using System.Windows.Threading;
 using DragToPDM.Models;
-using DragToPDM.Models.Configuration;
-using DragToPDM.Models.Conditions;
+using static DragToPDM.Models.Configuration;
+using static DragToPDM.Models.Conditions;
 using EPDM.Interop.epdm;
 using myPDMStandard2013;
 using myPDMStandard2013.myPDMReport;
@@ -21,7 +21,7 @@ namespace DragToPDM.Helper
     internal static class RuleCopy
     {
         private static int _handle;
-        private static Standard _rdStandard;
+        private static myPDMStandard2013.Standard _rdStandard;
         private static MyReportGroup _successgroup;
         private static MyReportGroup _incorrectgroup;
         private static bool insertedReport;
@@ -31,7 +31,7 @@ namespace DragToPDM.Helper
         /// single failure entry. The report groups and the window handle are kept in static fields
         /// for the helper methods, so this method must not run twice at the same time.
         /// </summary>
-        public static void Copy(int handle, string[] files, IEdmVault15 edmVault, Standard rdStandard, ref MyReportGroup successGroup, ref MyReportGroup IncorrectGroup, ProgressBar ProgressBar)
+        public static void Copy(int handle, string[] files, IEdmVault15 edmVault, myPDMStandard2013.Standard rdStandard, ref MyReportGroup successGroup, ref MyReportGroup IncorrectGroup, ProgressBar ProgressBar)
         {
             _rdStandard = rdStandard;
             _successgroup = successGroup;
@@ -42,7 +42,7 @@ namespace DragToPDM.Helper
                 return;
 
             // Load Parameters
-            var paramOption = OptionsmPDMtools.LoadmyPDMtoolsOptions<TaskConfigData>(edmVault, Convert.ToInt32("2025"));
+            var paramOption = OptionsmPDMtools.LoadmyPDMtoolsOptions(edmVault, Convert.ToInt32("2025"));
             var rules = new Models.DTPRules(paramOption.Configuration.DragToPDM_Rules);
 
             // One progress step per file and rule pair. Example: 3 files and 4 rules give a

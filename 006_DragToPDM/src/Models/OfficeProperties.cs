@@ -1,4 +1,4 @@
-using _SharedDragToPDM.Standard;
+using static DragToPDM._SharedDragToPDM;
 using DragToPDM.Helper;
 using System.Collections.Generic;
 using System.Collections.Specialized;

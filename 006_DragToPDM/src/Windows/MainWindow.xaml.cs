@@ -157,7 +157,7 @@ namespace DragToPDM.Windows
         /// <summary>
         /// Any failure while sending the stat is swallowed, so it never blocks loading or copying.
         /// </summary>
-        private void SendStats(Standard rdStandard)
+        private void SendStats(myPDMStandard2013.Standard rdStandard)
         {
             try
             {

@@ -12,7 +12,7 @@ namespace DragToPDM.Windows
     public class PropertiesSettings : Form
     {
         private readonly DTPRule _rule;
-        private readonly Standard _rdStandard;
+        private readonly myPDMStandard2013.Standard _rdStandard;
         private IContainer components;
         private UserPanel UserPanel_Properties;
         private TableLayoutPanel tableLayoutPanel1;
@@ -25,7 +25,7 @@ namespace DragToPDM.Windows
         private RadioButton RadioButton_FirstConfiguration;
         private TableLayoutPanel tableLayoutPanel2;
 
-        public PropertiesSettings(DTPRule rule, Standard rdStandard)
+        public PropertiesSettings(DTPRule rule, myPDMStandard2013.Standard rdStandard)
         {
             InitializeComponent();
             _rule = rule;

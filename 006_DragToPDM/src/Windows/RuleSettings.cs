@@ -1,6 +1,6 @@
 using DragToPDM.Helper;
 using DragToPDM.Models;
-using DragToPDM.Models.Conditions;
+using static DragToPDM.Models.Conditions;
 using EPDM.Interop.epdm;
 using myPDMStandard2013;
 using System;
@@ -176,7 +176,7 @@ namespace DragToPDM.Windows
                         TabControl_Types.SelectedTab = TabPage_FileType;
                         SetMinimumsize(600, 422);
                         break;
-                    case (int)E_RuleType.SWProperties:
+                    case (int)E_RuleType.SwProperties:
                         Linfo.Text = _SharedDragToPDM.Standard.mcmyCAD.Traduction2("RuleSettings.SW.Text","","","","","","");
                         TabControl_Types.SelectedTab = TabPage_SWProperties;
                         SetMinimumsize(600, 422);
