@@ -210,6 +210,7 @@ Namespace EPDM.Interop.epdm
 
         Public Function GetFolderFromPath(bsFolderPath As String) As IEdmFolder5 Implements IEdmVault5.GetFolderFromPath
             CheckLoggedIn()
+            If String.IsNullOrEmpty(bsFolderPath) Then Return Nothing
             Dim rel As String = Store.RelPath(bsFolderPath)
             If rel Is Nothing Then Return Nothing
             Dim e As XElement = Store.FolderElByRel(rel)

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports DataRecovery
 Imports EPDM.Interop.epdm
-Imports myPDMStandard2013.myPDMReport
 Imports Xunit
 
 Namespace Part002
@@ -14,16 +13,10 @@ Namespace Part002
     Friend Class Run002
         Public ReadOnly Vault As EdmVault5 = Part016.Vault016.NewVault()
         Public ReadOnly Std As myPDMStandard2013.Standard = Part016.Std016.Create()
-        Public ReadOnly Report As New MyReport("test", "DataRecovery", Nothing, "", 1)
 
         Function NewCopy(ByVal settings As clSettingsCopy) As clCopy
             Dim c As New clCopy(Std, Nothing, Vault, Stopwatch.StartNew(), settings.lstFilesCopied)
             c.clSettings = settings
-            c.ReportOk = Report.AddGroup("ok")
-            c.ReportAlreadyExist = Report.AddGroup("exists")
-            c.ReportError = Report.AddGroup("error")
-            c.ReportFiler = Report.AddGroup("filtered")
-            c.ReportInfo = Report.AddGroup("info")
             Return c
         End Function
 
