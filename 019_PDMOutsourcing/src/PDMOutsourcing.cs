@@ -63,7 +63,6 @@ namespace PDMOutsourcing
             }
             catch (Exception ex)
             {
-                Shared.Standard.myCAD_WriteErrInLog(ex, null);
                 MessageBox.Show(this, ex.Message, Shared.PRODUCT_NAME, MessageBoxButtons.OK, MessageBoxIcon.Error);
                 Close();
             }
