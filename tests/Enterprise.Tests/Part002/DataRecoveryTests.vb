@@ -68,6 +68,31 @@ Namespace Part002
             Assert.False(clShared.CheckCloseAuto("", myPDMStandard2013.DataRecovery.DataRecoveryConfigData.enTimeProcess.Nocturne, watch))
         End Sub
 
+        ''' <summary>A file of the vault whose revision scheme counts with the given mask.</summary>
+        Private Shared Function RevisedFile(ByVal r As Run002, ByVal mask As String) As IEdmFile6
+            Dim data = Path.Combine(r.Vault.RootFolderPath, "vault.pdm.xml")
+            Dim x = XDocument.Load(data)
+            If x.Root.Element("revisions") Is Nothing Then x.Root.Add(<revisions/>)
+            x.Root.Element("revisions").Add(<scheme id="1" name="Rev" format="%1"><component id="1" name="Letter" data=<%= mask %>/></scheme>)
+            x.Save(data)
+            Return CType(Part016.Vault016.AddFile(r.Vault, "plate.txt").File, IEdmFile6)
+        End Function
+
+        <Fact>
+        Public Sub ARevisionFromTheSheetSetsTheCounterOfTheSchemesMaskAndARevisionOutsideItIsRefused()
+            Dim r As New Run002()
+            Dim import As New clImport(r.Std, Nothing, r.Vault, Nothing, "", "", Nothing, Stopwatch.StartNew())
+            Dim f = RevisedFile(r, "%C")
+            Dim err = ""
+            Assert.True(import.SetAndIncrementRevision(r.Vault, f, "C", err, True))
+            f.Refresh()
+            ' C is the third letter; the revision is then incremented once.
+            Assert.Equal("4", f.CurrentRevision)
+            Assert.False(import.SetAndIncrementRevision(r.Vault, f, "12", err, True))
+            f.Refresh()
+            Assert.Equal("4", f.CurrentRevision)
+        End Sub
+
     End Class
 
 End Namespace
