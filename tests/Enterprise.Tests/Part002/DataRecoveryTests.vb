@@ -1,7 +1,6 @@
 Imports System.IO
 Imports DataRecovery
 Imports EPDM.Interop.epdm
-Imports myPDMStandard2013.myPDMReport
 Imports Xunit
 
 Namespace Part002
@@ -14,16 +13,10 @@ Namespace Part002
     Friend Class Run002
         Public ReadOnly Vault As EdmVault5 = Part016.Vault016.NewVault()
         Public ReadOnly Std As myPDMStandard2013.Standard = Part016.Std016.Create()
-        Public ReadOnly Report As New MyReport("test", "DataRecovery", Nothing, "", 1)
 
         Function NewCopy(ByVal settings As clSettingsCopy) As clCopy
             Dim c As New clCopy(Std, Nothing, Vault, Stopwatch.StartNew(), settings.lstFilesCopied)
             c.clSettings = settings
-            c.ReportOk = Report.AddGroup("ok")
-            c.ReportAlreadyExist = Report.AddGroup("exists")
-            c.ReportError = Report.AddGroup("error")
-            c.ReportFiler = Report.AddGroup("filtered")
-            c.ReportInfo = Report.AddGroup("info")
             Return c
         End Function
 
@@ -73,6 +66,31 @@ Namespace Part002
             End If
             ' A stop time that can't be read never stops the run.
             Assert.False(clShared.CheckCloseAuto("", myPDMStandard2013.DataRecovery.DataRecoveryConfigData.enTimeProcess.Nocturne, watch))
+        End Sub
+
+        ''' <summary>A file of the vault whose revision scheme counts with the given mask.</summary>
+        Private Shared Function RevisedFile(ByVal r As Run002, ByVal mask As String) As IEdmFile6
+            Dim data = Path.Combine(r.Vault.RootFolderPath, "vault.pdm.xml")
+            Dim x = XDocument.Load(data)
+            If x.Root.Element("revisions") Is Nothing Then x.Root.Add(<revisions/>)
+            x.Root.Element("revisions").Add(<scheme id="1" name="Rev" format="%1"><component id="1" name="Letter" data=<%= mask %>/></scheme>)
+            x.Save(data)
+            Return CType(Part016.Vault016.AddFile(r.Vault, "plate.txt").File, IEdmFile6)
+        End Function
+
+        <Fact>
+        Public Sub ARevisionFromTheSheetSetsTheCounterOfTheSchemesMaskAndARevisionOutsideItIsRefused()
+            Dim r As New Run002()
+            Dim import As New clImport(r.Std, Nothing, r.Vault, Nothing, "", "", Nothing, Stopwatch.StartNew())
+            Dim f = RevisedFile(r, "%C")
+            Dim err = ""
+            Assert.True(import.SetAndIncrementRevision(r.Vault, f, "C", err, True))
+            f.Refresh()
+            ' C is the third letter; the revision is then incremented once.
+            Assert.Equal("4", f.CurrentRevision)
+            Assert.False(import.SetAndIncrementRevision(r.Vault, f, "12", err, True))
+            f.Refresh()
+            Assert.Equal("4", f.CurrentRevision)
         End Sub
 
     End Class
