@@ -413,6 +413,15 @@ Public Class Editor
   End Sub
   Public Property Vault As EPDM.Interop.epdm.IEdmVault5
   Public Property Language As Integer
+
+  ''' <summary>The values of Language, numbered as clmyCAD.e_Languages.</summary>
+  Public Enum Languages
+    fr = 0
+    en = 1
+    de = 2
+    zh = 3
+    pl = 4
+  End Enum
   Public Property ShowRedirectToOriginalPageButton As Boolean
     Get
       Return RedirectToOriginalPageToolStripButton.Visible

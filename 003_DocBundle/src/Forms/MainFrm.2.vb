@@ -220,12 +220,9 @@ Partial Public Class MainFrm
     End Sub
     Private Sub OnEnable(FormEnable As Boolean)
         Invoke(Sub()
-                   ' Each of the four buttons needs the form enabled, a loaded bundle, the bundle
-                   ' locked and a BundleID above 0.
-                   tsbSortSections.Enabled = FormEnable AndAlso Not myBundle Is Nothing AndAlso (myBundle.IsLock AndAlso myBundle.BundleID > 0)
-                   tsbSortDocuments.Enabled = FormEnable AndAlso Not myBundle Is Nothing AndAlso (myBundle.IsLock AndAlso myBundle.BundleID > 0)
-                   ToolStripPrintButton.Enabled = FormEnable AndAlso Not myBundle Is Nothing AndAlso (myBundle.IsLock AndAlso myBundle.BundleID > 0)
-                   swfPrintToolStripButton.Enabled = FormEnable AndAlso Not myBundle Is Nothing AndAlso (myBundle.IsLock AndAlso myBundle.BundleID > 0)
+                   ' Each sort button needs the form enabled and the bundle file there and locked.
+                   swftsbSortSections.Enabled = FormEnable AndAlso Not _NoSave AndAlso EdmFileId > 0
+                   swftsbSortDocuments.Enabled = FormEnable AndAlso Not _NoSave AndAlso EdmFileId > 0
                End Sub)
     End Sub
 

@@ -407,8 +407,8 @@ Partial Public Class MainFrm
             'documents
             Dim documentExists = bundleContext IsNot Nothing AndAlso bundleContext.Data.Documents.Count > 0
 
-            ' At least one document that is not a template is required.
-            ToolStripButton9.Enabled = If(bundleContext IsNot Nothing, bundleContext.Data.Documents.Count(Function(d) Not d.IsTemplate) > 0, False)
+            ' At least one document that is not the placeholder of an advanced-add rule is required.
+            ToolStripButton9.Enabled = If(bundleContext IsNot Nothing, bundleContext.Data.Documents.Where(Function(d) d.AdvancedAddSettings = 0).Count > 0, False)
 
             swftsbAddFavorite.Enabled = sectionExists
             ToolStripButton8.Enabled = sectionExists

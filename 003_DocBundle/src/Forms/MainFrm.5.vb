@@ -79,7 +79,7 @@ Namespace Forms
                 .IsNewSection = isNewSection
             }
             AddHandler frm.ValidateCmdEnded, Sub() UpdateView()
-            AddHandler frm.FormClosed, Sub() FormClosed()
+            AddHandler frm.FormClosed, Sub() Enabled = True
             frm.Show(Me)
             ' Show(Me) makes the settings form an owned modeless window. Disabling this form
             ' afterwards blocks the tree until the FormClosed handler runs.
@@ -160,7 +160,7 @@ Namespace Forms
                     }
                     AddHandler addDrawingsForm.SectionAdded, Sub() UpdateView()
                     AddHandler addDrawingsForm.DocumentsAdded, Sub() DoSelectCurrentDoc()
-                    AddHandler addDrawingsForm.FormClosed, Sub() FormClosed()
+                    AddHandler addDrawingsForm.FormClosed, Sub() Enabled = True
                     addDrawingsForm.Show(Me)
                 Catch ex As Exception
                     Enabled = True
@@ -219,7 +219,7 @@ Namespace Forms
             ' These lambdas capture the id and name read when the form opened. With no document
             ' selected, they are 0 and an empty string.
             AddHandler frm.ApplyAdvancedAddSettingsCmd, Sub() RaiseEvent ApplyAdvancedAddSettingsCmd(idAdvancedAdd)
-            AddHandler frm.FormClosed, Sub() FormClosed()
+            AddHandler frm.FormClosed, Sub() Enabled = True
             AddHandler frm.SectionAdded, Sub() RaiseEvent Displayed(True)
             AddHandler frm.SaveAdvancedAddSettingsCmd, Sub() RaiseEvent SaveAdvancedAddSettingsCmd(idAdvancedAdd, nameAdvancedAdd)
 

@@ -152,13 +152,13 @@ Partial Public Class MainFrm
                 Dim lis As String = ""
                 ' Each path goes on a new line after a carriage return, and documents without a
                 ' saved path are left out of the list.
-                For Each id In ids.Select(Function(d) CType(d, Document).LastSavedPath)
+                For Each id As String In ids.Select(Function(d) CType(d, Document).LastSavedPath)
                     If Not id Is Nothing Then
                         lis = lis & vbCr & id
                     End If
                 Next
                 RaiseEvent RemoveCmd(ids, True, False, False)
-                Invoke(Sub() MySendErrorMessage("" & ids.Count & IIf(False, _Shared.Standard.Traduction2("vault.nbbad"), _Shared.Standard.Traduction2("vault.nbbad2")) + lis))
+                Invoke(Sub() MySendErrorMessage("" & ids.Count & IIf(False, _Shared.Standard.mcmyCAD.Traduction2("vault.nbbad"), _Shared.Standard.mcmyCAD.Traduction2("vault.nbbad2")) + lis))
             Else
                 If refresh Then
                     RefreshView(context)

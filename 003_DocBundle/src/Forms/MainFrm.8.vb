@@ -248,6 +248,43 @@ Partial Public Class MainFrm
 
 
     End Sub
+    ''' <summary>The form's place and size are kept when it closes, as GetFormState3 restored them on load.</summary>
+    Private Sub hk(sender As Object, e As FormClosedEventArgs)
+        _Shared.Standard.mcControl.SaveFormState2(Me, False, "", "", "", "")
+    End Sub
+
+    ''' <summary>Shows the bundle again from the context.</summary>
+    Private Sub UpdateView()
+        RaiseEvent Displayed(True)
+    End Sub
+
+    ''' <summary>Shows the bundle again after documents were added, with the node that was selected selected again.</summary>
+    Private Sub DoSelectCurrentDoc()
+        Dim current As Core.Node = TryCast(TreeView1.SelectedNode?.Tag, Core.Node)
+        UpdateView()
+        If current Is Nothing Then Return
+        For Each root As TreeNode In TreeView1.Nodes
+            Dim found = Match(root, Function(n) TypeOf n.Tag Is Core.Node AndAlso n.Tag.GetType() Is current.GetType() AndAlso CType(n.Tag, Core.Node).Id = current.Id)
+            If found IsNot Nothing Then
+                TreeView1.SelectedNode = found
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The refresh button's thread: the bundle is shown again on the form's thread.</summary>
+    Private Sub apRefreshing()
+        Invoke(Sub() UpdateView())
+    End Sub
+
+    ''' <summary>An error for the user; in task mode, where no one sees a window, it goes to the log.</summary>
+    Private Sub MySendErrorMessage(message As String)
+        If IsTaskMode Then
+            _Shared.Standard.myCAD_WriteInLog(message, False)
+        Else
+            MessageBox.Show(Me, message, "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+    End Sub
 End Class
 
 End Namespace
