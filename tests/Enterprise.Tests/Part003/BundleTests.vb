@@ -13,6 +13,8 @@ Namespace Part003
         Function NewBundle(ByVal vault As EdmVault5, ByRef fileId As Integer) As IEdmFolder5
             Dim root As IEdmFolder5 = vault.RootFolder
             DocBundle._Shared.Standard = Std016.Create()
+            ' The user id the program reads from its arguments.
+            DocBundle._Shared.CURRENT_USER_ID = CType(vault, IEdmUserMgr5).GetLoggedInUser().ID
             Dim view As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID}
             view.LoadPresenter()
             ' The name typed once the wizard shows the new bundle's defaults.
@@ -54,18 +56,6 @@ Namespace Part003
         End Sub
 
         <Fact>
-        Public Sub SettingsWizardCreatesTheBundleFileInTheVault()
-            Dim vault = Vault016.NewVault()
-            Dim fileId As Integer
-            Dim root = Bundle003.NewBundle(vault, fileId)
-            Assert.True(fileId > 0)
-            Dim pos = root.GetFirstFilePosition()
-            Dim f As IEdmFile5 = root.GetNextFile(pos)
-            Assert.Equal("Plans.mptdb", f.Name)
-            Assert.True(New FileInfo(f.GetLocalPath(root.ID)).Length > 0)
-        End Sub
-
-        <Fact>
         Public Sub TaskAnalyseModeBuildsTheBundleFromAFolderAndMergesItIntoOnePdf()
             Dim vault = Vault016.NewVault()
             Dim fileId As Integer
@@ -95,6 +85,30 @@ Namespace Part003
             Dim folder As IEdmFolder5 = Nothing
             Dim added As IEdmFile5 = vault.GetFileFromPath(outPath, folder)
             Assert.False(added.IsLocked)
+        End Sub
+
+        <Fact>
+        Public Sub SettingsWizardCreatesAndRenamesTheBundleFileAndRefusesATakenName()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim f As IEdmFile5 = vault.GetObject(EdmObjectType.EdmObject_File, fileId)
+            Assert.Equal("Plans.mptdb", f.Name)
+            Assert.True(New FileInfo(f.GetLocalPath(root.ID)).Length > 0)
+            ' A second new bundle under the same name.
+            Dim other As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID}
+            other.LoadPresenter()
+            other.BundleName = "Plans"
+            Dim ex = Assert.Throws(Of DocBundleException)(Sub() other.RaiseValidateCmd(True))
+            Assert.Equal(DocBundleErrorCode.CVD_FILE_NAME_EXISTS, ex.Code)
+            ' The existing bundle opened again and renamed.
+            Dim view As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId}
+            view.LoadPresenter()
+            Assert.Equal("Plans", view.BundleName)
+            view.BundleName = "Drawings"
+            view.RaiseValidateCmd(True)
+            f.Refresh()
+            Assert.Equal("Drawings.mptdb", f.Name)
         End Sub
 
     End Class
