@@ -111,5 +111,26 @@ Namespace Part003
             Assert.Equal("Drawings.mptdb", f.Name)
         End Sub
 
+        <Fact>
+        Public Sub EditorAddsRenamesAndDeletesSectionsAndRefusesATakenName()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim view As New DocBundle.Mock.MainMock With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId}
+            ' The editor's presenter opens the bundle file; its service works on the same context.
+            view.LoadPresenter(True)
+            Dim service As New BundleService(view)
+            service.LoadContext(vault, root.ID, fileId, False)
+            service.AddSection("Zeta", 0)
+            service.AddSection("Beta", 0)
+            Dim ex = Assert.Throws(Of DocBundleException)(Sub() service.AddSection("beta", 0))
+            Assert.Equal(DocBundleErrorCode.SECTION_NAME_EXIST, ex.Code)
+            Dim names = Function() service.Context.Data.Sections.Where(Function(s) Not s.IsGenerated).Select(Function(s) s.Name).ToList()
+            Assert.Equal({"Zeta", "Beta"}, names())
+            service.Rename(service.Context.Data.Sections.First(Function(s) s.Name = "Zeta"), "Alpha")
+            service.Delete(New List(Of Node) From {service.Context.Data.Sections.First(Function(s) s.Name = "Beta")}, False, False, False, False)
+            Assert.Equal({"Alpha"}, names())
+        End Sub
+
     End Class
 End Namespace
