@@ -13,6 +13,8 @@ Namespace Part003
         Function NewBundle(ByVal vault As EdmVault5, ByRef fileId As Integer) As IEdmFolder5
             Dim root As IEdmFolder5 = vault.RootFolder
             DocBundle._Shared.Standard = Std016.Create()
+            ' The user id the program reads from its arguments.
+            DocBundle._Shared.CURRENT_USER_ID = CType(vault, IEdmUserMgr5).GetLoggedInUser().ID
             Dim view As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID}
             view.LoadPresenter()
             ' The name typed once the wizard shows the new bundle's defaults.
@@ -54,18 +56,6 @@ Namespace Part003
         End Sub
 
         <Fact>
-        Public Sub SettingsWizardCreatesTheBundleFileInTheVault()
-            Dim vault = Vault016.NewVault()
-            Dim fileId As Integer
-            Dim root = Bundle003.NewBundle(vault, fileId)
-            Assert.True(fileId > 0)
-            Dim pos = root.GetFirstFilePosition()
-            Dim f As IEdmFile5 = root.GetNextFile(pos)
-            Assert.Equal("Plans.mptdb", f.Name)
-            Assert.True(New FileInfo(f.GetLocalPath(root.ID)).Length > 0)
-        End Sub
-
-        <Fact>
         Public Sub TaskAnalyseModeBuildsTheBundleFromAFolderAndMergesItIntoOnePdf()
             Dim vault = Vault016.NewVault()
             Dim fileId As Integer
@@ -95,6 +85,51 @@ Namespace Part003
             Dim folder As IEdmFolder5 = Nothing
             Dim added As IEdmFile5 = vault.GetFileFromPath(outPath, folder)
             Assert.False(added.IsLocked)
+        End Sub
+
+        <Fact>
+        Public Sub SettingsWizardCreatesAndRenamesTheBundleFileAndRefusesATakenName()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim f As IEdmFile5 = vault.GetObject(EdmObjectType.EdmObject_File, fileId)
+            Assert.Equal("Plans.mptdb", f.Name)
+            Assert.True(New FileInfo(f.GetLocalPath(root.ID)).Length > 0)
+            ' A second new bundle under the same name.
+            Dim other As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID}
+            other.LoadPresenter()
+            other.BundleName = "Plans"
+            Dim ex = Assert.Throws(Of DocBundleException)(Sub() other.RaiseValidateCmd(True))
+            Assert.Equal(DocBundleErrorCode.CVD_FILE_NAME_EXISTS, ex.Code)
+            ' The existing bundle opened again and renamed.
+            Dim view As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId}
+            view.LoadPresenter()
+            Assert.Equal("Plans", view.BundleName)
+            view.BundleName = "Drawings"
+            view.RaiseValidateCmd(True)
+            f.Refresh()
+            Assert.Equal("Drawings.mptdb", f.Name)
+        End Sub
+
+        <Fact>
+        Public Sub EditorAddsRenamesAndDeletesSectionsAndRefusesATakenName()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim view As New DocBundle.Mock.MainMock With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId}
+            ' The editor's presenter opens the bundle file; its service works on the same context.
+            view.LoadPresenter(True)
+            Dim service As New BundleService(view)
+            service.LoadContext(vault, root.ID, fileId, False)
+            service.AddSection("Zeta", 0)
+            service.AddSection("Beta", 0)
+            Dim ex = Assert.Throws(Of DocBundleException)(Sub() service.AddSection("beta", 0))
+            Assert.Equal(DocBundleErrorCode.SECTION_NAME_EXIST, ex.Code)
+            Dim names = Function() service.Context.Data.Sections.Where(Function(s) Not s.IsGenerated).Select(Function(s) s.Name).ToList()
+            Assert.Equal({"Zeta", "Beta"}, names())
+            service.Rename(service.Context.Data.Sections.First(Function(s) s.Name = "Zeta"), "Alpha")
+            service.Delete(New List(Of Node) From {service.Context.Data.Sections.First(Function(s) s.Name = "Beta")}, False, False, False, False)
+            Assert.Equal({"Alpha"}, names())
         End Sub
 
     End Class
