@@ -61,7 +61,7 @@ Public Class ConditionsListUc
 
     Public Property PropertyRule As PropertyRule Implements View.IConditionsListView.PropertyRule
         Get
-            Dim result As Tuple(Of [PropertyRule], String) = Tools.ComboboxTools.GetSelectedItem(Of [PropertyRule])(swfcbConditionPropertyRule)
+            Dim result As Tuple(Of [PropertyRule], String) = myPDMStandard2013.PDMMessage.Common.Tools.ComboboxTools.GetSelectedItem(Of [PropertyRule])(swfcbConditionPropertyRule)
 
             ' When no rule is selected in the combo, EQUALS is returned as the default.
             If result Is Nothing Then
@@ -71,7 +71,7 @@ Public Class ConditionsListUc
             End If
         End Get
         Set(Value As PropertyRule)
-            Tools.ComboboxTools.SelectItem(Of [PropertyRule])(swfcbConditionPropertyRule, Value)
+            myPDMStandard2013.PDMMessage.Common.Tools.ComboboxTools.SelectItem(Of [PropertyRule])(swfcbConditionPropertyRule, Value)
         End Set
     End Property
 
@@ -86,7 +86,7 @@ Public Class ConditionsListUc
 
     Public Property ListViewItems As List(Of ConditionModel) Implements View.IConditionsListView.ListViewItems
         Get
-            Return Tools.ListViewTools.GetAllItems(Of ConditionModel)(ConditionsListView)
+            Return myPDMStandard2013.PDMMessage.Common.Tools.ListViewTools.GetAllItems(Of ConditionModel)(ConditionsListView)
         End Get
         Set(Value As List(Of ConditionModel))
             ' The setter appends rows and does not clear the existing ones. A Nothing list is
@@ -101,7 +101,7 @@ Public Class ConditionsListUc
 
     Public Property SelectedListViewItems As List(Of ConditionModel) Implements View.IConditionsListView.SelectedListViewItems
         Get
-            Return Tools.ListViewTools.GetSelectedItems(Of ConditionModel)(ConditionsListView)
+            Return myPDMStandard2013.PDMMessage.Common.Tools.ListViewTools.GetSelectedItems(Of ConditionModel)(ConditionsListView)
         End Get
         Set(Value As List(Of ConditionModel))
             ' A Nothing list is ignored and leaves the selection unchanged.
@@ -119,7 +119,7 @@ Public Class ConditionsListUc
             Return Nothing
         End Get
         Set(Value As List(Of String))
-            Tools.ListViewTools.AddColumns(Me.ConditionsListView, Value)
+            myPDMStandard2013.PDMMessage.Common.Tools.ListViewTools.AddColumns(Me.ConditionsListView, Value)
         End Set
     End Property
 
@@ -135,7 +135,7 @@ Public Class ConditionsListUc
         Set(Value As List(Of Tuple(Of [PropertyRule], String)))
             ' A Nothing list leaves the rule combo as it is.
             If Value IsNot Nothing Then
-                Tools.ComboboxTools.Populate(Of [PropertyRule])(Me.swfcbConditionPropertyRule, Value)
+                myPDMStandard2013.PDMMessage.Common.Tools.ComboboxTools.Populate(Of [PropertyRule])(Me.swfcbConditionPropertyRule, Value)
             End If
         End Set
     End Property
@@ -196,7 +196,7 @@ Public Class ConditionsListUc
         Dim col3 = If(item.WithProperties, service.GetPropertyRuleName(item.PropertyRule), "")                 'PropertyRuleLabel
         Dim col4 = If(item.WithProperties, item.PropertyValue, "")
 
-        Tools.ListViewTools.AddItem(Of ConditionModel)(ConditionsListView, item, 0, False, col1, col2, col3, col4)
+        myPDMStandard2013.PDMMessage.Common.Tools.ListViewTools.AddItem(Of ConditionModel)(ConditionsListView, item, 0, False, col1, col2, col3, col4)
     End Sub
 
     Public Sub UpdateListViewItem(item As ConditionModel) Implements View.IConditionsListView.UpdateListViewItem
@@ -209,11 +209,11 @@ Public Class ConditionsListUc
         Dim col3 = If(item.WithProperties, service.GetPropertyRuleName(item.PropertyRule), "")                 'PropertyRuleLabel
         Dim col4 = If(item.WithProperties, item.PropertyValue, "")
 
-        Tools.ListViewTools.UpdateItem(Of ConditionModel)(Me.ConditionsListView, item, 0, col1, col2, col3, col4)
+        myPDMStandard2013.PDMMessage.Common.Tools.ListViewTools.UpdateItem(Of ConditionModel)(Me.ConditionsListView, item, 0, col1, col2, col3, col4)
     End Sub
 
     Public Sub DeleteListViewItem(item As ConditionModel) Implements View.IConditionsListView.DeleteListViewItem
-        Tools.ListViewTools.RemoveItem(Of ConditionModel)(Me.ConditionsListView, item)
+        myPDMStandard2013.PDMMessage.Common.Tools.ListViewTools.RemoveItem(Of ConditionModel)(Me.ConditionsListView, item)
     End Sub
 
     Public Sub MoveListViewItemUp(item As ConditionModel) Implements View.IConditionsListView.MoveListViewItemUp
@@ -250,15 +250,15 @@ Public Class ConditionsListUc
     End Sub
 
     Public Sub SelectListViewItem(item As ConditionModel) Implements View.IConditionsListView.SelectListViewItem
-        Tools.ListViewTools.SelectItem(Of ConditionModel)(Me.ConditionsListView, item)
+        myPDMStandard2013.PDMMessage.Common.Tools.ListViewTools.SelectItem(Of ConditionModel)(Me.ConditionsListView, item)
     End Sub
 
     Public Sub ClearListViewSelection() Implements View.IConditionsListView.ClearListViewSelection
-        Tools.ListViewTools.ClearSelection(Me.ConditionsListView)
+        myPDMStandard2013.PDMMessage.Common.Tools.ListViewTools.ClearSelection(Me.ConditionsListView)
     End Sub
 
     Public Sub ResizeListViewColumns() Implements View.IConditionsListView.ResizeListViewColumns
-        Tools.ListViewTools.ResizeColumns(Me.ConditionsListView, Tools.ColumnHeaderAutoResizeMode.HeaderSize, True, 50)
+        myPDMStandard2013.PDMMessage.Common.Tools.ListViewTools.ResizeColumns(Me.ConditionsListView, myPDMStandard2013.PDMMessage.Common.Tools.ColumnHeaderAutoResizeMode.HeaderSize, True, 50)
     End Sub
 
     Public Sub ShowConfrimDeleteListViewItemsMessage(message As String) Implements View.IConditionsListView.ShowConfrimDeleteListViewItemsMessage
