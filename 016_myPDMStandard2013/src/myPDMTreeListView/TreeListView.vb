@@ -76,6 +76,10 @@ Public Class TreeListView
         ' The flat result lists of 022 and 023.
         swVaultResult = List
         DocumentManagment = List
+        ' Names the tools' forms use.
+        Tree_ListView = Tree
+        Details = List
+        Standard = List
     End Enum
 
     Private oProgressBar As System.Windows.Forms.ProgressBar

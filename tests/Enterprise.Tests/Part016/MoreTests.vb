@@ -83,3 +83,83 @@ Namespace Part016
     End Class
 
 End Namespace
+
+Namespace Part016
+
+    Public Class EnvironmentTests
+
+        <Fact>
+        Public Sub ProgramArgumentsAreReadAsKeyValuePairs()
+            Dim s = Std016.Create()
+            Dim args = s.mcmyCAD.GetArguments({"DocBundle.exe", "PathLoadFile:=C:\Temp\List.xml", "SettingMode:=true"})
+            Assert.Equal("c:\temp\list.xml", args.PathLoadFile)
+            Assert.True(args.SettingMode)
+            Assert.False(args.Visible)
+            Assert.Equal("None", s.mcmyCAD.GetArguments({"DocBundle.exe"}).PathLoadFile)
+        End Sub
+
+        <Fact>
+        Public Sub OfferedAndInstalledVersionsAreCompared()
+            Dim s = Std016.Create()
+            Assert.Equal(-1, s.mcmyCAD.CompareVersion("2025.2", "2025.1"))
+            Assert.Equal(1, s.mcmyCAD.CompareVersion("2025.1", "2025.2"))
+            Assert.Equal(0, s.mcmyCAD.CompareVersion("2025.1.0", "2025.1"))
+            Assert.Equal(-1, s.mcmyCAD.CompareVersion("2025.1.3", "2025.1"))
+            Assert.Equal(0, s.mcmyCAD.CompareVersion("2025 SP1", "2025 SP1"))
+        End Sub
+
+    End Class
+
+End Namespace
+
+Namespace Part016
+
+    Public Class RenameTests
+
+        <Fact>
+        Public Sub FilesAreRenamedFromAVariableWithAnIncrementWhenTheNameIsTaken()
+            Dim s = Std016.Create()
+            Dim vault = Vault016.NewVault()
+            Dim files As New List(Of ePDMFile)
+            For Each name In {"A.txt", "B.txt", "C.txt"}
+                Dim f = Vault016.AddFile(vault, name)
+                If name <> "C.txt" Then
+                    Dim vars As EPDM.Interop.epdm.IEdmEnumeratorVariable5 = f.File.GetEnumeratorVariable()
+                    vars.SetVar("Number", "@", "N-1")
+                    vars.CloseFile(True)
+                End If
+                files.Add(f)
+            Next
+            Assert.True(s.mcPdm.RenameFiles(vault, files, "Number", True, False))
+            Assert.Equal("N-1.txt", files(0).File.Name)
+            Assert.Equal("N-1-1.txt", files(1).File.Name)
+            ' No value to take the name from.
+            Assert.Equal("C.txt", files(2).File.Name)
+            Assert.Equal(clPDM.StatusTaskPropertiesFiles.KO, files(2).Status)
+        End Sub
+
+    End Class
+
+End Namespace
+
+Namespace Part016
+
+    Public Class PublicationListTests
+
+        <Fact>
+        Public Sub FilesAreListedOnceForPublicationAndTakenOff()
+            Dim s = Std016.Create()
+            Dim vault = Vault016.NewVault()
+            Dim a As New myPDMtools.TaskListDocPublication.FileList("A.pdf", "10", "2", 1, "Admin", "")
+            Dim b As New myPDMtools.TaskListDocPublication.FileList("B.pdf", "11", "2", 1, "Admin", "")
+            s.mcPdm.AddFileToTaskList(vault, "Workshop", New List(Of myPDMtools.TaskListDocPublication.FileList) From {a})
+            s.mcPdm.AddFileToTaskList(vault, "Workshop", New List(Of myPDMtools.TaskListDocPublication.FileList) From {a, b})
+            Assert.Equal({"10", "11"}, s.mcPdm.LoadListDocPublication(vault, "Workshop").Configuration.DocPublication_ListFile.Select(Function(f) f.EpdmFileID).ToArray())
+            s.mcPdm.DeleteFileToListDocPublication(vault, "Workshop", New List(Of myPDMtools.TaskListDocPublication.FileList) From {a})
+            Assert.Equal({"11"}, s.mcPdm.LoadListDocPublication(vault, "Workshop").Configuration.DocPublication_ListFile.Select(Function(f) f.EpdmFileID).ToArray())
+            Assert.True(s.mcPdm.GetAllListDocPublication(vault).ContainsKey("Workshop"))
+        End Sub
+
+    End Class
+
+End Namespace
