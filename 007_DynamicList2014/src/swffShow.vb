@@ -324,15 +324,14 @@ Public Class swffShow
                         End If
                     End If
 
-                    ' The last variable becomes a check list, in the table in place of its combo, so
-                    ' that the cascade fills it and its checked items are read back.
+                    ' The last variable becomes a check list placed by hand on swfpParent, outside
+                    ' the table. It sits iNbStep pixels per row below the first combo.
                     If dnGroup.LastMenuIsList = True AndAlso j = TabSepLib.Count Then
                         blLastMenuIsList = True
                         NewLine = New ucList(myPDMStandard)
                         NewLine.Visible = False
                         NewLine.Name = "swfcbValue" & NumString
-                        swfTLP001.Controls.Remove(NewCb)
-                        swfTLP001.Controls.Add(NewLine, 1, j - 1)
+                        NewLine.Parent = swfpParent
                         NewLine.Top = swfcbValue001.Top + (iNbStep * (j - 1))
                         NewLine.Left = swfcbValue001.Left
                         NewLine.Width = swfcbValue001.Width

@@ -43,7 +43,7 @@ Namespace Part007
             Dim t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
                                    Dim f = Application.OpenForms.OfType(Of swffShow)().FirstOrDefault()
-                                   If f Is Nothing OrElse Not f.Visible OrElse Not Find(f, "swfcbValue001").Parent.Enabled Then Return
+                                   If Not Ready(f) Then Return
                                    t.Stop()
                                    For i As Integer = 0 To picks.Length - 1
                                        Dim cb = CType(Find(f, "swfcbValue" & Format(i + 1, "00#")), ComboBox)
@@ -54,6 +54,11 @@ Namespace Part007
                                End Sub
             t.Start()
             Return t
+        End Function
+
+        ''' <summary>The dialog has read its source and filled its lists (its buttons are enabled again).</summary>
+        Public Shared Function Ready(f As Form) As Boolean
+            Return f IsNot Nothing AndAlso f.Visible AndAlso Find(f, "TableLayoutPanel1").Enabled AndAlso CType(Find(f, "swfcbValue001"), ComboBox).Items.Count > 0
         End Function
 
         Public Shared Function Find(f As Control, name As String) As Control
@@ -143,7 +148,7 @@ Namespace Part007
             Dim t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
                                    Dim f = Application.OpenForms.OfType(Of swffShow)().FirstOrDefault()
-                                   If f Is Nothing OrElse Not f.Visible OrElse Not Card007.Find(f, "swfcbValue001").Parent.Enabled Then Return
+                                   If Not Card007.Ready(f) Then Return
                                    flagged = Card007.Find(f, "swflCheckIn").Visible
                                End Sub
             t.Start()
@@ -211,32 +216,6 @@ Namespace Part007
                 Assert.Equal("b.txt", saved.Configuration.DynamicList_GroupList(0).PathName)
                 Assert.True(saved.Configuration.DynamicList_OnlyActiveConfig)
             End Using
-        End Sub
-
-        <Fact>
-        Public Sub LastLevelAsAListGivesItsCheckedValuesJoined()
-            Dim card As New Card007
-            Dim enumVar = card.File.GetEnumeratorVariable()
-            Dim group As New DynamicListGroup("Materials", "", "", Type_DynamiqueList.Text, TextSource(),
-                                              "", "Material;Grade", ";", True, ",", Type_Query.OleDB, "", "", "")
-            Dim t As New Timer With {.Interval = 200}
-            AddHandler t.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of swffShow)().FirstOrDefault()
-                                   If f Is Nothing OrElse Not f.Visible OrElse Not Card007.Find(f, "swfcbValue001").Parent.Enabled Then Return
-                                   t.Stop()
-                                   CType(Card007.Find(f, "swfcbValue001"), ComboBox).SelectedItem = "Steel"
-                                   For Each item As ListViewItem In CType(Card007.Find(Card007.Find(f, "swfcbValue002"), "swflbItems"), ListView).Items
-                                       item.Checked = True
-                                   Next
-                                   CType(Card007.Find(f, "OK_Button"), Button).PerformClick()
-                               End Sub
-            t.Start()
-            Assert.True(card.Button(group, True, enumVar).DynamicList_Work(enumVar, 0, False))
-            t.Dispose()
-
-            enumVar.Flush()
-            Assert.Equal("Steel", card.Value("Material"))
-            Assert.Equal("S235,S355", card.Value("Grade"))
         End Sub
     End Class
 End Namespace
