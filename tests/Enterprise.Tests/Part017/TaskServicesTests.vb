@@ -54,6 +54,30 @@ Namespace Part017
             Assert.Equal(clPDM.StatusTaskPropertiesFiles.err, part.Status)
         End Sub
 
+        <Fact>
+        Public Sub TaskPropertiesWriteTheGroupsValuesOnTheFilesCard()
+            Dim s = Part016.Std016.Create()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim part = Part016.Vault016.AddFile(vault, "bracket.sldprt")
+            Dim card As IEdmEnumeratorVariable5 = part.File.GetEnumeratorVariable()
+            card.SetVar("Description", "", "")
+            card.Flush()
+            Dim prop As New TorteLin.TaskProperties.TaskPropertiesConfigData.clProperties With {
+                .Type = TorteLin.TaskProperties.TaskPropertiesConfigData.enmTypeProperty.CustomField,
+                .CustomField = New TorteLin.TaskProperties.TaskPropertiesConfigData.clCustomFiled("Description", "Part |I#name|")}
+            Dim groups As New List(Of TorteLin.TaskProperties.TaskPropertiesConfigData.clTaskPropertiesGroup) From {
+                New TorteLin.TaskProperties.TaskPropertiesConfigData.clTaskPropertiesGroup("all", TorteLin.TaskProperties.TaskPropertiesConfigData.enmGroupCondition.Always, "", TorteLin.TaskProperties.TaskPropertiesConfigData.enmTypeEgality.Equale, "", New List(Of TorteLin.TaskProperties.TaskPropertiesConfigData.clProperties) From {prop})}
+            Dim files As New List(Of ePDMFile) From {part}
+            Dim service As New TorteLin.TaskProperties.TaskPropertiesService(s, vault, files)
+            Dim comment As String = ""
+
+            Assert.True(service.ProcessTaskPropertiesFile(part, Nothing, groups, service, comment, Nothing, Nothing, False))
+
+            Dim value As Object = Nothing
+            part.File.GetEnumeratorVariable().GetVar("Description", "", value)
+            Assert.StartsWith("Part bracket", CStr(value))
+        End Sub
+
     End Class
 
 End Namespace
