@@ -36,6 +36,9 @@ Partial Public Class UserPanel
         AsTitle
         SingleBorder
         BorderNoneTitle
+        ' Names the link forms of 017 use.
+        Complet = SingleBorder
+        OnlyTop1 = AsTitle
     End Enum
 
     'Etats de la couleur
@@ -46,6 +49,9 @@ Partial Public Class UserPanel
         ''' </summary>
         Custom = -1
         Classic
+        ' Names the link forms of 017 use.
+        BackColor = Classic
+        Withe = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

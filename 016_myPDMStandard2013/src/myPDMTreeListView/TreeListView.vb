@@ -81,6 +81,8 @@ Public Class TreeListView
         swVaultResult = List
         DocumentManagment = List
         None = Tree
+        ' The bill of materials of 017: its members as a tree.
+        Members = Tree
     End Enum
 
     Private oProgressBar As System.Windows.Forms.ProgressBar

@@ -937,6 +937,14 @@ Namespace myPDMtools
                 End Set
             End Property
 
+            ''' <summary>Predicates of 017's rename menu: the entries of the same child command, or of the same command.</summary>
+            Public Function CheckSerialNumber(ByVal other As clSerialNumber) As Boolean
+                Return other.IdCmdChild = IdCmdChild
+            End Function
+            Public Function CheckSerialNumberByIDCmdChild(ByVal other As clSerialNumber) As Boolean
+                Return other.IdCmd = IdCmd
+            End Function
+
             ''' <summary>
             ''' Only the listed values are set here. The auto-properties declared above (extension
             ''' filter, variable filter, counter IDs, rename and per-configuration options) keep
@@ -1891,11 +1899,16 @@ Namespace myPDMtools
         Public Enum enDocBundleTaskAnalyse
             FilesAndDependencies = 0
             FilesAndFolders = 1
+            ' The mode 017's bundle task reads: only the top-level parts and assemblies.
+            BomHead = 2
         End Enum
 
         Public Enum enDocBundleTaskType
             Build = 0
             CreateAndBuild = 1
+            ' The names 017's bundle task uses for the bundle it creates before building.
+            analyse = CreateAndBuild
+            Batch = CreateAndBuild
         End Enum
 
 #End Region

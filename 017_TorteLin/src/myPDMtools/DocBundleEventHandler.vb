@@ -230,7 +230,7 @@ Class DocBundleEventHandler
                 ' Reads the list of (file ID, configuration) pairs that OnTaskLaunch stored under
                 ' "ConfigToUse". Only the first file's choice is used for the variable mapping.
                 ' The whole list goes to TaskGenerateBundle.
-                lstConfigUser = New clSerialization(Of List(Of Tuple(Of Integer, String))).DeserializeData(edmTaskInstance.GetValEx("ConfigToUse"))
+                lstConfigUser = New clSerialization(Of List(Of Tuple(Of Integer, String)))().DeserializeData(edmTaskInstance.GetValEx("ConfigToUse"))
                 If Not lstConfigUser Is Nothing Then
                     Dim ConfigUser As Tuple(Of Integer, String) = lstConfigUser.Find(Function(m) m.Item1 = lstFile.First.File.ID)
                     If Not ConfigUser Is Nothing Then

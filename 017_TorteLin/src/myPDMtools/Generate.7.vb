@@ -395,8 +395,8 @@ Namespace myPDMtools
                         ' An entry matches by either the vault local path or the bare file name.
                         ' If nothing matches, FindIndex gives -1, RemoveAt throws, and the
                         ' per-file Try skips just that file.
-                        i = mOptions.Configuration.DocPublication_ListFile.FindIndex(Function(m) m.RelPathDoc = _oFilePassed.File.LocalPath Or
-                                                                   m.RelPathDoc = _oFilePassed.File.Name)
+                        i = mOptions.Configuration.DocPublication_ListFile.FindIndex(Function(m) m.PathNameRefFile = _oFilePassed.FullPath Or
+                                                                   m.PathNameRefFile = _oFilePassed.File.Name)
                         mOptions.Configuration.DocPublication_ListFile.RemoveAt(i)
 
                     Catch ex As Exception
@@ -412,7 +412,7 @@ GoToErrorList:
                     If mOptions.Configuration.DocPublication_ListFile Is Nothing Then
                         Exit For
                     End If
-                    i = mOptions.Configuration.DocPublication_ListFile.FindIndex(Function(m) m.RelPathDoc = oErrorList.RelPathDoc)
+                    i = mOptions.Configuration.DocPublication_ListFile.FindIndex(Function(m) m.PathNameRefFile = oErrorList.PathNameRefFile)
                     mOptions.Configuration.DocPublication_ListFile.RemoveAt(i)
                 Next
             Catch ex As Exception

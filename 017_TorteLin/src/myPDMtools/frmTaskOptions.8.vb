@@ -232,7 +232,7 @@ Partial Friend Class frmTaskOptions
                 "CreateLog:=""{0}"" PathLog:=""{1}"" DayLog:=""{2}"" View:=""{3}"" Login:=""{4}"" UserSQL:=""{5}"" SaPassWord:=""{6}"" language:=""{7}""",
                  sCreateLog, swftxtPathLog.Text, swfnudDayLog.Value.ToString, oVault.Name, oEdmUser.Name, swftbUserSQL.Text, swftbPassWord_sa.Text, ComboBoxLanguage.SelectedIndex)
             PP.Start()
-            Wait(3)
+            myPDMStandard.mcStandard.Wait(3)
         Catch ex As Exception
             ' Any failure, including a missing executable, shows the same message.
             MessageBox.Show(Me, myPDMStandard.mcmyCAD.Traduction2("myPDMtools.msg047"), "PDMProperties", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -320,7 +320,7 @@ Partial Friend Class frmTaskOptions
                 "CreateLog:=""{0}"" PathLog:=""{1}"" DayLog:=""{2}"" View:=""{3}"" Login:=""{4}"" UserSQL:=""{5}"" SaPassWord:=""{6}"" Language:=""{7}""",
                  sCreateLog, swftxtPathLog.Text, swfnudDayLog.Value.ToString, oVault.Name, oEdmUser.Name, swftbUserSQL.Text, swftbPassWord_sa.Text, ComboBoxLanguage.SelectedIndex)
             PP.Start()
-            Wait(3)
+            myPDMStandard.mcStandard.Wait(3)
         Catch ex As Exception
             MessageBox.Show(Me, myPDMStandard.mcmyCAD.Traduction2("myPDMtools.msg047"), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -2,16 +2,16 @@ Imports System.Windows.Forms
 
 Namespace PDMMessage.Common.Tools
 ''' <summary>
-''' Static helpers that treat each item's Tag as its key: lookups, updates, moves and removals all
+''' Helpers (extensions of ListView) that treat each item's Tag as its key: lookups, updates, moves and removals all
 ''' find the item through its Tag.
 ''' </summary>
-Public Class ListViewTools
+Public Module ListViewTools
 
     ''' <summary>
     ''' Only Both mode adds extraWidth. Setting lastColumnTakesRemainingWidth needs at least one
     ''' column, or the index -1 throws.
     ''' </summary>
-    Public Shared Sub ResizeColumns(listView As ListView, Optional columnHeaderAutoResizeMode As ColumnHeaderAutoResizeMode = ColumnHeaderAutoResizeMode.Both, Optional lastColumnTakesRemainingWidth As Boolean = True, Optional extraWidth As Integer = 0)
+    <Runtime.CompilerServices.Extension> Public Sub ResizeColumns(listView As ListView, Optional columnHeaderAutoResizeMode As ColumnHeaderAutoResizeMode = ColumnHeaderAutoResizeMode.Both, Optional lastColumnTakesRemainingWidth As Boolean = True, Optional extraWidth As Integer = 0)
         Select Case columnHeaderAutoResizeMode
             Case ColumnHeaderAutoResizeMode.ColumnContent
                 listView.AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent)
@@ -44,7 +44,7 @@ Public Class ListViewTools
     ''' The first display name becomes the item text and the rest become subitems, so at least one
     ''' name is required.
     ''' </summary>
-    Public Shared Sub AddItem(Of T)(ByVal lv As ListView, ByVal tag As T, ByVal imageIndex As Integer, ByVal checked As Boolean, ByVal ParamArray displayNames As String())
+    <Runtime.CompilerServices.Extension> Public Sub AddItem(Of T)(ByVal lv As ListView, ByVal tag As T, ByVal imageIndex As Integer, ByVal checked As Boolean, ByVal ParamArray displayNames As String())
         Dim item As New ListViewItem(displayNames(0))
         For i As Integer = 1 To displayNames.Count() - 1
             item.SubItems.Add(displayNames(i))
@@ -55,7 +55,7 @@ Public Class ListViewTools
         lv.Items.Add(item)
     End Sub
 
-    Public Shared Sub DeleteAllItem(ByVal lv As ListView)
+    <Runtime.CompilerServices.Extension> Public Sub DeleteAllItem(ByVal lv As ListView)
         lv.Items.Clear()
     End Sub
 
@@ -63,7 +63,7 @@ Public Class ListViewTools
     ''' Linear search that returns the first item whose Tag equals tag, or -1 if none does. tag must
     ''' not be Nothing, and a Tag that cannot convert to T throws.
     ''' </summary>
-    Public Shared Function FindIndex(Of T)(ByVal lv As ListView, ByVal tag As T) As Integer
+    <Runtime.CompilerServices.Extension> Public Function FindIndex(Of T)(ByVal lv As ListView, ByVal tag As T) As Integer
         Dim index As Integer = 0
         Dim currentItem As ListViewItem = Nothing
 
@@ -80,7 +80,7 @@ Public Class ListViewTools
         Return -1
     End Function
 
-    Public Shared Function FindLvItem(Of T)(ByVal lv As ListView, ByVal tag As T) As ListViewItem
+    <Runtime.CompilerServices.Extension> Public Function FindLvItem(Of T)(ByVal lv As ListView, ByVal tag As T) As ListViewItem
         Dim index As Integer = ListViewTools.FindIndex(Of T)(lv, tag)
 
         If index >= 0 Then
@@ -94,7 +94,7 @@ Public Class ListViewTools
     ''' Does nothing when no item matches. displayNames must not outnumber the existing subitems.
     ''' The checked state is left as it is.
     ''' </summary>
-    Public Shared Sub UpdateItem(Of T)(ByVal lv As ListView, ByVal tag As T, ByVal imageIndex As Integer, ByVal ParamArray displayNames As String())
+    <Runtime.CompilerServices.Extension> Public Sub UpdateItem(Of T)(ByVal lv As ListView, ByVal tag As T, ByVal imageIndex As Integer, ByVal ParamArray displayNames As String())
         Dim item As ListViewItem = ListViewTools.FindLvItem(Of T)(lv, tag)
 
         If item IsNot Nothing Then
@@ -106,7 +106,7 @@ Public Class ListViewTools
         End If
     End Sub
 
-    Public Shared Sub MoveItemDown(Of T)(ByVal lv As ListView, ByVal tag As T)
+    <Runtime.CompilerServices.Extension> Public Sub MoveItemDown(Of T)(ByVal lv As ListView, ByVal tag As T)
         Dim index As Integer = ListViewTools.FindIndex(Of T)(lv, tag)
 
         If index >= 0 Then
@@ -121,7 +121,7 @@ Public Class ListViewTools
         End If
     End Sub
 
-    Public Shared Sub MoveItemUp(Of T)(ByVal lv As ListView, ByVal tag As T)
+    <Runtime.CompilerServices.Extension> Public Sub MoveItemUp(Of T)(ByVal lv As ListView, ByVal tag As T)
         Dim index As Integer = ListViewTools.FindIndex(Of T)(lv, tag)
 
         ' index > 0 rules out both a missing item (-1) and the first item.
@@ -132,7 +132,7 @@ Public Class ListViewTools
         End If
     End Sub
 
-    Public Shared Sub RemoveItem(Of T)(ByVal lv As ListView, ByVal tag As T)
+    <Runtime.CompilerServices.Extension> Public Sub RemoveItem(Of T)(ByVal lv As ListView, ByVal tag As T)
         Dim index As Integer = ListViewTools.FindIndex(Of T)(lv, tag)
 
         If index >= 0 Then
@@ -140,7 +140,7 @@ Public Class ListViewTools
         End If
     End Sub
 
-    Public Shared Function GetSelectedItems(Of T)(ByVal lv As ListView) As List(Of T)
+    <Runtime.CompilerServices.Extension> Public Function GetSelectedItems(Of T)(ByVal lv As ListView) As List(Of T)
         Dim items As New List(Of T)
         Dim item As T = Nothing
 
@@ -152,7 +152,7 @@ Public Class ListViewTools
         Return items
     End Function
 
-    Public Shared Function GetAllItems(Of T)(ByVal lv As ListView) As List(Of T)
+    <Runtime.CompilerServices.Extension> Public Function GetAllItems(Of T)(ByVal lv As ListView) As List(Of T)
         Dim items As New List(Of T)
         Dim item As T = Nothing
 
@@ -164,14 +164,14 @@ Public Class ListViewTools
         Return items
     End Function
 
-    Public Shared Sub SelectItem(Of T)(ByVal lv As ListView, ByVal tag As T)
+    <Runtime.CompilerServices.Extension> Public Sub SelectItem(Of T)(ByVal lv As ListView, ByVal tag As T)
         Dim item As ListViewItem = FindLvItem(Of T)(lv, tag)
         If item IsNot Nothing Then
             item.Selected = True
         End If
     End Sub
 
-    Public Shared Sub AddColumns(ByVal lv As ListView, ByVal columnsHeader As List(Of String))
+    <Runtime.CompilerServices.Extension> Public Sub AddColumns(ByVal lv As ListView, ByVal columnsHeader As List(Of String))
         ' A Nothing or empty list adds no columns.
         If columnsHeader IsNot Nothing AndAlso columnsHeader.Count > 0 Then
             For Each column As String In columnsHeader
@@ -180,9 +180,9 @@ Public Class ListViewTools
         End If
     End Sub
 
-    Public Shared Sub ClearSelection(ByVal lv As ListView)
+    <Runtime.CompilerServices.Extension> Public Sub ClearSelection(ByVal lv As ListView)
         lv.SelectedItems.Clear()
     End Sub
 
-End Class
+End Module
 End Namespace

@@ -148,7 +148,7 @@ Namespace Talsaro.ePDMCore.Library
         ''' <param name="v_sKey">La clé dont on veut définir la valeur.</param>
         ''' <param name="v_sValue">La valeur associée à donner à la clé.</param>
         ''' <returns><c>true</c> si la valeur associée a bien été créée/modifiée pour la clé demandée.</returns>
-        Public Function SetValue(ByVal v_sKey As String, ByVal v_sValue As String) As Boolean
+        Public Function SetValue(ByVal v_sKey As String, Optional ByVal v_sValue As String = "") As Boolean
             Try
                 If (v_sKey Is Nothing) OrElse v_sKey = "" Then
                     Return False
