@@ -73,13 +73,13 @@ Public Class TreeListView
     Enum e_ListType As Short
         Tree = 0
         List = 1
+        ' The flat result lists of 022 and 023.
+        swVaultResult = List
+        DocumentManagment = List
         ' Names the tools' forms use.
         Tree_ListView = Tree
         Details = List
         Standard = List
-        ' The flat result lists of 022 and 023.
-        swVaultResult = List
-        DocumentManagment = List
         None = Tree
         ' The bill of materials of 017: its members as a tree.
         Members = Tree
