@@ -100,6 +100,7 @@ Namespace Presenter
             _dDeleteFavorite = AddressOf OnDeleteFavoriteCmd
             _dOnGoToCmd = AddressOf OnGoToCmd
             _dUnlockCvdFileCmd = AddressOf OnUnlockCvdFileCmd
+            _dRenameCvdFile = AddressOf OnRenameCvdFile
             _dOnSaveAdvancedAddSettingsCmd = AddressOf OnSaveAdvancedAddSettingsCmd
             ' Service delegates are set here because the base constructor calls DefineDelegates,
             ' and AddServiceHandlers later needs these fields filled.
@@ -131,6 +132,7 @@ Namespace Presenter
             AddHandler _View.UpdateViewForSection, AddressOf OnUpdateViewFormSection
             AddHandler _View.GoToCmd, _dOnGoToCmd
             AddHandler _View.UnlockCvdFileCmd, _dUnlockCvdFileCmd
+            AddHandler _View.RenameCvdFile, _dRenameCvdFile
             AddHandler _View.SaveAdvancedAddSettingsCmd, _dOnSaveAdvancedAddSettingsCmd
             AddHandler _View.ApplyAllAdvancedAddCmd, AddressOf OnApplyAllAdvancedAddCmd
             AddHandler _View.SortSections, AddressOf OnSortSections
@@ -172,6 +174,7 @@ Namespace Presenter
             RemoveHandler _View.DeleteFavorite, _dDeleteFavorite
             RemoveHandler _View.GoToCmd, _dOnGoToCmd
             RemoveHandler _View.UnlockCvdFileCmd, _dUnlockCvdFileCmd
+            RemoveHandler _View.RenameCvdFile, _dRenameCvdFile
         End Sub
 
 
@@ -423,6 +426,11 @@ Namespace Presenter
         ''' <summary>
         ''' The view is disabled before unlocking, and this method never enables it again.
         ''' </summary>
+        ''' <summary>The bundle file takes the bundle's name once it is saved.</summary>
+        Private Sub OnRenameCvdFile()
+            Call New SettingsService().RenameCvdFile()
+        End Sub
+
         Private Sub OnUnlockCvdFileCmd()
             _View.ViewEnabled = False
             _Service.UnlockCvdFileCmd()
