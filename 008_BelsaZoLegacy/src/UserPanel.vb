@@ -96,6 +96,48 @@ Public Class UserPanel
         ' Names the message task panel of 016 uses.
         Flat3 = SingleBorder
         Flat4 = SingleBorder
+        ' Names the option dialogs of 005 use.
+        BasStyle = BorderDefault
+        RectRounded = BorderDefault
+        Trait = SingleBorder
+        DottedVertical = SingleBorder
+        DottedHorizontal = SingleBorder
+        SolidThickVertical = SingleBorder
+        PanelLine_Bar_Down = SingleBorder
+        ThickPlate = BorderDefault
+        Only3Side = SingleBorder
+        ' Names the forms of 007 and 018 use.
+        Aucun = BorderNone
+        RoundedRectangle = BorderDefault
+        RoundedDiagonals = BorderDefault
+        Style1 = BorderDefault
+        Bottom = SingleBorder
+        Bottom_Middle_and_Top = SingleBorder
+        Full = SingleBorder
+        inFull = SingleBorder
+        LeftRigth = SingleBorder
+        ' Names the option pages of 004 and 011 use.
+        Style2 = AsTitle
+        Style4 = SingleBorder
+        Tab = AsTitle
+        Only_Top = AsTitle
+        PanelWhithTitleAndEdge = AsTitle
+        eRectangle = SingleBorder
+        TopBottom = SingleBorder
+        _2007Style = BorderDefault
+        ' Names the forms of 003 use.
+        Radio = SingleBorder
+        Group = SingleBorder
+        Version2 = BorderDefault
+        Both = SingleBorder
+        BorderStyle_4 = SingleBorder
+        BorderStyle_3 = SingleBorder
+        W2000 = BorderDefault
+        VsNetStyle = BorderDefault
+        RoundedBorder = BorderDefault
+        No_StandardSingle = BorderNone
+        FlatBorder = SingleBorder
+        All_Border_StandardSingleWithHighlight = SingleBorder
     End Enum
 
     Public Enum inColorStyle
@@ -141,6 +183,30 @@ Public Class UserPanel
         StyleStandard = Classic
         Flat = Classic
         Default1 = Classic
+        ' Names the option dialogs of 005 use.
+        inStandard = Classic
+        PrimaryColor = Classic
+        Blue = Classic
+        BlueStyle = Classic
+        Gradient2 = Classic
+        DefaultColor = Classic
+        ' Names the forms of 007 and 018 use.
+        Degrade = Classic
+        Office2003 = Classic
+        Title1 = Classic
+        ' Names the option pages of 004 and 011 use.
+        Blue_Light = Classic
+        Simple = Classic
+        Title = Classic
+        eGradient = Classic
+        Office = Classic
+        _2007Style = Classic
+        ' Names the forms of 003 use.
+        Title_defaut = Classic
+        ColorStyle_1 = Classic
+        myDefault = Classic
+        Gradient3 = Classic
+        Color1 = Classic
     End Enum
 
     Private mText As String = "Entrer votre titre"

@@ -71,6 +71,23 @@ Public Class ucConcatFileName
         ' Names the forms of 024 and 029 use.
         AllFile = VarFile
         NoChecked = FixValue
+        ' Names the option dialogs of 005 use.
+        zreather = FixValue
+        ' Names the pages of 017 use: nothing pre-selected, or the system values (file name, ID).
+        None = FixValue
+        DefautNoCheck = FixValue
+        IDmyPDM = SysVar
+        FullFileName = SysVar
+        NotChecked = FixValue
+        Numérique = FixValue
+        ' Another name the task pages of 017 use: no type pre-selected, as FixValue.
+        Unchecked = FixValue
+        ' Names the forms of 003 use.
+        V0 = FixValue
+        Checked = VarFile
+        [False] = FixValue
+        All = VarFile
+        ' The name 006 uses.
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut

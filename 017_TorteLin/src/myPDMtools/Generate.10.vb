@@ -39,7 +39,7 @@ Partial Public Class Generate
                     Try
                         ' Match on file and folder together, so an entry recorded for the same
                         ' file under a different parent folder is not used.
-                        Dim FileAndParentIDfind As FileAndParentID = lsFileVersion.Find(Function(id) id.fileID = File.ID And id.ParentFolderID = curFolder.ID)
+                        Dim FileAndParentIDfind As FileAndParentID = lsFileVersion.Find(Function(id) id.IDFile = File.ID And id.IDFolder = curFolder.ID)
                         If FileAndParentIDfind IsNot Nothing Then
                             ePDMFile.Version = FileAndParentIDfind.Version
                         Else
@@ -52,7 +52,7 @@ Partial Public Class Generate
                     End Try
                     ' Files are kept unique by FileID only. When the same file turns up again in
                     ' another folder, the first entry and its version are kept.
-                    If lstePDMFile.Exists(Function(ID) ID.FileID = File.ID) = False Then
+                    If lstePDMFile.Exists(Function(ID) ID.File.ID = File.ID) = False Then
                         lstePDMFile.Add(ePDMFile)
                     End If
                 Catch vError As Exception
@@ -102,7 +102,7 @@ Partial Public Class Generate
                 _myPDMStandard.myCAD_WriteInLog(_myPDMStandard.mcmyCAD.Traduction2("myPDMtools.msg023", "", "", "", "", ""))
                 Exit Sub
             Else
-                Dim DynamicListGroup As myPDMStandard2013.myPDMtools.TaskConfigData.DynamicListGroup = _rcmConfigManagement.Configuration.DynamicList_GroupList.Find(Function(p) p.NameTaskAssemble = lNameTaskAssemble)
+                Dim DynamicListGroup As myPDMStandard2013.myPDMtools.TaskConfigData.DynamicListGroup = _rcmConfigManagement.Configuration.DynamicList_GroupList.Find(Function(p) p.Name = lNameTaskAssemble)
 
                 If DynamicListGroup IsNot Nothing Then
                     Dim rcmDDLID As New DynamicList_2014.clDynamicList(DynamicListGroup, poVault, ppoData, _myPDMStandard, _rcmConfigManagement.Configuration.DynamicList_OnlyActiveConfig, poCmd)
