@@ -7,7 +7,8 @@ Namespace Part017
 
     ''' <summary>
     ''' The add-in as the PDM host drives it: created, asked for its commands and hooks, then sent
-    ''' a hook and a menu command through OnCmd, on a vault folder the test makes.
+    ''' a hook through OnCmd, on a vault folder the test makes. Its menu commands stop at Standard's
+    ''' password check; the licence check they make next is tried from behind it.
     ''' </summary>
     Public Class GenerateTests
 
