@@ -87,7 +87,6 @@ Public Class ucConcatFileName
         Checked = VarFile
         [False] = FixValue
         All = VarFile
-        ' The name 006 uses.
     End Enum
 
     Private _CheckedDefaut As enCheckedDefaut

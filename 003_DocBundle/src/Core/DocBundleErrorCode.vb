@@ -52,5 +52,8 @@ Namespace Core
         ADD_ADVANCED_NO_SECTION_SETTING
         CONDITION_WITHOUT_EXTENSION
         CANNOT_EXTRACTFILE
+        ' The codes 017's bundle task raises: no file given, documents missing from the vault.
+        FileNotFound
+        NotPresent
     End Enum
 End Namespace

@@ -42,6 +42,8 @@ Public Class DataRecoveryConfigData
         Normal
         Defined
         Time
+        ' The type 017's DataRecovery menus add first.
+        PasswordRecovery
     End Enum
     <Serializable>
     Public Enum enTimeProcess
@@ -51,6 +53,8 @@ Public Class DataRecoveryConfigData
         Diurne = UntilHour
         Nocturne = WhileTime
         Everyday = UntilHour
+        ' The default of 017's DataRecovery menus: run at once.
+        ProcessNow
     End Enum
     Public lstClMenu As New List(Of clMenu)
     Public Sub New()

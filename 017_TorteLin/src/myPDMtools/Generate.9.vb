@@ -28,7 +28,7 @@ Namespace myPDMtools
 
             Dim bTaskAddFileSucces As Boolean
 
-            Dim rtcmTaskPropertiesDocPublication As myPDMStandard2013.myPDMtools.TaskConfigData_DocPublication
+            Dim rtcmTaskPropertiesDocPublication As String
             rtcmTaskPropertiesDocPublication = rtcmTaskConfigMng.Configuration.DocPublication_Options
 
             Dim myCadStandardTasksProperties As New myPDMStandard2013.Standard("FARO2014", Options_General.Configuration.General_Language, "DocPublication 2025")
@@ -80,7 +80,7 @@ Namespace myPDMtools
 
 
                     Dim _riedmNewUser As EPDM.Interop.epdm.IEdmUser5
-                    _riedmNewUser = Me._riedmGlobalVault.GetLoggedInUser()
+                    _riedmNewUser = CType(Me._riedmGlobalVault, EPDM.Interop.epdm.IEdmUserMgr5).GetLoggedInUser()
 
                     ' A null result becomes an empty list, so the Find calls below never run on
                     ' Nothing and every file falls back to version -1.
@@ -413,7 +413,7 @@ Namespace myPDMtools
                             ' Files are keyed by local path, so a file selected twice, or reached
                             ' through two folders, is processed once. The first occurrence keeps
                             ' its version.
-                            If Not _gliemtdFilesToLoad.Exists(Function(fp) fp.File.LocalPath = myFPoPDMFile.File.LocalPath) Then _gliemtdFilesToLoad.Add(myFPoPDMFile)
+                            If Not _gliemtdFilesToLoad.Exists(Function(fp) fp.FullPath = myFPoPDMFile.FullPath) Then _gliemtdFilesToLoad.Add(myFPoPDMFile)
                             ' Each selected folder is listed once, marked Selected, whatever the
                             ' number of files chosen in it.
                             If Not lstFolder.Exists(Function(fp) fp.folder.ID = _riedmFolder.ID) Then _

@@ -25,7 +25,7 @@ Partial Friend Class frmTaskOptions
         ' The save prompt appears only while blClosed is False. Otherwise the form closes without
         ' asking and keeps whatever DialogResult it already has.
         If blClosed = False Then
-            Dim vMsgResult = mcControl.ShowMessage((mcmyCAD.Traduction("myPDMtools.msg022", "", "", "", "", "")), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information, Nothing, "")
+            Dim vMsgResult = myPDMStandard.mcControl.ShowMessage((myPDMStandard.mcmyCAD.Traduction("myPDMtools.msg022", "", "", "", "", "")), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information, Nothing, "")
             Select Case vMsgResult
                 Case Windows.Forms.DialogResult.Cancel
                     ' Choosing Cancel aborts the close and leaves the dialog as it was.

@@ -7,7 +7,8 @@ Namespace Part017
 
     ''' <summary>
     ''' The add-in as the PDM host drives it: created, asked for its commands and hooks, then sent
-    ''' a hook and a menu command through OnCmd, on a vault folder the test makes.
+    ''' a hook through OnCmd, on a vault folder the test makes. Its menu commands stop at Standard's
+    ''' password check; the licence check they make next is tried from behind it.
     ''' </summary>
     Public Class GenerateTests
 
@@ -70,10 +71,11 @@ Namespace Part017
         End Sub
 
         <Fact>
-        Public Sub MenuCommandStopsAtTheLicenceWhenItIsRefused()
+        Public Sub LicenceRefusedIsRecordedAndTheRegistrationCheckFails()
             Dim vault As EdmVault5Class = NewVault()
-            Dim data() As EdmCmdData = {AddFile(vault, "b.sldprt")}
-            Dim cmd As New EdmCmd With {.meCmdType = EdmCmdType.EdmCmd_Menu, .mlCmdID = 16, .mpoVault = vault, .mbsComment = ""}
+            ' A menu command's Standard stops at its password check; the check begins behind it.
+            Dim std As myPDMStandard2013.Standard = Part016.Std016.Create()
+            Dim check = GetType(TorteLin.myPDMtools.Generate).GetMethod("CheckRegistration", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 
             ' The licence agreement is shown first; the user declines it.
             Dim shown As New List(Of String)
@@ -86,11 +88,11 @@ Namespace Part017
                                         Next
                                     End Sub
             closer.Start()
-            Dim addIn As IEdmAddIn5 = New TorteLin.myPDMtools.Generate()
-            addIn.OnCmd(cmd, data)
+            Dim ok = CBool(check.Invoke(New TorteLin.myPDMtools.Generate(), New Object() {vault, True, std}))
             closer.Stop()
 
-            Assert.Contains("swfLicence", shown)
+            Assert.False(ok)
+            Assert.Equal({"swfLicence"}, shown.ToArray())
             Dim value As String = Nothing
             Assert.True(vault.GetDictionary("myPDMtools", False).StringGetAt("Licence", value))
             Assert.Equal("false", value)

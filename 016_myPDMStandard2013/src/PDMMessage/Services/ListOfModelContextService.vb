@@ -15,6 +15,12 @@ Namespace PDMMessage.Services
             Return _Context.SerializedItemValue
         End Function
 
+        ''' <summary>The model of this ID, or Nothing.</summary>
+        Public Function GetByIdMsgModel(ByVal msgModelId As Guid) As MsgModel
+            Dim models As List(Of MsgModel) = _Context.SerializedItemValue
+            Return models?.Find(Function(m) m.Id = msgModelId)
+        End Function
+
         Public Sub DeleteMsgModel(ByVal msgModelId As Guid)
             Dim models As List(Of MsgModel) = _Context.SerializedItemValue
             If models Is Nothing OrElse models.RemoveAll(Function(m) m.Id = msgModelId) = 0 Then Return
