@@ -132,5 +132,20 @@ Namespace Part003
             Assert.Equal({"Alpha"}, names())
         End Sub
 
+        <Fact>
+        Public Sub ConditionsMatchFilesByExtensionOrByAWordInTheirPath()
+            Dim vault = Vault016.NewVault()
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf")
+            Dim pos = docs.GetFirstFilePosition()
+            Dim file As IEdmFile5 = docs.GetNextFile(pos)
+            Dim localPath = file.GetLocalPath(docs.ID)
+            Dim matches = Function(c As Condition) c.Match(vault, file.ID, file, docs.ID, localPath, Nothing, Nothing)
+            Assert.True(matches(New Condition With {.OnlyExtensions = True, .Extensions = "slddrw,pdf"}))
+            Assert.False(matches(New Condition With {.OnlyExtensions = True, .Extensions = "txt"}))
+            ' A trailing star looks for the word anywhere in the path, here the folder's name.
+            Assert.True(matches(New Condition With {.OnlyExtensions = True, .Extensions = "docs*"}))
+            Assert.True(matches(New Condition With {.AllDocumentType = True, .OnlyExtensions = True, .Extensions = "txt"}))
+        End Sub
+
     End Class
 End Namespace
