@@ -10,7 +10,7 @@ Namespace Part003
 
     ''' <summary>A vault with a new bundle file made by the settings wizard, and a folder of documents.</summary>
     Friend Module Bundle003
-        Function NewBundle(ByVal vault As EdmVault5, ByRef fileId As Integer) As IEdmFolder5
+        Function NewBundle(ByVal vault As EdmVault5, ByRef fileId As Integer, Optional ByVal asZippedFolder As Boolean = False) As IEdmFolder5
             Dim root As IEdmFolder5 = vault.RootFolder
             DocBundle._Shared.Standard = Std016.Create()
             ' The user id the program reads from its arguments.
@@ -19,6 +19,10 @@ Namespace Part003
             view.LoadPresenter()
             ' The name typed once the wizard shows the new bundle's defaults.
             view.BundleName = "Plans"
+            If asZippedFolder Then
+                view.BundleCreationType = BundleCreationType.FOLDER
+                view.Zip = True
+            End If
             view.RaiseValidateCmd(True)
             fileId = view.EdmFileId
             Return root
@@ -145,6 +149,34 @@ Namespace Part003
             ' A trailing star looks for the word anywhere in the path, here the folder's name.
             Assert.True(matches(New Condition With {.OnlyExtensions = True, .Extensions = "docs*"}))
             Assert.True(matches(New Condition With {.AllDocumentType = True, .OnlyExtensions = True, .Extensions = "txt"}))
+        End Sub
+
+        <Fact>
+        Public Sub FolderBundleIsWrittenSectionBySectionAndZipped()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId, True)
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf", "B.pdf")
+            Dim favourite As New List(Of FavoriteItem) From {New FavoriteItem With {
+                .Condition = New Condition With {.AllDocumentType = True},
+                .Section = New Section With {.Name = "All", .BundleId = 1}, .SectionSettings = New SectionSettings()}}
+            Dim xml = New myPDMStandard2013.PDMMessage.Common.Data.Serializer.SerializerMgr(Of List(Of FavoriteItem))().SerializeAsXmlToString(favourite)
+            Call New AdvancedAddService().AddFavoriteSerialized(vault, "Everything", xml)
+            Dim user As IEdmUser5 = CType(vault, IEdmUserMgr5).GetLoggedInUser()
+            Call New BundleService().TaskGenerateBundle(vault, fileId, root.ID, "Everything", New List(Of myPDMStandard2013.Talsaro.ePDMCore.Library.ePDMFile),
+                New List(Of IEdmFolder5) From {docs}, user.ID, False, AnalyseMode.FOLDER, False, False, False, False, False)
+            Dim service As New BundleService()
+            service.LoadContext(vault, root.ID, fileId, True)
+            service.taskInstance = New EdmTaskInstance(vault, "DocBundle")
+            DocBundle._Shared.ReportOk = New myPDMStandard2013.myPDMReport.MyReportGroup("", 0, "OK", Nothing)
+            DocBundle._Shared.MessageReport = ""
+            Dim outPath = Path.Combine(root.LocalPath, "Plans")
+            service.GetBundle().GenerateAsFolder(service.Context, outPath, True, service, False)
+            Assert.Equal("", DocBundle._Shared.MessageReport)
+            ' The entry names stand plain in the archive's headers.
+            Dim zipText = System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(outPath & ".zip"))
+            Assert.Contains("Plans/All/A.PDF", zipText)
+            Assert.Contains("Plans/All/B.PDF", zipText)
         End Sub
 
     End Class
