@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Runtime.Serialization
 Imports DataRecovery
 Imports EPDM.Interop.epdm
 Imports Xunit
@@ -11,6 +12,26 @@ Namespace Part002
     ''' not built here.
     ''' </summary>
     Friend Class Run002
+        ''' <summary>
+        ''' Mono can't lay out the main form (its WPF title's assemblies are missing). The first method
+        ''' compiled that reaches a member of the form fails once; after that, such methods compile and
+        ''' only the form's members fail where they run, as they do with no form. A class holding the
+        ''' form in a field and laid out after that failure fails too: the workers are laid out first.
+        ''' </summary>
+        Private Shared ReadOnly FormFailed As Boolean = FailFormOnce()
+
+        Private Shared Function FailFormOnce() As Boolean
+            For Each name In {"clCopy", "clImport", "clExtract", "ServiceCheckIn", "Talsaro.EPDM.DataRecovery.ServiceDependencies", "My.MyProject+MyForms"}
+                FormatterServices.GetUninitializedObject(GetType(clCopy).Assembly.GetType("DataRecovery." & name, True))
+            Next
+            Try
+                Activator.CreateInstance(GetType(clCopy).Assembly.GetType("DataRecovery.Talsaro.EPDM.DataRecovery.frmDataRecovery", True))
+            Catch ex As TypeLoadException
+                Return True
+            End Try
+            Return False
+        End Function
+
         Public ReadOnly Vault As EdmVault5 = Part016.Vault016.NewVault()
         Public ReadOnly Std As myPDMStandard2013.Standard = Part016.Std016.Create()
 

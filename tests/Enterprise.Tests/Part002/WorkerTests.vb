@@ -34,6 +34,26 @@ Namespace Part002
         End Sub
 
         <Fact>
+        Public Sub FoldersAreCopiedIntoTheVaultWithTheirFilesPastTheFiltersAndACopiedFileIsSkippedOnResume()
+            Dim r As New Run002()
+            Dim src = Run002.Source("a.txt", "b.tmp", "Sub\c.txt")
+            Dim settings As New clSettingsCopy With {.stxtFolderEPDM = r.Vault.RootFolderPath, .cbExclureExt = True, .lstExclureExt = New List(Of String) From {"tmp"}}
+            settings.lstFilesCopied.Add(Path.Combine(src, "a.txt"))
+            Dim copy = r.NewCopy(settings)
+            Dim report = Part016.Report016.Create(Part016.Std016.NewFolder())
+            copy.ReportOk = report.AddGroup("ok") : copy.ReportAlreadyExist = report.AddGroup("exists")
+            copy.ReportError = report.AddGroup("error") : copy.ReportFiler = report.AddGroup("filtered")
+            Dim folder As New clDeclare.FolderEPDM With {.cFolderWindows = src, .cFolderEPDMParentID = CType(r.Vault.RootFolder, IEdmFolder5).ID}
+            folder.cFolderChilds.Add(New clDeclare.FolderEPDM With {.cFolderWindows = Path.Combine(src, "Sub")})
+            copy.ExecuteCopy(New List(Of clDeclare.FolderEPDM) From {folder})
+            Dim copied = Path.Combine(r.Vault.RootFolderPath, "Drawings")
+            Assert.NotNull(r.Vault.GetFileFromPath(Path.Combine(copied, "Sub", "c.txt"), Nothing))
+            Assert.Null(r.Vault.GetFileFromPath(Path.Combine(copied, "a.txt"), Nothing))
+            Assert.Null(r.Vault.GetFileFromPath(Path.Combine(copied, "b.tmp"), Nothing))
+            Assert.Equal(1, copy.ReportFiler.GetItems.Count)
+        End Sub
+
+        <Fact>
         Public Sub ASheetRowIsWrittenToTheCardOfEveryConfigurationAndAnUnknownColumnIsReported()
             Dim r As New Run002()
             AddData(r, "variables", <variable id="901" name="Description" type="1"/>, <variable id="902" name="Made" type="4"/>)
