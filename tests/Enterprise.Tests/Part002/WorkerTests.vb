@@ -134,33 +134,95 @@ Namespace Part002
             Assert.Equal({"A:1", "B:2"}, folders.Select(Function(f) f.edmFolder.Name & ":" & f.iLevel))
         End Sub
 
-        <Fact>
-        Public Sub AReferenceOutsideTheVaultIsFoundAndPointedAtTheVaultCopy()
-            Dim r As New Run002()
+        ''' <summary>
+        ''' A vault with the part Parts\bracket.sldprt and, at its root, the given assemblies, each
+        ''' referencing C:\Old\Parts\bracket.sldprt; the reference service as its constructor leaves
+        ''' it once the CAD library's password check has let it through, with its report groups.
+        ''' </summary>
+        Private Shared Function References(ByVal r As Run002, ByVal deps As ServiceDependencies, ParamArray names() As String) As String
             Dim root As IEdmFolder5 = r.Vault.RootFolder
-            Dim parts = root.AddFolder(0, "Parts")
             Dim outside = Part016.Std016.NewFolder()
-            Dim partSrc = Path.Combine(outside, "bracket.sldprt")
-            File.WriteAllText(partSrc, "<CadDocument version=""2015""><Summary/></CadDocument>")
-            parts.AddFile(0, partSrc)
-            Dim oldRef = "C:\Old\Parts\bracket.sldprt"
-            Dim asmSrc = Path.Combine(outside, "frame.sldasm")
-            File.WriteAllText(asmSrc, "<CadDocument version=""2015""><Summary/><Reference path=""" & oldRef & """/></CadDocument>")
-            Dim asm As IEdmFile5 = r.Vault.GetObject(EdmObjectType.EdmObject_File, root.AddFile(0, asmSrc))
-            Dim deps = CType(FormatterServices.GetUninitializedObject(GetType(ServiceDependencies)), ServiceDependencies)
+            For Each name In names.Concat({"Parts\bracket.sldprt"})
+                Dim src = Path.Combine(outside, Path.GetFileName(name))
+                Dim body = If(name.EndsWith(".sldasm"), "<Reference path=""C:\Old\Parts\bracket.sldprt""/>", "")
+                File.WriteAllText(src, "<CadDocument version=""2015""><Summary/>" & body & "</CadDocument>")
+                Dim folder = If(name.Contains("\"), root.AddFolder(0, "Parts"), root)
+                CType(r.Vault.GetObject(EdmObjectType.EdmObject_File, folder.AddFile(0, src)), IEdmFile5).UnlockFile(0, "added")
+            Next
             Dim sw = CType(FormatterServices.GetUninitializedObject(GetType(myPDMSWManager.myPDMSolidWorks.SolidWorks)), myPDMSWManager.myPDMSolidWorks.SolidWorks)
             sw.mcSolidWorks = New myPDMSWManager.myPDMSolidWorks.Application
             SetField(deps, "myCADstandard", r.Std)
             SetField(deps, "myCADSolidWorks", sw)
             SetField(deps, "g_swApp", New SldWorks)
             SetField(deps, "edmVault", r.Vault)
-            Dim doc As New FileAndParent(asm, root)
+            SetField(deps, "intUserId", CType(r.Vault, IEdmUserMgr5).GetLoggedInUser().ID)
+            SetField(deps, "stComputerName", My.Computer.Name.ToLower)
+            Dim report = Part016.Report016.Create(Part016.Std016.NewFolder())
+            deps.ReportModify = report.AddGroup("modified") : deps.ReportDependenceNoModified = report.AddGroup("not modified")
+            deps.ReportWithoutDependence = report.AddGroup("without") : deps.ReportError = report.AddGroup("error")
+            deps.CheckAssembly = True
+            Return Path.Combine(root.LocalPath, "Parts", "bracket.sldprt")
+        End Function
+
+        Private Shared Function ReferencesOf(ByVal file As String) As IEnumerable(Of String)
+            Return CType(New SldWorks().GetDocumentDependencies2(file, False, False, False), String()).Where(Function(p) p.Contains("\") OrElse p.Contains("/"))
+        End Function
+
+        <Fact>
+        Public Sub ReferencesOutsideTheVaultAreFoundAndRepointedToTheVaultCopyAndTheFileIsCheckedIn()
+            Dim r As New Run002()
+            Dim deps = CType(FormatterServices.GetUninitializedObject(GetType(ServiceDependencies)), ServiceDependencies)
+            Dim copy = References(r, deps, "frame.sldasm")
+            Dim found = deps.AnalyseDependencies(r.Vault.RootFolderPath)
+            Dim frame = found.Single()
+            Assert.Equal({"C:\Old\Parts\bracket.sldprt", copy}, frame.lstRefOutOfePDM.Single())
+            ' The review screen applies each proposal as a whole file name.
+            Assert.True(deps.ModifySingleReferencies(frame, frame.lstRefOutOfePDM, False, True, True))
+            Assert.Equal({copy}, ReferencesOf(frame.EpdmFile.GetLocalPath(frame.ParentFolder.ID)))
+            frame.EpdmFile.Refresh()
+            Assert.Equal(2, frame.EpdmFile.CurrentVersion)
+            Assert.False(frame.EpdmFile.IsLocked)
+        End Sub
+
+        <Fact>
+        Public Sub WithAFreeLicenceTheAnalysisStopsAfterFiftyFiles()
+            Dim r As New Run002()
+            Dim deps = CType(FormatterServices.GetUninitializedObject(GetType(ServiceDependencies)), ServiceDependencies)
+            References(r, deps, Enumerable.Range(1, 52).Select(Function(i) "a" & i.ToString("00") & ".sldasm").ToArray())
+            myPDMStandard2013.Standard.IsFreeLicence = True
+            Try
+                Dim found = deps.AnalyseDependencies(r.Vault.RootFolderPath)
+                Assert.Equal(52, found.Count)
+                Assert.Equal(51, found.Where(Function(f) f.lstRefOutOfePDM.Count > 0).Count)
+            Finally
+                myPDMStandard2013.Standard.IsFreeLicence = False
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub AReferenceFolderPrefixIsReplacedInTheFilesBelowTheRoot()
+            Dim r As New Run002()
+            Dim deps = CType(FormatterServices.GetUninitializedObject(GetType(ServiceDependencies)), ServiceDependencies)
+            Dim copy = References(r, deps, "frame.sldasm")
+            Dim files As New List(Of FileAndParent)
+            deps.CreateFileList(r.Vault.RootFolder, files)
+            deps.ModifyReferencies(files, New List(Of String()) From {New String() {"C:\Old", r.Vault.RootFolderPath & "\"}}, False)
+            Dim frame = files.Single()
+            Assert.Equal({r.Vault.RootFolderPath & "\Parts\bracket.sldprt"}, ReferencesOf(frame.EpdmFile.GetLocalPath(frame.ParentFolder.ID)))
+            Assert.Equal(1, deps.ReportModify.GetItems.Count)
+        End Sub
+
+        <Fact>
+        Public Sub ACheckedInFilesBrokenReferenceIsRepairedBeforeCheckIn()
+            Dim r As New Run002()
+            Dim deps = CType(FormatterServices.GetUninitializedObject(GetType(ServiceDependencies)), ServiceDependencies)
+            Dim copy = References(r, deps, "frame.sldasm")
+            Dim root As IEdmFolder5 = r.Vault.RootFolder
+            Dim doc As New FileAndParent(r.Vault.GetFileFromPath(Path.Combine(root.LocalPath, "frame.sldasm"), Nothing), root)
             Assert.True(deps.GetBrokenDependencies(doc, Nothing, Nothing))
-            Dim copy = Path.Combine(parts.LocalPath, "bracket.sldprt")
-            Assert.Equal({oldRef, copy}, doc.lstRefOutOfePDM.Single())
             Dim log = ""
             Assert.True(deps.ChangeFileReferencesAuto(doc, log, False))
-            Assert.Equal({copy}, CType(New SldWorks().GetDocumentDependencies2(asm.GetLocalPath(root.ID), False, False, False), String()).Skip(1))
+            Assert.Equal({copy}, ReferencesOf(doc.EpdmFile.GetLocalPath(root.ID)))
         End Sub
 
     End Class
