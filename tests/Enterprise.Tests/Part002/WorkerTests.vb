@@ -51,6 +51,33 @@ Namespace Part002
             Assert.Null(r.Vault.GetFileFromPath(Path.Combine(copied, "a.txt"), Nothing))
             Assert.Null(r.Vault.GetFileFromPath(Path.Combine(copied, "b.tmp"), Nothing))
             Assert.Equal(1, copy.ReportFiler.GetItems.Count)
+            ' Past its stop time, an unattended run copies nothing more.
+            Dim later = Run002.Source("d.txt")
+            Dim stopped As New clCopy(r.Std, Nothing, r.Vault, Stopwatch.StartNew(), New List(Of String), True, "00:00", myPDMStandard2013.DataRecovery.DataRecoveryConfigData.enTimeProcess.Nocturne)
+            stopped.clSettings = settings
+            stopped.ReportOk = copy.ReportOk : stopped.ReportError = copy.ReportError
+            stopped.ExecuteCopy(New List(Of clDeclare.FolderEPDM) From {New clDeclare.FolderEPDM With {.cFolderWindows = later, .cFolderEPDMParentID = folder.cFolderEPDMParentID}})
+            Assert.Null(r.Vault.GetFileFromPath(Path.Combine(copied, "d.txt"), Nothing))
+        End Sub
+
+        <Fact>
+        Public Sub TheFilesCheckedOutBelowAChosenFolderWithTheListedExtensionsAreCollectedForCheckIn()
+            Dim r As New Run002()
+            Dim job = CType(r.Vault.RootFolder, IEdmFolder5).AddFolder(0, "Job").AddFolder(0, "Sub")
+            For Each name In {"a.sldprt", "b.txt", "c.sldprt"}
+                Dim src = Path.Combine(Part016.Std016.NewFolder(), name)
+                File.WriteAllText(src, name)
+                Dim f As IEdmFile5 = r.Vault.GetObject(EdmObjectType.EdmObject_File, job.AddFile(0, src))
+                If name = "c.sldprt" Then f.UnlockFile(0, "in")
+            Next
+            ' Built as its constructor leaves it: reflection can't hand it the missing form.
+            Dim checkIn = FormatterServices.GetUninitializedObject(GetType(clCopy).Assembly.GetType("DataRecovery.ServiceCheckIn"))
+            SetField(checkIn, "_myCADstandard", r.Std)
+            SetField(checkIn, "_iedmGlobalVault", r.Vault)
+            checkIn.OptionsCheckin = New myPDMStandard2013.ucCheckinOptions.SettingCheckIn With {.CheckExtension = True, .ListExtension = "sldprt;slddrw"}
+            Dim files As New List(Of FileAndParent)
+            Invoke(checkIn, "GetAllFilesToArchive", {r.Vault.GetFolderFromPath(Path.Combine(r.Vault.RootFolderPath, "Job")), files})
+            Assert.Equal({"a.sldprt"}, files.Select(Function(f) f.EpdmFile.Name))
         End Sub
 
         <Fact>
