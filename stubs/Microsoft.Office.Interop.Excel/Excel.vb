@@ -259,10 +259,11 @@ Namespace Microsoft.Office.Interop.Excel
                           Optional TextCodepage As Object = Nothing, Optional TextVisualLayout As Object = Nothing, Optional Local As Object = Nothing)
             Dim target As String = Path.GetFullPath(CStr(Filename))
             Dim bytes = Package.GetAsByteArray()
-            File.WriteAllBytes(target, bytes)
-            ' GetAsByteArray leaves the package closed: it is read again from what was written.
+            ' GetAsByteArray leaves the package closed: it is read again from those bytes, before
+            ' the write, so that a workbook whose save failed can still be saved elsewhere.
             Dim reopened As New ExcelPackage(New MemoryStream(bytes))
             Reload(reopened)
+            File.WriteAllBytes(target, bytes)
             _path = target
         End Sub
 

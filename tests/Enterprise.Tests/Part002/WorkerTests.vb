@@ -141,6 +141,21 @@ Namespace Part002
         End Sub
 
         <Fact>
+        Public Sub TheExportsOwnWorkbookHoldsTheIdAndConfigurationHeadersAndABlockedDestinationTakesTheNextName()
+            Dim r As New Run002()
+            Dim extract As New clExtract(r.Std, Nothing, r.Vault, Nothing, "", "", "", Stopwatch.StartNew()) With {.AutoMode = True}
+            Dim excel As New Microsoft.Office.Interop.Excel.Application
+            SetField(extract, "ExcelApp", excel)
+            Dim book = excel.Workbooks.Open(CStr(Invoke(extract, "CreateTempExtractTemplateFile", {"Number", "Configuration"})))
+            Dim sheet As Microsoft.Office.Interop.Excel.Worksheet = book.ActiveSheet
+            Assert.Equal({"Number", "Configuration"}, {sheet.Cells(1, 1).Value2, sheet.Cells(1, 2).Value2})
+            Dim dest = Path.Combine(Part016.Std016.NewFolder(), "out.xlsx")
+            Directory.CreateDirectory(dest)
+            Invoke(extract, "SaveClasseur", {book, dest})
+            Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(dest), "out-1.xlsx")))
+        End Sub
+
+        <Fact>
         Public Sub TheExportListsTheFilesOfItsExtensionsBelowTheRootAndTheFoldersWithTheirDepth()
             Dim r As New Run002()
             Dim root As IEdmFolder5 = r.Vault.RootFolder
