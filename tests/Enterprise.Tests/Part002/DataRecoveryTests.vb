@@ -8,8 +8,8 @@ Namespace Part002
 
     ''' <summary>
     ''' The import/export program's workers as its wizard starts them, from behind Standard's
-    ''' password check, on a new vault of the stand-in; the form itself hosts a WPF title and is
-    ''' not built here.
+    ''' password check, on a new vault of the stand-in; the form itself hosts a WPF title and can't
+    ''' be created here.
     ''' </summary>
     Friend Class Run002
         ''' <summary>
@@ -54,8 +54,6 @@ Namespace Part002
 
     Public Class DataRecoveryTests
 
-        ' The run itself (clCopy.ExecuteCopy and the other workers) reaches the main form, whose WPF
-        ' title can't be loaded here: the copy is followed up to its list of folders to copy.
         <Fact>
         Public Sub AListedFolderGoesBelowItsPathFromTheStartFolderAndMissingLinesAreKept()
             Dim r As New Run002()

@@ -10,9 +10,8 @@ Imports Xunit
 Namespace Part002
 
     ''' <summary>
-    ''' The workers' steps that hold no call into the main form. A worker method that calls a member
-    ''' of the form can't be compiled here (its WPF title makes the form's type fail to load), and
-    ''' after that the workers' own types fail too: none of these tests may reach such a method.
+    ''' The workers' jobs with no main form: the copy runs whole, as its callers allow; the steps of
+    ''' the other workers are called where their run first needs the form's controls.
     ''' </summary>
     Public Class WorkerTests
 
@@ -102,6 +101,20 @@ Namespace Part002
             Assert.Equal("Base plate", v)
             vars.GetVar("Made", "@", v)
             Assert.Equal(New Date(2024, 3, 5).ToShortDateString, v)
+        End Sub
+
+        <Fact>
+        Public Sub SheetRowsNamingFoldersGoToTheFolderStepAndMissingFilePathsToTheTemplateStep()
+            Dim r As New Run002()
+            Dim import As New clImport(r.Std, Nothing, r.Vault, Nothing, "", "", Nothing, Stopwatch.StartNew())
+            import.clSettings = New clSettingsImport With {._sbCreateFiles = True}
+            Dim rows = {"\Projects\P1", "\Parts\new.sldprt", "plate"}.Select(Function(k) New clDeclare.stPairValues With {.Key = k}).ToList()
+            Dim toCreate As New List(Of clDeclare.stPairValues)
+            Dim args() As Object = {rows, toCreate}
+            Dim folders = CType(Invoke(import, "SearchFolderInExcel", args), List(Of clDeclare.stPairValues))
+            Assert.Equal({r.Vault.RootFolderPath & "\Projects\P1"}, folders.Select(Function(x) x.Key))
+            Assert.Equal({r.Vault.RootFolderPath & "\Parts\new.sldprt"}, toCreate.Select(Function(x) x.Key))
+            Assert.Equal({toCreate(0).Key, "plate"}, rows.Select(Function(x) x.Key))
         End Sub
 
         <Fact>
