@@ -94,6 +94,53 @@ namespace Enterprise.CsTests.Part021
         }
 
         [Fact]
+        public void OneFixedCardIsWrittenToTheWholeSelectionButNotToAFileCheckedOutElsewhere()
+        {
+            var vault = NewVault(out string root);
+            var part = Add(vault, "a.sldprt");
+            var busy = Add(vault, "busy.txt");
+            var folder = Path.Combine(root, "Plates");
+            var noData = new EdmFolderData();
+            vault.RootFolder.AddFolder(0, "Plates", ref noData);
+            // Another user has the second file checked out on another computer.
+            var data = Path.Combine(vault.RootFolderPath, "vault.pdm.xml");
+            var x = XDocument.Load(data);
+            var busyEl = x.Root.Element("files").Elements("file").Single(e => (string)e.Attribute("name") == "busy.txt");
+            busyEl.SetAttributeValue("lockedBy", 1);
+            busyEl.SetAttributeValue("lockedOn", "OTHER-PC");
+            x.Save(data);
+            vault = (IEdmVault15)new EdmVault5();
+            vault.LoginAuto(root, 0);
+
+            var card = new PdmDataCard();
+            card.CreateControl();
+            card.Init(NewStandard());
+            card.RequestLabelTextChange += t => { };
+            card.RequestProgressBarMaxChange += v => { };
+            card.RequestProgressBarIncValueChange += v => { };
+            // The settings' file card (the text card here) stands for every item, whatever its type.
+            IEdmFile11 noFile = null;
+            IEdmFolder5 rootFolder = vault.RootFolder;
+            Assert.NotNull(card.GetViewbyId(ref noFile, ref rootFolder, 700, ref vault));
+            card.Controls.OfType<Control>().SelectMany(c => c.Controls.OfType<TextBox>()).Single().Text = "N-9";
+            var done = new MyReportGroup("", 0, "done", null);
+            var failed = new MyReportGroup("", 1, "failed", null);
+            var selection = new List<InfoFile> { new InfoFile { stFileName = part }, new InfoFile { stFileName = busy }, new InfoFile { stFileName = folder, isFolder = true } };
+            card.SaveCardVariables(vault, selection, 1, false, "card values", 0, done, failed);
+
+            Assert.Equal(new[] { busy }, failed.GetItems.Select(i => i.NameFile));
+            Assert.Equal(2, done.GetItems.Count);
+            object value = null;
+            var f = vault.GetFileFromPath(part, out _);
+            Assert.False(f.IsLocked);
+            Assert.True(((IEdmEnumeratorVariable5)f.GetEnumeratorVariable("")).GetVar("Number", "@", ref value));
+            Assert.Equal("N-9", value);
+            Assert.True(((IEdmEnumeratorVariable5)vault.GetFolderFromPath(folder)).GetVar("Number", "", ref value));
+            Assert.Equal("N-9", value);
+            Assert.False(((IEdmEnumeratorVariable5)vault.GetFileFromPath(busy, out _).GetEnumeratorVariable("")).GetVar("Number", "@", ref value));
+        }
+
+        [Fact]
         public void TheSelectionIsTakenOneCardTypeAtATimeAndItemsWithoutACardAreSetApart()
         {
             var vault = NewVault(out _);
