@@ -5,6 +5,7 @@ using System.Runtime.Serialization;
 using System.Windows.Forms;
 using myPDMStandard2013;
 using myPDMStandard2013.myPDMReport;
+using myPDMStandard2013.myPDMtools;
 using PDMPropertiesCard.Controls;
 using telnoLia;
 using System.Xml.Linq;
@@ -138,6 +139,48 @@ namespace Enterprise.CsTests.Part021
             Assert.True(((IEdmEnumeratorVariable5)vault.GetFolderFromPath(folder)).GetVar("Number", "", ref value));
             Assert.Equal("N-9", value);
             Assert.False(((IEdmEnumeratorVariable5)vault.GetFileFromPath(busy, out _).GetEnumeratorVariable("")).GetVar("Number", "@", ref value));
+        }
+
+        [Fact]
+        public void OnlyTheConfigurationsNamedInTheSettingsTakeTheCardValues()
+        {
+            var vault = NewVault(out _);
+            var path = Add(vault, "plate.txt");
+            var f = vault.GetFileFromPath(path, out _);
+            f.LockFile(vault.RootFolder.ID, 0);
+            var vars = (IEdmEnumeratorVariable5)f.GetEnumeratorVariable("");
+            object empty = "";
+            vars.SetVar("Number", "Long-1", ref empty);
+            vars.SetVar("Number", "Short", ref empty);
+            vars.CloseFile(true);
+            f.UnlockFile(0, "configurations");
+            var saved = new myPDMtools_SaveLoadOptions<TaskConfigData>();
+            saved.Configuration.PDMPropertiesCard_Configuration = Type_Config.ConfigurationName;
+            saved.Configuration.PDMPropertiesCard_ConfigurationSpecific = "long*;Default";
+            string text = "";
+            Assert.True(saved.SaveConfigurationToConfigString(ref text));
+            OptionsmPDMtools.SavemyPDMtoolsOptions((IEdmVault5)vault, 2025, text);
+
+            var card = new PdmDataCard();
+            card.CreateControl();
+            card.Init(NewStandard());
+            card.RequestLabelTextChange += t => { };
+            card.RequestProgressBarMaxChange += v => { };
+            card.RequestProgressBarIncValueChange += v => { };
+            var file = (IEdmFile11)f;
+            card.GetView(ref file, Path.GetDirectoryName(path), ref vault);
+            card.Controls.OfType<Control>().SelectMany(c => c.Controls.OfType<TextBox>()).Single().Text = "N-5";
+            var done = new MyReportGroup("", 0, "done", null);
+            card.SaveCardVariables(vault, new List<InfoFile> { new InfoFile { stFileName = path } }, 1, false, "card values", 0, done, new MyReportGroup("", 1, "failed", null));
+
+            Assert.Single(done.GetItems);
+            vars = (IEdmEnumeratorVariable5)vault.GetFileFromPath(path, out _).GetEnumeratorVariable("");
+            object value = null;
+            Assert.True(vars.GetVar("Number", "Long-1", ref value));
+            Assert.Equal("N-5", value);
+            vars.GetVar("Number", "Short", ref value);
+            Assert.Equal("", value);
+            Assert.False(vars.GetVar("Number", "@", ref value));
         }
 
         [Fact]

@@ -50,7 +50,7 @@ Namespace Part020
         End Sub
 
         <Fact>
-        Public Sub AValueIsWorkedOutFromTheCardOfTheConfigurationItIsReadFrom()
+        Public Sub AValueIsWorkedOutFromTheCardItIsReadFrom()
             Dim vault = Part016.Vault016.NewVault()
             Dim f = Part016.Vault016.AddFile(vault, "plate.txt")
             Dim vars As IEdmEnumeratorVariable5 = f.File.GetEnumeratorVariable()
@@ -60,6 +60,11 @@ Namespace Part020
             Dim batch = NewBatch(vault)
             Assert.Equal("N-1-A", Run(batch, "CalculateValue", f.File, f.ParentFolder, "|Number|-A�", ""))
             Assert.Equal("N-2-A", Run(batch, "CalculateValue", f.File, f.ParentFolder, "|Number|-A�", "Long"))
+            ' A folder's value comes from its own card.
+            Dim folder = vault.RootFolder.AddFolder(0, "Plates")
+            CType(folder, IEdmEnumeratorVariable5).SetVar("Project", "", "P-7")
+            CType(folder, IEdmEnumeratorVariable5).Flush()
+            Assert.Equal("P-7/A", Run(batch, "CalculateValueForFolder", vault.GetFolderFromPath(folder.LocalPath), "|Project|/A�"))
         End Sub
 
     End Class
