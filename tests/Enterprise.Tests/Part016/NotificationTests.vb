@@ -78,6 +78,26 @@ Namespace Part016
             Assert.Contains("PLATE-3.txt", smtp.Message)
         End Sub
 
+        <Fact>
+        Public Sub APdmMessageGoesToTheMembersOfTheGroups()
+            Dim vault = Vault016.NewVault()
+            Dim f = Vault016.AddFile(vault, "PLATE-4.txt")
+            Dim options As New OptionsContext(vault) With {.SerializedItemValue = New Options With {.NotificationType = NotificationType.PDM}}
+            options.SaveChanges()
+            Dim model As New MsgModel With {.Id = Guid.NewGuid(), .Name = "Check", .Subject = "Check |I#name|", .Introduction = "<p>Please check</p>", .MsgColumns = New List(Of MsgColumn)}
+            Dim models As New ListOfModelContext(vault) With {.SerializedItemValue = New List(Of MsgModel) From {model}}
+            models.SaveChanges()
+
+            Dim fps As New List(Of FileAndParent) From {New FileAndParent With {.EdmFileId = f.File.ID, .EdmFolderId = f.ParentFolder.ID}}
+            ' Group 2 is the vault's Admins, whose member is the user 1.
+            Call New WinFormPDMMessageNotificationService(vault).SendNotification(model.Id, fps, SendMode.SEND, True, "", Nothing, New List(Of Integer) From {2})
+
+            Dim message = XDocument.Load(Path.Combine(vault.RootFolderPath, "vault.pdm.xml")).Root.Element("messages").Elements("message").Single()
+            Assert.Equal("1", message.Attribute("to").Value)
+            Assert.Equal("Check PLATE-4", message.Attribute("subject").Value)
+            Assert.Contains("Please check", message.Value)
+        End Sub
+
     End Class
 
 End Namespace
