@@ -813,12 +813,12 @@ Public Class ClPrintSW
 
             Dim inFormatImpression As frmDocPrintOptionSW.enFormatSize
             ' The target format is the saved choice plus one. SetThickness runs only when the
-            ' convert-width check state reads 0. With ReducePrinter, the target format is returned
+            ' mapping dialog's convert-width box is off. With ReducePrinter, the target format is returned
             ' without looking at the sheet size.
             If AllSettings.PrintToFormat Then
                 inFormatImpression = CType(AllSettings.PrintToFormatIndex + 1, frmDocPrintOptionSW.enFormatSize)
                 'récupération imprimante 2013.02.07 - Déplacement de l'appel à GetInfosByPrinter avant la gestion de la numérisation
-                If CInt(myPDMStandard.mcmyCAD.GetXMLSetting("Options", "swfcbConvertWidth.CheckState", "" & 1, "", "")) = 0 Then
+                If Not AllSettings.MappingFormat_ConvertWidth Then
                     SetThickness(swSheet, inFormatPlan, inFormatImpression)
                 End If
                 If AllSettings.ReducePrinter Then Return inFormatImpression
@@ -858,7 +858,7 @@ Public Class ClPrintSW
                     Dim stFormatList() As String = {"A4", "A3", "A2", "A1", "A0", "A", "B", "C", "D", "E", "C1", "C2", "C3", "C4", "C5", "C6"}
                     Dim dbFormatWidth As Double
                     Dim dbFormatHeight As Double
-                    Dim dbToleranceValue As Double = myPDMStandard.mcmyCAD.GetXMLSetting("Options", "swfnudToleranceValue.Value", "2", "", "")
+                    Dim dbToleranceValue As Double = AllSettings.MappingFormat_ToleranceValue
                     Dim stFormat As String
                     Dim stOrientation_Tag As String
                     Dim resourceXML As Stream

@@ -71,7 +71,7 @@ Public Class DocPrintTaskConfigData
         Property PrinterSetting As Stream
         Property MappingFormat_MappingFormatSize As Stream
         Property MappingFormat_MappingFormatWidth As Stream
-        Property MappingFormat_ToleranceValue As Decimal
-        Property MappingFormat_ConvertWidth As Boolean
+        Property MappingFormat_ToleranceValue As Decimal = 2
+        Property MappingFormat_ConvertWidth As Boolean = True
     End Class
 End Class

@@ -144,5 +144,42 @@ Namespace Part004
             Assert.Equal(1, other.GetItems.Count)
             Assert.Equal(1, failed.GetItems.Count)
         End Sub
+        <Fact>
+        Public Sub A_sheet_format_finds_its_printer_and_paper_in_the_saved_printer_settings()
+            Dim p As New Print004()
+            ' The per-format store as the print dialog's save buttons write it (the dialog hosts a WPF title: not loaded here).
+            Dim s = p.Settings
+            s.OnlyOnePrinter = False
+            s.PrinterSetting = New MemoryStream(Text.Encoding.UTF8.GetBytes(
+                "<XML><Settings name=""A3""><swfcbPrintersListThis.Text>Plotter</swfcbPrintersListThis.Text></Settings>" &
+                "<PrinterFormat name=""Plotter""><swfcbFormatA4.Format>9</swfcbFormatA4.Format></PrinterFormat></XML>"))
+            Assert.Equal("Plotter", p.Engine.GetXMLPrinterSetting("Settings", "a3", "swfcbPrintersListThis.Text"))
+            Assert.Equal("", p.Engine.GetXMLPrinterSetting("Settings", "A1", "swfcbPrintersListThis.Text"))
+            Assert.Equal(9, p.Engine.GetInfosByPrinter("Plotter", frmDocPrintOptionSW.enFormatSize.A4))
+            Assert.Equal(8, p.Engine.GetInfosByPrinter("Plotter", frmDocPrintOptionSW.enFormatSize.A1))
+            ' No printer of that name here: the sheet is reported as not printed.
+            Dim doc = CType(p.App.OpenDoc6(p.Drawing("paper=""12"" width=""0.42"" height=""0.297"""), 3, 0, "", 0, 0), ModelDoc2)
+            Assert.Equal(0, p.Engine.PrintThisSheet(doc, CType(CType(doc, DrawingDoc).GetCurrentSheet(), Sheet), 1, Nothing))
+        End Sub
+
+        <Fact>
+        Public Sub The_format_table_and_tolerance_saved_in_the_mapping_dialog_decide_the_format_of_a_sheet()
+            Dim p As New Print004()
+            Dim config As New DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)
+            Dim drw = CType(p.App.OpenDoc6(p.Drawing("paper=""12"" width=""0.5"" height=""0.3"""), 3, 0, "", 0, 0), DrawingDoc)
+            Dim sheet = CType(drw.GetCurrentSheet(), Sheet)
+            p.Engine.AllSettings = config.Configuration.oOptionsPrintSolidWorks
+            Assert.Equal(frmDocPrintOptionSW.enFormatSize.Other, p.Engine.GetFormatSizeName(sheet))
+            Using dialog As New frmMappingSizes(Part016.Std016.Create(), config)
+                dialog.Show()
+                Dim grid = CType(dialog.Controls.Find("swfdgvFormats", True).Single(), Windows.Forms.DataGridView)
+                CType(grid.DataSource, Data.DataSet).Tables("Format").Select("Name='A3'")(0)("Width") = 500
+                CType(dialog.Controls.Find("swfnudToleranceValue", True).Single(), Windows.Forms.NumericUpDown).Value = 5
+                CType(dialog.Controls.Find("swfbSavePrinterFormats", True).Single(), Windows.Forms.Button).PerformClick()
+                dialog.Close()
+            End Using
+            Assert.Equal(5D, config.Configuration.oOptionsPrintSolidWorks.MappingFormat_ToleranceValue)
+            Assert.Equal(frmDocPrintOptionSW.enFormatSize.A3, p.Engine.GetFormatSizeName(sheet))
+        End Sub
     End Class
 End Namespace
