@@ -79,7 +79,7 @@ Namespace DocPublication
                 Dim lstLayers As New List(Of String)
                 If AllSettings.GenerateByLayer AndAlso lgType = swDocumentTypes_e.swDocDRAWING Then
                     If AllSettings.GenerateByVarePDM Then
-                        lstLayers.AddRange(AllSettings.LayerMappingVar_Items.Select(Function(l) l(0)))
+                        lstLayers.AddRange(AllSettings.LayerMappingVar_Items.Select(Function(l) l(1)))
                     Else
                         lstLayers.AddRange(AllSettings.LayerSW_Items)
                     End If

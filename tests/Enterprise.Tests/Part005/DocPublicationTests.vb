@@ -112,6 +112,66 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub ATaskRunMovesAFileThatFailsToTheFailureStateAndMessagesTheUserWhoLaunchedIt()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim std = Part016.Std016.Create()
+            Dim broken = Path.Combine(Part016.Std016.NewFolder(), "broken.sldprt")
+            IO.File.WriteAllText(broken, "not a CAD document")
+            Dim part = Pub005.AddFile(vault, broken)
+            Dim workflow = std.mcPdm.FillWorkFlows(vault)(0)
+            Dim target = std.mcPdm.FillWorkFlowState(vault, workflow).Last()
+            Dim model As New myPDMStandard2013.PDMMessage.Models.MsgModel With {.Id = Guid.NewGuid(), .Name = "Failed", .Subject = "Not published |I#name|", .Introduction = "<p>Files</p>",
+                .MsgColumns = New List(Of myPDMStandard2013.PDMMessage.Models.MsgColumn)}
+            Call New myPDMStandard2013.PDMMessage.Context.ListOfModelContext(vault) With {.SerializedItemValue = New List(Of myPDMStandard2013.PDMMessage.Models.MsgModel) From {model}}.SaveChanges()
+            Call New myPDMStandard2013.PDMMessage.Context.OptionsContext(vault) With {.SerializedItemValue = New myPDMStandard2013.PDMMessage.Models.Options With {.NotificationType = myPDMStandard2013.PDMMessage.Models.NotificationType.PDM}}.SaveChanges()
+            Dim general As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            With general.Configuration
+                .Task_UseWorkFlows = True
+                .Task_WorkFlowsGlobalResult = False
+                .Task_WorkFlowsStatesEchec = std.mcPdm.getInfoStateByText(vault, workflow, True, target)
+                .PDMmessage_EnableFailNotification = True
+                .PDMmessage_NotifyUserFailNotification = True
+                .PDMmessage_FailMsgModelGuid = model.Id
+            End With
+            Dim engine = Pub005.NewEngine(vault, Pub005.Options(Sub(c)
+                                                                   c.blGenerateSW = True
+                                                                   c.PDFDirectory = "pub005-" & Guid.NewGuid().ToString("N")
+                                                               End Sub))
+            engine.UserToLaunchTaskID = CType(vault, IEdmUserMgr5).GetLoggedInUser().ID
+            ' The run's report stops at 016's password check, which the task's caller passes.
+            Assert.False(engine.DoWork(New List(Of ePDMFile) From {part}, "", New EdmTaskInstance(vault, "Publish"), general))
+            part.File.Refresh()
+            Assert.Equal(target, part.File.CurrentState.Name)
+            Dim message = XDocument.Load(Path.Combine(vault.RootFolderPath, "vault.pdm.xml")).Root.Element("messages").Elements("message").Single()
+            Assert.Equal("Not published broken", message.@subject)
+        End Sub
+
+        <Fact>
+        Public Sub ADrawingGivesOneDxfForEachLayerItsCardSwitchesOn()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim drawing = Pub005.AddFile(vault, Part013.Cad013.Write("plan.slddrw", "<Sheet name=""Sheet1"" width=""0.42"" height=""0.297""/>"))
+            Dim vars As IEdmEnumeratorVariable5 = drawing.File.GetEnumeratorVariable()
+            vars.SetVar("CutOn", "@", "1")
+            vars.SetVar("NotesOn", "@", "0")
+            vars.CloseFile(True)
+            Dim outDir = "pub005-" & Guid.NewGuid().ToString("N")
+            Dim engine = Pub005.NewEngine(vault, Pub005.Options(Sub(c)
+                                                                   c.blGenerateSW = True
+                                                                   c.StListExportSW = "Dxf (*.dxf)"
+                                                                   c.oOptionsSolidWorks.GenerateByLayer = True
+                                                                   c.oOptionsSolidWorks.GenerateByVarePDM = True
+                                                                   c.oOptionsSolidWorks.LayerMappingVar_Items = New List(Of String()) From {({"CutOn", "Cut"}), ({"NotesOn", "Notes"})}
+                                                                   c.PDFDirectory = outDir
+                                                                   c.PDFFileName = "|I#name|-|I#LayerName|"
+                                                               End Sub))
+            engine.TaskAction = True
+            engine.DoWork(New List(Of ePDMFile) From {drawing}, "", New EdmTaskInstance(vault, "Publish"), Nothing)
+            Dim written = Directory.GetFiles(outDir).Select(Function(f) Path.GetFileName(f)).ToArray()
+            Directory.Delete(outDir, True)
+            Assert.Equal({"plan-Cut.DXF"}, written)
+        End Sub
+
+        <Fact>
         Public Sub ADrawingIsPlottedSheetBySheetThroughAutoCad()
             Dim files = Pub005.ConvertAndList(Pub005.Dwg(), "plan.pdf", Pub005.Options(Sub(c)
                                                                                           c.blGenerateDrafsight = True
@@ -120,6 +180,27 @@ Namespace Part005
                                                                                           c.PDF_Drafsight_NoExportModel = True
                                                                                       End Sub))
             Assert.Equal({"plan-01.PDF", "plan-02.PDF"}, files)
+        End Sub
+
+        <Fact>
+        Public Sub ADrawingIsExportedSheetBySheetInBlackAndWhiteThroughDraftSight()
+            ' The engine finds the 2D CAD program through its ProgId, which Mono can't activate: the program is handed in.
+            Dim mng As New DocPublicationTaskConfigurationManagement(Of DocPublicationTaskConfigData)
+            Dim convert = CType(FormatterServices.GetUninitializedObject(GetType(ClDraftSightConvert)), ClDraftSightConvert)
+            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            GetType(ClDraftSightConvert).GetField("myPDMstandard", flags).SetValue(convert, Part016.Std016.Create())
+            GetType(ClDraftSightConvert).GetField("v_rtcmTaskConfigMng", flags).SetValue(convert, mng)
+            GetType(ClDraftSightConvert).GetField("dsApp", flags).SetValue(convert, Activator.CreateInstance(Type.GetType("DraftSight.Interop.dsAutomation.Application, DraftSight.Interop.dsAutomation")))
+            convert.intTypeExport = ClDraftSightConvert.TypeExport.AllSheetInSeparateFile
+            convert.blNoExportModel = True
+            convert.blExportMonochrome = True
+            Dim outDir = Part016.Std016.NewFolder()
+            Dim files As New List(Of GenerateDoc.GeneratedFile)
+            Assert.True(convert.ConvertFile(Pub005.Dwg(), Path.Combine(outDir, "plan.pdf"), "", files, 0, 0, Nothing, "-"))
+            Assert.Equal(2, files.Count)
+            For Each f In files
+                Assert.StartsWith("%PDF", IO.File.ReadAllText(f.TempPdfPath))
+            Next
         End Sub
 
         <Fact>

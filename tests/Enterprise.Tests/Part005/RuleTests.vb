@@ -28,6 +28,29 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub AnOldOptionStringIsUpgradedToItsFlagFormatAndFolderRules()
+            Dim old = Pub005.Options(Sub(c)
+                                         c.tasGenrationMethode = eTaskGenerateMethode.SolidWorks
+                                         c.tefExportFormat = DocPublicationTaskConfigData.ExportFormat.dxf
+                                         c.PDFDirectory = "out"
+                                         c.SecondaryPDFDirectory = "copy"
+                                         c.OverWriteOldVersion = True
+                                     End Sub)
+            Dim mng As New DocPublicationTaskConfigurationManagement(Of DocPublicationTaskConfigData)
+            Assert.True(mng.LoadConfigurationFromConfigString(old))
+            mng.Configuration.ConvertOldOptionsFormat()
+            Assert.True(mng.Configuration.blGenerateSW)
+            Assert.Equal({"Dxf (*.dxf)"}, mng.Configuration.GetListFormatExport())
+            Dim rules = mng.Configuration.ConvertOptionToSettingsExportPath()
+            Assert.Equal({"copy", "out"}, rules.Select(Function(r) r.Path_Directory).OrderBy(Function(d) d))
+            Assert.All(rules, Sub(r) Assert.Equal(DocPublicationTaskConfigData.enmReplaceType.Replace, r.OverWriteOldVersion))
+            ' Upgraded once: a later choice is kept.
+            mng.Configuration.StListExportSW = "PDF (*.pdf)"
+            mng.Configuration.ConvertOldOptionsFormat()
+            Assert.Equal("PDF (*.pdf)", mng.Configuration.StListExportSW)
+        End Sub
+
+        <Fact>
         Public Sub SheetModesComeFromTheToolThenTheTaskThenSeparateSheet()
             Dim c As New DocPublicationTaskConfigData With {.PDF_MultipleSheets = -1, .PDF_MultipleSheets_Excel = -1, .SeparateSheet = True}
             Assert.Equal(CInt(eTaskGenerateMultiSheetMethodePDF.GeneratePDF_MultiSheet_MultipleFile), c.GetOptionMultiSheets(eTaskGenerateMethode.Excel))
