@@ -66,18 +66,15 @@ Partial Public Class frmDocPrintOptionSW
                 swfcbProperties.Checked = rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.UpdateProperties
                 'Récupération des propriétes à modifier
                 If rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.UpdatePropertiesList IsNot Nothing Then
-                    ' The list's last index, not its count, is stored: three entries give 2,
-                    ' and the loop below runs k = 0 to 2. An empty list gives -1. A value
-                    ' outside the control's Minimum/Maximum throws, which the handler below
-                    ' logs, and the property boxes stay unfilled.
-                    swfnudPropertiesCount.Value = rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.UpdatePropertiesList.Count() - 1
+                    ' One row per pair: row 01 holds the first pair, as StoreData reads them back.
+                    swfnudPropertiesCount.Value = rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.UpdatePropertiesList.Count()
                     swfnudPropertiesCount.Text = Convert.ToInt32(swfnudPropertiesCount.Value)
                     Dim iCount As Integer = Convert.ToInt32(swfnudPropertiesCount.Value)
                     swfnudPropertiesCount.Value = iCount
-                    For k As Integer = 0 To iCount
+                    For k As Integer = 1 To iCount
                         ' creating a control name based on its index
-                        DirectCast(GetControlByName("swftbPropertyName" + Format(k, "0#"), swfpGroupeProperties), TextBox).Text = rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.UpdatePropertiesList.Item(k)(0)
-                        DirectCast(GetControlByName("swftbPropertyValue" + Format(k, "0#"), swfpGroupeProperties), TextBox).Text = rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.UpdatePropertiesList.Item(k)(1)
+                        DirectCast(GetControlByName("swftbPropertyName" + Format(k, "0#"), swfpGroupeProperties), TextBox).Text = rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.UpdatePropertiesList.Item(k - 1)(0)
+                        DirectCast(GetControlByName("swftbPropertyValue" + Format(k, "0#"), swfpGroupeProperties), TextBox).Text = rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.UpdatePropertiesList.Item(k - 1)(1)
                     Next
                 End If
             Catch ex As Exception
