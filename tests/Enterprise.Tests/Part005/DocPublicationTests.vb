@@ -112,12 +112,41 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub APdfPublishedIntoTheVaultIsCheckedInAndTheNextRunAddsAVersion()
+            ' The rules and the vault's folder creation read paths the Windows way ("\" only): the vault lies
+            ' beside the program, named by a relative rule, and its PDF folder is made beforehand.
+            Dim root = "pub005v-" & Guid.NewGuid().ToString("N")
+            Directory.CreateDirectory(root)
+            Dim vault As New EdmVault5
+            vault.LoginAuto(Path.GetFullPath(root), 0)
+            Dim part = Pub005.AddFile(vault, Part013.Cad013.Part())
+            CType(vault.RootFolder, IEdmFolder5).AddFolder(0, "PDF")
+            Dim settings = Pub005.Options(Sub(c)
+                                              c.blGenerateSW = True
+                                              c.PDFDirectory = root & "\PDF"
+                                              c.PDFFileName = "|I#name|"
+                                          End Sub)
+            For run = 1 To 2
+                Dim engine = Pub005.NewEngine(vault, settings)
+                engine.TaskAction = True
+                engine.DoWork(New List(Of ePDMFile) From {part}, "", New EdmTaskInstance(vault, "Publish"), Nothing)
+            Next
+            Dim folder As IEdmFolder5 = Nothing
+            Dim pdf = vault.GetFileFromPath(Path.Combine(vault.RootFolderPath, "PDF", "bracket.PDF"), folder)
+            Assert.NotNull(pdf)
+            Assert.False(pdf.IsLocked)
+            Assert.Equal(2, pdf.CurrentVersion)
+            Directory.Delete(root, True)
+        End Sub
+
+        <Fact>
         Public Sub ATaskRunMovesAFileThatFailsToTheFailureStateAndMessagesTheUserWhoLaunchedIt()
             Dim vault = Part016.Vault016.NewVault()
             Dim std = Part016.Std016.Create()
-            Dim broken = Path.Combine(Part016.Std016.NewFolder(), "broken.sldprt")
-            IO.File.WriteAllText(broken, "not a CAD document")
-            Dim part = Pub005.AddFile(vault, broken)
+            Dim part = Pub005.AddFile(vault, Part013.Cad013.Part())
+            ' The output folder can't be made: a file holds its name.
+            Dim blocked = "pub005-" & Guid.NewGuid().ToString("N")
+            IO.File.WriteAllText(blocked, "")
             Dim workflow = std.mcPdm.FillWorkFlows(vault)(0)
             Dim target = std.mcPdm.FillWorkFlowState(vault, workflow).Last()
             Dim model As New myPDMStandard2013.PDMMessage.Models.MsgModel With {.Id = Guid.NewGuid(), .Name = "Failed", .Subject = "Not published |I#name|", .Introduction = "<p>Files</p>",
@@ -135,15 +164,17 @@ Namespace Part005
             End With
             Dim engine = Pub005.NewEngine(vault, Pub005.Options(Sub(c)
                                                                    c.blGenerateSW = True
-                                                                   c.PDFDirectory = "pub005-" & Guid.NewGuid().ToString("N")
+                                                                   c.PDFDirectory = blocked & "\PDF"
+                                                                   c.PDFFileName = "|I#name|"
                                                                End Sub))
             engine.UserToLaunchTaskID = CType(vault, IEdmUserMgr5).GetLoggedInUser().ID
             ' The run's report stops at 016's password check, which the task's caller passes.
             Assert.False(engine.DoWork(New List(Of ePDMFile) From {part}, "", New EdmTaskInstance(vault, "Publish"), general))
+            IO.File.Delete(blocked)
             part.File.Refresh()
             Assert.Equal(target, part.File.CurrentState.Name)
             Dim message = XDocument.Load(Path.Combine(vault.RootFolderPath, "vault.pdm.xml")).Root.Element("messages").Elements("message").Single()
-            Assert.Equal("Not published broken", message.@subject)
+            Assert.Equal("Not published bracket", message.@subject)
         End Sub
 
         <Fact>
