@@ -61,10 +61,15 @@ Namespace Part005
 
         ''' <summary>A one-paragraph Word document.</summary>
         Function Docx(ByVal name As String) As String
+            Return Package(name, "word/document.xml", "<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t>Note</w:t></w:r></w:p></w:body></w:document>")
+        End Function
+
+        ''' <summary>An Office file (a zip of XML parts) holding one part.</summary>
+        Function Package(ByVal name As String, ByVal part As String, ByVal xml As String) As String
             Dim path = IO.Path.Combine(Part016.Std016.NewFolder(), name)
             Using zip = IO.Compression.ZipFile.Open(path, IO.Compression.ZipArchiveMode.Create)
-                Using w As New StreamWriter(zip.CreateEntry("word/document.xml").Open())
-                    w.Write("<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t>Note</w:t></w:r></w:p></w:body></w:document>")
+                Using w As New StreamWriter(zip.CreateEntry(part).Open())
+                    w.Write(xml)
                 End Using
             End Using
             Return path
@@ -238,6 +243,15 @@ Namespace Part005
         Public Sub AWordDocumentIsExportedToPdf()
             Dim files = Pub005.ConvertAndList(Pub005.Docx("note.docx"), "note.pdf", Pub005.Options(Sub(c) c.blGenerateOffice = True))
             Assert.Equal({"note.PDF"}, files)
+        End Sub
+
+        <Fact>
+        Public Sub APresentationAndADiagramAreExportedToPdf()
+            Dim office = Pub005.Options(Sub(c) c.blGenerateOffice = True)
+            Dim slides = Pub005.Package("talk.pptx", "ppt/slides/slide1.xml", "<p:sld xmlns:p=""p"" xmlns:a=""a""><a:p><a:r><a:t>Hello</a:t></a:r></a:p></p:sld>")
+            Assert.Equal({"talk.PDF"}, Pub005.ConvertAndList(slides, "talk.pdf", office))
+            Dim diagram = Pub005.Package("flow.vsdx", "visio/pages/page1.xml", "<PageContents><Shapes><Shape><Text>Start</Text></Shape></Shapes></PageContents>")
+            Assert.Equal({"flow.PDF"}, Pub005.ConvertAndList(diagram, "flow.pdf", office))
         End Sub
 
         <Fact>
