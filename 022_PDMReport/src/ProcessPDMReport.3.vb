@@ -328,9 +328,8 @@ Partial Public Class ProcessPDMReport
             End If
 
             ' A date mode other than 0 or 1 means the source-state slot is absent, so an empty one
-            ' is inserted to shift the date mode to index 5. A non-numeric value throws here, and
-            ' the Catch logs it.
-            If Query.lstParam(5) <> 0 AndAlso Query.lstParam(5) <> 1 Then
+            ' is inserted to shift the date mode to index 5.
+            If Query.lstParam(5) <> "0" AndAlso Query.lstParam(5) <> "1" Then
                 Query.lstParam.Insert(1, String.Empty)
             End If
             ' The "all users" label is replaced by every user name joined with ";". With no users,

@@ -60,11 +60,10 @@ Partial Public Class ucAddQuery2
                         myTag.lstParam(0) = myString
                     End If
 
-                    ' Comparing with a number converts the string, so slot 1 must be numeric. Any
-                    ' value other than 0 or 1 is taken as the layout without the flag (users;
-                    ' begin; end). It is rebuilt as users; "0"; begin; end, which means manual
-                    ' dates.
-                    If myTag.lstParam(1) <> 0 AndAlso myTag.lstParam(1) <> 1 Then
+                    ' Any value other than "0" or "1" in slot 1 is taken as the layout without the
+                    ' flag (users; begin; end). It is rebuilt as users; "0"; begin; end, which
+                    ' means manual dates.
+                    If myTag.lstParam(1) <> "0" AndAlso myTag.lstParam(1) <> "1" Then
                         'We replace the manual value of a state with false, so we can just change it to true if we need to select a period
                         Dim lstString As New List(Of String)
                         lstString.Add(myTag.lstParam(0))

@@ -14,6 +14,27 @@ Namespace Part022
             Return q.ToList
         End Function
 
+        ''' <summary>A listed query chosen in the editor shows its settings; one saved in the older layout (users; begin; end) comes back as manual dates when changed.</summary>
+        <Fact>
+        Public Sub AnAllOperationsQueryInTheOlderLayoutIsShownAndChangedAsManualDates()
+            Dim begin = CStr(New Date(2024, 1, 2)), [end] = CStr(New Date(2024, 1, 31))
+            Dim uc = Report022.NewControl(Of ucAddQuery2)()
+            Using f As New Form
+                f.Controls.Add(uc)
+                f.Show()
+                uc.LoadData(Part016.Vault016.NewVault(), Report022.Std(), Queries(New PDMReportConfigData.clQuery("EPDM_AllOperationsWithDocumentsDetailsForASpecificDateAndUser.sql", New List(Of String) From {"Ann", begin, [end]})), New myPDMtools_SaveLoadOptions(Of TaskConfigData))
+                Dim listed = CType(uc.Controls.Find("swflvQuery", True)(0), ListView)
+                listed.Items(0).Selected = True
+                Assert.True(uc.Controls.Find("PDMReport_swfpAllOperationsUser", True)(0).Visible)
+                Assert.Equal("Ann", uc.Controls.Find("swftbUsersAndGroupsAllOp", True)(0).Text)
+                Assert.True(CType(uc.Controls.Find("swfrbManual", True)(0), RadioButton).Checked)
+                uc.Controls.Find("swftbUsersAndGroupsAllOp", True)(0).Text = "Ann;Designers"
+                Assert.True(CBool(GetType(ucAddQuery2).GetMethod("AddQueryInList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(uc, {True})))
+            End Using
+            Dim q = Assert.Single(uc.StoreData())
+            Assert.Equal({"Ann;Designers", "0", begin, [end]}, q.lstParam.ToArray())
+        End Sub
+
         ''' <summary>History on listed files: each event of each file through the vault's history utility.</summary>
         <Fact>
         Public Sub TheHistoryOfTheListedFilesShowsEachEventOfEachFile()

@@ -25,5 +25,39 @@ Namespace Part023
             Assert.False(rights.SeePublicFavorites)
             Assert.True(rights.AddPublicSearch)
         End Sub
+
+        <Fact>
+        Public Sub FavouritesAreListedPublicOrPrivateAndOnlyTheOnesLeftInTheTreeAreKept()
+            Dim options As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            options.Configuration.PDMSearch_lstFavorite = New List(Of TaskConfigData.PDMSearchFavorite) From {
+                New TaskConfigData.PDMSearchFavorite("Released parts", "Public", Nothing, 15, "1", False),
+                New TaskConfigData.PDMSearchFavorite("My drawings", "Private", Nothing, 16, "1", False),
+                New TaskConfigData.PDMSearchFavorite("Old", "Private", Nothing, 17, "1", False)}
+            Dim page = Part022.Report022.NewControl(Of cuControlPDMSearch)()
+            Dim std = Part022.Report022.Std()
+            page.loadData(Part016.Vault016.NewVault(), options, std)
+            Dim tree = CType(page.Controls.Find("swftvFavorite", True)(0), TreeView)
+            Assert.Equal({"Released parts"}, tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+            Assert.Equal({"My drawings", "Old"}, tree.Nodes(1).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+            tree.SelectedNode = tree.Nodes(1).Nodes(1)
+            CType(page.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items("PDMSearch_swftsbDeleteFavorite").PerformClick()
+            tree.SelectedNode = tree.Nodes(0)
+            CType(page.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items("PDMSearch_swftsbDeleteFavorite").PerformClick()
+            Assert.True(page.storeData(options, std))
+            Assert.Equal({"Released parts", "My drawings"}, options.Configuration.PDMSearch_lstFavorite.Select(Function(f) f.NameSearch).ToArray())
+        End Sub
+
+        ''' <summary>The state change dialog offers the transitions of the batch and gives back the one chosen.</summary>
+        <Fact>
+        Public Sub TheStateChangeDialogOffersTheTransitionsAndNeedsAChoice()
+            Using dlg As New swffChangeState(Part022.Report022.Std(), New List(Of String) From {"Approve", "Reject"})
+                dlg.Show()
+                Dim list = dlg.Controls.OfType(Of ListView).Single()
+                Assert.Equal({"Approve", "Reject"}, list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+                Assert.Equal("Approve", list.SelectedItems(0).Text)
+                list.SelectedItems.Clear()
+                Assert.False(CType(dlg.AcceptButton, Button).Enabled)
+            End Using
+        End Sub
     End Class
 End Namespace
