@@ -1251,8 +1251,9 @@ Namespace Services
 
         Public Sub SortSections()
             If _View.SortSectionsChecked Then
-                ' Sections are dequeued in name order. Generated sections are left out of both the
-                ' queue and the target lookup.
+                ' Sections are dequeued in name order, and each one, with its children, goes behind
+                ' its last brother. Generated sections are left out of both the queue and the target
+                ' lookup.
                 Dim queueUnSortedElements As Queue(Of Section) = GetQueueSections()
 
                 While queueUnSortedElements.Count > 0
@@ -1260,7 +1261,8 @@ Namespace Services
                     Dim targetSection As Section = _Context.Data.Sections.LastOrDefault(Function(s) Not s.IsGenerated AndAlso s.ParentSectionId = section.ParentSectionId)
 
                     If targetSection IsNot Nothing AndAlso targetSection.Id <> section.Id Then
-                        Move(targetSection, section, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, False)
+                        Dim block As List(Of Section) = RemoveSectionsFrom(section.GetIndex(Context), Math.Max(section.GetIndexOfLastChild(Context), section.GetIndex(Context)))
+                        InsertSectionsAt(Math.Max(targetSection.GetIndexOfLastChild(Context), targetSection.GetIndex(Context)) + 1, block)
                     End If
                 End While
                 queueUnSortedElements = Nothing
