@@ -23,10 +23,10 @@ namespace Syncfusion.Pdf.Parsing
     {
         private readonly PdfLoadedDocument _doc;
         internal PdfLoadedFormFieldCollection(PdfLoadedDocument doc) { _doc = doc; }
-        public int Count => (_doc.Inner.AcroForm?.Fields.Count ?? 0);
+        public int Count => (_doc.AcroForm?.Fields.Count ?? 0);
         public IEnumerator GetEnumerator()
         {
-            var fields = _doc.Inner.AcroForm?.Fields;
+            var fields = _doc.AcroForm?.Fields;
             return (fields == null ? Enumerable.Empty<object>() : Enumerable.Range(0, fields.Count).Select(i => (object)fields[i])).ToList().GetEnumerator();
         }
     }
@@ -62,7 +62,10 @@ namespace Syncfusion.Pdf.Parsing
         public PdfLoadedPageCollection Pages { get; private set; }
 
         /// <summary>The document's form, or Nothing when it has none.</summary>
-        public PdfLoadedForm Form => Inner.AcroForm == null ? null : new PdfLoadedForm(this);
+        public PdfLoadedForm Form => AcroForm == null ? null : new PdfLoadedForm(this);
+
+        /// <summary>The form dictionary, or null when the catalog has none (PDFsharp throws on a missing one).</summary>
+        internal PdfSharp.Pdf.AcroForms.PdfAcroForm AcroForm => Inner.Internals.Catalog.Elements.ContainsKey("/AcroForm") ? Inner.AcroForm : null;
 
         public void Save() => Save(_path);
     }

@@ -100,7 +100,7 @@ Public Class AddDrawingsService
 
     Public Sub AddParentReferences()
         Dim drawings As List(Of Object) = PdmMgr.Instance.GetDrawings(_Context.EdmVault,
-            _Context.EdmVault.GetObject(EdmObjectType.EdmObject_File, _View.EdmFileId),
+            _Context.EdmVault.GetObject(EdmObjectType.EdmObject_File, _View.EdmRefId),
             _View.EdmRefParentId,
             "@",
             False,

@@ -70,5 +70,139 @@ Namespace Part003
             Assert.Equal({"A.pdf", "B.pdf"}, names.OrderBy(Function(n) n))
         End Sub
 
+        <Fact>
+        Public Sub TheDrawingsOfAModelAndOfItsPartsAreAddedToTheChosenSection()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim docs As IEdmFolder5 = root.AddFolder(0, "Cad")
+            Dim src = Std016.NewFolder()
+            Dim ids As New Dictionary(Of String, Integer)
+            ' Parts before what uses them, so that the vault finds the references.
+            For Each d In {"Bracket.sldprt:", "Frame.sldasm:Bracket.sldprt", "Bracket.slddrw:Bracket.sldprt", "Frame.slddrw:Frame.sldasm", "Other.slddrw:"}
+                Dim name = d.Split(":"c)(0), uses = d.Split(":"c)(1)
+                File.WriteAllText(Path.Combine(src, name), "<CadDocument version=""2015""><Configuration name=""Default""/>" & If(uses = "", "", "<Reference path=""" & uses & """/>") & "</CadDocument>")
+                ids(name) = docs.AddFile(0, Path.Combine(src, name))
+                CType(vault.GetObject(EdmObjectType.EdmObject_File, ids(name)), IEdmFile5).UnlockFile(0, "added")
+            Next
+            Dim service = Editor(vault, root, fileId)
+            service.AddSection("Drawings", 0)
+            ' The assembly chosen in the bundle, then its drawings asked for in the dialog.
+            Using frm As New DocBundle.AddDrawingsFrm With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId, .IsTaskMode = True, .EdmRefId = ids("Frame.sldasm"), .EdmRefParentId = docs.ID}
+                frm.Show()
+                Assert.Equal(SectionOf(service, "Drawings").Id, frm.SectionId)
+                GetType(DocBundle.AddDrawingsFrm).GetMethod("swfbApply_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm, EventArgs.Empty})
+                Assert.Equal(2, frm.AddedDocuments.Count)
+            End Using
+            Dim added = service.Context.Data.Documents.Where(Function(d) d.SectionId = SectionOf(service, "Drawings").Id).Select(Function(d) d.EdmId)
+            Assert.Equal({ids("Bracket.slddrw"), ids("Frame.slddrw")}.OrderBy(Function(i) i), added.OrderBy(Function(i) i))
+        End Sub
+
+        ''' <summary>The settings wizard's view on the bundle file, as it opens an existing bundle.</summary>
+        Private Shared Function OpenWizard(ByVal vault As EdmVault5, ByVal root As IEdmFolder5, ByVal fileId As Integer) As DocBundle.Mock.SettingsMock
+            Dim view As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId}
+            view.LoadPresenter()
+            Return view
+        End Function
+
+        Private Shared Sub Click(ByVal frm As Form, ByVal handler As String)
+            Dim m = frm.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            m.Invoke(frm, If(m.GetParameters().Length = 0, Nothing, {frm, EventArgs.Empty}))
+        End Sub
+
+        <Fact>
+        Public Sub TheFooterDialogSetsTheWizardsPageNumberFooterWhichTheBundleKeeps()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim wizard = OpenWizard(vault, root, fileId)
+            Using frm As New DocBundle.Forms.Settings.FooterSettingForm With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId, .ParentView = wizard}
+                frm.Show()
+                frm.Dialing = Dialing.Right
+                frm.EnableDoubleDialing = True
+                frm.EnableDate = True
+                frm.FormatDate = "yyyy"
+                Click(frm, "ApplyButton_Click")
+            End Using
+            Assert.Equal(Dialing.Right, wizard.FooterSetting.Dialing)
+            wizard.RaiseValidateCmd(True)
+            Dim footer = OpenWizard(vault, root, fileId).FooterSetting
+            Assert.Equal({"Right", "True", "True", "yyyy"}, {footer.Dialing.ToString(), CStr(footer.EnableDoubleDialing), CStr(footer.EnableDate), footer.FormatDate})
+        End Sub
+
+        <Fact>
+        Public Sub ThePreviewDialogSetsTheSeparatorAndTheRedirectPageOfTheWizard()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim wizard = OpenWizard(vault, root, fileId)
+            Dim apply = Sub(mode As DocBundle.View.PreviwMode, type As Integer)
+                            ' The dialog's loading fills its variable picker through 016's name-pattern control, which
+                            ' builds its own Standard (its password check stays in force); its presenter comes after.
+                            Using frm As New DocBundle.Forms.Settings.PreviewForm With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId, .ParentView = wizard,
+                                    .PreviwMode = mode, .IntercalaireType = type, .IntercalaireWord = "\Separator.docx", .IntercalaireVars = New List(Of String) From {"Title;Number"}}
+                                Click(frm, "LoadPresenter")
+                                Click(frm, "ApplyButton_Click")
+                            End Using
+                        End Sub
+            ' The separator page from a Word template of the vault, with the variables it fills; the redirect page in HTML.
+            apply(DocBundle.View.PreviwMode.Intercalaire, 1)
+            apply(DocBundle.View.PreviwMode.DoubleFiles, 0)
+            ' Any type but 0 (HTML) is a Word template.
+            Assert.NotEqual(0, wizard.IntercalaireType)
+            Assert.Equal({"\Separator.docx", "Title;Number"}, {wizard.IntercalaireWord, wizard.IntercalaireVars.Single()})
+            Assert.Equal(0, wizard.RedirectType)
+        End Sub
+
+        <Fact>
+        Public Sub TheTaskRegeneratesASavedBundleIntoOnePdfWithCoverSummarySeparatorsWatermarkAndPageNumbers()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf", "B.pdf", "Cover.pdf")
+            Dim cover As IEdmFile5 = docs.GetFile("Cover.pdf")
+            ' The wizard's options, the cover picked from the vault.
+            Dim wizard = OpenWizard(vault, root, fileId)
+            wizard.AddFlyLeaf = True
+            wizard.FlyLeafPath = cover.GetLocalPath(docs.ID)
+            wizard.FlyLeafEdmId = cover.ID
+            wizard.FlyLeafEdmParentFolderId = docs.ID
+            wizard.AddWaterMark = True
+            wizard.WaterMarkType = WaterMarkType.TEXT
+            wizard.WaterMarkText = "DRAFT"
+            wizard.NumberPages = True
+            wizard.AddSummaryPage = True
+            wizard.InsertIntercalaire = True
+            wizard.IntercalaireType = 0
+            wizard.IntercalaireHtml = "<p>Next |I#name|</p>"
+            wizard.RaiseValidateCmd(True)
+            Dim editor = JobTests.Editor(vault, root, fileId)
+            editor.AddSection("Plans", 0)
+            editor.AddFiles({Path.Combine(docs.LocalPath, "A.pdf"), Path.Combine(docs.LocalPath, "B.pdf")}, SectionOf(editor, "Plans").Id)
+            editor.SaveContext()
+            editor.UnlockCvdFileCmd()
+            ' The task reads the bundle file again; the report's groups begin behind its password check.
+            Dim service As New BundleService()
+            service.ForceLoadContext(vault, root.ID, fileId, True)
+            service.taskInstance = New EdmTaskInstance(vault, "DocBundle")
+            DocBundle._Shared.ReportOk = New myPDMStandard2013.myPDMReport.MyReportGroup("", 0, "OK", Nothing)
+            DocBundle._Shared.MessageReport = ""
+            Dim outPath = Path.Combine(root.LocalPath, "Plans.pdf")
+            Dim result = service.GetBundle().GenerateAsPdf(service.Context, outPath, True, service)
+            Assert.Empty(service.GetNotFoundDocumentForGeneration())
+            Dim pdf As New Syncfusion.Pdf.Parsing.PdfLoadedDocument(result)
+            Dim texts = Enumerable.Range(0, pdf.Pages.Count).Select(Function(i) pdf.Pages(i).ExtractText()).ToList()
+            pdf.Close(True)
+            ' The cover, the summary that links to each document's pages, then each document behind its separator page.
+            Assert.Equal(6, texts.Count)
+            Assert.DoesNotContain("DRAFT", texts(0) & texts(1))
+            Assert.DoesNotContain("/6", texts(0))
+            Assert.Matches("(?s)A.*3-4.*B.*5-6.*2/6", texts(1))
+            Assert.Matches("(?s)Next A.*DRAFT.*3/6", texts(2))
+            Assert.Matches("(?s)Next B.*DRAFT.*5/6", texts(4))
+            ' Added to the vault folder and checked in.
+            Assert.False(vault.GetFileFromPath(outPath).IsLocked)
+        End Sub
+
     End Class
 End Namespace
