@@ -19,6 +19,19 @@ Namespace Part003
             Return service
         End Function
 
+        ''' <summary>CAD documents checked into the folder, each given as "name:name of the document it uses"; parts come before what uses them, so that the vault finds the references.</summary>
+        Private Shared Function AddCad(ByVal vault As EdmVault5, ByVal folder As IEdmFolder5, ParamArray docs() As String) As Dictionary(Of String, Integer)
+            Dim src = Std016.NewFolder()
+            Dim ids As New Dictionary(Of String, Integer)
+            For Each d In docs
+                Dim name = d.Split(":"c)(0), uses = d.Split(":"c)(1)
+                File.WriteAllText(Path.Combine(src, name), "<CadDocument version=""2015""><Configuration name=""Default""/>" & If(uses = "", "", "<Reference path=""" & uses & """/>") & "</CadDocument>")
+                ids(name) = folder.AddFile(0, Path.Combine(src, name))
+                CType(vault.GetObject(EdmObjectType.EdmObject_File, ids(name)), IEdmFile5).UnlockFile(0, "added")
+            Next
+            Return ids
+        End Function
+
         Private Shared Function SectionOf(ByVal service As BundleService, ByVal name As String) As Section
             Return service.Context.Data.Sections.Single(Function(s) s.Name = name)
         End Function
@@ -76,15 +89,7 @@ Namespace Part003
             Dim fileId As Integer
             Dim root = Bundle003.NewBundle(vault, fileId)
             Dim docs As IEdmFolder5 = root.AddFolder(0, "Cad")
-            Dim src = Std016.NewFolder()
-            Dim ids As New Dictionary(Of String, Integer)
-            ' Parts before what uses them, so that the vault finds the references.
-            For Each d In {"Bracket.sldprt:", "Frame.sldasm:Bracket.sldprt", "Bracket.slddrw:Bracket.sldprt", "Frame.slddrw:Frame.sldasm", "Other.slddrw:"}
-                Dim name = d.Split(":"c)(0), uses = d.Split(":"c)(1)
-                File.WriteAllText(Path.Combine(src, name), "<CadDocument version=""2015""><Configuration name=""Default""/>" & If(uses = "", "", "<Reference path=""" & uses & """/>") & "</CadDocument>")
-                ids(name) = docs.AddFile(0, Path.Combine(src, name))
-                CType(vault.GetObject(EdmObjectType.EdmObject_File, ids(name)), IEdmFile5).UnlockFile(0, "added")
-            Next
+            Dim ids = AddCad(vault, docs, "Bracket.sldprt:", "Frame.sldasm:Bracket.sldprt", "Bracket.slddrw:Bracket.sldprt", "Frame.slddrw:Frame.sldasm", "Other.slddrw:")
             Dim service = Editor(vault, root, fileId)
             service.AddSection("Drawings", 0)
             ' The assembly chosen in the bundle, then its drawings asked for in the dialog.
@@ -202,6 +207,90 @@ Namespace Part003
             Assert.Matches("(?s)Next B.*DRAFT.*5/6", texts(4))
             ' Added to the vault folder and checked in.
             Assert.False(vault.GetFileFromPath(outPath).IsLocked)
+        End Sub
+
+        <Fact>
+        Public Sub ABundlesStructureIsKeptAsAFavouriteAndLoadedIntoANewBundle()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf")
+            Dim view As DocBundle.Mock.MainMock = Nothing
+            Dim service = Editor(vault, root, fileId, view)
+            service.AddSection("Plans", 0)
+            service.AddSection("Notes", 0)
+            service.AddFiles({Path.Combine(docs.LocalPath, "A.pdf")}, SectionOf(service, "Plans").Id)
+            ' Kept without its documents.
+            service.AddDocumentsToSavedFavorite = False
+            service.SaveFavorite("Standard", False)
+            Assert.Equal({"Standard"}, view.Favorites)
+            Assert.Equal(DocBundleErrorCode.FAVORITE_NAME_EXISTS, Assert.Throws(Of DocBundleException)(Sub() service.SaveFavorite("Standard", False)).Code)
+            ' A second bundle beside the first takes the favourite's sections.
+            Dim wizard As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID}
+            wizard.LoadPresenter()
+            wizard.BundleName = "Other"
+            wizard.RaiseValidateCmd(True)
+            Dim otherView As DocBundle.Mock.MainMock = Nothing
+            Dim other = Editor(vault, root, wizard.EdmFileId, otherView)
+            otherView.Favorite = "Standard"
+            other.LoadFavorite()
+            Assert.Equal({"Plans", "Notes"}, other.Context.Data.Sections.Where(Function(s) Not s.IsGenerated).Select(Function(s) s.Name))
+            Assert.Empty(other.Context.Data.Documents)
+            ' Loading is for an empty bundle only.
+            Assert.Equal(DocBundleErrorCode.PARAMS_EXIST, Assert.Throws(Of DocBundleException)(Sub() other.LoadFavorite()).Code)
+            other.DeleteFavorite("Standard")
+            Assert.Empty(other.LoadAllFavorites(vault))
+        End Sub
+
+        <Fact>
+        Public Sub AFolderBundleIsWrittenOutWithAnHtmlSummaryThatLinksItsFiles()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId, True)
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf")
+            Dim wizard = OpenWizard(vault, root, fileId)
+            wizard.Zip = False
+            wizard.FolderSummary = FolderSummaryType.HTML
+            wizard.RaiseValidateCmd(True)
+            Dim service = Editor(vault, root, fileId)
+            service.AddSection("Plans", 0)
+            service.AddFiles({Path.Combine(docs.LocalPath, "A.pdf")}, SectionOf(service, "Plans").Id)
+            service.taskInstance = New EdmTaskInstance(vault, "DocBundle")
+            DocBundle._Shared.ReportOk = New myPDMStandard2013.myPDMReport.MyReportGroup("", 0, "OK", Nothing)
+            DocBundle._Shared.MessageReport = ""
+            Dim outPath = Path.Combine(root.LocalPath, "Out")
+            service.GetBundle().GenerateAsFolder(service.Context, outPath, True, service, False)
+            ' Each section a vault folder, and the summary page beside the tree.
+            Assert.NotNull(vault.GetFileFromPath(Path.Combine(outPath, "Plans", "A.PDF")))
+            Dim html = File.ReadAllText(Path.Combine(root.LocalPath, "Out.html"))
+            Assert.Contains("Out" & Path.DirectorySeparatorChar & "Plans" & Path.DirectorySeparatorChar & "A.PDF", html)
+            Assert.False(File.Exists(outPath & ".zip"))
+        End Sub
+
+        <Fact>
+        Public Sub RulesSortAModelsFilesIntoSectionsAndAreAppliedAgainOnChanges()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim cad As IEdmFolder5 = root.AddFolder(0, "Cad")
+            Dim ids = AddCad(vault, cad, "Bracket.sldprt:", "Frame.sldasm:Bracket.sldprt", "Frame.slddrw:Frame.sldasm")
+            ' Parts to one section, drawings to another, both made when the rules run.
+            Dim rule = Function(ext As String, section As String) New FavoriteItem With {.Condition = New Condition With {.OnlyExtensions = True, .Extensions = ext},
+                .Section = New Section With {.Name = section, .BundleId = 1}, .SectionSettings = New SectionSettings()}
+            Dim rules As New List(Of FavoriteItem) From {rule("sldprt", "Parts"), rule("slddrw", "Drawings")}
+            Call New AdvancedAddService().AddFavoriteSerialized(vault, "Sorting", New myPDMStandard2013.PDMMessage.Common.Data.Serializer.SerializerMgr(Of List(Of FavoriteItem))().SerializeAsXmlToString(rules))
+            Dim frame As New myPDMStandard2013.Talsaro.ePDMCore.Library.ePDMFile(vault, vault.GetObject(EdmObjectType.EdmObject_File, ids("Frame.sldasm")), cad)
+            Call New BundleService().TaskGenerateBundle(vault, fileId, root.ID, "Sorting", New List(Of myPDMStandard2013.Talsaro.ePDMCore.Library.ePDMFile) From {frame}, New List(Of IEdmFolder5),
+                CType(vault, IEdmUserMgr5).GetLoggedInUser().ID, True, AnalyseMode.FILE, False, False, False, False, False)
+            Dim service = Editor(vault, root, fileId)
+            service.ForceLoadContext(vault, root.ID, fileId, False)
+            Dim namesIn = Function(section As String) service.Context.Data.Documents.Where(Function(d) d.SectionId = SectionOf(service, section).Id).Select(Function(d) d.GetEdmFile(service.Context).Name).OrderBy(Function(n) n).ToList()
+            Assert.Equal({"Bracket.sldprt"}, namesIn("Parts"))
+            Assert.Equal({"Frame.slddrw"}, namesIn("Drawings"))
+            ' A drawing of the part made since; the rules run again.
+            AddCad(vault, cad, "Bracket.slddrw:Bracket.sldprt")
+            service.ApplyAllAdvancedAdd(True)
+            Assert.Equal({"Bracket.slddrw", "Frame.slddrw"}, namesIn("Drawings"))
         End Sub
 
     End Class
