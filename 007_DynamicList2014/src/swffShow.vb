@@ -324,14 +324,15 @@ Public Class swffShow
                         End If
                     End If
 
-                    ' The last variable becomes a check list placed by hand on swfpParent, outside
-                    ' the table. It sits iNbStep pixels per row below the first combo.
+                    ' The last variable becomes a check list, in the table in place of its combo, so
+                    ' that the cascade fills it and its checked items are read back.
                     If dnGroup.LastMenuIsList = True AndAlso j = TabSepLib.Count Then
                         blLastMenuIsList = True
                         NewLine = New ucList(myPDMStandard)
                         NewLine.Visible = False
                         NewLine.Name = "swfcbValue" & NumString
-                        NewLine.Parent = swfpParent
+                        swfTLP001.Controls.Remove(NewCb)
+                        swfTLP001.Controls.Add(NewLine, 1, j - 1)
                         NewLine.Top = swfcbValue001.Top + (iNbStep * (j - 1))
                         NewLine.Left = swfcbValue001.Left
                         NewLine.Width = swfcbValue001.Width

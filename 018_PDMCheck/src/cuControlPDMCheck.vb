@@ -6,7 +6,7 @@ Imports myPDMStandard2013.myPDMPanel
 
 Partial Public Class cuControlPDMCheck
 
-    Private oConnection As New System.Data.OleDb.OleDbConnection
+    Private oConnection As System.Data.OleDb.OleDbConnection
     ''' <summary>
     ''' Shared by every instance of this control, so each call to loadData replaces the vault for
     ''' all of them.

@@ -217,5 +217,42 @@ Namespace Part007
                 Assert.True(saved.Configuration.DynamicList_OnlyActiveConfig)
             End Using
         End Sub
+
+        <Fact>
+        Public Sub LastLevelAsAListGivesItsCheckedValuesJoined()
+            Dim card As New Card007
+            Dim enumVar = card.File.GetEnumeratorVariable()
+            Dim group As New DynamicListGroup("Materials", "", "", Type_DynamiqueList.Text, TextSource(),
+                                              "", "Material;Grade", ";", True, ",", Type_Query.OleDB, "", "", "")
+            Dim listed As String = Nothing
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of swffShow)().FirstOrDefault()
+                                   If Not Card007.Ready(f) Then Return
+                                   t.Stop()
+                                   Dim ok As Boolean
+                                   Try
+                                       CType(Card007.Find(f, "swfcbValue001"), ComboBox).SelectedItem = "Steel"
+                                       Dim items = CType(Card007.Find(Card007.Find(f, "swfcbValue002"), "swflbItems"), ListView).Items
+                                       listed = String.Join(",", items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                                       For Each item As ListViewItem In items
+                                           item.Checked = True
+                                       Next
+                                       ok = True
+                                   Catch ex As Exception
+                                       listed = ex.Message
+                                   End Try
+                                   CType(Card007.Find(f, If(ok, "OK_Button", "Cancel_Button")), Button).PerformClick()
+                               End Sub
+            t.Start()
+            Dim done = card.Button(group, True, enumVar).DynamicList_Work(enumVar, 0, False)
+            t.Dispose()
+
+            Assert.Equal("S235,S355", listed)
+            Assert.True(done)
+            enumVar.Flush()
+            Assert.Equal("Steel", card.Value("Material"))
+            Assert.Equal("S235,S355", card.Value("Grade"))
+        End Sub
     End Class
 End Namespace
