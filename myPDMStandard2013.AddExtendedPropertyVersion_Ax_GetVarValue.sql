@@ -1,5 +1,0 @@
--- Marks the function AX_GetVarValue of the vault's database (VAULT_NAME) with the number of its script (VersionValue).
-USE [VAULT_NAME]
-GO
-EXEC sys.sp_addextendedproperty @name = N'Version', @value = N'VersionValue',
-    @level0type = N'SCHEMA', @level0name = N'dbo', @level1type = N'FUNCTION', @level1name = N'AX_GetVarValue'
