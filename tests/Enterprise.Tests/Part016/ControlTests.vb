@@ -223,7 +223,8 @@ Namespace Part016
             ' The dialog keeps its place through the library's facade, built behind its password check.
             SetField(GetType(RD_GLOBAL), Nothing, "_rdStandard", Std016.Create())
             Using picker As New swffAllValues With {.IFCCategory = ControlIFC.Service.IFCCategories.IFC, .SelectedName = "IfcDoor - Door"}
-                picker.Show()
+                ' Its Load, without the window: Mono's tree waits on the X server when it scrolls a shown node into view.
+                Invoke(picker, "OnLoad", EventArgs.Empty)
                 Dim tree = Member(Of TreeView)(picker, "swftvAllValues")
                 Assert.Equal({"IfcBuildingElement - Building elements", "IfcSpace - Space"}, tree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
                 Assert.Equal("IfcDoor - Door", tree.SelectedNode.Text)
