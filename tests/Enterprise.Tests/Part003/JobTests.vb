@@ -160,7 +160,7 @@ Namespace Part003
         End Sub
 
         <Fact>
-        Public Sub TheTaskRegeneratesASavedBundleIntoOnePdfWithCoverSummarySeparatorsWatermarkAndPageNumbers()
+        Public Sub TheTaskRegeneratesASavedBundleIntoOnePdfWithCoverSummarySeparatorsWatermarkAndPageNumbersAndReportsIt()
             Dim vault = Vault016.NewVault()
             Dim fileId As Integer
             Dim root = Bundle003.NewBundle(vault, fileId)
@@ -186,11 +186,15 @@ Namespace Part003
             editor.AddFiles({Path.Combine(docs.LocalPath, "A.pdf"), Path.Combine(docs.LocalPath, "B.pdf")}, SectionOf(editor, "Plans").Id)
             editor.SaveContext()
             editor.UnlockCvdFileCmd()
-            ' The task reads the bundle file again; the report's groups begin behind its password check.
+            ' The task reads the bundle file again with the tools' options; the report begins behind its password check.
             Dim service As New BundleService()
             service.ForceLoadContext(vault, root.ID, fileId, True)
+            Dim options As New myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData)
+            options.Configuration.General_PathReport = Std016.NewFolder()
+            service.LoadContext(vault, root.ID, fileId, True, options)
             service.taskInstance = New EdmTaskInstance(vault, "DocBundle")
-            DocBundle._Shared.ReportOk = New myPDMStandard2013.myPDMReport.MyReportGroup("", 0, "OK", Nothing)
+            DocBundle._Shared.Report = Nothing
+            DocBundle._Shared.Report = Report016.Create(options.Configuration.General_PathReport)
             DocBundle._Shared.MessageReport = ""
             Dim outPath = Path.Combine(root.LocalPath, "Plans.pdf")
             Dim result = service.GetBundle().GenerateAsPdf(service.Context, outPath, True, service)
@@ -207,6 +211,9 @@ Namespace Part003
             Assert.Matches("(?s)Next B.*DRAFT.*5/6", texts(4))
             ' Added to the vault folder and checked in.
             Assert.False(vault.GetFileFromPath(outPath).IsLocked)
+            ' The generation report lists each converted document.
+            Assert.Matches("(?s)A\.pdf.*B\.pdf", service.CreateReport(False))
+            Assert.Single(Directory.GetFiles(options.Configuration.General_PathReport, "*DocBundle*.html"))
         End Sub
 
         <Fact>
@@ -243,7 +250,7 @@ Namespace Part003
         End Sub
 
         <Fact>
-        Public Sub AFolderBundleIsWrittenOutWithAnHtmlSummaryThatLinksItsFiles()
+        Public Sub AFolderBundleIsWrittenOutWithAnHtmlOrAPdfSummaryOfItsFiles()
             Dim vault = Vault016.NewVault()
             Dim fileId As Integer
             Dim root = Bundle003.NewBundle(vault, fileId, True)
@@ -265,6 +272,12 @@ Namespace Part003
             Dim html = File.ReadAllText(Path.Combine(root.LocalPath, "Out.html"))
             Assert.Contains("Out" & Path.DirectorySeparatorChar & "Plans" & Path.DirectorySeparatorChar & "A.PDF", html)
             Assert.False(File.Exists(outPath & ".zip"))
+            ' With a PDF summary instead, the summary lists the section's files.
+            service.GetSettings().FolderSummary = FolderSummaryType.PDF
+            service.GetBundle().GenerateAsFolder(service.Context, outPath & "2", True, service, False)
+            Dim summary As New Syncfusion.Pdf.Parsing.PdfLoadedDocument(Path.Combine(root.LocalPath, "Out2.pdf"))
+            Assert.Matches("(?s)Plans.*A", summary.Pages(0).ExtractText())
+            summary.Close(True)
         End Sub
 
         <Fact>
