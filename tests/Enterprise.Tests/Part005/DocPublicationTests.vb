@@ -61,10 +61,15 @@ Namespace Part005
 
         ''' <summary>A one-paragraph Word document.</summary>
         Function Docx(ByVal name As String) As String
+            Return Package(name, "word/document.xml", "<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t>Note</w:t></w:r></w:p></w:body></w:document>")
+        End Function
+
+        ''' <summary>An Office file (a zip of XML parts) holding one part.</summary>
+        Function Package(ByVal name As String, ByVal part As String, ByVal xml As String) As String
             Dim path = IO.Path.Combine(Part016.Std016.NewFolder(), name)
             Using zip = IO.Compression.ZipFile.Open(path, IO.Compression.ZipArchiveMode.Create)
-                Using w As New StreamWriter(zip.CreateEntry("word/document.xml").Open())
-                    w.Write("<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:r><w:t>Note</w:t></w:r></w:p></w:body></w:document>")
+                Using w As New StreamWriter(zip.CreateEntry(part).Open())
+                    w.Write(xml)
                 End Using
             End Using
             Return path
@@ -112,6 +117,97 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub APdfPublishedIntoTheVaultIsCheckedInAndTheNextRunAddsAVersion()
+            ' The rules and the vault's folder creation read paths the Windows way ("\" only): the vault lies
+            ' beside the program, named by a relative rule, and its PDF folder is made beforehand.
+            Dim root = "pub005v-" & Guid.NewGuid().ToString("N")
+            Directory.CreateDirectory(root)
+            Dim vault As New EdmVault5
+            vault.LoginAuto(Path.GetFullPath(root), 0)
+            Dim part = Pub005.AddFile(vault, Part013.Cad013.Part())
+            CType(vault.RootFolder, IEdmFolder5).AddFolder(0, "PDF")
+            Dim settings = Pub005.Options(Sub(c)
+                                              c.blGenerateSW = True
+                                              c.PDFDirectory = root & "\PDF"
+                                              c.PDFFileName = "|I#name|"
+                                          End Sub)
+            For run = 1 To 2
+                Dim engine = Pub005.NewEngine(vault, settings)
+                engine.TaskAction = True
+                engine.DoWork(New List(Of ePDMFile) From {part}, "", New EdmTaskInstance(vault, "Publish"), Nothing)
+            Next
+            Dim folder As IEdmFolder5 = Nothing
+            Dim pdf = vault.GetFileFromPath(Path.Combine(vault.RootFolderPath, "PDF", "bracket.PDF"), folder)
+            Assert.NotNull(pdf)
+            Assert.False(pdf.IsLocked)
+            Assert.Equal(2, pdf.CurrentVersion)
+            Directory.Delete(root, True)
+        End Sub
+
+        <Fact>
+        Public Sub ATaskRunMovesAFileThatFailsToTheFailureStateAndMessagesTheUserWhoLaunchedIt()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim std = Part016.Std016.Create()
+            Dim part = Pub005.AddFile(vault, Part013.Cad013.Part())
+            ' The output folder can't be made: a file holds its name.
+            Dim blocked = "pub005-" & Guid.NewGuid().ToString("N")
+            IO.File.WriteAllText(blocked, "")
+            Dim workflow = std.mcPdm.FillWorkFlows(vault)(0)
+            Dim target = std.mcPdm.FillWorkFlowState(vault, workflow).Last()
+            Dim model As New myPDMStandard2013.PDMMessage.Models.MsgModel With {.Id = Guid.NewGuid(), .Name = "Failed", .Subject = "Not published |I#name|", .Introduction = "<p>Files</p>",
+                .MsgColumns = New List(Of myPDMStandard2013.PDMMessage.Models.MsgColumn)}
+            Call New myPDMStandard2013.PDMMessage.Context.ListOfModelContext(vault) With {.SerializedItemValue = New List(Of myPDMStandard2013.PDMMessage.Models.MsgModel) From {model}}.SaveChanges()
+            Call New myPDMStandard2013.PDMMessage.Context.OptionsContext(vault) With {.SerializedItemValue = New myPDMStandard2013.PDMMessage.Models.Options With {.NotificationType = myPDMStandard2013.PDMMessage.Models.NotificationType.PDM}}.SaveChanges()
+            Dim general As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            With general.Configuration
+                .Task_UseWorkFlows = True
+                .Task_WorkFlowsGlobalResult = False
+                .Task_WorkFlowsStatesEchec = std.mcPdm.getInfoStateByText(vault, workflow, True, target)
+                .PDMmessage_EnableFailNotification = True
+                .PDMmessage_NotifyUserFailNotification = True
+                .PDMmessage_FailMsgModelGuid = model.Id
+            End With
+            Dim engine = Pub005.NewEngine(vault, Pub005.Options(Sub(c)
+                                                                   c.blGenerateSW = True
+                                                                   c.PDFDirectory = blocked & "\PDF"
+                                                                   c.PDFFileName = "|I#name|"
+                                                               End Sub))
+            engine.UserToLaunchTaskID = CType(vault, IEdmUserMgr5).GetLoggedInUser().ID
+            ' The run's report stops at 016's password check, which the task's caller passes.
+            Assert.False(engine.DoWork(New List(Of ePDMFile) From {part}, "", New EdmTaskInstance(vault, "Publish"), general))
+            IO.File.Delete(blocked)
+            part.File.Refresh()
+            Assert.Equal(target, part.File.CurrentState.Name)
+            Dim message = XDocument.Load(Path.Combine(vault.RootFolderPath, "vault.pdm.xml")).Root.Element("messages").Elements("message").Single()
+            Assert.Equal("Not published bracket", message.@subject)
+        End Sub
+
+        <Fact>
+        Public Sub ADrawingGivesOneDxfForEachLayerItsCardSwitchesOn()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim drawing = Pub005.AddFile(vault, Part013.Cad013.Write("plan.slddrw", "<Sheet name=""Sheet1"" width=""0.42"" height=""0.297""/>"))
+            Dim vars As IEdmEnumeratorVariable5 = drawing.File.GetEnumeratorVariable()
+            vars.SetVar("CutOn", "@", "1")
+            vars.SetVar("NotesOn", "@", "0")
+            vars.CloseFile(True)
+            Dim outDir = "pub005-" & Guid.NewGuid().ToString("N")
+            Dim engine = Pub005.NewEngine(vault, Pub005.Options(Sub(c)
+                                                                   c.blGenerateSW = True
+                                                                   c.StListExportSW = "Dxf (*.dxf)"
+                                                                   c.oOptionsSolidWorks.GenerateByLayer = True
+                                                                   c.oOptionsSolidWorks.GenerateByVarePDM = True
+                                                                   c.oOptionsSolidWorks.LayerMappingVar_Items = New List(Of String()) From {({"CutOn", "Cut"}), ({"NotesOn", "Notes"})}
+                                                                   c.PDFDirectory = outDir
+                                                                   c.PDFFileName = "|I#name|-|I#LayerName|"
+                                                               End Sub))
+            engine.TaskAction = True
+            engine.DoWork(New List(Of ePDMFile) From {drawing}, "", New EdmTaskInstance(vault, "Publish"), Nothing)
+            Dim written = Directory.GetFiles(outDir).Select(Function(f) Path.GetFileName(f)).ToArray()
+            Directory.Delete(outDir, True)
+            Assert.Equal({"plan-Cut.DXF"}, written)
+        End Sub
+
+        <Fact>
         Public Sub ADrawingIsPlottedSheetBySheetThroughAutoCad()
             Dim files = Pub005.ConvertAndList(Pub005.Dwg(), "plan.pdf", Pub005.Options(Sub(c)
                                                                                           c.blGenerateDrafsight = True
@@ -123,9 +219,39 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub ADrawingIsExportedSheetBySheetInBlackAndWhiteThroughDraftSight()
+            ' The engine finds the 2D CAD program through its ProgId, which Mono can't activate: the program is handed in.
+            Dim mng As New DocPublicationTaskConfigurationManagement(Of DocPublicationTaskConfigData)
+            Dim convert = CType(FormatterServices.GetUninitializedObject(GetType(ClDraftSightConvert)), ClDraftSightConvert)
+            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            GetType(ClDraftSightConvert).GetField("myPDMstandard", flags).SetValue(convert, Part016.Std016.Create())
+            GetType(ClDraftSightConvert).GetField("v_rtcmTaskConfigMng", flags).SetValue(convert, mng)
+            GetType(ClDraftSightConvert).GetField("dsApp", flags).SetValue(convert, Activator.CreateInstance(Type.GetType("DraftSight.Interop.dsAutomation.Application, DraftSight.Interop.dsAutomation")))
+            convert.intTypeExport = ClDraftSightConvert.TypeExport.AllSheetInSeparateFile
+            convert.blNoExportModel = True
+            convert.blExportMonochrome = True
+            Dim outDir = Part016.Std016.NewFolder()
+            Dim files As New List(Of GenerateDoc.GeneratedFile)
+            Assert.True(convert.ConvertFile(Pub005.Dwg(), Path.Combine(outDir, "plan.pdf"), "", files, 0, 0, Nothing, "-"))
+            Assert.Equal(2, files.Count)
+            For Each f In files
+                Assert.StartsWith("%PDF", IO.File.ReadAllText(f.TempPdfPath))
+            Next
+        End Sub
+
+        <Fact>
         Public Sub AWordDocumentIsExportedToPdf()
             Dim files = Pub005.ConvertAndList(Pub005.Docx("note.docx"), "note.pdf", Pub005.Options(Sub(c) c.blGenerateOffice = True))
             Assert.Equal({"note.PDF"}, files)
+        End Sub
+
+        <Fact>
+        Public Sub APresentationAndADiagramAreExportedToPdf()
+            Dim office = Pub005.Options(Sub(c) c.blGenerateOffice = True)
+            Dim slides = Pub005.Package("talk.pptx", "ppt/slides/slide1.xml", "<p:sld xmlns:p=""p"" xmlns:a=""a""><a:p><a:r><a:t>Hello</a:t></a:r></a:p></p:sld>")
+            Assert.Equal({"talk.PDF"}, Pub005.ConvertAndList(slides, "talk.pdf", office))
+            Dim diagram = Pub005.Package("flow.vsdx", "visio/pages/page1.xml", "<PageContents><Shapes><Shape><Text>Start</Text></Shape></Shapes></PageContents>")
+            Assert.Equal({"flow.PDF"}, Pub005.ConvertAndList(diagram, "flow.pdf", office))
         End Sub
 
         <Fact>
