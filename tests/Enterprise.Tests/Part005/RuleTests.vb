@@ -51,6 +51,24 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub TheCadOptionDialogKeepsTheLayersAndTheCardVariablesThatSwitchThem()
+            Dim mng As New DocPublicationTaskConfigurationManagement(Of DocPublicationTaskConfigData)
+            Dim vault = Part016.Vault016.NewVault()
+            Using dialog As New swffOptionPDF
+                dialog.EnTypeOption = swffOptionPDF.enmTypeOption.SolidWorks
+                ' loadData stops at 016's password check in its name-pattern control: the dialog's state as loadData leaves it.
+                For Each f In {"rtcmTaskConfigMng", "myCADStandard", "edmVault"}
+                    GetType(swffOptionPDF).GetField(f, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(dialog, If(f = "edmVault", CObj(vault), If(f = "myCADStandard", CObj(Part016.Std016.Create()), mng)))
+                Next
+                CType(dialog.Controls.Find("swfcbGenerateByLayer", True).Single(), Windows.Forms.CheckBox).Checked = True
+                CType(dialog.Controls.Find("swfdgvMappingVar", True).Single(), Windows.Forms.DataGridView).Rows.Add("CutOn", "Cut")
+                Dim sw = dialog.getOptionsFormat.Configuration.oOptionsSolidWorks
+                Assert.True(sw.GenerateByLayer)
+                Assert.Equal({"CutOn", "Cut"}, sw.LayerMappingVar_Items.Single())
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub SheetModesComeFromTheToolThenTheTaskThenSeparateSheet()
             Dim c As New DocPublicationTaskConfigData With {.PDF_MultipleSheets = -1, .PDF_MultipleSheets_Excel = -1, .SeparateSheet = True}
             Assert.Equal(CInt(eTaskGenerateMultiSheetMethodePDF.GeneratePDF_MultiSheet_MultipleFile), c.GetOptionMultiSheets(eTaskGenerateMethode.Excel))
