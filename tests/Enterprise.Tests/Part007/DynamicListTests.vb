@@ -254,5 +254,22 @@ Namespace Part007
             Assert.Equal("Steel", card.Value("Material"))
             Assert.Equal("S235,S355", card.Value("Grade"))
         End Sub
+
+        <Fact>
+        Public Sub PicksFromACsvListAreHandedToTheCallerAsNameValuePairs()
+            Dim card As New Card007
+            Dim csv = Path.Combine(Part016.Std016.NewFolder(), "materials.csv")
+            File.WriteAllText(csv, "Steel;S235" & vbLf & "Steel;S355" & vbLf & """Alu; cast"";6061" & vbLf)
+            Dim group As New DynamicListGroup("Materials", "", "", Type_DynamiqueList.Text, csv, "", "Material=Matter;Grade", ";", False, ";", Type_Query.OleDB, "", "", "")
+            Dim seen As New List(Of String)
+            ' As the properties tool (020) shows the list without a card and reads the picks back.
+            Using show As New swffShow(card.Vault, Part016.Std016.Create(), group, Nothing)
+                Dim answer = Card007.Answer({"Alu; cast", "6061"}, True, seen)
+                Assert.Equal(DialogResult.OK, show.ShowDialog())
+                answer.Dispose()
+                Assert.Equal({"Steel,Alu; cast", "6061"}, seen.ToArray())
+                Assert.Equal({"Material=Alu; cast", "Grade=6061"}, show.GetVarAndValuesControls().Select(Function(nv) nv.name & "=" & nv.value).ToArray())
+            End Using
+        End Sub
     End Class
 End Namespace
