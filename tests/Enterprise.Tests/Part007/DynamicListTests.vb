@@ -271,5 +271,38 @@ Namespace Part007
                 Assert.Equal({"Material=Alu; cast", "Grade=6061"}, show.GetVarAndValuesControls().Select(Function(nv) nv.name & "=" & nv.value).ToArray())
             End Using
         End Sub
+
+        <Fact>
+        Public Sub OptionsPagePreviewsTheListOfAGroup()
+            Dim card As New Card007
+            Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            config.Configuration.DynamicList_GroupList = New List(Of DynamicListGroup) From {Group(TextSource())}
+            Dim listed As String = Nothing
+            Using host As New Form
+                Dim page As New cuGroup With {.Dock = DockStyle.Fill}
+                host.Controls.Add(page)
+                host.Show()
+                page.loadData(card.Vault, config, Part016.Std016.Create())
+                CType(Card007.Find(page, "swflvGroup"), ListView).Items(0).Selected = True
+                Dim ticks As Integer
+                Dim t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       ticks += 1
+                                       Dim f = Application.OpenForms.OfType(Of swffShow)().FirstOrDefault()
+                                       If f Is Nothing OrElse (Not Card007.Ready(f) AndAlso ticks < 50) Then Return
+                                       t.Stop()
+                                       Try
+                                           listed = String.Join(",", CType(Card007.Find(f, "swfcbValue001"), ComboBox).Items.Cast(Of Object))
+                                       Catch ex As Exception
+                                           listed = ex.Message
+                                       End Try
+                                       f.Close()
+                                   End Sub
+                t.Start()
+                GetType(cuGroup).GetMethod("ToolStripButton1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(page, {Nothing, EventArgs.Empty})
+                t.Dispose()
+            End Using
+            Assert.Equal("Steel,Aluminium", listed)
+        End Sub
     End Class
 End Namespace
