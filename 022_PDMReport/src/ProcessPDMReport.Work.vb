@@ -91,7 +91,10 @@ Partial Public Class ProcessPDMReport
                 GetDates(dtBegin, dtEnd, GetRelativeIndex(Query.lstParam(2)))
             End If
             Dim lstAllOp As New List(Of List(Of String)) From {New List(Of String)(Query.lstParam)}
-            Dim lstUsers As List(Of String) = GetAllUsersNameToProcess(Query.lstParam(0))
+            ' The translated msg188 text stands for every vault user, as in the tasks and state queries.
+            Dim sUsers As String = Query.lstParam(0)
+            If sUsers = myPDMStandard.mcmyCAD.Traduction2("PDMReport.msg188") Then sUsers = String.Join(";", clService.GetAllUsersName(cVault, myPDMStandard))
+            Dim lstUsers As List(Of String) = GetAllUsersNameToProcess(sUsers)
             Dim iStep As Integer = 1
             For Each sOperation As String In lstOperations
                 Dim lst As New List(Of String)
