@@ -1536,11 +1536,15 @@ Namespace SerialNumber
                 Dim edmFolder As IEdmFolder5 = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_Folder, poData.mlObjectID2)
                 Dim oEnumVar As IEdmEnumeratorVariable5 = poCmd.mpoExtra
                 Dim msg As String = ""
+                ' The values go to the vault in one batch; the caller hands the card the file's refreshed variables.
+                Dim batch As IEdmBatchUpdate2 = poCmd.mpoVault.CreateUtility(EdmUtility.EdmUtil_BatchUpdate)
                 For Each oserialnumber As TaskConfigData.clSerialNumber In oListSerial
-                    If Not SetSerialNumber(oserialnumber, oEnumVar, Nothing, Nothing, edmFile, edmFolder, blIncrement, True, stError, ConfigActiveOnly:=ActiveConfigOnly, sActiveConfigName:=poData.mbsStrData1, CardButton:=True) Then
+                    If Not SetSerialNumber(oserialnumber, oEnumVar, batch, Nothing, edmFile, edmFolder, blIncrement, True, stError, ConfigActiveOnly:=ActiveConfigOnly, sActiveConfigName:=poData.mbsStrData1, CardButton:=True) Then
                         msg += oserialnumber.Name & ": " & vbNewLine & _myPDMStandard.mcmyCAD.Traduction2("SerialNumber.msg067", "", "", "", "", "", "") & stError & vbNewLine
                     End If
                 Next
+                Dim oError() As EdmBatchError2 = Nothing
+                batch.CommitUpdate(oError, Nothing)
                 oEnumVar.Flush()
                 If msg <> "" AndAlso Not blSilent Then
                     MessageBox.Show(msg, "SerialNumber", MessageBoxButtons.OK, MessageBoxIcon.Warning)

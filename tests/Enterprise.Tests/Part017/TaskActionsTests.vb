@@ -1,0 +1,57 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.Serialization
+Imports EPDM.Interop.epdm
+Imports myPDMStandard2013.myPDMtools
+Imports myPDMStandard2013.Talsaro.ePDMCore.Library
+Imports TorteLin.TaskActions
+Imports Xunit
+
+Namespace Part017
+
+    ''' <summary>The task that runs a chain of actions on the files it is given, behind its licence and report checks.</summary>
+    Public Class TaskActionsTests
+
+        Private ReadOnly _vault As EdmVault5 = Part016.Vault016.NewVault()
+        Private ReadOnly _std As myPDMStandard2013.Standard = Part016.Std016.Create()
+
+        ''' <summary>The service as its constructor leaves it, with the report built behind its check.</summary>
+        Private Function Service(ParamArray actions() As TaskActionsConfigData.clAction) As clTaskActionsService
+            Addin017.Client(_std, _vault)
+            Dim s = CType(FormatterServices.GetUninitializedObject(GetType(clTaskActionsService)), clTaskActionsService)
+            Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+            Dim options As New TaskActionsConfigurationManagement(Of TaskActionsConfigData)
+            options.Configuration.lstClActions.AddRange(actions)
+            options.Configuration.CommentCheckIn = "renamed by the task"
+            s.rtcmTaskOptionsTaskAction = options
+            Dim general As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            general.Configuration.General_PathReport = Part016.Std016.NewFolder()
+            For Each f In {New With {.n = "myPDMStandardPDMTaskActions", .v = CObj(_std)}, New With {.n = "rtcmTaskOptionsGeneral", .v = CObj(general)},
+                           New With {.n = "rtcmTaskOptionsTask", .v = CObj(New myPDMtools_SaveLoadOptions(Of TaskConfigData))}, New With {.n = "riedmOnCmdVault", .v = CObj(_vault)},
+                           New With {.n = "edmUserLogged", .v = CObj(_vault.GetLoggedInUser())}, New With {.n = "TaskInstance", .v = CObj(New EdmTaskInstance(_vault, "Actions"))},
+                           New With {.n = "myPDMReport", .v = CObj(Part016.Report016.Create(general.Configuration.General_PathReport, "TaskActions"))}}
+                GetType(clTaskActionsService).GetField(f.n, flags).SetValue(s, f.v)
+            Next
+            Return s
+        End Function
+
+        <Fact>
+        Public Sub ChainChecksOutRenamesAfterTheCardAndChecksIn()
+            Dim file = Part016.Vault016.AddFile(_vault, "a.txt")
+            Dim card = file.File.GetEnumeratorVariable()
+            card.SetVar("Number", "", "A-100") : card.Flush()
+            Dim actions = Service(New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Checkout},
+                                  New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Rename, .VarToRename = "Number"},
+                                  New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.CheckIn})
+
+            ' Its result is that of the report it writes last, named after the computer (My.Computer, which Mono does not always load).
+            actions.Run(New List(Of ePDMFile) From {file}, New List(Of clTaskActionsService.FolderTaskProperties))
+
+            Dim renamed As IEdmFile5 = _vault.GetObject(EdmObjectType.EdmObject_File, file.File.ID)
+            Assert.Equal("A-100.txt", renamed.Name)
+            Assert.False(renamed.IsLocked)
+        End Sub
+
+    End Class
+
+End Namespace
