@@ -334,7 +334,7 @@ Partial Public Class Generate
             ' it DoneOK.
             If nochange.Count <> 0 Then
                 Dim LastOptions As myPDMtools_SaveLoadOptions(Of TaskConfigData) = OptionsmPDMtools.LoadmyPDMtoolsOptions(_riedmGlobalVault, 2025)
-                Options_General.Configuration.PDMRebuild_ListFile.AddRange(nochange)
+                LastOptions.Configuration.PDMRebuild_ListFile.AddRange(nochange)
                 LastOptions.SaveConfigurationToConfigString(stCfgSave)
                 OptionsmPDMtools.SavemyPDMtoolsOptions(_riedmGlobalVault, 2025, stCfgSave)
                 riedmtiTaskInstance.SetValEx("myPDMtools-myLog", std.GetLogString)

@@ -106,5 +106,30 @@ Namespace PartCardActions
             Assert.Equal(actions(0).Error, ex.Message)
             Assert.Equal(ActionStatus.READY, actions(1).ActionStatus)
         End Sub
+
+        <Fact>
+        Public Sub AddInsButtonsCheckTheCardsFileOutAndBackIn()
+            Dim buttons As New Dictionary(Of String, List(Of CardAction))(StringComparer.OrdinalIgnoreCase)
+            buttons.Add("Edit", New List(Of CardAction) From {New CardAction With {.Command = ECardActionsCommands.Custom_CheckOut}})
+            buttons.Add("Done", New List(Of CardAction) From {New CardAction With {.Command = ECardActionsCommands.Custom_Checkin, .SerializedActionSetting = "done"}})
+            Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            config.Configuration.CardActions_Datas = [Shared].SerializeObject(buttons)
+            Dim s = Part016.Std016.Create()
+            Dim file As IEdmFile5 = _vault.GetObject(EdmObjectType.EdmObject_File, _data(0).mlObjectID1)
+            file.UnlockFile(0, "added")
+            Dim addIn = Part017.Addin017.Create(_vault)
+
+            ' As OnCmd does for a button whose comment starts with myPDMtools.CardActions, behind the licence check.
+            Dim cmd As EdmCmd = _cmd
+            cmd.mbsComment = "myPDMtools.CardActions.Edit"
+            Part017.Addin017.Invoke(addIn, "StartCardAction", cmd, _data, s, "", config)
+            file.Refresh()
+            Assert.True(file.IsLocked)
+
+            cmd.mbsComment = "myPDMtools.CardActions.Done"
+            Part017.Addin017.Invoke(addIn, "StartCardAction", cmd, _data, s, "", config)
+            file.Refresh()
+            Assert.False(file.IsLocked)
+        End Sub
     End Class
 End Namespace

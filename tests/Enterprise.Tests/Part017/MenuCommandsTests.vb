@@ -1,0 +1,45 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports EPDM.Interop.epdm
+Imports myPDMStandard2013.myPDMtools
+Imports Xunit
+
+Namespace Part017
+
+    ''' <summary>The work of menu commands behind their licence check: the vault links put on the clipboard, the trace of a file's workflow.</summary>
+    Public Class MenuCommandsTests
+
+        Private ReadOnly _std As myPDMStandard2013.Standard = Part016.Std016.Create()
+
+        <Fact>
+        Public Sub CopyLinkGivesTheVaultLinksOfTheFileAndTheHtmlClipboardFormat()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim file = Part016.Vault016.AddFile(vault, "bracket.sldprt")
+            Dim service As New TorteLin.CopyLink.clServiceCopyLink(_std, vault, New List(Of TorteLin.CopyLink.clServiceCopyLink.CopyLinkFile), New myPDMtools_SaveLoadOptions(Of TaskConfigData))
+            Dim link = GetType(TorteLin.CopyLink.clServiceCopyLink).GetMethod("AddLinkToText", BindingFlags.NonPublic Or BindingFlags.Instance)
+            ' 5 = open, 4 = view (the link kinds).
+            Assert.Equal("conisio://" & vault.Name & "/open?projectid=" & vault.RootFolder.ID & "&documentid=" & file.File.ID & "&objecttype=1&version=1",
+                         link.Invoke(service, {vault.Name, file.File.ID, 1, vault.RootFolder.ID, 5}))
+            Assert.StartsWith("conisio://" & vault.Name & "/view?", CStr(link.Invoke(service, {vault.Name, file.File.ID, 1, vault.RootFolder.ID, 4})))
+
+            ' The clipboard's HTML format: its header gives where the fragment starts and ends.
+            Dim html As String = service.PutHTMLClipboard("<table>links</table>")
+            Dim offset = Function(key As String) CInt(html.Split({vbNewLine}, StringSplitOptions.None).First(Function(l) l.StartsWith(key)).Substring(key.Length))
+            Assert.Equal("<table>links</table>", html.Substring(offset("StartFragment:"), offset("EndFragment:") - offset("StartFragment:")))
+            Assert.Equal(html.Length, offset("EndHTML:"))
+            Assert.StartsWith("<HTML>", html.Substring(offset("StartHTML:")))
+        End Sub
+
+        <Fact>
+        Public Sub TraceWorkflowStartsFromTheFilesState()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim file = Part016.Vault016.AddFile(vault, "bracket.sldprt")
+            Assert.Equal(file.File.CurrentState.ID, TorteLin.EpdmTraceWorkflow.CoreService.Instance.GetStateId(file.File))
+
+            ' (Its drawing, ViewService, reports failures through a WPF message box, which Mono can't load.)
+        End Sub
+
+    End Class
+
+End Namespace
