@@ -89,6 +89,11 @@ Module Program
                 Dim instance As New EdmTaskInstance(vault, argument)
                 cmd.mpoExtra = instance
                 data = SelectionData(vault, files, False)
+                ' A task's selection gives each item's type: 1 a file, 2 a folder (its ID then in mlObjectID1).
+                For i As Integer = 0 To data.Length - 1
+                    data(i).mlLongData1 = If(data(i).mlObjectID1 = 0, 2, 1)
+                    If data(i).mlObjectID1 = 0 Then data(i).mlObjectID1 = data(i).mlObjectID2
+                Next
         End Select
         If data.Length > 0 AndAlso data(0).mlObjectID2 <> 0 Then cmd.mlCurrentFolderID = data(0).mlObjectID2
 

@@ -52,6 +52,34 @@ Namespace Part017
             Assert.False(renamed.IsLocked)
         End Sub
 
+        <Fact>
+        Public Sub TaskTakesTheSelectedFilesAtTheirLaunchVersionAndTheFilesOfSelectedFolders()
+            Dim a = Part016.Vault016.AddFile(_vault, "a.txt")
+            Dim sub1 As IEdmFolder5 = _vault.RootFolder.AddFolder(0, "sub")
+            Dim src = Path.Combine(Part016.Std016.NewFolder(), "b.txt")
+            IO.File.WriteAllText(src, "b")
+            Dim b As IEdmFile5 = _vault.GetObject(EdmObjectType.EdmObject_File, sub1.AddFile(0, src))
+            ' The versions the launch recorded on the task (FileAndParentID).
+            Dim task As New EdmTaskInstance(_vault, "Actions")
+            Dim launched As New List(Of TorteLin.myPDMtools.Generate.FileAndParentID) From {New TorteLin.myPDMtools.Generate.FileAndParentID With {.IDFile = a.File.ID, .IDFolder = _vault.RootFolder.ID, .Version = 1}}
+            Using m As New MemoryStream
+                Call New Xml.Serialization.XmlSerializer(launched.GetType()).Serialize(m, launched)
+                task.SetValEx("FileAndParentID", Text.Encoding.UTF8.GetString(m.ToArray()))
+            End Using
+            Dim addIn = Addin017.Create(_vault)
+            Dim versions = Addin017.Invoke(addIn, "GetVersionToppoData", _std, task)
+            ' The host's selection: a file (type 1) and a folder (type 2, its ID first).
+            Dim data() As EdmCmdData = {New EdmCmdData With {.mlObjectID1 = a.File.ID, .mlObjectID2 = _vault.RootFolder.ID, .mlLongData1 = 1},
+                                        New EdmCmdData With {.mlObjectID1 = sub1.ID, .mlObjectID2 = _vault.RootFolder.ID, .mlLongData1 = 2}}
+            Dim folders As New List(Of clTaskActionsService.FolderTaskProperties)
+
+            Dim files = CType(Addin017.Invoke(addIn, "GetePDMFileToProcess", data, _vault, _std, versions, folders, False, False), List(Of ePDMFile))
+
+            Assert.Equal({"a.txt", "b.txt"}, files.Select(Function(f) f.Name).ToArray())
+            Assert.Equal({1, -1}, files.Select(Function(f) f.Version).ToArray())
+            Assert.Equal({_vault.RootFolder.ID, sub1.ID}, folders.Select(Function(f) f.folder.ID).ToArray())
+        End Sub
+
     End Class
 
 End Namespace
