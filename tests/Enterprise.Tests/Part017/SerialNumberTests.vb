@@ -48,7 +48,7 @@ Namespace Part017
         End Function
     End Module
 
-    ''' <summary>Serial numbers: given when files are added, and from a card's buttons.</summary>
+    ''' <summary>Serial numbers: given when files are added and from a card's buttons, and files renamed after them.</summary>
     Public Class SerialNumberTests
         Implements IDisposable
 
@@ -127,6 +127,31 @@ Namespace Part017
             cmd.mpoExtra = file.GetEnumeratorVariable()
             Addin017.Invoke(addIn, "StartSerialNumberUpdate", cmd, a, _std, _config)
             Assert.Equal("PX-0002", Var(_vault, a, "Number"))
+        End Sub
+
+        <Fact>
+        Public Sub RenameGivesCheckedInFilesTheirSerialNumberAsName()
+            Dim s = Serial("Rename")
+            Dim files = {Data(_vault, "a.sldprt", False), Data(_vault, "b.sldprt", False), Data(_vault, "c.sldprt", False)}
+            For Each d In files.Take(2)
+                Dim card = CType(_vault.GetObject(EdmObjectType.EdmObject_File, d(0).mlObjectID1), IEdmFile5).GetEnumeratorVariable()
+                card.SetVar("Number", "", "PN-0007") : card.Flush()
+            Next
+            Dim report = Part016.Report016.Create(Part016.Std016.NewFolder())
+            Dim ok = report.AddGroup("OK"), errors = report.AddGroup("KO"), filtered = report.AddGroup("Filter")
+
+            Dim renamed As New List(Of String)
+            For Each d In files
+                Dim f As IEdmFile8 = _vault.GetObject(EdmObjectType.EdmObject_File, d(0).mlObjectID1)
+                f.UnlockFile(0, "in")
+                Service().RenameFilePDM(f, _vault.RootFolder, s, Nothing, errors, ok, filtered)
+                renamed.Add(CType(_vault.GetObject(EdmObjectType.EdmObject_File, d(0).mlObjectID1), IEdmFile5).Name)
+            Next
+
+            ' The second file with that number takes the next free name; the file with none is reported.
+            Assert.Equal({"PN-0007.sldprt", "PN-0007-1.sldprt", "c.sldprt"}, renamed.ToArray())
+            Assert.Equal(2, ok.GetItems().Count)
+            Assert.Equal(Path.Combine(_vault.RootFolderPath, "c.sldprt"), Assert.Single(errors.GetItems()).NameFile)
         End Sub
 
     End Class
