@@ -131,5 +131,45 @@ Namespace PartCardActions
             file.Refresh()
             Assert.False(file.IsLocked)
         End Sub
+
+        <Fact>
+        Public Sub RenameButtonNamesTheFileAfterTheVariableOfTheConditionItMeets()
+            Dim card = CType(_vault.GetObject(EdmObjectType.EdmObject_File, _data(0).mlObjectID1), IEdmFile5).GetEnumeratorVariable()
+            card.SetVar("Kind", "", "Part") : card.SetVar("Number", "", "P-1") : card.SetVar("Stock", "", "T-9") : card.Flush()
+            Dim rename As New TorteLin.TaskActions.TaskActionsConfigurationManagement(Of TorteLin.TaskActions.TaskActionsConfigData)
+            For Each c In {({"Part", "Number"}), ({"Tube", "Stock"})}
+                rename.Configuration.lstConditions.Add(New TorteLin.TaskActions.TaskActionsConfigData.clRenameConditions(c(0), TorteLin.TaskActions.TaskActionsConfigData.enmGroupCondition.VarValue, "Kind",
+                                                       TorteLin.TaskActions.TaskActionsConfigData.enmTypeEgality.Equale, c(0), False, False) With {.VarToRename = c(1)})
+            Next
+            Dim setting As String = ""
+            rename.SaveConfigurationToConfigString(setting)
+            Dim model As New CardActionsModel(_vault, Part016.Std016.Create(), Options(New CardAction With {.Command = ECardActionsCommands.Rename, .SerializedActionSetting = setting}),
+                                              New List(Of ICardActionsCommand) From {New TorteLin.CardActionsCommandRename}, 0)
+            Dim cmd As EdmCmd = _cmd
+
+            model.RunCommands(cmd, _data, cmd.mpoExtra)
+
+            Assert.Equal("P-1.txt", CType(_vault.GetObject(EdmObjectType.EdmObject_File, _data(0).mlObjectID1), IEdmFile5).Name)
+        End Sub
+
+        <Fact>
+        Public Sub StartTaskActionQueuesItsTaskOnTheCardsFile()
+            Dim other As New EdmTaskInstance(_vault, "Print", False)
+            Dim publish As New EdmTaskInstance(_vault, "Publish", False)
+            Dim tasks As IEdmTaskMgr = _vault.CreateUtility(EdmUtility.EdmUtil_TaskMgr)
+            Dim setting As New TorteLin.StartTask.StartTaskConfigurationManagement(Of TorteLin.StartTask.StartTaskConfigData)
+            setting.Configuration.IdTask = tasks.GetTasks().Single(Function(t) t.mbsTaskName = "Publish").mlTaskID
+            Dim text As String = ""
+            setting.SaveConfigurationToConfigString(text)
+            Dim model As New CardActionsModel(_vault, Part016.Std016.Create(), Options(New CardAction With {.Command = ECardActionsCommands.Start_Task, .SerializedActionSetting = text}),
+                                              New List(Of ICardActionsCommand) From {New TorteLin.CardActionsCommandStartTask}, 0)
+            Dim cmd As EdmCmd = _cmd
+
+            model.RunCommands(cmd, _data, cmd.mpoExtra)
+
+            Dim data = XDocument.Load(Path.Combine(_root, "vault.pdm.xml")).Descendants("task")
+            Assert.Empty(data.Single(Function(t) CStr(t.Attribute("name")) = "Print").Elements("run"))
+            Assert.Equal(_data(0).mlObjectID1, CInt(data.Single(Function(t) CStr(t.Attribute("name")) = "Publish").Element("run").Element("item").Attribute("id")))
+        End Sub
     End Class
 End Namespace
