@@ -80,6 +80,25 @@ Namespace Part017
             Assert.Equal({_vault.RootFolder.ID, sub1.ID}, folders.Select(Function(f) f.folder.ID).ToArray())
         End Sub
 
+        <Fact>
+        Public Sub StartTaskActionQueuesItsTaskForTheFilesMeetingItsCondition()
+            Dim part = Part016.Vault016.AddFile(_vault, "a.sldprt")
+            Dim drawing = Part016.Vault016.AddFile(_vault, "a.slddrw")
+            Dim publish As New EdmTaskInstance(_vault, "Publish", False)
+            Dim tasks As IEdmTaskMgr = _vault.CreateUtility(EdmUtility.EdmUtil_TaskMgr)
+            Dim setting As New TorteLin.StartTask.StartTaskConfigurationManagement(Of TorteLin.StartTask.StartTaskConfigData)
+            setting.Configuration.IdTask = tasks.GetTasks().Single().mlTaskID
+            Dim text As String = ""
+            setting.SaveConfigurationToConfigString(text)
+            Dim actions = Service(New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.StartTask, .SerializedSetting = text,
+                                  .ConditionToapply = True, .ConditionIf = "|I#fileextension|", .conditionType = TaskActionsConfigData.enConditionToApply.Contains, .conditionValue = "drw"})
+
+            actions.Run(New List(Of ePDMFile) From {part, drawing}, New List(Of clTaskActionsService.FolderTaskProperties))
+
+            Dim items = XDocument.Load(Path.Combine(_vault.RootFolderPath, "vault.pdm.xml")).Descendants("run").Elements("item")
+            Assert.Equal(drawing.File.ID, CInt(Assert.Single(items).Attribute("id")))
+        End Sub
+
     End Class
 
 End Namespace
