@@ -36,7 +36,9 @@ Namespace Part017
             Dim part = Cad("bracket.sldprt")
             Dim asm = Cad("frame.sldasm", "<Reference path=""bracket.sldprt"" configuration=""Default""/>")
             Dim r = Rebuild()
-            Dim tree As New TreeView
+            ' The tree of the dialog the command shows (behind ShowDialog, which is not reached here).
+            Dim dialog As New swffAddFileToRebuild()
+            Dim tree As TreeView = dialog.swftvListDoc
 
             GetType(ClPDMrebuild).GetMethod("AddFileInTreeNode", Flags).Invoke(r, {part, tree, "Admin"})
             Dim queued As New List(Of TaskConfigData.EPMRebuildFileList)

@@ -154,6 +154,27 @@ Namespace Part017
             Assert.Equal(Path.Combine(_vault.RootFolderPath, "c.sldprt"), Assert.Single(errors.GetItems()).NameFile)
         End Sub
 
+        <Fact>
+        Public Sub RenamingChildFilesTakesTheReferencesAndTheirDrawings()
+            Dim add = Function(name As String, body As String) As IEdmFile5
+                          Dim src = Path.Combine(Part016.Std016.NewFolder(), name)
+                          File.WriteAllText(src, "<CadDocument version=""2015""><Summary/><Properties/><Configuration name=""Default""/>" & body & "</CadDocument>")
+                          Return _vault.GetObject(EdmObjectType.EdmObject_File, _vault.RootFolder.AddFile(0, src))
+                      End Function
+            Dim part = add("bracket.sldprt", "")
+            Dim drawing = add("bracket.slddrw", "<Reference path=""bracket.sldprt""/>")
+            Dim asm = add("frame.sldasm", "<Reference path=""bracket.sldprt""/>")
+            Using form As New TorteLin.SerialNumber.swffRename()
+                GetType(TorteLin.SerialNumber.swffRename).GetField("myPDMStandard", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).SetValue(form, _std)
+                Dim children As New List(Of TorteLin.SerialNumber.swffRename.FileAndParent)
+                GetType(TorteLin.SerialNumber.swffRename).GetMethod("GetReferencedFiles", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form,
+                    {Nothing, New TorteLin.SerialNumber.swffRename.FileAndParent(asm, _vault.RootFolder), 0, _vault.RootFolder.Name, children})
+
+                Assert.Equal(part.ID, Assert.Single(children).EpdmFile.ID)
+                Assert.Equal(drawing.ID, Assert.Single(form.GetDrawDocument(_vault, children(0))).EpdmFile.ID)
+            End Using
+        End Sub
+
     End Class
 
 End Namespace
