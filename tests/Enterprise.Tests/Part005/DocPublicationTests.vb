@@ -91,6 +91,27 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub ACadPartIsSavedForTheViewerInTheFormatTheViewerListNames()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim part = Pub005.AddFile(vault, Part013.Cad013.Part())
+            Dim engine = Pub005.NewEngine(vault, Pub005.Options(Sub(c)
+                                                                   c.blGenerateSW = False
+                                                                   c.blGenerateEdrawings = True
+                                                                   c.StListExporteDrawings = "HTML (*.html)"
+                                                               End Sub))
+            ' The viewer's conversion program is installed beside the program, as 017 names that folder.
+            GetType(GenerateDoc).GetField("stPathInstalledFiles", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(engine, Path.GetDirectoryName(GetType(GenerateDoc).Assembly.Location))
+            Dim outDir = "pub005-" & Guid.NewGuid().ToString("N")
+            engine.Convert(part, Path.Combine(outDir, "bracket.html"))
+            engine.Dispose()
+            Dim written = Directory.GetFiles(outDir).Select(Function(f) Path.GetFileName(f)).ToArray()
+            Dim text = IO.File.ReadAllText(Path.Combine(outDir, "bracket.HTML"))
+            Directory.Delete(outDir, True)
+            Assert.Equal({"bracket.HTML"}, written)
+            Assert.Contains("CadDocument", text)
+        End Sub
+
+        <Fact>
         Public Sub ATaskActionPublishesEachFileAndStopsOnCancel()
             Dim vault = Part016.Vault016.NewVault()
             Dim files As New List(Of ePDMFile) From {Pub005.AddFile(vault, Part013.Cad013.Part()), Pub005.AddFile(vault, Pub005.Docx("note.docx"))}
