@@ -254,5 +254,55 @@ Namespace Part007
             Assert.Equal("Steel", card.Value("Material"))
             Assert.Equal("S235,S355", card.Value("Grade"))
         End Sub
+
+        <Fact>
+        Public Sub PicksFromACsvListAreHandedToTheCallerAsNameValuePairs()
+            Dim card As New Card007
+            Dim csv = Path.Combine(Part016.Std016.NewFolder(), "materials.csv")
+            File.WriteAllText(csv, "Steel;S235" & vbLf & "Steel;S355" & vbLf & """Alu; cast"";6061" & vbLf)
+            Dim group As New DynamicListGroup("Materials", "", "", Type_DynamiqueList.Text, csv, "", "Material=Matter;Grade", ";", False, ";", Type_Query.OleDB, "", "", "")
+            Dim seen As New List(Of String)
+            ' As the properties tool (020) shows the list without a card and reads the picks back.
+            Using show As New swffShow(card.Vault, Part016.Std016.Create(), group, Nothing)
+                Dim answer = Card007.Answer({"Alu; cast", "6061"}, True, seen)
+                Assert.Equal(DialogResult.OK, show.ShowDialog())
+                answer.Dispose()
+                Assert.Equal({"Steel,Alu; cast", "6061"}, seen.ToArray())
+                Assert.Equal({"Material=Alu; cast", "Grade=6061"}, show.GetVarAndValuesControls().Select(Function(nv) nv.name & "=" & nv.value).ToArray())
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub OptionsPagePreviewsTheListOfAGroup()
+            Dim card As New Card007
+            Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            config.Configuration.DynamicList_GroupList = New List(Of DynamicListGroup) From {Group(TextSource())}
+            Dim listed As String = Nothing
+            Using host As New Form
+                Dim page As New cuGroup With {.Dock = DockStyle.Fill}
+                host.Controls.Add(page)
+                host.Show()
+                page.loadData(card.Vault, config, Part016.Std016.Create())
+                CType(Card007.Find(page, "swflvGroup"), ListView).Items(0).Selected = True
+                Dim ticks As Integer
+                Dim t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       ticks += 1
+                                       Dim f = Application.OpenForms.OfType(Of swffShow)().FirstOrDefault()
+                                       If f Is Nothing OrElse (Not Card007.Ready(f) AndAlso ticks < 50) Then Return
+                                       t.Stop()
+                                       Try
+                                           listed = String.Join(",", CType(Card007.Find(f, "swfcbValue001"), ComboBox).Items.Cast(Of Object))
+                                       Catch ex As Exception
+                                           listed = ex.Message
+                                       End Try
+                                       f.Close()
+                                   End Sub
+                t.Start()
+                GetType(cuGroup).GetMethod("ToolStripButton1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(page, {Nothing, EventArgs.Empty})
+                t.Dispose()
+            End Using
+            Assert.Equal("Steel,Aluminium", listed)
+        End Sub
     End Class
 End Namespace
