@@ -6,41 +6,13 @@ Namespace Pause
     ''' <summary>Card action that waits the number of seconds set in its settings before the next action runs.</summary>
     <Serializable>
     Public Class CardActionsCommandPause
-        Implements CardActions.ICardActionsCommand
+        Inherits CardActions.CardActionsCommandSimple
 
-        Private ReadOnly _command As CardActions.ECardActionsCommands = CardActions.ECardActionsCommands.Pause
+        Public Sub New()
+            MyBase.New(CardActions.ECardActionsCommands.Pause, 6)
+        End Sub
 
-        Public ReadOnly Property Command As CardActions.ECardActionsCommands Implements CardActions.ICardActionsCommand.Command
-            Get
-                Return _command
-            End Get
-        End Property
-
-        Public ReadOnly Property CommandName As String Implements CardActions.ICardActionsCommand.CommandName
-            Get
-                Return _command.ToString
-            End Get
-        End Property
-
-        Public ReadOnly Property IconIndex As Integer Implements CardActions.ICardActionsCommand.IconIndex
-            Get
-                Return 6
-            End Get
-        End Property
-
-        Public ReadOnly Property IconHoverIndex As Integer Implements CardActions.ICardActionsCommand.IconHoverIndex
-            Get
-                Return 6
-            End Get
-        End Property
-
-        Public ReadOnly Property CommandConditionAvailable As Boolean Implements CardActions.ICardActionsCommand.CommandConditionAvailable
-            Get
-                Return False
-            End Get
-        End Property
-
-        Public Function Run(action As CardActions.CardAction, standard As Standard, ByRef poCmd As EdmCmd, ByRef ppoData() As EdmCmdData, ByRef mpoExtra As Object, ByRef runData As CardActions.RunData) As Boolean Implements CardActions.ICardActionsCommand.Run
+        Public Overrides Function Run(action As CardActions.CardAction, standard As Standard, ByRef poCmd As EdmCmd, ByRef ppoData() As EdmCmdData, ByRef mpoExtra As Object, ByRef runData As CardActions.RunData) As Boolean
             action.ActionStatus = CardActions.ActionStatus.Running
             Dim seconds As Double
             Double.TryParse(action.SerializedActionSetting, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, seconds)
@@ -49,7 +21,7 @@ Namespace Pause
             Return True
         End Function
 
-        Public Function Config(action As CardActions.CardAction, standard As Standard, vault As EdmVault5) As Form Implements CardActions.ICardActionsCommand.Config
+        Public Overrides Function Config(action As CardActions.CardAction, standard As Standard, vault As EdmVault5) As Form
             Dim seconds As Decimal
             Decimal.TryParse(action.SerializedActionSetting, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, seconds)
             Dim nud As New NumericUpDown With {.Maximum = 3600, .DecimalPlaces = 1, .Value = Math.Min(seconds, 3600), .Height = 26}

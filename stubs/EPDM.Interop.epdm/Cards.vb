@@ -13,7 +13,7 @@ Namespace EPDM.Interop.epdm
 
         Protected Overrides ReadOnly Property El As XElement
             Get
-                Return _vault.Store.Section("cards").Elements("card").FirstOrDefault(Function(c) CInt(c.Attribute("id")) = _id)
+                Return Store.ElById("cards", "card", _id)
             End Get
         End Property
 

@@ -4,51 +4,28 @@
 Namespace EPDM.Interop.epdm
 
     Partial Friend Class EdmFile
+        Inherits EdmVaultObject
         Implements IEdmFile11, IEdmEnumeratorVersion5, IEdmEnumeratorCustomReference6
 
-        Private ReadOnly _vault As EdmVault5
-        Private ReadOnly _id As Integer
-
         Public Sub New(vault As EdmVault5, id As Integer)
-            _vault = vault
-            _id = id
+            MyBase.New(vault, id)
         End Sub
-
-        Private ReadOnly Property Store As VaultStore
-            Get
-                Return _vault.Store
-            End Get
-        End Property
 
         Friend ReadOnly Property El As XElement
             Get
-                Dim e As XElement = Store.FileEl(_id)
-                If e Is Nothing Then Throw EdmVault5.NotFound("file", _id)
-                Return e
+                Return Found(Store.FileEl(_id), "file")
             End Get
         End Property
 
-        Public ReadOnly Property ID As Integer Implements IEdmObject5.ID
-            Get
-                Return _id
-            End Get
-        End Property
-
-        Public ReadOnly Property Name As String Implements IEdmObject5.Name
+        Public Overrides ReadOnly Property Name As String
             Get
                 Return CStr(El.Attribute("name"))
             End Get
         End Property
 
-        Public ReadOnly Property ObjectType As EdmObjectType Implements IEdmObject5.ObjectType
+        Public Overrides ReadOnly Property ObjectType As EdmObjectType
             Get
                 Return EdmObjectType.EdmObject_File
-            End Get
-        End Property
-
-        Public ReadOnly Property Vault As IEdmVault5 Implements IEdmObject5.Vault
-            Get
-                Return _vault
             End Get
         End Property
 

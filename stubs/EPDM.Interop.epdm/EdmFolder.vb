@@ -4,37 +4,20 @@
 Namespace EPDM.Interop.epdm
 
     Partial Friend Class EdmFolder
+        Inherits EdmVaultObject
         Implements IEdmFolder10
 
-        Private ReadOnly _vault As EdmVault5
-        Private ReadOnly _id As Integer
-
         Public Sub New(vault As EdmVault5, id As Integer)
-            _vault = vault
-            _id = id
+            MyBase.New(vault, id)
         End Sub
-
-        Private ReadOnly Property Store As VaultStore
-            Get
-                Return _vault.Store
-            End Get
-        End Property
 
         Private ReadOnly Property El As XElement
             Get
-                Dim e As XElement = Store.FolderEl(_id)
-                If e Is Nothing Then Throw EdmVault5.NotFound("folder", _id)
-                Return e
+                Return Found(Store.FolderEl(_id), "folder")
             End Get
         End Property
 
-        Public ReadOnly Property ID As Integer Implements IEdmObject5.ID
-            Get
-                Return _id
-            End Get
-        End Property
-
-        Public ReadOnly Property Name As String Implements IEdmObject5.Name
+        Public Overrides ReadOnly Property Name As String
             Get
                 Dim rel As String = CStr(El.Attribute("path"))
                 If rel = "" Then Return _vault.Name
@@ -42,15 +25,9 @@ Namespace EPDM.Interop.epdm
             End Get
         End Property
 
-        Public ReadOnly Property ObjectType As EdmObjectType Implements IEdmObject5.ObjectType
+        Public Overrides ReadOnly Property ObjectType As EdmObjectType
             Get
                 Return EdmObjectType.EdmObject_Folder
-            End Get
-        End Property
-
-        Public ReadOnly Property Vault As IEdmVault5 Implements IEdmObject5.Vault
-            Get
-                Return _vault
             End Get
         End Property
 
@@ -85,7 +62,7 @@ Namespace EPDM.Interop.epdm
 
         Public Function GetFirstSubFolderPosition() As IEdmPos5 Implements IEdmFolder5.GetFirstSubFolderPosition
             _vault.CheckLoggedIn()
-            Return New EdmPos(SubFolderEls().Select(Function(e) CObj(New EdmFolder(_vault, CInt(e.Attribute("id"))))))
+            Return EdmPos.ById(SubFolderEls(), Function(id) New EdmFolder(_vault, id))
         End Function
 
         Public Function GetNextSubFolder(poPos As IEdmPos5) As IEdmFolder5 Implements IEdmFolder5.GetNextSubFolder
@@ -94,7 +71,7 @@ Namespace EPDM.Interop.epdm
 
         Public Function GetFirstFilePosition() As IEdmPos5 Implements IEdmFolder5.GetFirstFilePosition
             _vault.CheckLoggedIn()
-            Return New EdmPos(FileEls().Select(Function(e) CObj(New EdmFile(_vault, CInt(e.Attribute("id"))))))
+            Return EdmPos.ById(FileEls(), Function(id) New EdmFile(_vault, id))
         End Function
 
         Public Function GetNextFile(poPos As IEdmPos5) As IEdmFile5 Implements IEdmFolder5.GetNextFile

@@ -344,7 +344,7 @@ Namespace EPDM.Interop.epdm
 
         Public Function GetFirstUserPosition() As IEdmPos5 Implements IEdmUserMgr5.GetFirstUserPosition
             CheckLoggedIn()
-            Return New EdmPos(Store.Section("users").Elements("user").Select(Function(e) CObj(New EdmUser(Me, CInt(e.Attribute("id"))))))
+            Return EdmPos.ById(Store.Section("users").Elements("user"), Function(id) New EdmUser(Me, id))
         End Function
 
         Public Function GetNextUser(poPos As IEdmPos5) As IEdmUser5 Implements IEdmUserMgr5.GetNextUser
@@ -353,7 +353,7 @@ Namespace EPDM.Interop.epdm
 
         Public Function GetFirstUserGroupPosition() As IEdmPos5 Implements IEdmUserMgr5.GetFirstUserGroupPosition
             CheckLoggedIn()
-            Return New EdmPos(Store.Section("groups").Elements("group").Select(Function(e) CObj(New EdmUserGroup(Me, CInt(e.Attribute("id"))))))
+            Return EdmPos.ById(Store.Section("groups").Elements("group"), Function(id) New EdmUserGroup(Me, id))
         End Function
 
         Public Function GetNextUserGroup(poPos As IEdmPos5) As IEdmUserGroup5 Implements IEdmUserMgr5.GetNextUserGroup
@@ -388,7 +388,7 @@ Namespace EPDM.Interop.epdm
 
         Public Function GetFirstVariablePosition() As IEdmPos5 Implements IEdmVariableMgr5.GetFirstVariablePosition
             CheckLoggedIn()
-            Return New EdmPos(Store.Section("variables").Elements("variable").Select(Function(e) CObj(New EdmVariable(Me, CInt(e.Attribute("id"))))))
+            Return EdmPos.ById(Store.Section("variables").Elements("variable"), Function(id) New EdmVariable(Me, id))
         End Function
 
         Public Function GetNextVariable(poPos As IEdmPos5) As IEdmVariable5 Implements IEdmVariableMgr5.GetNextVariable
@@ -398,7 +398,7 @@ Namespace EPDM.Interop.epdm
         '------------------------------------------------------------ workflows (IEdmWorkflowMgr6)
         Public Function GetFirstWorkflowPosition() As IEdmPos5 Implements IEdmWorkflowMgr6.GetFirstWorkflowPosition
             CheckLoggedIn()
-            Return New EdmPos(Store.Section("workflows").Elements("workflow").Select(Function(e) CObj(New EdmWorkflow(Me, CInt(e.Attribute("id"))))))
+            Return EdmPos.ById(Store.Section("workflows").Elements("workflow"), Function(id) New EdmWorkflow(Me, id))
         End Function
 
         Public Function GetNextWorkflow(poPos As IEdmPos5) As IEdmWorkflow6 Implements IEdmWorkflowMgr6.GetNextWorkflow

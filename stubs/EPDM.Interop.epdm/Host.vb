@@ -54,7 +54,7 @@ Namespace EPDM.Interop.epdm
                     run.Add(New XElement("item", New XAttribute("type", CInt(s.meType)), New XAttribute("id", s.mlID), New XAttribute("parent", s.mlParentID), New XAttribute("version", s.mlVersion)))
                 Next
             End If
-            Dim task As XElement = _vault.Store.Section("tasks").Elements("task").FirstOrDefault(Function(t) CInt(t.Attribute("id")) = taskId)
+            Dim task As XElement = _vault.Store.ElById("tasks", "task", taskId)
             If task Is Nothing Then Throw EdmVault5.NotFound("task", taskId)
             task.Add(run)
             _vault.Store.Save()

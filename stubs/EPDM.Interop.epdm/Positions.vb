@@ -18,6 +18,11 @@ Namespace EPDM.Interop.epdm
             End Get
         End Property
 
+        ''' <summary>A position over the objects that the entries stand for, each made from its id.</summary>
+        Public Shared Function ById(entries As IEnumerable(Of XElement), make As Func(Of Integer, Object)) As EdmPos
+            Return New EdmPos(entries.Select(Function(e) make(CInt(e.Attribute("id")))))
+        End Function
+
         Public Function NextItem() As Object
             If IsNull Then Return Nothing
             _index += 1

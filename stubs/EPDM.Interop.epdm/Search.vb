@@ -124,45 +124,31 @@ Namespace EPDM.Interop.epdm
     End Class
 
     Partial Friend Class EdmSearchResult
+        Inherits EdmVaultObject
         Implements IEdmSearchResult5
 
-        Private ReadOnly _vault As EdmVault5
-        Private ReadOnly _id As Integer
         Private ReadOnly _type As EdmObjectType
         Private ReadOnly _path As String
         Private ReadOnly _parent As Integer
         Private ReadOnly _fileEl As XElement
 
         Public Sub New(vault As EdmVault5, id As Integer, type As EdmObjectType, path As String, parent As Integer, fileEl As XElement)
-            _vault = vault
-            _id = id
+            MyBase.New(vault, id)
             _type = type
             _path = path
             _parent = parent
             _fileEl = fileEl
         End Sub
 
-        Public ReadOnly Property ID As Integer Implements IEdmObject5.ID
-            Get
-                Return _id
-            End Get
-        End Property
-
-        Public ReadOnly Property Name As String Implements IEdmObject5.Name
+        Public Overrides ReadOnly Property Name As String
             Get
                 Return IO.Path.GetFileName(_path)
             End Get
         End Property
 
-        Public ReadOnly Property ObjectType As EdmObjectType Implements IEdmObject5.ObjectType
+        Public Overrides ReadOnly Property ObjectType As EdmObjectType
             Get
                 Return _type
-            End Get
-        End Property
-
-        Public ReadOnly Property Vault As IEdmVault5 Implements IEdmObject5.Vault
-            Get
-                Return _vault
             End Get
         End Property
 

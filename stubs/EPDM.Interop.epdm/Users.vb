@@ -3,8 +3,8 @@
 ' all kept in the vault's data file. A message sent to a user is stored in the data file too.
 Namespace EPDM.Interop.epdm
 
-    ''' <summary>What every object read from one element of the data file shares.</summary>
-    Partial Friend MustInherit Class EdmDataObject
+    ''' <summary>What every object kept under an id in the vault's data file shares: its vault and its id.</summary>
+    Partial Friend MustInherit Class EdmVaultObject
         Implements IEdmObject5
 
         Protected ReadOnly _vault As EdmVault5
@@ -15,7 +15,17 @@ Namespace EPDM.Interop.epdm
             _id = id
         End Sub
 
-        Protected MustOverride ReadOnly Property El As XElement
+        Protected ReadOnly Property Store As VaultStore
+            Get
+                Return _vault.Store
+            End Get
+        End Property
+
+        ''' <summary>The object's element of the data file, which must be there: else it is not found.</summary>
+        Protected Function Found(e As XElement, kind As String) As XElement
+            If e Is Nothing Then Throw EdmVault5.NotFound(kind, _id)
+            Return e
+        End Function
 
         Public ReadOnly Property ID As Integer Implements IEdmObject5.ID
             Get
@@ -23,18 +33,31 @@ Namespace EPDM.Interop.epdm
             End Get
         End Property
 
-        Public Overridable ReadOnly Property Name As String Implements IEdmObject5.Name
-            Get
-                Dim e As XElement = El
-                Return If(e Is Nothing, "", CStr(e.Attribute("name")))
-            End Get
-        End Property
+        Public MustOverride ReadOnly Property Name As String Implements IEdmObject5.Name
 
         Public MustOverride ReadOnly Property ObjectType As EdmObjectType Implements IEdmObject5.ObjectType
 
         Public ReadOnly Property Vault As IEdmVault5 Implements IEdmObject5.Vault
             Get
                 Return _vault
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>What every object read from one element of the data file shares.</summary>
+    Partial Friend MustInherit Class EdmDataObject
+        Inherits EdmVaultObject
+
+        Protected Sub New(vault As EdmVault5, id As Integer)
+            MyBase.New(vault, id)
+        End Sub
+
+        Protected MustOverride ReadOnly Property El As XElement
+
+        Public Overrides ReadOnly Property Name As String
+            Get
+                Dim e As XElement = El
+                Return If(e Is Nothing, "", CStr(e.Attribute("name")))
             End Get
         End Property
 
@@ -135,7 +158,7 @@ Namespace EPDM.Interop.epdm
         End Property
 
         Public Function GetFirstUserPosition() As IEdmPos5 Implements IEdmUserGroup5.GetFirstUserPosition
-            Return New EdmPos(El.Elements("member").Select(Function(m) CObj(New EdmUser(_vault, CInt(m.Attribute("id"))))))
+            Return EdmPos.ById(El.Elements("member"), Function(id) New EdmUser(_vault, id))
         End Function
 
         Public Function GetNextUser(poPos As IEdmPos5) As IEdmUser5 Implements IEdmUserGroup5.GetNextUser
@@ -181,7 +204,7 @@ Namespace EPDM.Interop.epdm
 
         Protected Overrides ReadOnly Property El As XElement
             Get
-                Return _vault.Store.Section("workflows").Elements("workflow").FirstOrDefault(Function(w) CInt(w.Attribute("id")) = _id)
+                Return Store.ElById("workflows", "workflow", _id)
             End Get
         End Property
 
@@ -192,7 +215,7 @@ Namespace EPDM.Interop.epdm
         End Property
 
         Public Function GetFirstStatePosition() As IEdmPos5 Implements IEdmWorkflow6.GetFirstStatePosition
-            Return New EdmPos(El.Elements("state").Select(Function(s) CObj(New EdmState(_vault, CInt(s.Attribute("id"))))))
+            Return EdmPos.ById(El.Elements("state"), Function(id) New EdmState(_vault, id))
         End Function
 
         Public Function GetNextState(poPos As IEdmPos5) As IEdmState5 Implements IEdmWorkflow6.GetNextState
@@ -212,7 +235,7 @@ Namespace EPDM.Interop.epdm
         Protected Overrides ReadOnly Property El As XElement
             Get
                 _vault.Store.ReloadIfChanged()
-                Return _vault.Store.Section("dictionaries").Elements("dictionary").FirstOrDefault(Function(d) CInt(d.Attribute("id")) = _id)
+                Return Store.ElById("dictionaries", "dictionary", _id)
             End Get
         End Property
 

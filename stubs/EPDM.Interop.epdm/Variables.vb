@@ -4,14 +4,11 @@
 Namespace EPDM.Interop.epdm
 
     Partial Friend Class EdmVariable
+        Inherits EdmVaultObject
         Implements IEdmVariable5
 
-        Private ReadOnly _vault As EdmVault5
-        Private ReadOnly _id As Integer
-
         Public Sub New(vault As EdmVault5, id As Integer)
-            _vault = vault
-            _id = id
+            MyBase.New(vault, id)
         End Sub
 
         Private ReadOnly Property El As XElement
@@ -20,33 +17,21 @@ Namespace EPDM.Interop.epdm
             End Get
         End Property
 
-        Public ReadOnly Property ID As Integer Implements IEdmObject5.ID
-            Get
-                Return _id
-            End Get
-        End Property
-
-        Public ReadOnly Property Name As String Implements IEdmObject5.Name
+        Public Overrides ReadOnly Property Name As String
             Get
                 Return CStr(El.Attribute("name"))
             End Get
         End Property
 
-        Public ReadOnly Property ObjectType As EdmObjectType Implements IEdmObject5.ObjectType
+        Public Overrides ReadOnly Property ObjectType As EdmObjectType
             Get
                 Return EdmObjectType.EdmObject_Variable
             End Get
         End Property
 
-        Public ReadOnly Property Vault As IEdmVault5 Implements IEdmObject5.Vault
-            Get
-                Return _vault
-            End Get
-        End Property
-
         Public ReadOnly Property VariableType As EdmVariableType Implements IEdmVariable5.VariableType
             Get
-                Return CType(CInt(If(El.Attribute("type"), New XAttribute("type", 1))), EdmVariableType)
+                Return VarType(El)
             End Get
         End Property
 
@@ -63,6 +48,11 @@ Namespace EPDM.Interop.epdm
             Return cfg
         End Function
 
+        ''' <summary>The type a variable is defined with; text when the definition names none.</summary>
+        Public Function VarType(def As XElement) As EdmVariableType
+            Return CType(CInt(If(def.Attribute("type"), New XAttribute("type", 1))), EdmVariableType)
+        End Function
+
         ''' <summary>The value of a variable of a file in a configuration, as it stood at a version (0: the latest).</summary>
         Public Function Read(fileEl As XElement, name As String, cfg As String, version As Integer) As XElement
             cfg = NormCfg(cfg)
@@ -77,7 +67,7 @@ Namespace EPDM.Interop.epdm
             cfg = NormCfg(cfg)
             Dim def As XElement = store.VariableElOrNew(name)
             Dim ver As Integer = CInt(fileEl.Attribute("version"))
-            Dim text As String = ToText(value, CType(CInt(If(def.Attribute("type"), New XAttribute("type", 1))), EdmVariableType))
+            Dim text As String = ToText(value, VarType(def))
             Dim v As XElement = fileEl.Elements("var").FirstOrDefault(Function(x) String.Equals(CStr(x.Attribute("name")), CStr(def.Attribute("name")), StringComparison.OrdinalIgnoreCase) AndAlso
                                                                           String.Equals(CStr(x.Attribute("cfg")), cfg, StringComparison.OrdinalIgnoreCase) AndAlso CInt(x.Attribute("ver")) = ver)
             If v Is Nothing Then
@@ -156,7 +146,7 @@ Namespace EPDM.Interop.epdm
                 Return False
             End If
             Dim def As XElement = _vault.Store.VariableEl(bsVarName)
-            poRetValue = FromText(v.Value, If(def Is Nothing, EdmVariableType.EdmVarType_Text, CType(CInt(If(def.Attribute("type"), New XAttribute("type", 1))), EdmVariableType)))
+            poRetValue = FromText(v.Value, If(def Is Nothing, EdmVariableType.EdmVarType_Text, VarType(def)))
             Return True
         End Function
 

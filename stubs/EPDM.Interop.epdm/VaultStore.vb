@@ -139,6 +139,11 @@ Namespace EPDM.Interop.epdm
             Return s
         End Function
 
+        ''' <summary>The entry of a section with this tag and id, or Nothing.</summary>
+        Public Function ElById(sectionName As String, tag As String, id As Integer) As XElement
+            Return Section(sectionName).Elements(tag).FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+        End Function
+
         Public Function NextId() As Integer
             Dim n As Integer = CInt(VaultEl.Attribute("nextId"))
             VaultEl.SetAttributeValue("nextId", n + 1)
@@ -159,7 +164,7 @@ Namespace EPDM.Interop.epdm
         End Function
 
         Public Function FolderEl(id As Integer) As XElement
-            Return Section("folders").Elements("folder").FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+            Return ElById("folders", "folder", id)
         End Function
 
         Public Function FolderElByRel(rel As String) As XElement
@@ -167,7 +172,7 @@ Namespace EPDM.Interop.epdm
         End Function
 
         Public Function FileEl(id As Integer) As XElement
-            Return Section("files").Elements("file").FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+            Return ElById("files", "file", id)
         End Function
 
         ''' <summary>The file of this name in this folder (a file may stand in several folders).</summary>
@@ -281,7 +286,7 @@ Namespace EPDM.Interop.epdm
 
         '------------------------------------------------------------ users
         Public Function UserEl(id As Integer) As XElement
-            Return Section("users").Elements("user").FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+            Return ElById("users", "user", id)
         End Function
 
         Public Function UserElByName(name As String) As XElement
@@ -289,7 +294,7 @@ Namespace EPDM.Interop.epdm
         End Function
 
         Public Function GroupEl(id As Integer) As XElement
-            Return Section("groups").Elements("group").FirstOrDefault(Function(e) CInt(e.Attribute("id")) = id)
+            Return ElById("groups", "group", id)
         End Function
 
         Public Function StateEl(id As Integer) As XElement
