@@ -738,13 +738,20 @@ Namespace Microsoft.Office.Interop.Excel
 
         Private Sub SetCell(row As Integer, col As Integer, value As Object)
             Dim cell = Sheet.Sheet.Cells(row, col)
-            Dim s = TryCast(value, String)
-            If s IsNot Nothing AndAlso s.StartsWith("=") AndAlso s.Length > 1 Then
-                cell.Formula = s.Substring(1)
+            Dim f = FormulaIn(value)
+            If f IsNot Nothing Then
+                cell.Formula = f
             Else
                 cell.Value = value
             End If
         End Sub
+
+        ''' <summary>The formula that a value written to a cell stands for ("=" and more), else Nothing.</summary>
+        Private Shared Function FormulaIn(value As Object) As String
+            Dim s = TryCast(value, String)
+            If s IsNot Nothing AndAlso s.StartsWith("=") AndAlso s.Length > 1 Then Return s.Substring(1)
+            Return Nothing
+        End Function
 
         Public Property Value2 As Object
             Get
@@ -779,9 +786,9 @@ Namespace Microsoft.Office.Interop.Excel
                 Return If(String.IsNullOrEmpty(c.FormulaR1C1), c.Value, "=" & c.FormulaR1C1)
             End Get
             Set(value As Object)
-                Dim s = TryCast(value, String)
-                If s IsNot Nothing AndAlso s.StartsWith("=") AndAlso s.Length > 1 Then
-                    Cells0.FormulaR1C1 = s.Substring(1)
+                Dim f = FormulaIn(value)
+                If f IsNot Nothing Then
+                    Cells0.FormulaR1C1 = f
                 Else
                     Me.Value = value
                 End If

@@ -82,6 +82,11 @@ Friend NotInheritable Class CadDocumentFile
     End Sub
 
     ''' <summary>1 part, 2 assembly, 3 drawing, 0 unknown, by the file's extension.</summary>
+    ''' <summary>True when the file on disk is marked read-only.</summary>
+    Public Shared Function IsReadOnlyOnDisk(path As String) As Boolean
+        Return (File.GetAttributes(path) And FileAttributes.ReadOnly) <> 0
+    End Function
+
     Public Shared Function TypeOfName(path As String) As Integer
         Select Case System.IO.Path.GetExtension(If(path, "")).ToUpperInvariant()
             Case ".SLDPRT", ".PRTDOT", ".SLDLFP", ".PRT", ".EPRT"

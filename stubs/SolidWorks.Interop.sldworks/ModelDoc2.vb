@@ -20,8 +20,8 @@ Namespace SolidWorks.Interop.sldworks
         Private ext As ModelDocExtension
         Private ReadOnly setup As New PageSetup()
         Private ReadOnly sketches As New SketchManager()
-        Private ReadOnly toggles As New Dictionary(Of Integer, Boolean)
-        Private ReadOnly doubles As New Dictionary(Of Integer, Double)
+        Private ReadOnly toggles As New PreferenceValues(Of Integer, Boolean)()
+        Private ReadOnly doubles As New PreferenceValues(Of Integer, Double)()
 
         Friend Shared Function Create(app As SldWorks, file As CadDocumentFile) As ModelDoc2
             Dim doc As ModelDoc2
@@ -172,25 +172,19 @@ Namespace SolidWorks.Interop.sldworks
         End Sub
 
         Public Function SetUserPreferenceToggle(UserPreferenceValue As Integer, OnFlag As Boolean) As Boolean
-            toggles(UserPreferenceValue) = OnFlag
-            Return True
+            Return toggles.Set(UserPreferenceValue, OnFlag)
         End Function
 
         Public Function SetUserPreferenceDoubleValue(UserPreferenceValue As Integer, Value As Double) As Boolean
-            doubles(UserPreferenceValue) = Value
-            Return True
+            Return doubles.Set(UserPreferenceValue, Value)
         End Function
 
         Friend Function Toggle(key As Integer) As Boolean
-            Dim v As Boolean
-            toggles.TryGetValue(key, v)
-            Return v
+            Return toggles.Get(key)
         End Function
 
         Friend Function DoubleValue(key As Integer) As Double
-            Dim v As Double
-            doubles.TryGetValue(key, v)
-            Return v
+            Return doubles.Get(key)
         End Function
 
         ' ---- selection and clipboard ----
@@ -438,7 +432,7 @@ Namespace SolidWorks.Interop.sldworks
 
     Public Class ModelDocExtension
         Private ReadOnly doc As ModelDoc2
-        Private ReadOnly integers As New Dictionary(Of String, Integer)
+        Private ReadOnly integers As New PreferenceValues(Of String, Integer)()
 
         Friend Sub New(doc As ModelDoc2)
             Me.doc = doc
@@ -447,14 +441,11 @@ Namespace SolidWorks.Interop.sldworks
         Public Property UsePageSetup As Integer
 
         Public Function GetUserPreferenceInteger(UserPreferenceValue As Integer, UserPreferenceOption As Integer) As Integer
-            Dim v As Integer
-            integers.TryGetValue(UserPreferenceValue & "/" & UserPreferenceOption, v)
-            Return v
+            Return integers.Get(UserPreferenceValue & "/" & UserPreferenceOption)
         End Function
 
         Public Function SetUserPreferenceInteger(UserPreferenceValue As Integer, UserPreferenceOption As Integer, Value As Integer) As Boolean
-            integers(UserPreferenceValue & "/" & UserPreferenceOption) = Value
-            Return True
+            Return integers.Set(UserPreferenceValue & "/" & UserPreferenceOption, Value)
         End Function
 
         Public Function GetUserPreferenceToggle(UserPreferenceValue As Integer, UserPreferenceOption As Integer) As Boolean

@@ -12,10 +12,10 @@ Namespace SolidWorks.Interop.sldworks
     Public Class SldWorks
 
         Friend ReadOnly Documents As New List(Of ModelDoc2)
-        Private ReadOnly toggles As New Dictionary(Of Integer, Boolean)
-        Private ReadOnly integers As New Dictionary(Of Integer, Integer)
-        Private ReadOnly doubles As New Dictionary(Of Integer, Double)
-        Private ReadOnly strings As New Dictionary(Of Integer, String)
+        Private ReadOnly toggles As New PreferenceValues(Of Integer, Boolean)()
+        Private ReadOnly integers As New PreferenceValues(Of Integer, Integer)()
+        Private ReadOnly doubles As New PreferenceValues(Of Integer, Double)()
+        Private ReadOnly strings As New PreferenceValues(Of Integer, String)("")
         Private active As ModelDoc2
 
         Public Property Visible As Boolean
@@ -75,7 +75,7 @@ Namespace SolidWorks.Interop.sldworks
             Dim file = CadDocumentFile.Load(FileName)
             Dim doc = ModelDoc2.Create(Me, file)
             If (Options And swOpenDocOptions_e.swOpenDocOptions_ReadOnly) <> 0 OrElse
-               (IO.File.GetAttributes(FileName) And IO.FileAttributes.ReadOnly) <> 0 Then
+               CadDocumentFile.IsReadOnlyOnDisk(FileName) Then
                 doc.ReadOnlyState = True
                 Warnings = Warnings Or swFileLoadWarning_e.swFileLoadWarning_ReadOnly
             End If
@@ -157,62 +157,72 @@ Namespace SolidWorks.Interop.sldworks
         End Function
 
         Public Function GetUserPreferenceToggle(UserPreferenceValue As Integer) As Boolean
-            Dim v As Boolean
-            toggles.TryGetValue(UserPreferenceValue, v)
-            Return v
+            Return toggles.Get(UserPreferenceValue)
         End Function
 
         Public Function SetUserPreferenceToggle(UserPreferenceValue As Integer, OnFlag As Boolean) As Boolean
-            toggles(UserPreferenceValue) = OnFlag
-            Return True
+            Return toggles.Set(UserPreferenceValue, OnFlag)
         End Function
 
         Public Function GetUserPreferenceIntegerValue(UserPreferenceValue As Integer) As Integer
-            Dim v As Integer
-            integers.TryGetValue(UserPreferenceValue, v)
-            Return v
+            Return integers.Get(UserPreferenceValue)
         End Function
 
         Public Function SetUserPreferenceIntegerValue(UserPreferenceValue As Integer, Value As Integer) As Boolean
-            integers(UserPreferenceValue) = Value
-            Return True
+            Return integers.Set(UserPreferenceValue, Value)
         End Function
 
         Public Function GetUserPreferenceDoubleValue(UserPreferenceValue As Integer) As Double
-            Dim v As Double
-            doubles.TryGetValue(UserPreferenceValue, v)
-            Return v
+            Return doubles.Get(UserPreferenceValue)
         End Function
 
         Public Function SetUserPreferenceDoubleValue(UserPreferenceValue As Integer, Value As Double) As Boolean
-            doubles(UserPreferenceValue) = Value
-            Return True
+            Return doubles.Set(UserPreferenceValue, Value)
         End Function
 
-        Private ReadOnly stringLists As New Dictionary(Of Integer, String)
+        Private ReadOnly stringLists As New PreferenceValues(Of Integer, String)("")
 
         Public Function GetUserPreferenceStringListValue(UserPreferenceValue As Integer) As Object
-            Dim v As String = Nothing
-            If Not stringLists.TryGetValue(UserPreferenceValue, v) Then v = ""
-            Return v
+            Return stringLists.Get(UserPreferenceValue)
         End Function
 
         Public Function SetUserPreferenceStringListValue(UserPreferenceValue As Integer, Value As Object) As Boolean
-            stringLists(UserPreferenceValue) = CStr(Value)
-            Return True
+            Return stringLists.Set(UserPreferenceValue, CStr(Value))
         End Function
 
         Public Function GetUserPreferenceStringValue(UserPreferenceValue As Integer) As String
-            Dim v As String = Nothing
-            If Not strings.TryGetValue(UserPreferenceValue, v) Then v = ""
-            Return v
+            Return strings.Get(UserPreferenceValue)
         End Function
 
         Public Function SetUserPreferenceStringValue(UserPreferenceValue As Integer, Value As String) As Boolean
-            strings(UserPreferenceValue) = Value
-            Return True
+            Return strings.Set(UserPreferenceValue, Value)
         End Function
 
+    End Class
+
+    ''' <summary>User preferences of one kind, kept in memory by their key; one never set reads as
+    ''' the kind's default, or as the value given for that.</summary>
+    Friend Class PreferenceValues(Of TKey, T)
+        Private ReadOnly values As New Dictionary(Of TKey, T)
+        Private ReadOnly unset As T
+
+        Friend Sub New()
+        End Sub
+
+        Friend Sub New(unset As T)
+            Me.unset = unset
+        End Sub
+
+        Friend Function [Get](key As TKey) As T
+            Dim v As T
+            If Not values.TryGetValue(key, v) Then v = unset
+            Return v
+        End Function
+
+        Friend Function [Set](key As TKey, value As T) As Boolean
+            values(key) = value
+            Return True
+        End Function
     End Class
 
     ''' <summary>The options OpenDoc7 opens a document with, and its outcome.</summary>

@@ -133,7 +133,7 @@ Namespace SolidWorks.Interop.swdocumentmgr
             If DocumentType = SwDmDocumentType.swDmDocumentUnknown OrElse CadDocumentFile.TypeOfName(FullPathName) = 0 Then
                 [Error] = SwDmDocumentOpenError.swDmDocumentOpenErrorNonSW : Return Nothing
             End If
-            Dim isReadOnly = (IO.File.GetAttributes(FullPathName) And IO.FileAttributes.ReadOnly) <> 0
+            Dim isReadOnly = CadDocumentFile.IsReadOnlyOnDisk(FullPathName)
             If isReadOnly AndAlso Not AllowReadOnly Then [Error] = SwDmDocumentOpenError.swDmDocumentOpenErrorFileReadOnly : Return Nothing
             [Error] = SwDmDocumentOpenError.swDmDocumentOpenErrorNone
             Return New SwDMDocument17(CadDocumentFile.Load(FullPathName), AllowReadOnly OrElse isReadOnly)
