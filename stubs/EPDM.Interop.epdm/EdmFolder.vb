@@ -261,8 +261,7 @@ Namespace EPDM.Interop.epdm
         End Sub
 
         Public Overrides Function Equals(obj As Object) As Boolean
-            Dim o As EdmFolder = TryCast(obj, EdmFolder)
-            Return o IsNot Nothing AndAlso o._id = _id AndAlso Object.ReferenceEquals(o.Store, Store)
+            Return SameEntry(obj)
         End Function
 
         Public Overrides Function GetHashCode() As Integer

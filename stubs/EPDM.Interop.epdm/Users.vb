@@ -27,6 +27,12 @@ Namespace EPDM.Interop.epdm
             Return e
         End Function
 
+        ''' <summary>True when obj stands for the same entry of the same vault's data file.</summary>
+        Protected Function SameEntry(obj As Object) As Boolean
+            Dim o As EdmVaultObject = TryCast(obj, EdmVaultObject)
+            Return o IsNot Nothing AndAlso o.GetType() Is Me.GetType() AndAlso o._id = _id AndAlso Object.ReferenceEquals(o.Store, Store)
+        End Function
+
         Public ReadOnly Property ID As Integer Implements IEdmObject5.ID
             Get
                 Return _id

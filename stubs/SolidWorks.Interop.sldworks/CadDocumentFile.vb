@@ -281,6 +281,10 @@ Friend NotInheritable Class CadDocumentFile
         Return Root.Elements("Sheet").ToList()
     End Function
 
+    Public Function SheetNames() As String()
+        Return Sheets().Select(Function(s) CStr(s.Attribute("name"))).ToArray()
+    End Function
+
     Public Function FindSheet(name As String) As XElement
         Return Root.Elements("Sheet").FirstOrDefault(Function(e) String.Equals(CStr(e.Attribute("name")), name, StringComparison.OrdinalIgnoreCase))
     End Function

@@ -17,7 +17,7 @@ Namespace SolidWorks.Interop.sldworks
         End Function
 
         Public Function GetSheetNames() As Object
-            Return File.Sheets().Select(Function(s) CStr(s.Attribute("name"))).ToArray()
+            Return File.SheetNames()
         End Function
 
         Public Function GetCurrentSheet() As Object

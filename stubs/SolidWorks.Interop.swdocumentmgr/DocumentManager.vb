@@ -440,7 +440,7 @@ Namespace SolidWorks.Interop.swdocumentmgr
         End Function
 
         Public Function GetSheetNames() As Object
-            Return File.Sheets().Select(Function(s) CStr(s.Attribute("name"))).ToArray()
+            Return File.SheetNames()
         End Function
 
         Public Function GetSheets() As Object
