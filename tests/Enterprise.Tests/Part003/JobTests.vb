@@ -36,6 +36,18 @@ Namespace Part003
             Return service.Context.Data.Sections.Single(Function(s) s.Name = name)
         End Function
 
+        ''' <summary>The settings wizard's view on the bundle file, as it opens an existing bundle.</summary>
+        Private Shared Function OpenWizard(ByVal vault As EdmVault5, ByVal root As IEdmFolder5, ByVal fileId As Integer) As DocBundle.Mock.SettingsMock
+            Dim view As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId}
+            view.LoadPresenter()
+            Return view
+        End Function
+
+        Private Shared Sub Click(ByVal frm As Form, ByVal handler As String)
+            Dim m = frm.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            m.Invoke(frm, If(m.GetParameters().Length = 0, Nothing, {frm, EventArgs.Empty}))
+        End Sub
+
         <Fact>
         Public Sub EditorMovesNumbersAndSortsSections()
             Dim vault = Vault016.NewVault()
@@ -96,23 +108,11 @@ Namespace Part003
             Using frm As New DocBundle.AddDrawingsFrm With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId, .IsTaskMode = True, .EdmRefId = ids("Frame.sldasm"), .EdmRefParentId = docs.ID}
                 frm.Show()
                 Assert.Equal(SectionOf(service, "Drawings").Id, frm.SectionId)
-                GetType(DocBundle.AddDrawingsFrm).GetMethod("swfbApply_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm, EventArgs.Empty})
+                Click(frm, "swfbApply_Click")
                 Assert.Equal(2, frm.AddedDocuments.Count)
             End Using
             Dim added = service.Context.Data.Documents.Where(Function(d) d.SectionId = SectionOf(service, "Drawings").Id).Select(Function(d) d.EdmId)
             Assert.Equal({ids("Bracket.slddrw"), ids("Frame.slddrw")}.OrderBy(Function(i) i), added.OrderBy(Function(i) i))
-        End Sub
-
-        ''' <summary>The settings wizard's view on the bundle file, as it opens an existing bundle.</summary>
-        Private Shared Function OpenWizard(ByVal vault As EdmVault5, ByVal root As IEdmFolder5, ByVal fileId As Integer) As DocBundle.Mock.SettingsMock
-            Dim view As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID, .EdmFileId = fileId}
-            view.LoadPresenter()
-            Return view
-        End Function
-
-        Private Shared Sub Click(ByVal frm As Form, ByVal handler As String)
-            Dim m = frm.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            m.Invoke(frm, If(m.GetParameters().Length = 0, Nothing, {frm, EventArgs.Empty}))
         End Sub
 
         <Fact>
