@@ -145,6 +145,40 @@ Namespace Part004
             Assert.Equal(1, failed.GetItems.Count)
         End Sub
         <Fact>
+        Public Sub A_file_the_task_may_not_print_goes_to_the_failure_state_and_the_user_who_launched_it_is_told()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim std = Part016.Std016.Create()
+            Dim part = Part016.Vault016.AddFile(vault, "bracket.sldprt")
+            Dim workflow = std.mcPdm.FillWorkFlows(vault)(0)
+            Dim target = std.mcPdm.FillWorkFlowState(vault, workflow).Last()
+            Dim model As New myPDMStandard2013.PDMMessage.Models.MsgModel With {.Id = Guid.NewGuid(), .Name = "Failed", .Subject = "Not printed |I#name|", .Introduction = "<p>Files</p>",
+                .MsgColumns = New List(Of myPDMStandard2013.PDMMessage.Models.MsgColumn)}
+            Call New myPDMStandard2013.PDMMessage.Context.ListOfModelContext(vault) With {.SerializedItemValue = New List(Of myPDMStandard2013.PDMMessage.Models.MsgModel) From {model}}.SaveChanges()
+            Call New myPDMStandard2013.PDMMessage.Context.OptionsContext(vault) With {.SerializedItemValue = New myPDMStandard2013.PDMMessage.Models.Options With {.NotificationType = myPDMStandard2013.PDMMessage.Models.NotificationType.PDM}}.SaveChanges()
+            Dim taskOptions As New myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData)
+            With taskOptions.Configuration
+                .Task_UseWorkFlows = True
+                .Task_WorkFlowsGlobalResult = False
+                .Task_WorkFlowsStatesEchec = std.mcPdm.getInfoStateByText(vault, workflow, True, target)
+                .PDMmessage_EnableFailNotification = True
+                .PDMmessage_NotifyUserFailNotification = True
+                .PDMmessage_FailMsgModelGuid = model.Id
+            End With
+            ' The task as 017 builds it; its start stops at 013's password check and the test goes on behind it.
+            Dim task As New PrintDoc(vault, New EPDM.Interop.epdm.EdmCmd, std, "", "", New myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), taskOptions)
+            Dim config As New DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)
+            config.Configuration.blGenerateSW = False
+            GetType(PrintDoc).GetField("_getOptions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(task, config)
+            task.UserToLaunchTaskID = CType(vault, EPDM.Interop.epdm.IEdmUserMgr5).GetLoggedInUser().ID
+            ' The run's report stops at 016's password check, which the task's caller passes.
+            Assert.False(task.DoWork(New List(Of myPDMStandard2013.Talsaro.ePDMCore.Library.ePDMFile) From {part}, ""))
+            part.File.Refresh()
+            Assert.Equal(target, part.File.CurrentState.Name)
+            Dim message = XDocument.Load(Path.Combine(vault.RootFolderPath, "vault.pdm.xml")).Root.Element("messages").Elements("message").Single()
+            Assert.Equal("Not printed bracket", message.@subject)
+        End Sub
+
+        <Fact>
         Public Sub A_sheet_format_finds_its_printer_and_paper_in_the_saved_printer_settings()
             Dim p As New Print004()
             ' The per-format store as the print dialog's save buttons write it (the dialog hosts a WPF title: not loaded here).
