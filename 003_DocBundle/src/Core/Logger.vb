@@ -41,12 +41,11 @@ Public MustInherit Class Logger
         End If
 
         If TypeOf ex Is Runtime.InteropServices.COMException Then
-            If owner Is Nothing Then
+            If owner Is Nothing AndAlso Not _IsTaskMode Then
                 MessageBox.Show(_EdmVault.GetErrorMessage(ex.HResult), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
-                ' Invoke runs the dialog on the owner's UI thread, so Log can be called from
-                ' worker threads.
-                owner.Invoke(Sub() MessageBox.Show(owner, _EdmVault.GetErrorMessage(ex.HResult), "DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Error))
+                ' Shown on the owner's UI thread, so Log can be called from worker threads; in task mode, logged.
+                ShowOrLogMsg(owner, _EdmVault.GetErrorMessage(ex.HResult), {"DocBundle", MessageBoxButtons.OK, MessageBoxIcon.Error})
             End If
             Return
         End If

@@ -306,5 +306,42 @@ Namespace Part003
             Assert.Equal({"Bracket.slddrw", "Frame.slddrw"}, namesIn("Drawings"))
         End Sub
 
+        <Fact>
+        Public Sub TheSectionDialogKeepsTheSectionsOwnFileNameWhichTheBundleUses()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf")
+            Dim service = Editor(vault, root, fileId)
+            service.AddSection("Plans", 0)
+            service.AddFiles({Path.Combine(docs.LocalPath, "A.pdf")}, SectionOf(service, "Plans").Id)
+            ' The dialog as the editor opens it on the selected section. Its name-pattern fields list their variables through
+            ' 016's control, which builds its own Standard (its password check stays in force): a fixed name is typed here.
+            Using frm As New DocBundle.Forms.SectionSettingsFrm With {.EdmVault = vault, .EdmFileId = fileId, .EdmFolderId = root.ID, .SectionId = SectionOf(service, "Plans").Id, .SectionName = "Plans"}
+                Assert.NotEqual(IntPtr.Zero, frm.Handle)
+                Click(frm, "LoadPresenter")
+                frm.FileName = "Sheet"
+                frm.ExportFormat = FileExtension.PDF
+                Click(frm, "swfbApply_Click")
+                Assert.True(frm.Id > 0)
+            End Using
+            Dim doc = service.Context.Data.Documents.Single()
+            Assert.Equal("Sheet", doc.GetName(service.Context))
+        End Sub
+
+        <Fact>
+        Public Sub InTaskModeErrorsAreLoggedWithNoWindow()
+            Dim vault = Vault016.NewVault()
+            Dim std = Std016.Create()
+            std.CreateLogFile("DocBundle", Std016.NewFolder(), 5)
+            ' As 017's task catches them: a coded error, then a vault error.
+            Dim logger As DocBundle.Core.Logger = DocBundle.Forms.FormLogger.Instance(True, std, vault)
+            logger.Log(Nothing, New DocBundleException(DocBundleErrorCode.SECTION_NAME_EXIST))
+            logger.Log(Nothing, New Runtime.InteropServices.COMException("", &H80040011))
+            Dim log = std.GetLogString()
+            Assert.Contains(std.mcmyCAD.Traduction2("DocBundle.msg023"), log)
+            Assert.Contains(vault.GetErrorMessage(&H80040011), log)
+        End Sub
+
     End Class
 End Namespace
