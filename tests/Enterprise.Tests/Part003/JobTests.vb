@@ -343,5 +343,25 @@ Namespace Part003
             Assert.Contains(vault.GetErrorMessage(&H80040011), log)
         End Sub
 
+        <Fact>
+        Public Sub TheEditorsRefreshShowsTheBundleAgainAndGoToOpensADocumentsFolder()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf")
+            Dim view As DocBundle.Mock.MainMock = Nothing
+            Dim service = Editor(vault, root, fileId, view)
+            service.AddSection("Plans", 0)
+            service.AddFiles({Path.Combine(docs.LocalPath, "A.pdf")}, SectionOf(service, "Plans").Id)
+            ' The bundle changed behind the view; the refresh button raises Displayed, as the editor's refresh thread does.
+            service.GetBundle().Numbering = True
+            Dim raise = Sub(name As String, arg As Object) CType(GetType(DocBundle.Mock.MainMock).GetField(name & "Event", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(view), [Delegate]).DynamicInvoke(arg)
+            raise("Displayed", True)
+            Assert.True(view.Numbering)
+            Assert.Same(service.GetBundle(), view.Bundle(service.Context))
+            ' The document's menu item opens its vault folder.
+            raise("GoToCmd", service.Context.Data.Documents.Single().EdmId)
+        End Sub
+
     End Class
 End Namespace
