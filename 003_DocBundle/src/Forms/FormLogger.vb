@@ -244,14 +244,10 @@ Public Class FormLogger
     Public Overrides Sub ShowOrLogMsg(ByVal owner As Form, ByVal message As String, Optional args As Object = Nothing, Optional ByVal showLogFile As Boolean = False)
         If Not _IsTaskMode Then
             Dim r As DialogResult
-            If args Is Nothing Then
-                ' Invoke runs the dialog on the owner's UI thread, so callers on worker threads
-                ' can use it. In dialog mode the owner must not be Nothing and must have a window
-                ' handle.
-                r = CType(owner.Invoke(Function() MessageBox.Show(owner, message)), DialogResult)
-            Else
-                r = CType(owner.Invoke(Function() MessageBox.Show(owner, message, CType(args(0), String), CType(args(1), MessageBoxButtons), CType(args(2), MessageBoxIcon))), DialogResult)
-            End If
+            Dim show As Func(Of DialogResult) = Function() If(args Is Nothing, MessageBox.Show(owner, message), MessageBox.Show(owner, message, CType(args(0), String), CType(args(1), MessageBoxButtons), CType(args(2), MessageBoxIcon)))
+            ' Invoke runs the dialog on the owner's UI thread, so callers on worker threads can use
+            ' it; without an owner (017's menu handler), the dialog stands alone.
+            r = If(owner Is Nothing, show(), CType(owner.Invoke(show), DialogResult))
 
             ' Only a YesNo dialog can return Yes, so in practice only CANNOT_CONVERT_DOCUMENT
             ' offers to open the log.
