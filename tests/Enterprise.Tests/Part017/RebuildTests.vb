@@ -37,15 +37,14 @@ Namespace Part017
             Dim asm = Cad("frame.sldasm", "<Reference path=""bracket.sldprt"" configuration=""Default""/>")
             Dim r = Rebuild()
             ' The tree of the dialog the command shows (behind ShowDialog, which is not reached here).
-            Dim dialog As New swffAddFileToRebuild()
-            Dim tree As TreeView = dialog.swftvListDoc
-
-            GetType(ClPDMrebuild).GetMethod("AddFileInTreeNode", Flags).Invoke(r, {part, tree, "Admin"})
             Dim queued As New List(Of TaskConfigData.EPMRebuildFileList)
-            For Each child As TreeNode In tree.Nodes(0).Nodes
-                GetType(ClPDMrebuild).GetMethod("GetFileChecked", Flags).Invoke(r, {child, queued})
-            Next
-
+            Using dialog As New swffAddFileToRebuild()
+                Dim tree As TreeView = dialog.swftvListDoc
+                GetType(ClPDMrebuild).GetMethod("AddFileInTreeNode", Flags).Invoke(r, {part, tree, "Admin"})
+                For Each child As TreeNode In tree.Nodes(0).Nodes
+                    GetType(ClPDMrebuild).GetMethod("GetFileChecked", Flags).Invoke(r, {child, queued})
+                Next
+            End Using
             Assert.Equal("frame.sldasm", Assert.Single(queued).name)
             Assert.Equal(asm.File.ID, queued(0).EpdmFileID)
             ' Queued once, however often it is added.
