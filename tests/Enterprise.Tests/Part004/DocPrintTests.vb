@@ -149,21 +149,8 @@ Namespace Part004
             Dim vault = Part016.Vault016.NewVault()
             Dim std = Part016.Std016.Create()
             Dim part = Part016.Vault016.AddFile(vault, "bracket.sldprt")
-            Dim workflow = std.mcPdm.FillWorkFlows(vault)(0)
-            Dim target = std.mcPdm.FillWorkFlowState(vault, workflow).Last()
-            Dim model As New myPDMStandard2013.PDMMessage.Models.MsgModel With {.Id = Guid.NewGuid(), .Name = "Failed", .Subject = "Not printed |I#name|", .Introduction = "<p>Files</p>",
-                .MsgColumns = New List(Of myPDMStandard2013.PDMMessage.Models.MsgColumn)}
-            Call New myPDMStandard2013.PDMMessage.Context.ListOfModelContext(vault) With {.SerializedItemValue = New List(Of myPDMStandard2013.PDMMessage.Models.MsgModel) From {model}}.SaveChanges()
-            Call New myPDMStandard2013.PDMMessage.Context.OptionsContext(vault) With {.SerializedItemValue = New myPDMStandard2013.PDMMessage.Models.Options With {.NotificationType = myPDMStandard2013.PDMMessage.Models.NotificationType.PDM}}.SaveChanges()
-            Dim taskOptions As New myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData)
-            With taskOptions.Configuration
-                .Task_UseWorkFlows = True
-                .Task_WorkFlowsGlobalResult = False
-                .Task_WorkFlowsStatesEchec = std.mcPdm.getInfoStateByText(vault, workflow, True, target)
-                .PDMmessage_EnableFailNotification = True
-                .PDMmessage_NotifyUserFailNotification = True
-                .PDMmessage_FailMsgModelGuid = model.Id
-            End With
+            Dim target As String = Nothing
+            Dim taskOptions = Part016.Task016.FailureNotice(vault, std, "Not printed |I#name|", target)
             ' The task as 017 builds it; its start stops at 013's password check and the test goes on behind it.
             Dim task As New PrintDoc(vault, New EPDM.Interop.epdm.EdmCmd, std, "", "", New myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), taskOptions)
             Dim config As New DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)

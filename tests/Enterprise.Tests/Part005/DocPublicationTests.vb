@@ -173,21 +173,8 @@ Namespace Part005
             ' The output folder can't be made: a file holds its name.
             Dim blocked = "pub005-" & Guid.NewGuid().ToString("N")
             IO.File.WriteAllText(blocked, "")
-            Dim workflow = std.mcPdm.FillWorkFlows(vault)(0)
-            Dim target = std.mcPdm.FillWorkFlowState(vault, workflow).Last()
-            Dim model As New myPDMStandard2013.PDMMessage.Models.MsgModel With {.Id = Guid.NewGuid(), .Name = "Failed", .Subject = "Not published |I#name|", .Introduction = "<p>Files</p>",
-                .MsgColumns = New List(Of myPDMStandard2013.PDMMessage.Models.MsgColumn)}
-            Call New myPDMStandard2013.PDMMessage.Context.ListOfModelContext(vault) With {.SerializedItemValue = New List(Of myPDMStandard2013.PDMMessage.Models.MsgModel) From {model}}.SaveChanges()
-            Call New myPDMStandard2013.PDMMessage.Context.OptionsContext(vault) With {.SerializedItemValue = New myPDMStandard2013.PDMMessage.Models.Options With {.NotificationType = myPDMStandard2013.PDMMessage.Models.NotificationType.PDM}}.SaveChanges()
-            Dim general As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
-            With general.Configuration
-                .Task_UseWorkFlows = True
-                .Task_WorkFlowsGlobalResult = False
-                .Task_WorkFlowsStatesEchec = std.mcPdm.getInfoStateByText(vault, workflow, True, target)
-                .PDMmessage_EnableFailNotification = True
-                .PDMmessage_NotifyUserFailNotification = True
-                .PDMmessage_FailMsgModelGuid = model.Id
-            End With
+            Dim target As String = Nothing
+            Dim general = Part016.Task016.FailureNotice(vault, std, "Not published |I#name|", target)
             Dim engine = Pub005.NewEngine(vault, Pub005.Options(Sub(c)
                                                                    c.blGenerateSW = True
                                                                    c.PDFDirectory = blocked & "\PDF"
