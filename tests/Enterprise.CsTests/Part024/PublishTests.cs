@@ -1,12 +1,10 @@
 using System;
 using System.IO;
 using System.Linq;
-using System.Runtime.Serialization;
 using System.Security.Cryptography.X509Certificates;
 using System.Xml.Linq;
 using CardActions;
 using EPDM.Interop.epdm;
-using myPDMStandard2013;
 using Publish;
 using Xunit;
 
@@ -40,21 +38,6 @@ namespace Enterprise.CsTests.Part024
             Directory.Delete(root, true);
         }
 
-        /// <summary>Standard as its constructor builds it, behind its password check.</summary>
-        private static Standard MakeStandard()
-        {
-            var standard = (Standard)FormatterServices.GetUninitializedObject(typeof(Standard));
-            standard.mcRegister = new clRegister();
-            standard.mcStrings = new clStrings();
-            standard.mcMath = new clMath();
-            standard.mcStandard = new clStandard(standard.mcRegister);
-            standard.mcIO = new clIO(standard.mcRegister);
-            standard.mcPdm = new clPDM(standard);
-            string version = Standard.VERSION;
-            standard.mcmyCAD = new clmyCAD(standard.mcRegister, standard.mcStrings, standard.mcStandard, standard.mcIO, standard.mcMath, standard.mcPdm, ref version, 0);
-            return standard;
-        }
-
         [Fact]
         public void PublishesTheCardsFileToTheSiteFolder()
         {
@@ -83,7 +66,7 @@ namespace Enterprise.CsTests.Part024
             var data = new[] { new EdmCmdData { mlObjectID1 = fileId, mlObjectID2 = folder.ID } };
             object extra = null;
             var runData = new RunData();
-            bool done = new CardActionsCommandPublish().Run(action, MakeStandard(), ref cmd, ref data, ref extra, ref runData);
+            bool done = new CardActionsCommandPublish().Run(action, Part019.OutsourcingTests.MakeStandard(), ref cmd, ref data, ref extra, ref runData);
 
             Assert.True(done, action.Error);
             Assert.Equal(ActionStatus.Complete, action.ActionStatus);
@@ -114,7 +97,7 @@ namespace Enterprise.CsTests.Part024
             var data = new[] { new EdmCmdData { mlObjectID1 = fileId, mlObjectID2 = folder.ID } };
             object extra = null;
             var runData = new RunData();
-            Assert.False(new CardActionsCommandPublish().Run(action, MakeStandard(), ref cmd, ref data, ref extra, ref runData));
+            Assert.False(new CardActionsCommandPublish().Run(action, Part019.OutsourcingTests.MakeStandard(), ref cmd, ref data, ref extra, ref runData));
             Assert.Equal(ActionStatus.Failed, action.ActionStatus);
             Assert.Empty(Directory.GetFileSystemEntries(Path.Combine(root, "sites", "docs", "Documents")));
         }
