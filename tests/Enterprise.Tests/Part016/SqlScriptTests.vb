@@ -26,6 +26,24 @@ Namespace Part016
             Next
         End Sub
 
+        ''' <summary>
+        ''' A query names a special column by its translated text, read from the file the add-in
+        ''' loads and hands to its reports: each text picks its own column.
+        ''' </summary>
+        <Fact>
+        Public Sub EachSpecialColumnNamedInTheAddInsTranslationsPicksItsOwnValue()
+            Dim s = Std016.Create()
+            Dim nls = Path.Combine(Std016.NewFolder(), "NLSmyPDMtools.xml")
+            Using r = GetType(TorteLin.myPDMtools.Generate).Assembly.GetManifestResourceStream("TorteLin.NLSmyPDMtools.xml"), w = File.Create(nls)
+                r.CopyTo(w)
+            End Using
+            s.mcmyCAD.LoadXmlFromPath(nls)
+            For i = 0 To 6
+                Dim name = s.mcmyCAD.Traduction2("PDMSearch.msg0" & (30 + i))
+                Assert.StartsWith(",dbo.AX_GetspecialValue(" & (3 + i) & " ,", Service.GetspecialValue(name, s, True))
+            Next
+        End Sub
+
     End Class
 
 End Namespace
