@@ -76,7 +76,7 @@ Public Class ePDMFile
     End Sub
     ''' <param name="vRemoveLocalCopy">If true ,delete both server file and local file. If false ,move    file to deleted file folder  in server,keep local file as before.If local copy is computed deleted file ,it is not deleted. </param>
     Public Sub Delete(ByVal vRemoveLocalCopy As Boolean)
-        _riedmParentFolder.DeleteFile(_riedmFile.ID, 0, vRemoveLocalCopy)
+        _riedmParentFolder.DeleteFile(0, _riedmFile.ID, vRemoveLocalCopy)
     End Sub
     ''' <summary>
     ''' The file will be moved across folders

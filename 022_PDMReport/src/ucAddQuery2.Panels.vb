@@ -1,7 +1,8 @@
 Partial Public Class ucAddQuery2
 
-    ''' <summary>Shows the settings panel of the query type chosen, the one AddQueryInList shows for it.</summary>
+    ''' <summary>Enables Add once a query type is chosen and shows its settings panel, the one AddQueryInList shows for it.</summary>
     Private Sub swfcbQueries_SelectedIndexChanged(sender As Object, e As EventArgs) Handles swfcbQueries.SelectedIndexChanged
+        If swfcbQueries.SelectedIndex <> -1 Then swfbAdd.Enabled = True
         Dim oPanel As Control
         Select Case swfcbQueries.SelectedIndex
             Case 2 : oPanel = PDMReport_swfpAllOperationsUser

@@ -56,11 +56,11 @@ Namespace CopyFile
                 newName = Text.RegularExpressions.Regex.Replace(Me.NewName, "[|]{1}([^|]*)[|]{1}", AddressOf edmFieldSource.matchEvaluatorFunction)
 
                 newPath = System.IO.Path.GetFullPath(newPath)
-                ' The path keeps "\" and ":" because they separate folders and the drive, while
+                ' The path keeps "\", "/" and ":" because they separate folders and the drive, while
                 ' the name below also treats them as forbidden.
-                If newPath <> myPDMStandard.mcIO.RemoveProhibitedCharacters(newPath, Path_SpecialChar, "/*?""<>|") Then
+                If newPath <> myPDMStandard.mcIO.RemoveProhibitedCharacters(newPath, Path_SpecialChar, "*?""<>|") Then
                     myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg053") & newPath, False)
-                    newPath = myPDMStandard.mcIO.RemoveProhibitedCharacters(newPath, Path_SpecialChar, "/*?""<>|")
+                    newPath = myPDMStandard.mcIO.RemoveProhibitedCharacters(newPath, Path_SpecialChar, "*?""<>|")
                 End If
 
                 'Supression des caractères inccorect dans le nom de la pièce/assemblage
@@ -72,7 +72,7 @@ Namespace CopyFile
                 ' Keeps only non-blank folder levels, so "C:\out\ \parts" becomes "C:\out\parts";
                 ' a kept level is not trimmed.
                 Dim newPathSimple As String = ""
-                Dim lPathSplit = newPath.Split("\"c)
+                Dim lPathSplit = newPath.Split("\"c, "/"c)
                 For Each lPath In lPathSplit
                     If lPath.Trim <> "" Then
                         If newPathSimple = "" Then
@@ -82,11 +82,13 @@ Namespace CopyFile
                         End If
                     End If
                 Next
-                ' Splitting on "\" drops the leading empty parts of a network path, so the "\\"
-                ' prefix is restored here; without it "\\srv\share" would become the relative
+                ' Splitting drops the leading empty parts of a network or rooted path, so the "\\"
+                ' or "/" prefix is restored here; without it "\\srv\share" would become the relative
                 ' "srv\share".
                 If newPath.StartsWith("\\") Then
                     newPath = "\\" & newPathSimple
+                ElseIf newPath.StartsWith("/") Then
+                    newPath = "/" & newPathSimple
                 Else
                     newPath = newPathSimple
                 End If

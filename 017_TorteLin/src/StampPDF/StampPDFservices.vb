@@ -312,12 +312,12 @@ Namespace StampPDF
 
 
                 Path_Directory = Path.GetFullPath(Path_Directory)
-                ' Backslash and colon are kept in the directory because they separate the drive
+                ' Separators and colon are kept in the directory because they separate the drive
                 ' and folders. The file name below also loses them. Each removed character becomes
                 ' "-".
-                If Path_Directory <> myPDMStandard.mcIO.RemoveProhibitedCharacters(Path_Directory, "-"c, "/*?""""<>|") Then
+                If Path_Directory <> myPDMStandard.mcIO.RemoveProhibitedCharacters(Path_Directory, "-"c, "*?""""<>|") Then
                     myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg053") & Path_Directory)
-                    Path_Directory = myPDMStandard.mcIO.RemoveProhibitedCharacters(Path_Directory, "-"c, "/*?""""<>|")
+                    Path_Directory = myPDMStandard.mcIO.RemoveProhibitedCharacters(Path_Directory, "-"c, "*?""""<>|")
                 End If
 
                 If Path_FileName <> myPDMStandard.mcIO.RemoveProhibitedCharacters(Path_FileName, "-"c, "\/:*?""""<>|") Then
@@ -327,7 +327,7 @@ Namespace StampPDF
 
                 ' Drops empty and blank segments, e.g. "C:\Vault\\PDF\" -> "C:\Vault\PDF".
                 Dim Path_Sec As String = ""
-                For Each sec As String In Path_Directory.Split("\"c)
+                For Each sec As String In Path_Directory.Split("\"c, "/"c)
                     If sec.Trim <> "" Then
                         If Path_Sec = "" Then
                             Path_Sec = sec
@@ -336,10 +336,12 @@ Namespace StampPDF
                         End If
                     End If
                 Next
-                ' Splitting a UNC path yields empty leading segments that the loop drops. The "\\"
-                ' prefix is added back, e.g. "\\srv\share" -> "srv\share" -> "\\srv\share".
+                ' Splitting a UNC or rooted path yields empty leading segments that the loop drops.
+                ' The "\\" or "/" prefix is added back, e.g. "\\srv\share" -> "srv\share" -> "\\srv\share".
                 If Path_Directory.StartsWith("\\") Then
                     Path_Directory = "\\" & Path_Sec
+                ElseIf Path_Directory.StartsWith("/") Then
+                    Path_Directory = "/" & Path_Sec
                 Else
                     Path_Directory = Path_Sec
                 End If

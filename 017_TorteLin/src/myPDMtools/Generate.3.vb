@@ -438,7 +438,8 @@ Partial Public Class Generate
             ' The task name is splitParams(2), so the comment must have at least three segments.
             Dim splitParams() As String = poCmd.mbsComment.Split(".")
             'myPDMtools.StartTask.<pdmtaskname>
-            Dim poFile As IEdmFile5 = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_File, ppoData(0).mlObjectID1)
+            Dim poFile As IEdmFile5 = Nothing
+            If ppoData(0).mlObjectID1 <> 0 Then poFile = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_File, ppoData(0).mlObjectID1)
             Dim poFolder As IEdmFolder5 = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_Folder, ppoData(0).mlObjectID2)
 
             Dim oUserManager As IEdmUserMgr5 = _riedmGlobalVault

@@ -28,6 +28,17 @@ Namespace Part015
             Assert.Equal(2, file1.edmFile.CurrentVersion)
         End Sub
 
+        <Fact>
+        Public Sub AVaultFileIsDeleted()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim f = Part016.Vault016.AddFile(vault, "bolt.txt")
+            Dim localPath = f.File.GetLocalPath(f.ParentFolder.ID)
+            Dim file1 As New telnoLia.ePDMFile(localPath, vault)
+            file1.Delete(True)
+            Assert.Null(vault.GetFileFromPath(localPath))
+            Assert.False(File.Exists(localPath))
+        End Sub
+
     End Class
 
 End Namespace

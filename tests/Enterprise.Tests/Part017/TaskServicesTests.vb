@@ -78,6 +78,54 @@ Namespace Part017
             Assert.StartsWith("Part bracket", CStr(value))
         End Sub
 
+        ''' <summary>A card's CopyFile action on the card's file, to the folder given.</summary>
+        Private Shared Function CopyCardFile(ByVal vault As EdmVault5, ByVal folder As String) As Boolean
+            Dim part = Part016.Vault016.AddFile(vault, "A100.txt")
+            Dim options As New TorteLin.CopyFile.CopyFileConfigurationManagement(Of TorteLin.CopyFile.CopyFileConfigData)
+            options.Configuration.NewPath = folder
+            Dim setting As String = ""
+            options.SaveConfigurationToConfigString(setting)
+            Dim cmd As New EdmCmd With {.mpoVault = vault}
+            Dim data = {New EdmCmdData With {.mlObjectID1 = part.File.ID, .mlObjectID2 = part.ParentFolder.ID}}
+            Return New TorteLin.CardActionsCommandCopyFile().Run(New CardActions.CardAction With {.SerializedActionSetting = setting}, Part016.Std016.Create(), cmd, data, Nothing, Nothing)
+        End Function
+
+        <Fact>
+        Public Sub CopyFileCopiesTheCardsFileToADiskFolder()
+            Dim target = Path.Combine(Part016.Std016.NewFolder(), "Copies")
+            Assert.True(CopyCardFile(Part016.Vault016.NewVault(), target))
+            Assert.Equal("A100.txt", File.ReadAllText(Path.Combine(target, "A100.txt")))
+        End Sub
+
+        <Fact>
+        Public Sub CopyFileCopiesTheCardsFileIntoAVaultFolder()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim copies = vault.RootFolder.AddFolder(0, "Copies")
+            Assert.True(CopyCardFile(vault, copies.LocalPath))
+            Assert.NotNull(vault.GetFileFromPath(Path.Combine(copies.LocalPath, "A100.txt")))
+        End Sub
+
+        <Fact>
+        Public Sub StampPdfActionFindsAndStampsTheCardsPdf()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim part = Part016.Vault016.AddFile(vault, "A100.txt")
+            Dim pdfFolder = vault.RootFolder.AddFolder(0, "PDF")
+            Dim stampedPdf As IEdmFile5 = vault.GetObject(EdmObjectType.EdmObject_File, pdfFolder.AddFile(0, Pdf(Part016.Std016.NewFolder(), "A100.PDF")))
+            stampedPdf.UnlockFile(0, "added")
+            Dim options As New TorteLin.StampPDF.StampPDFConfigurationManagement(Of TorteLin.StampPDF.StampPDFConfigData)
+            options.Configuration.Text = "APPROVED"
+            Dim setting As String = ""
+            options.SaveConfigurationToConfigString(setting)
+            Dim cmd As New EdmCmd With {.mpoVault = vault}
+            Dim data = {New EdmCmdData With {.mlObjectID1 = part.File.ID, .mlObjectID2 = part.ParentFolder.ID}}
+
+            Assert.True(New TorteLin.CardActionsCommandStampPDF().Run(New CardActions.CardAction With {.SerializedActionSetting = setting}, Part016.Std016.Create(), cmd, data, Nothing, Nothing))
+
+            Dim stamped As New PdfLoadedDocument(stampedPdf.GetLocalPath(pdfFolder.ID))
+            Assert.Contains("APPROVED", stamped.Pages(0).ExtractText())
+            stamped.Close(True)
+        End Sub
+
     End Class
 
 End Namespace
