@@ -3,7 +3,7 @@
 ' prints the commands and hooks the add-in registered, runs one of them through OnCmd on the
 ' files named, and prints what that changed in the vault's data file.
 '
-'   PdmHost.exe <vaultFolder> [list | menu <id> | hook <PostAdd|PreState|PostUnlock> | task <name>] [files...]
+'   PdmHost.exe <vaultFolder> [list | menu <id> | hook <PostAdd|PreAdd|PreState|PostUnlock> | hook CardButton "<button command>" | task <name>] [files...]
 Module Program
 
     Private Const AddInAssembly As String = "TorteLin.dll"
@@ -11,7 +11,7 @@ Module Program
 
     Function Main(args As String()) As Integer
         If args.Length < 1 Then
-            Console.Error.WriteLine("usage: PdmHost.exe <vaultFolder> [list | menu <id> | hook <PostAdd|PreState|PostUnlock> | task <name>] [files...]")
+            Console.Error.WriteLine("usage: PdmHost.exe <vaultFolder> [list | menu <id> | hook <PostAdd|PreAdd|PreState|PostUnlock> | hook CardButton ""<button command>"" | task <name>] [files...]")
             Return 1
         End If
         Dim root As String = Path.GetFullPath(args(0).Replace("\"c, Path.DirectorySeparatorChar))
@@ -25,6 +25,14 @@ Module Program
             End If
             argument = args(2)
             first = 3
+            ' A card button's command (its comment) follows the hook's name.
+            If verb = "hook" AndAlso argument.ToLowerInvariant() = "cardbutton" Then
+                If args.Length < 4 Then
+                    Console.Error.WriteLine("'hook CardButton' needs the button's command.")
+                    Return 1
+                End If
+                first = 4
+            End If
         ElseIf verb <> "list" Then
             Console.Error.WriteLine("unknown command '" & args(1) & "'")
             Return 1
@@ -74,16 +82,23 @@ Module Program
                 Dim type As EdmCmdType
                 Select Case argument.ToLowerInvariant()
                     Case "postadd" : type = EdmCmdType.EdmCmd_PostAdd
+                    Case "preadd" : type = EdmCmdType.EdmCmd_PreAdd
+                    Case "cardbutton" : type = EdmCmdType.EdmCmd_CardButton
                     Case "prestate" : type = EdmCmdType.EdmCmd_PreState
                     Case "postunlock" : type = EdmCmdType.EdmCmd_PostUnlock
                     Case Else
-                        Console.Error.WriteLine("unknown hook '" & argument & "' (PostAdd, PreState or PostUnlock)")
+                        Console.Error.WriteLine("unknown hook '" & argument & "' (PostAdd, PreAdd, PreState, PostUnlock or CardButton)")
                         Return 1
                 End Select
-                If Not cmdMgr.Hooks.Contains(type) Then Console.WriteLine("The add-in did not hook " & type.ToString() & "; it is sent all the same.")
+                If type <> EdmCmdType.EdmCmd_CardButton AndAlso Not cmdMgr.Hooks.Contains(type) Then Console.WriteLine("The add-in did not hook " & type.ToString() & "; it is sent all the same.")
                 cmd.meCmdType = type
                 data = HookData(vault, type, files)
                 If data Is Nothing Then Return 1
+                ' A card button: the button's command in the comment, the card's variables in the command and in each item.
+                If type = EdmCmdType.EdmCmd_CardButton Then
+                    cmd.mbsComment = args(3)
+                    If data.Length > 0 Then cmd.mpoExtra = data(0).mpoExtra
+                End If
             Case Else
                 cmd.meCmdType = EdmCmdType.EdmCmd_TaskRun
                 Dim instance As New EdmTaskInstance(vault, argument)
@@ -100,6 +115,15 @@ Module Program
         Console.WriteLine("OnCmd " & cmd.meCmdType.ToString() & If(cmd.mlCmdID <> 0, " " & cmd.mlCmdID, "") & " on " & data.Length & " item(s)")
         addIn.OnCmd(cmd, data)
         Console.WriteLine("Cancel: " & (cmd.mbCancel <> 0) & ", refresh flags: " & cmd.mlEdmRefreshFlags)
+
+        ' The card writes the variables the button set once OnCmd returns.
+        If cmd.meCmdType = EdmCmdType.EdmCmd_CardButton Then
+            Dim cards As New List(Of Object) From {cmd.mpoExtra}
+            cards.AddRange(data.Select(Function(d) d.mpoExtra))
+            For Each card As IEdmEnumeratorVariable5 In cards.OfType(Of IEdmEnumeratorVariable5)().Distinct()
+                card.Flush()
+            Next
+        End If
 
         ' What the host does once the add-in let a pre-hook through.
         If cmd.meCmdType = EdmCmdType.EdmCmd_PreState AndAlso cmd.mbCancel = 0 Then
@@ -170,7 +194,7 @@ Module Program
             Dim parent As IEdmFolder5 = Nothing
             Dim f As IEdmFile5 = vault.GetFileFromPath(full, parent)
             Select Case type
-                Case EdmCmdType.EdmCmd_PostAdd
+                Case EdmCmdType.EdmCmd_PostAdd, EdmCmdType.EdmCmd_PreAdd
                     ' A file from outside the vault is added to its root first (checked out, as added files are).
                     If f Is Nothing Then
                         parent = vault.RootFolder
@@ -188,6 +212,10 @@ Module Program
                     If t Is Nothing Then Console.Error.WriteLine(f.Name & " has no transition from its state.") : Return Nothing
                     list.Add(New EdmCmdData With {.mlObjectID1 = f.ID, .mlObjectID2 = parent.ID, .mlObjectID3 = CInt(t.Attribute("id")), .mlObjectID4 = vault.GetLoggedInUser().ID,
                                                   .mlLongData1 = stateId, .mlLongData2 = CInt(t.Attribute("to")), .mbsStrData1 = f.GetLocalPath(parent.ID), .mbsStrData2 = CStr(t.Attribute("name"))})
+                Case EdmCmdType.EdmCmd_CardButton
+                    ' The card of a file of the vault, shown in its file configuration ("@").
+                    If f Is Nothing Then Console.Error.WriteLine(full & " is not a file of the vault.") : Return Nothing
+                    list.Add(New EdmCmdData With {.mlObjectID1 = f.ID, .mlObjectID2 = parent.ID, .mbsStrData1 = "", .mpoExtra = f.GetEnumeratorVariable()})
                 Case Else
                     ' PostUnlock follows a check-in: the file is checked in (out first when it is not).
                     If f Is Nothing Then Console.Error.WriteLine(full & " is not a file of the vault.") : Return Nothing

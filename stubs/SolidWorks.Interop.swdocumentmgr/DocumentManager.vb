@@ -81,36 +81,36 @@ Namespace SolidWorks.Interop.swdocumentmgr
         swSumInfoSaveDate2
     End Enum
 
-    ''' <summary>File versions in order; the first is numbered 44 as the callers read it.</summary>
+    ''' <summary>File versions, each by the document manager's value for it, as the callers read them.</summary>
     Public Enum SwDmDocumentVersion_e
         SwDmDocumentVersionSolidWorks_95 = 44
-        SwDmDocumentVersionSolidWorks_96
-        SwDmDocumentVersionSolidWorks_97
-        SwDmDocumentVersionSolidWorks_97Plus
-        SwDmDocumentVersionSolidWorks_98
-        SwDmDocumentVersionSolidWorks_98Plus
-        SwDmDocumentVersionSolidWorks_99
-        SwDmDocumentVersionSolidWorks_2000
-        SwDmDocumentVersionSolidWorks_2001
-        SwDmDocumentVersionSolidWorks_2001Plus
-        SwDmDocumentVersionSolidWorks_2003
-        SwDmDocumentVersionSolidWorks_2004
-        SwDmDocumentVersionSolidWorks_2005
-        SwDmDocumentVersionSolidWorks_2006
-        SwDmDocumentVersionSolidWorks_2007
-        SwDmDocumentVersionSolidWorks_2008
-        SwDmDocumentVersionSolidWorks_2009
-        SwDmDocumentVersionSolidWorks_2010
-        SwDmDocumentVersionSolidWorks_2011
-        SwDmDocumentVersionSolidWorks_2012
-        SwDmDocumentVersionSolidWorks_2013Beta
-        SwDmDocumentVersionSolidWorks_2013
-        SwDmDocumentVersionSolidWorks_2014Beta
-        SwDmDocumentVersionSolidWorks_2014
-        SwDmDocumentVersionSolidWorks_2015Beta
-        SwDmDocumentVersionSolidWorks_2015
-        SwDmDocumentVersionSolidWorks_2016Beta
-        SwDmDocumentVersionSolidWorks_2016
+        SwDmDocumentVersionSolidWorks_96 = 243
+        SwDmDocumentVersionSolidWorks_97 = 483
+        SwDmDocumentVersionSolidWorks_97Plus = 629
+        SwDmDocumentVersionSolidWorks_98 = 822
+        SwDmDocumentVersionSolidWorks_98Plus = 1008
+        SwDmDocumentVersionSolidWorks_99 = 1137
+        SwDmDocumentVersionSolidWorks_2000 = 1500
+        SwDmDocumentVersionSolidWorks_2001 = 1750
+        SwDmDocumentVersionSolidWorks_2001Plus = 1950
+        SwDmDocumentVersionSolidWorks_2003 = 2200
+        SwDmDocumentVersionSolidWorks_2004 = 2500
+        SwDmDocumentVersionSolidWorks_2005 = 2800
+        SwDmDocumentVersionSolidWorks_2006 = 3100
+        SwDmDocumentVersionSolidWorks_2007 = 3400
+        SwDmDocumentVersionSolidWorks_2008 = 3800
+        SwDmDocumentVersionSolidWorks_2009 = 4100
+        SwDmDocumentVersionSolidWorks_2010 = 4365
+        SwDmDocumentVersionSolidWorks_2011 = 4700
+        SwDmDocumentVersionSolidWorks_2012 = 5000
+        SwDmDocumentVersionSolidWorks_2013Beta = 5800
+        SwDmDocumentVersionSolidWorks_2013 = 6000
+        SwDmDocumentVersionSolidWorks_2014Beta = 6800
+        SwDmDocumentVersionSolidWorks_2014 = 7000
+        SwDmDocumentVersionSolidWorks_2015Beta = 7800
+        SwDmDocumentVersionSolidWorks_2015 = 8000
+        SwDmDocumentVersionSolidWorks_2016Beta = 8800
+        SwDmDocumentVersionSolidWorks_2016 = 9000
     End Enum
 
     ''' <summary>Hands out the document manager for the caller's licence key.</summary>
