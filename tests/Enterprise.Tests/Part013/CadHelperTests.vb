@@ -200,5 +200,11 @@ Namespace Part013
             Assert.Null(dm.mcDocument.GetDocument(Path.Combine(Cad013.Dir(), "missing.sldprt"), True, openError))
             Assert.Equal(SolidWorks.Interop.swdocumentmgr.SwDmDocumentOpenError.swDmDocumentOpenErrorFileNotFound, openError)
         End Sub
+
+        <Fact>
+        Public Sub A_document_saved_by_the_2015_program_reads_its_version_name()
+            Dim dm As New SWDocumentManager("key", Nothing, "")
+            Assert.Equal("SolidWorks 2015", dm.mcDocument.GetFileVersionNameByPathName(Cad013.Part()))
+        End Sub
     End Class
 End Namespace
