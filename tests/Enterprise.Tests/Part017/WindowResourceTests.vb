@@ -1,0 +1,95 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports CardActions
+Imports EPDM.Interop.epdm
+Imports myPDMStandard2013.myPDMtools
+Imports TorteLin.TaskActions
+Imports Xunit
+
+Namespace Part017
+
+    ''' <summary>The add-in's windows and pages, built and filled as their commands build them (behind ShowDialog, which is not reached here).</summary>
+    Public Class WindowResourceTests
+
+        Private ReadOnly _vault As EdmVault5 = Part016.Vault016.NewVault()
+        Private ReadOnly _std As myPDMStandard2013.Standard = Part016.Std016.Create()
+
+        <Fact>
+        Public Sub ListOptionsSaveTheListMenuAndTheListCommandShowsTheListedFiles()
+            Dim general As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            Using options As New TorteLin.swfShowListOptions()
+                options.LoadData(_vault, general, _std)
+                options.swfcbAddContextMenu.Checked = True
+                options.StoreData(general)
+            End Using
+            Assert.True(myPDMStandard2013.OptionsmPDMtools.LoadmyPDMtoolsOptions(_vault, "2025").Configuration.TaskList_ContextMenu.CheckMenu)
+
+            Dim a = Part016.Vault016.AddFile(_vault, "a.sldprt")
+            _std.mcPdm.AddFileToTaskList(_vault, "Workshop", New List(Of TaskListDocPublication.FileList) From {
+                New TaskListDocPublication.FileList("a.sldprt", CStr(a.File.ID), CStr(_vault.RootFolder.ID), 1, "Admin", a.FullPath)})
+            Using list As New TorteLin.swfShowList With {.Vault = _vault, .myPDMstandard = _std, .ListName = "", .r_rtcmTaskGeneral = general, .AllowDeletebyOption = True}
+                GetType(Form).GetMethod("OnLoad", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
+                Assert.Equal("Workshop", list.ListName)
+                Assert.Equal("a.sldprt", Assert.Single(list.swflvList.Items.Cast(Of ListViewItem)).Text)
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub OptionsPagesGiveBackTheSettingsTheyShow()
+            Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            config.Configuration.SerialNumber_lst = New List(Of TaskConfigData.clSerialNumber) From {New TaskConfigData.clSerialNumber("Parts", "PN-", "", "Number", "Counter", False, "", False, "", False, "", False, False, False, 0, 0, TaskConfigData.SerialNumberConfiguration.FirstConfig)}
+            config.Configuration.SerialNumber_blRenameName = "Tools\Serial"
+            config.Configuration.CopyLink_ActivateName = "Tools\Links"
+            config.Configuration.DataRecovery_ActivateName = "Tools\Recovery"
+            Dim stored As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            Using serial As New TorteLin.SerialNumber.cuSerialNumber(), links As New TorteLin.CopyLink.cuCopyLink(), recovery As New TorteLin.DataRecovery.ucDataRecovery()
+                serial.loadData(_vault, config, _std)
+                Assert.True(serial.storeData(stored, _std))
+                links.loadData(_vault, config, _std)
+                Assert.True(links.storeData(stored, _std))
+                recovery.LoadData("", _vault, _std, "", stored)
+                recovery.swftxtNameContextDataRecovery.Text = config.Configuration.DataRecovery_ActivateName
+                recovery.StoreData()
+            End Using
+            Assert.Equal("Parts", Assert.Single(stored.Configuration.SerialNumber_lst).Name)
+            Assert.Equal("Tools\Serial", stored.Configuration.SerialNumber_blRenameName)
+            Assert.Equal("Tools\Links", stored.Configuration.CopyLink_ActivateName)
+            Assert.Equal("Tools\Recovery", stored.Configuration.DataRecovery_ActivateName)
+        End Sub
+
+        <Fact>
+        Public Sub DocBundleTaskLaunchRecordsTheFilesOnlyConfigurationWithoutAsking()
+            Dim file = Part016.Vault016.AddFile(_vault, "frame.sldasm")
+            Dim task As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            task.Configuration.DocBundle_Task_AskConfiguration = True
+            Dim handler = TorteLin.myPDMtools.DocBundleEventHandler.INSTANCE(_std, New myPDMtools_SaveLoadOptions(Of TaskConfigData), task, Addin017.Create(_vault))
+            Dim run As New EdmTaskInstance(_vault, "Bundle")
+            Dim cmd As New EdmCmd With {.mpoVault = _vault, .mpoExtra = run}
+
+            handler.OnTaskLaunch(cmd, {New EdmCmdData With {.mlObjectID1 = file.File.ID, .mlObjectID2 = _vault.RootFolder.ID, .mlLongData1 = 1}})
+
+            Dim chosen = (New myPDMStandard2013.clSerialization(Of List(Of Tuple(Of Integer, String)))).DeserializeData(CStr(run.GetValEx("ConfigToUse")))
+            Assert.Equal(Tuple.Create(file.File.ID, file.GetConfigurations()(0)), Assert.Single(chosen))
+            Assert.Equal(0S, cmd.mbCancel)
+        End Sub
+
+        <Fact>
+        Public Sub RenameCardActionFormKeepsItsRulesOnOk()
+            Dim setting = ""
+            Dim rename As New TaskActionsConfigurationManagement(Of TaskActionsConfigData)
+            rename.Configuration.lstConditions.Add(New TaskActionsConfigData.clRenameConditions("Released", TaskActionsConfigData.enmGroupCondition.VarValue, "State", TaskActionsConfigData.enmTypeEgality.Equale, "Released", False, False))
+            rename.SaveConfigurationToConfigString(setting)
+            Dim action As New CardAction With {.Name = "Rename", .SerializedActionSetting = setting}
+            Using frm = New TorteLin.CardActionsCommandRename().Config(action, _std, _vault)
+                action.SerializedActionSetting = ""
+                ' OK keeps the rules the form shows.
+                GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(CType(frm, frmRenameFiles).OK_Button, {EventArgs.Empty})
+            End Using
+            Dim kept As New TaskActionsConfigurationManagement(Of TaskActionsConfigData)
+            Assert.True(kept.LoadConfigurationFromConfigString(action.SerializedActionSetting))
+            Assert.Equal("Released", Assert.Single(kept.Configuration.lstConditions).NameCondition)
+        End Sub
+
+    End Class
+
+End Namespace
