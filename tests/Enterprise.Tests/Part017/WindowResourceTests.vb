@@ -41,8 +41,9 @@ Namespace Part017
             config.Configuration.SerialNumber_blRenameName = "Tools\Serial"
             config.Configuration.CopyLink_ActivateName = "Tools\Links"
             config.Configuration.DataRecovery_ActivateName = "Tools\Recovery"
+            config.Configuration.PDMPropertiesCard_ActivateName = "Tools\Card"
             Dim stored As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
-            Using serial As New TorteLin.SerialNumber.cuSerialNumber(), links As New TorteLin.CopyLink.cuCopyLink(), recovery As New TorteLin.DataRecovery.ucDataRecovery()
+            Using serial As New TorteLin.SerialNumber.cuSerialNumber(), links As New TorteLin.CopyLink.cuCopyLink(), recovery As New TorteLin.DataRecovery.ucDataRecovery(), card As New TorteLin._PDMPropertiesCard.UcPdmPropertiesCardSetupPage()
                 serial.loadData(_vault, config, _std)
                 Assert.True(serial.storeData(stored, _std))
                 links.loadData(_vault, config, _std)
@@ -50,11 +51,15 @@ Namespace Part017
                 recovery.LoadData("", _vault, _std, "", stored)
                 recovery.swftxtNameContextDataRecovery.Text = config.Configuration.DataRecovery_ActivateName
                 recovery.StoreData()
+                card.LoadData(_vault, config, _std)
+                config.Configuration.PDMPropertiesCard_ActivateName = ""
+                card.StoreData()
             End Using
             Assert.Equal("Parts", Assert.Single(stored.Configuration.SerialNumber_lst).Name)
             Assert.Equal("Tools\Serial", stored.Configuration.SerialNumber_blRenameName)
             Assert.Equal("Tools\Links", stored.Configuration.CopyLink_ActivateName)
             Assert.Equal("Tools\Recovery", stored.Configuration.DataRecovery_ActivateName)
+            Assert.Equal("Tools\Card", config.Configuration.PDMPropertiesCard_ActivateName)
         End Sub
 
         <Fact>
@@ -62,6 +67,11 @@ Namespace Part017
             Dim file = Part016.Vault016.AddFile(_vault, "frame.sldasm")
             Dim task As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
             task.Configuration.DocBundle_Task_AskConfiguration = True
+            ' As the task's setup page shows it (its StoreData holds a WPF message box, which Mono can't load).
+            Using page As New TorteLin.myPDMtools.ucDocBundleTask()
+                page.LoadData(task, _vault, _std)
+                Assert.True(page.swfcbAskUserConfig.Checked)
+            End Using
             Dim handler = TorteLin.myPDMtools.DocBundleEventHandler.INSTANCE(_std, New myPDMtools_SaveLoadOptions(Of TaskConfigData), task, Addin017.Create(_vault))
             Dim run As New EdmTaskInstance(_vault, "Bundle")
             Dim cmd As New EdmCmd With {.mpoVault = _vault, .mpoExtra = run}
@@ -71,6 +81,22 @@ Namespace Part017
             Dim chosen = (New myPDMStandard2013.clSerialization(Of List(Of Tuple(Of Integer, String)))).DeserializeData(CStr(run.GetValEx("ConfigToUse")))
             Assert.Equal(Tuple.Create(file.File.ID, file.GetConfigurations()(0)), Assert.Single(chosen))
             Assert.Equal(0S, cmd.mbCancel)
+        End Sub
+
+        <Fact>
+        Public Sub TaskActionsPageKeepsItsActionsAndAllowsOneRename()
+            Dim actions As New TaskActionsConfigurationManagement(Of TaskActionsConfigData), setting = ""
+            actions.Configuration.lstClActions.Add(New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Rename, .VarToRename = "Number"})
+            actions.SaveConfigurationToConfigString(setting)
+            Using page As New ucTaskaction()
+                page.LoadData(setting, _vault, _std, "Release", New myPDMtools_SaveLoadOptions(Of TaskConfigData))
+                Assert.False(page.tsbRename.Enabled)
+                setting = page.StoreData()
+            End Using
+            Dim kept As New TaskActionsConfigurationManagement(Of TaskActionsConfigData)
+            Assert.True(kept.LoadConfigurationFromConfigString(setting))
+            Assert.Equal("Number", Assert.Single(kept.Configuration.lstClActions).VarToRename)
+            Assert.Equal("myPDMtools\TaskActions-Release", kept.Configuration.sContextMenuName)
         End Sub
 
         <Fact>
