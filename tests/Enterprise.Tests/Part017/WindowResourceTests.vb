@@ -63,6 +63,20 @@ Namespace Part017
         End Sub
 
         <Fact>
+        Public Sub OptionsPickersListTheVaultsFoldersAndWorkflowStates()
+            CType(_vault.RootFolder, IEdmFolder5).AddFolder(0, "parts")
+            Using folders As New TorteLin.myPDMtools.swffSelectFolder(_vault)
+                GetType(Form).GetMethod("OnLoad", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(folders, {EventArgs.Empty})
+                Assert.Equal("parts", Assert.Single(folders.swftvSelection.Nodes(0).Nodes.Cast(Of TreeNode)).Text)
+            End Using
+            Using states As New TorteLin.swffAddState()
+                states.LoadData(_std, _vault)
+                states.swfcbxWorkFlowsSucces.SelectedIndex = 0
+                Assert.Contains("Approved", states.swfcbxStatesSucces.Items.Cast(Of String))
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub DocBundleTaskLaunchRecordsTheFilesOnlyConfigurationWithoutAsking()
             Dim file = Part016.Vault016.AddFile(_vault, "frame.sldasm")
             Dim task As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
