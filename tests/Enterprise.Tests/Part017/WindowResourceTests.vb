@@ -63,6 +63,20 @@ Namespace Part017
         End Sub
 
         <Fact>
+        Public Sub CopyLinkPagesLinkFormOffersTheNextFreeLinkName()
+            Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            config.Configuration.AdvancedLinks = New List(Of TaskConfigData.AdvancedLink) From {New TaskConfigData.AdvancedLink With {.Id = Guid.NewGuid(), .CommandId = 200, .Name = "myPDMtools\CopyLink1"}}
+            Using links As New TorteLin.CopyLink.cuCopyLink()
+                links.loadData(_vault, config, _std)
+                ' As the page's add button opens it (behind ShowDialog).
+                Using form As New TorteLin.LinkForm With {.Vault = _vault, .Configuration = config.Configuration, .Standard = _std, .OwnerView = links.AdvancedLinksUserControl1}
+                    GetType(Form).GetMethod("OnLoad", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {EventArgs.Empty})
+                    Assert.Equal("myPDMtools\CopyLink2", form.NameTextBox.Text)
+                End Using
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub OptionsPickersListTheVaultsFoldersAndWorkflowStates()
             CType(_vault.RootFolder, IEdmFolder5).AddFolder(0, "parts")
             Using folders As New TorteLin.myPDMtools.swffSelectFolder(_vault)
