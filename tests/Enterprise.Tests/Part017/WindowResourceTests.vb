@@ -51,6 +51,12 @@ Namespace Part017
                 recovery.LoadData("", _vault, _std, "", stored)
                 recovery.swftxtNameContextDataRecovery.Text = config.Configuration.DataRecovery_ActivateName
                 recovery.StoreData()
+                ' Its add button's dialog names a new menu after the menus there are.
+                Dim newMenu As New myPDMStandard2013.DataRecovery.DataRecoveryConfigData.clMenu With {.sNameMenu = "", .sID = "500", .Time = "00:01"}
+                Using menu As New TorteLin.DataRecovery.frmMenu(newMenu, _vault, "", stored, _std, New List(Of String) From {"Recover A", "Recover B"})
+                    GetType(Form).GetMethod("OnLoad", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(menu, {EventArgs.Empty})
+                    Assert.Equal("myPDMtools\DataRecovery 2", menu.swftbContextMenuDataRecovery.Text)
+                End Using
                 card.LoadData(_vault, config, _std)
                 config.Configuration.PDMPropertiesCard_ActivateName = ""
                 card.StoreData()
