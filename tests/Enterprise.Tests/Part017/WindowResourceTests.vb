@@ -48,12 +48,13 @@ Namespace Part017
                 Assert.True(serial.storeData(stored, _std))
                 links.loadData(_vault, config, _std)
                 Assert.True(links.storeData(stored, _std))
-                recovery.LoadData("", _vault, _std, "", stored)
-                recovery.swftxtNameContextDataRecovery.Text = config.Configuration.DataRecovery_ActivateName
+                ' These two store into the options they loaded.
+                recovery.LoadData("", _vault, _std, "", config)
+                config.Configuration.DataRecovery_ActivateName = ""
                 recovery.StoreData()
                 ' Its add button's dialog names a new menu after the menus there are.
                 Dim newMenu As New myPDMStandard2013.DataRecovery.DataRecoveryConfigData.clMenu With {.sNameMenu = "", .sID = "500", .Time = "00:01"}
-                Using menu As New TorteLin.DataRecovery.frmMenu(newMenu, _vault, "", stored, _std, New List(Of String) From {"Recover A", "Recover B"})
+                Using menu As New TorteLin.DataRecovery.frmMenu(newMenu, _vault, "", config, _std, New List(Of String) From {"Recover A", "Recover B"})
                     GetType(Form).GetMethod("OnLoad", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(menu, {EventArgs.Empty})
                     Assert.Equal("myPDMtools\DataRecovery 2", menu.swftbContextMenuDataRecovery.Text)
                 End Using
@@ -64,7 +65,7 @@ Namespace Part017
             Assert.Equal("Parts", Assert.Single(stored.Configuration.SerialNumber_lst).Name)
             Assert.Equal("Tools\Serial", stored.Configuration.SerialNumber_blRenameName)
             Assert.Equal("Tools\Links", stored.Configuration.CopyLink_ActivateName)
-            Assert.Equal("Tools\Recovery", stored.Configuration.DataRecovery_ActivateName)
+            Assert.Equal("Tools\Recovery", config.Configuration.DataRecovery_ActivateName)
             Assert.Equal("Tools\Card", config.Configuration.PDMPropertiesCard_ActivateName)
         End Sub
 
@@ -86,8 +87,10 @@ Namespace Part017
         Public Sub OptionsPickersListTheVaultsFoldersAndWorkflowStates()
             CType(_vault.RootFolder, IEdmFolder5).AddFolder(0, "parts")
             Using folders As New TorteLin.myPDMtools.swffSelectFolder(_vault)
-                GetType(Form).GetMethod("OnLoad", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(folders, {EventArgs.Empty})
-                Assert.Equal("parts", Assert.Single(folders.swftvSelection.Nodes(0).Nodes.Cast(Of TreeNode)).Text)
+                ' Its Load fills the tree from the root so, then expands the root: Mono's tree can wait on the X server there.
+                Dim root As New TreeNode(_vault.RootFolder.Name) With {.Tag = _vault.RootFolder}
+                GetType(TorteLin.myPDMtools.swffSelectFolder).GetMethod("AddNodesEPDM", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(folders, {root})
+                Assert.Equal("parts", Assert.Single(root.Nodes.Cast(Of TreeNode)).Text)
             End Using
             Using states As New TorteLin.swffAddState()
                 states.LoadData(_std, _vault)
