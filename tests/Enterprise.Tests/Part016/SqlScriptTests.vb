@@ -32,12 +32,7 @@ Namespace Part016
         ''' </summary>
         <Fact>
         Public Sub EachSpecialColumnNamedInTheAddInsTranslationsPicksItsOwnValue()
-            Dim s = Std016.Create()
-            Dim nls = Path.Combine(Std016.NewFolder(), "NLSmyPDMtools.xml")
-            Using r = GetType(TorteLin.myPDMtools.Generate).Assembly.GetManifestResourceStream("TorteLin.NLSmyPDMtools.xml"), w = File.Create(nls)
-                r.CopyTo(w)
-            End Using
-            s.mcmyCAD.LoadXmlFromPath(nls)
+            Dim s = Part018.Nls017.Std()
             For i = 0 To 6
                 Dim name = s.mcmyCAD.Traduction2("PDMSearch.msg0" & (30 + i))
                 Assert.StartsWith(",dbo.AX_GetspecialValue(" & (3 + i) & " ,", Service.GetspecialValue(name, s, True))
