@@ -1587,12 +1587,12 @@ Public Class clPDM
                     Return False
                 Else
                     FolderPath = ""
-                    Dim ssPathArray As String() = stPath.Split("\")
+                    Dim ssPathArray As String() = stPath.Split("\"c, "/"c)
                     'Pour chaque répertoire
                     Dim itemCount As Integer = 0
                     For Each ssDirectory As String In ssPathArray
                         itemCount = itemCount + 1
-                        FolderPath &= ssDirectory & "\"
+                        FolderPath &= ssDirectory & IO.Path.DirectorySeparatorChar
                         ' For a UNC path the first three segments are skipped, so checking starts
                         ' at the share. Example: "\\srv\share\a" splits into "", "", "srv",
                         ' "share" and "a". The first test is on "\\srv\share\", and
@@ -1603,7 +1603,7 @@ Public Class clPDM
                             End If
                         End If
 
-                        If FolderPath = "\\" OrElse FolderPath = "\" Then
+                        If FolderPath = "\\" OrElse FolderPath = IO.Path.DirectorySeparatorChar Then
                             'on est au debut
                         Else
 
@@ -1626,7 +1626,7 @@ Public Class clPDM
                 Else
                     'Chemin existant
                     Dim ssPath As String = ""
-                    Dim ssDirArray As String() = stPath.Split("\")
+                    Dim ssDirArray As String() = stPath.Split("\"c, "/"c)
                     Dim InRootFolder As Boolean = False
                     Dim nextFolder As EPDM.Interop.epdm.IEdmFolder5 = Nothing
                     Dim tmpFolder As EPDM.Interop.epdm.IEdmFolder5 = Nothing
@@ -1638,9 +1638,9 @@ Public Class clPDM
                     End If
 
                     For Each ssDirectory As String In ssDirArray
-                        ssPath &= ssDirectory & "\"
+                        ssPath &= ssDirectory & IO.Path.DirectorySeparatorChar
                         'si on est était à la création des dossiers dont le rootfolderpath
-                        If ssPath.ToLower = stRootFolderPath & "\" Then
+                        If ssPath.ToLower = stRootFolderPath & IO.Path.DirectorySeparatorChar Then
                             InRootFolder = True
                         End If
 

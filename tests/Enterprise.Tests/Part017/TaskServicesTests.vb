@@ -78,9 +78,14 @@ Namespace Part017
             Assert.StartsWith("Part bracket", CStr(value))
         End Sub
 
-        ''' <summary>A card's CopyFile action on the card's file, to the folder given.</summary>
-        Private Shared Function CopyCardFile(ByVal vault As EdmVault5, ByVal folder As String) As Boolean
-            Dim part = Part016.Vault016.AddFile(vault, "A100.txt")
+        ''' <summary>A card's CopyFile action on the card's file, to the folder given; the card's Project is set when one is given.</summary>
+        Private Shared Function CopyCardFile(ByVal vault As EdmVault5, ByVal folder As String, Optional ByVal name As String = "A100.txt", Optional ByVal project As String = Nothing) As Boolean
+            Dim part = Part016.Vault016.AddFile(vault, name)
+            If project IsNot Nothing Then
+                Dim card As IEdmEnumeratorVariable5 = part.File.GetEnumeratorVariable()
+                card.SetVar("Project", "", project)
+                card.Flush()
+            End If
             Dim options As New TorteLin.CopyFile.CopyFileConfigurationManagement(Of TorteLin.CopyFile.CopyFileConfigData)
             options.Configuration.NewPath = folder
             Dim setting As String = ""
@@ -103,6 +108,16 @@ Namespace Part017
             Dim copies = vault.RootFolder.AddFolder(0, "Copies")
             Assert.True(CopyCardFile(vault, copies.LocalPath))
             Assert.NotNull(vault.GetFileFromPath(Path.Combine(copies.LocalPath, "A100.txt")))
+        End Sub
+
+        <Fact>
+        Public Sub CopyFileCreatesTheMissingVaultFolderBuiltFromTheCardsValues()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim target = vault.RootFolderPath & "\Archive\|Project|"
+            Assert.True(CopyCardFile(vault, target, "A100.txt", "Alpha"))
+            Assert.True(CopyCardFile(vault, target, "A200.txt", "Beta"))
+            Assert.NotNull(vault.GetFileFromPath(Path.Combine(vault.RootFolderPath, "Archive", "Alpha", "A100.txt")))
+            Assert.NotNull(vault.GetFileFromPath(Path.Combine(vault.RootFolderPath, "Archive", "Beta", "A200.txt")))
         End Sub
 
         <Fact>
