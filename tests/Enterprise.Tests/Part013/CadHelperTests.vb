@@ -119,6 +119,8 @@ Namespace Part013
                 Assert.True(watchdog.IsKillSolidWorks)
             Finally
                 watchdog.StopCheckingSolidworksState()
+                ' Checks already running pump window messages for five seconds more; let them end first.
+                Threading.Thread.Sleep(6000)
                 If Not watched.HasExited Then watched.Kill()
             End Try
         End Sub
