@@ -9,12 +9,16 @@ namespace DragToPDM.Helper
 
         /// <summary>
         /// Scans the file list of the parent folder and compares names exactly, so case must match;
-        /// a missing parent folder is not handled before its use.
+        /// a missing parent folder yields false.
         /// </summary>
         public static bool Exists(IEdmVault15 vault, string filepath)
         {
             // Get current folder
             var editFolder = vault.GetFolderFromPath(Path.GetDirectoryName(filepath));
+            if (editFolder == null)
+            {
+                return false;
+            }
 
             // Get first file position
             var filepos = editFolder.GetFirstFilePosition();
