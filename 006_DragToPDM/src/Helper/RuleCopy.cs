@@ -191,11 +191,11 @@ namespace DragToPDM.Helper
                             foreach (var cfgName in cfgNames)
                             {
                                 swCfg = (SolidWorks.Interop.swdocumentmgr.SwDMConfiguration14)cfgMgr.GetConfigurationByName(cfgName);
-                                // The existence check runs before the null test, so it is called
-                                // on the configuration as returned.
-                                variableexists = VariableExists(swCfg, rule);
+                                // The existence check runs after the null test, so it is only
+                                // called on a configuration that resolved.
                                 if (swCfg == null)
                                     continue;
+                                variableexists = VariableExists(swCfg, rule);
                                 propertyvalue = swCfg.GetCustomProperty2(rule.SWP_Name, out _);
                                 break;
                             }
@@ -209,9 +209,9 @@ namespace DragToPDM.Helper
                             if (Regex.IsMatch(cfgName.ToLower() ?? throw new InvalidOperationException(), WildCardToRegular(rule.SWP_SpecificConfig).ToLower()))
                             {
                                 swCfg = (SolidWorks.Interop.swdocumentmgr.SwDMConfiguration14)cfgMgr.GetConfigurationByName(cfgName);
-                                variableexists = VariableExists(swCfg, rule);
                                 if (swCfg == null)
                                     continue;
+                                variableexists = VariableExists(swCfg, rule);
                                 propertyvalue = swCfg.GetCustomProperty2(rule.SWP_Name, out _);
                                 break;
                             }
@@ -464,9 +464,9 @@ namespace DragToPDM.Helper
         private static IEdmFile5 FileType(IEdmVault15 vault15, string file, DTPRule rule, string newFileName)
         {
             // The rule lists extensions separated by commas, with or without dots. Example:
-            // ".SLDPRT, dwg" becomes "sldprt" and " dwg". Spaces are not trimmed, so the entry "
-            // dwg" never matches the extension "dwg".
-            var listRuleExt = rule.FT_Value.Replace(".", "").Split(',').ToList().ConvertAll(x => x.ToLower());
+            // ".SLDPRT, dwg" becomes "sldprt" and "dwg". Spaces around each entry are trimmed, so
+            // the entry " dwg" matches the extension "dwg".
+            var listRuleExt = rule.FT_Value.Replace(".", "").Split(',').ToList().ConvertAll(x => x.Trim().ToLower());
             foreach (var whildcard in listRuleExt)
             {
                 // A file without an extension gives "", which matches only an empty entry or "*".
