@@ -50,9 +50,9 @@ namespace DragToPDM.Windows
                 if (_rule.SWP_SelectedConfig ==
                     Configuration.Selection.SpecificConfiguration)
                     RadioButton_SpecificConfiguration.Checked = true;
-                // Text edits flow into _rule through this binding, not through Button_OK_Click.
+                // The binding only fills the text box; Button_OK_Click writes text edits into _rule.
                 TextBox_SpecificConfiguration.DataBindings.Add(
-                    new Binding("Text", _rule, "SWP_SpecificConfig"));
+                    new Binding("Text", _rule, "SWP_SpecificConfig", false, DataSourceUpdateMode.Never));
             }
             catch (Exception ex)
             {
@@ -82,6 +82,7 @@ namespace DragToPDM.Windows
                 if (RadioButton_SpecificConfiguration.Checked)
                     _rule.SWP_SelectedConfig =
                         Configuration.Selection.SpecificConfiguration;
+                _rule.SWP_SpecificConfig = TextBox_SpecificConfiguration.Text;
             }
             catch (Exception ex)
             {
