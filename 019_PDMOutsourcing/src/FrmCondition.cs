@@ -146,6 +146,15 @@ namespace PDMOutsourcing
                 string conditionFolderPath = System.IO.Path.Combine(lastFolderPath, folderName);
 
                 conditionFolder = (IEdmFolder5)Shared.PDMVault.GetFolderFromPath(conditionFolderPath);
+
+                if (conditionFolder == null)
+                {
+                    string msg = Shared.Standard.mcmyCAD.Traduction2("formConditionErrPDMFolder", folderName, "", "", "", "", "");
+
+                    MessageBox.Show(msg, "PDMOutsourcing", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                    Shared.Standard.myCAD_WriteInLog(msg);
+                    return;
+                }
             }
 
             Objects.Condition condition = new Objects.Condition
