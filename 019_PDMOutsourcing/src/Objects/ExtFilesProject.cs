@@ -56,8 +56,8 @@ namespace PDMOutsourcing.Objects
 
                     string EvaluatedPath = Regex.Replace(tempLocalFolderZipFilePathTxt, "[|]{1}([^|]*)[|]{1}", FieldConverterMATFieldSource.matchEvaluatorFunction);
                     // Removes one trailing separator, for example "C:\Out\" becomes "C:\Out". An
-                    // empty evaluated path would throw here.
-                    if (EvaluatedPath[EvaluatedPath.Length - 1] == Path.DirectorySeparatorChar) EvaluatedPath = EvaluatedPath.Remove(EvaluatedPath.Length - 1);
+                    // empty evaluated path is returned as it is.
+                    if (EvaluatedPath.Length > 0 && EvaluatedPath[EvaluatedPath.Length - 1] == Path.DirectorySeparatorChar) EvaluatedPath = EvaluatedPath.Remove(EvaluatedPath.Length - 1);
                     return EvaluatedPath;
                 }
 
