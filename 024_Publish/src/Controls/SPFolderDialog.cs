@@ -119,16 +119,16 @@ namespace Publish.Controls
             // Folder URLs are resolved against the node's own site, so each call opens a context
             // for that site with the dialog's credentials.
             using (ClientContext absoluteContext = PublishShared.GetSharePointContextWithToken(accessToken, node.TagObject.ToString())){
+                Folder folder1;
+                try
+                {
                 absoluteContext.Credentials = context.Credentials;
 
                 Microsoft.SharePoint.Client.Web web = absoluteContext.Web;
                 absoluteContext.Load(web,
                 wb => wb.ServerRelativeUrl);
                 absoluteContext.ExecuteQuery();
-                Folder folder1;
                     folder1 = web.GetFolderByServerRelativeUrl(node.Tag.ToString());
-                try
-                {
                     absoluteContext.Load(folder1);
                     absoluteContext.Load(folder1.Folders);
                     absoluteContext.ExecuteQuery();
@@ -278,7 +278,10 @@ namespace Publish.Controls
                 foreach (Folder folder in cf.FoldersCreated)
 				{
                     GetSPFolders(rootNode);
-                    rootNode = ((TreeNodeAdv[])rootNode.Nodes.ToArray(typeof(TreeNodeAdv))).FirstOrDefault(k => k.Name.ToLower() == folder.Name.ToLower());
+                    TreeNodeAdv nextNode = ((TreeNodeAdv[])rootNode.Nodes.ToArray(typeof(TreeNodeAdv))).FirstOrDefault(k => k.Name.ToLower() == folder.Name.ToLower());
+                    if (nextNode == null)
+                        break;
+                    rootNode = nextNode;
                     rootNode.Expanded = true;
                 }
 
