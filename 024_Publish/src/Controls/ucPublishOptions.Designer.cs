@@ -438,7 +438,6 @@ namespace Publish.Controls
             this.swflbThumbprint.Size = new System.Drawing.Size(63, 13);
             this.swflbThumbprint.TabIndex = 1;
             this.swflbThumbprint.Text = "Thumbprint:";
-            this.swflbThumbprint.TextChanged += new System.EventHandler(this.swftbThumbprint_TextChanged);
             // 
             // swftbAppId
             // 
@@ -456,6 +455,7 @@ namespace Publish.Controls
             this.swftbThumbprint.Name = "swftbThumbprint";
             this.swftbThumbprint.Size = new System.Drawing.Size(366, 20);
             this.swftbThumbprint.TabIndex = 100;
+            this.swftbThumbprint.TextChanged += new System.EventHandler(this.swftbThumbprint_TextChanged);
             // 
             // swflbSharePointURL
             // 
