@@ -331,7 +331,9 @@ namespace Publish.Controls
             // Try to connect to My3DViewer
             if (swfrbPublishToMy3DViewer.Checked && !string.IsNullOrWhiteSpace(swftbM3DVLogin.Text) && !string.IsNullOrWhiteSpace(swftbM3DVPassword.Text))
             {
-                TestSPConnexion(swftbAppId.Text, swftbThumbprint.Text, swftbSPUrl.Text, swftbTenantId.Text);
+                My3DViewerCredsValidated = new M3DPClient(swftbM3DVLogin.Text, swftbM3DVPassword.Text).TokenResponse?.StatusCode == HttpStatusCode.OK;
+                UserPanelLock();
+                OkButtonLock();
             }
         }
 
@@ -730,6 +732,9 @@ namespace Publish.Controls
                 }
                 catch (Exception ex)
                 {
+                    ResetSPValidation();
+                    UserPanelLock();
+                    OkButtonLock();
                     var message = standard.mcmyCAD.Traduction2("Publish.ucPublishOption.ErrorConnectionSharepoint", ex.Message);
                     ((StandardShared)standard.mcmyCAD).myCAD_WriteErrInLog(ex);
 
@@ -745,7 +750,7 @@ namespace Publish.Controls
                         MessageBox.Show(ParentForm, message, "Publish", MessageBoxButtons.OK, MessageBoxIcon.Warning);
                     }
                 }
-            });
+            }, TaskScheduler.FromCurrentSynchronizationContext());
         }
 
         /// <summary>
