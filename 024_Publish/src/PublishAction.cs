@@ -158,6 +158,7 @@ namespace Publish
                     fileToUpload.PDMFile.Status = clPDM.StatusTaskPropertiesFiles.Error;
                     fileToUpload.PDMFile.Comment = fileToUpload.ErrorMsg;
                     localIsOk = false;
+                    result = false;
                     // This skips the nChecking increment and the final status update, so later
                     // progress lines show a lower index than the real position.
                     continue;
@@ -170,8 +171,8 @@ namespace Publish
                     fileToUpload.PDMFile.Status = clPDM.StatusTaskPropertiesFiles.Error;
                     fileToUpload.PDMFile.Comment = errMsg;
                     // localIsOk is not cleared here, but the continue skips the final block, so
-                    // the file stays Error. The overall result is still not set to false for this
-                    // case.
+                    // the file stays Error. The overall result is set to false for this case.
+                    result = false;
                     continue;
                 }
 
@@ -200,6 +201,7 @@ namespace Publish
                         myPDMStandard.myCAD_WriteInLog("");
                         fileToUpload.PDMFile.Status = clPDM.StatusTaskPropertiesFiles.Error;
                         fileToUpload.PDMFile.Comment = errMsg;
+                        result = false;
                         continue;
                     }
 
@@ -883,9 +885,9 @@ namespace Publish
 
         private bool PackAndGo(ePDMFile file, string savingPath)
         {
-            // Only a null entry or a null file or folder in the reference list returns false. An
-            // exception is logged and still falls through to return true, so the caller may go on
-            // with a partial or missing archive.
+            // A null entry or a null file or folder in the reference list returns false. An
+            // exception is logged and also returns false, so the caller does not go on with a
+            // partial or missing archive.
             try
             {
                 List<Tuple<IEdmFile5, IEdmFolder5>> EdmfilesArray = new List<Tuple<IEdmFile5, IEdmFolder5>>();
@@ -918,6 +920,7 @@ namespace Publish
             catch (Exception ex)
             {
                 myPDMStandard.myCAD_WriteErrInLog(ex);
+                return false;
             }
             return true;
         }
@@ -961,10 +964,12 @@ namespace Publish
             catch (COMException ex)
             {                
                 myPDMStandard.myCAD_WriteInLog("HRESULT = 0x" + ex.ErrorCode.ToString("X") + " " + ex.Message);
+                RefFilesDictionary.Add(null);
             }
             catch (Exception ex)
             {
                 myPDMStandard.myCAD_WriteInLog(ex.Message);
+                RefFilesDictionary.Add(null);
             }
         }
 
