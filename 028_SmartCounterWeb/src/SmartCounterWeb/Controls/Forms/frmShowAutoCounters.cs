@@ -261,8 +261,14 @@ namespace SmartCounterWeb.Controls.Forms
 
         private async void SfDataGrid1_RecordDeleted(object sender, RecordDeletedEventArgs e)
         {
-            // Only the first deleted item is sent to the server.
-            await DeleteAutoCounter(e.Items.ToList().FirstOrDefault() as AutoCounters);
+            // Each deleted item is confirmed and sent to the server, then the page is reloaded so
+            // declined rows reappear.
+            foreach (var item in e.Items.OfType<AutoCounters>().ToList())
+            {
+                await DeleteAutoCounter(item);
+            }
+
+            await LoadAutoCounters(sfDataPager1.SelectedPageIndex * sfDataPager1.PageSize);
         }
 
         private async Task DeleteAutoCounter(AutoCounters autoCounters)
