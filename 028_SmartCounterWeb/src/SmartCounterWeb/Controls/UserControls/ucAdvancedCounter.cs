@@ -40,9 +40,12 @@ namespace SmartCounterWeb.Controls.UserControls
                     ModifiedSubCounters.Add(selectedSubCounter);
                     break;
                 case SmartCounterType.Text:
-                    ClLightLibrary.GetInstance().InputBox(ClLightLibrary.GetInstance().Traduction("ucAdvancedCounter.ucAdvancedCounter.InputBoxTextCounterTitle"),
+                    string text = ClLightLibrary.GetInstance().InputBox(ClLightLibrary.GetInstance().Traduction("ucAdvancedCounter.ucAdvancedCounter.InputBoxTextCounterTitle"),
                         ClLightLibrary.GetInstance().Traduction("ucAdvancedCounter.ucAdvancedCounter.InputBoxTextCounter"),
                         selectedSubCounter.Value, this);
+                    if (string.IsNullOrWhiteSpace(text)) break;
+                    selectedSubCounter.Value = text;
+                    currentSubCounter.Modify = true;
                     break;
             }
 
@@ -191,7 +194,9 @@ namespace SmartCounterWeb.Controls.UserControls
                 && ((direction == MoveDirection.Down && sender.SelectedItems[sender.SelectedItems.Count - 1].Index < sender.Items.Count - 1)
                 || (direction == MoveDirection.Up && sender.SelectedItems[0].Index > 0)))
             {
-                foreach (ListViewItem lvi in sender.SelectedItems)
+                var selectedItems = sender.SelectedItems.Cast<ListViewItem>().ToList();
+                if (direction == MoveDirection.Down) selectedItems.Reverse();
+                foreach (ListViewItem lvi in selectedItems)
                 {
                     var line = lvi.Index + offset;
                     sender.Items.RemoveAt(lvi.Index);
@@ -203,18 +208,17 @@ namespace SmartCounterWeb.Controls.UserControls
                     var lineInverse = (SmartCounter)sender.Items[line + inverseOffset].Tag;
 
                     // This is read before the Level changes, so it tells whether the neighbour was
-                    // the first number or letter part before the swap. If it was, it loses that
-                    // place and gets a default end value.
+                    // the first number or letter part before the swap. If it was and is no longer
+                    // first after the swap, it gets a default end value.
                     bool isSubCounterFirstCharOrNumber = IsFirstCharOrNumberSubCounter(lineInverse);
 
                     lineInverse.Level = line + inverseOffset + 1;
                     sender.Items[line + inverseOffset].SubItems[0].Text = lineInverse.Level.ToString();
 
-                    if (isSubCounterFirstCharOrNumber) SetDefaultEndValue(ref lineInverse);
-
                     var selected = (SmartCounter)lvi.Tag;
 
                     selected.Level = line + 1;
+                    if (isSubCounterFirstCharOrNumber && !IsFirstCharOrNumberSubCounter(lineInverse)) SetDefaultEndValue(ref lineInverse);
                     ((SmartCounter)bindingSource.Current).Modify = true;
 
                     // The first number or letter part carries no end value. Any other part that
