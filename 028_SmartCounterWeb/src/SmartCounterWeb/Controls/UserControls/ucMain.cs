@@ -128,9 +128,9 @@ namespace SmartCounterWeb.Controls.UserControls
             // The advanced radio is bound to ListOfCounter only. Leaving advanced mode therefore
             // turns that type into Number so the simple radio can bind. Char, Number and List are
             // kept as they are.
-            if (((SmartCounter)bindingSource?.Current).Type == SmartCounterType.ListOfCounter)
+            if (bindingSource?.Current is SmartCounter current && current.Type == SmartCounterType.ListOfCounter)
             {
-                ((SmartCounter)bindingSource?.Current).Type = SmartCounterType.Number;
+                current.Type = SmartCounterType.Number;
             }
 
             swfrbSimpleCounter.CheckedChanged += swfrbSimpleCounter_CheckedChanged;
