@@ -153,7 +153,7 @@ Partial Class cuOptions
         '
         'swffbdPath
         '
-        Me.swffbdPath.RootFolder = System.Environment.SpecialFolder.Programs
+        Me.swffbdPath.RootFolder = System.Environment.SpecialFolder.MyComputer
         '
         'CacheRefresh_UserPanel1
         '
