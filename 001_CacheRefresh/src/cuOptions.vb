@@ -596,7 +596,7 @@ Public Class cuOptions
                 Next
 
                 If bexiste Then
-                    MessageBox.Show(String.Format(myEpdmStandard.mcmyCAD.Traduction2("CacheRefresh.msg006", "", "", "", "", "", ""), "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Exclamation))
+                    MessageBox.Show(String.Format(myEpdmStandard.mcmyCAD.Traduction2("CacheRefresh.msg006", "", "", "", "", "", "")), "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
 
                 If bexiste = False Then
@@ -654,7 +654,9 @@ Public Class cuOptions
 
             If stId = "" Then stId = "#" & edmVault.Name
 
-            For Each oChildNode As TreeNode In onode.Nodes
+            Dim arrChildNodes(onode.Nodes.Count - 1) As TreeNode
+            onode.Nodes.CopyTo(arrChildNodes, 0)
+            For Each oChildNode As TreeNode In arrChildNodes
                 Dim ag() As String = stId.Split("\")
                 Dim ah() As String = oChildNode.Text.Split("\")
                 Dim i As Integer = 0
@@ -791,6 +793,9 @@ Public Class cuOptions
         Dim lstSelecFolders As New List(Of String)
         Try
 
+            myEpdmStandard.mcmyCAD.TraductionsForm(swfftreeviews, swfftreeviews)
+            swfftreeviews.Text = "CacheRefresh"
+
             Select Case CType(oTreeViewSel.Tag, enmTypeFonction)
                 Case CacheRefresh.cuOptions.enmTypeFonction.ClearCache
                     swfftreeviews.Text = myEpdmStandard.mcmyCAD.Traduction2("CacheRefresh.msg002", "", "", "", "", "", "")
@@ -803,9 +808,6 @@ Public Class cuOptions
                 Case CacheRefresh.cuOptions.enmTypeFonction.DestroyFiles
                     swfftreeviews.Text = myEpdmStandard.mcmyCAD.Traduction2("CacheRefresh.msg009", "", "", "", "", "", "")
             End Select
-
-            myEpdmStandard.mcmyCAD.TraductionsForm(swfftreeviews, swfftreeviews)
-            swfftreeviews.Text = "CacheRefresh"
 
             If swfftreeviews.ShowDialog = Windows.Forms.DialogResult.OK Then
                 GetFoldersName(swfftreeviews.swftvSelection.Nodes(0), lstSelecFolders)
@@ -896,7 +898,7 @@ Public Class cuOptions
                         Next
 
                         If bexiste Then
-                            MessageBox.Show(String.Format(myEpdmStandard.mcmyCAD.Traduction2("CacheRefresh.msg006", "", "", "", "", "", "") & stOccurence_ok, "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Exclamation))
+                            MessageBox.Show(String.Format(myEpdmStandard.mcmyCAD.Traduction2("CacheRefresh.msg006", "", "", "", "", "", "") & stOccurence_ok), "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         End If
 
                         If bexiste = False Then
@@ -1031,7 +1033,7 @@ Public Class cuOptions
                 Next
 
                 If bexiste Then
-                    MessageBox.Show(String.Format(myEpdmStandard.mcmyCAD.Traduction2("CacheRefresh.msg006", "", "", "", "", "", "") & stOccurence_ok, "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Exclamation))
+                    MessageBox.Show(String.Format(myEpdmStandard.mcmyCAD.Traduction2("CacheRefresh.msg006", "", "", "", "", "", "") & stOccurence_ok), "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
 
                 If bexiste = False Then
