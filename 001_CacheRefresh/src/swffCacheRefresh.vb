@@ -432,18 +432,20 @@ Public Class swffCacheRefresh
                                 End If
 
                                 While oSearchResult Is Nothing = False
-                                    ' Only files locked on this computer are collected. This
-                                    ' comparison is case-sensitive, while SetExtractFile
-                                    ' lowercases both names.
-                                    If oSearchResult.LockedOnComputer = My.Computer.Name Then
+                                    ' Only files locked on this computer are collected. Both
+                                    ' names are lowercased for this comparison, as in
+                                    ' SetExtractFile.
+                                    If oSearchResult.LockedOnComputer.ToLower = My.Computer.Name.ToLower Then
                                         Dim oFileByUser As clFilesByUser
 
                                         ' Files are grouped by the owner's name as configured in
                                         ' CacheRefresh_lstUsers. The owner's numeric ID comes from
                                         ' the search result and is used later for the login check.
                                         oFileByUser = lstclFiles.Find(Function(m As clFilesByUser) m.UserName = oSearchResult.LockedByUserName)
-                                        oFileByUser.UserNameID = oSearchResult.LockedByUserID
-                                        oFileByUser.lstIDLocked.Add(oSearchResult.ID)
+                                        If oFileByUser IsNot Nothing Then
+                                            oFileByUser.UserNameID = oSearchResult.LockedByUserID
+                                            oFileByUser.lstIDLocked.Add(oSearchResult.ID)
+                                        End If
                                     End If
 
                                     oSearchResult = oSearch.GetNextResult
@@ -698,7 +700,10 @@ Public Class swffCacheRefresh
                     If ppoCurFile.LockedOnComputer.ToLower = My.Computer.Name.ToLower Then
                         Dim fil As New clFilesByUser
 
-                        lstclFiles.Find(Function(m As clFilesByUser) m.UserName.ToLower = ppoCurFile.LockedByUser.Name.ToLower).lstIDLocked.Add(ppoCurFile.ID)
+                        fil = lstclFiles.Find(Function(m As clFilesByUser) m.UserName.ToLower = ppoCurFile.LockedByUser.Name.ToLower)
+                        If fil IsNot Nothing AndAlso Not fil.lstIDLocked.Contains(ppoCurFile.ID) Then
+                            fil.lstIDLocked.Add(ppoCurFile.ID)
+                        End If
 
                         Application.DoEvents()
                     End If
@@ -840,8 +845,8 @@ Public Class swffCacheRefresh
                                     sResultComp = sResultComp & myPDMStandard.mcmyCAD.Traduction2("CacheRefresh.msg051") & "<BR>"
                                     sResultDest = sResultDest & myPDMStandard.mcmyCAD.Traduction2("CacheRefresh.msg051") & vbCrLf
                                 Else
-                                    sResultComp = sResultComp & myPDMStandard.mcmyCAD.Traduction2("CacheRefresh.msg052") & "HRESULT = 0x" & result(lngForError).mlErrorCode
-                                    sResultDest = sResultDest & myPDMStandard.mcmyCAD.Traduction2("CacheRefresh.msg052") & "HRESULT = 0x" & result(lngForError).mlErrorCode
+                                    sResultComp = sResultComp & myPDMStandard.mcmyCAD.Traduction2("CacheRefresh.msg052") & "HRESULT = 0x" & Hex(result(lngForError).mlErrorCode)
+                                    sResultDest = sResultDest & myPDMStandard.mcmyCAD.Traduction2("CacheRefresh.msg052") & "HRESULT = 0x" & Hex(result(lngForError).mlErrorCode)
                                 End If
                                 lngForError = lngForError + 1
 
