@@ -129,10 +129,11 @@ Class ServiceCheckIn
             If OptionsCheckin.CheckExtension = True Then
                 If IsNothing(OptionsCheckin.ListExtension) = False Then
 
-                    ' Each entry runs its own search, and nothing removes duplicates. An empty
-                    ' entry, as from a trailing ";", adds no name token, so it collects every
-                    ' locked file.
-                    Dim LstExtension() As String = OptionsCheckin.ListExtension.Split(";"c)
+                    ' Each distinct, non-empty entry runs its own search. Empty entries, as
+                    ' from a trailing ";", and repeated extensions are dropped. A list with no
+                    ' entry at all runs one search without an extension token.
+                    Dim LstExtension() As String = OptionsCheckin.ListExtension.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries).Distinct(StringComparer.OrdinalIgnoreCase).ToArray()
+                    If LstExtension.Length = 0 Then LstExtension = {""}
 
                     For Each _Extension As String In LstExtension
                         GetAllFilesbyExtension(folder, oFile, _Extension)
