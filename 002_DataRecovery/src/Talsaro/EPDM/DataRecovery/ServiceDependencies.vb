@@ -101,24 +101,26 @@ Public Class ServiceDependencies
     Private Function ReadCsvFile(ByVal stPathFile As String, ByVal stSeparator As String) As List(Of List(Of String))
         Dim cligneCorresponding As New List(Of List(Of String))
         Try
-            Dim _parser1 As New Microsoft.VisualBasic.FileIO.TextFieldParser(stPathFile, System.Text.Encoding.UTF8)
-            _parser1.Delimiters = New String() {stSeparator}
-            _parser1.HasFieldsEnclosedInQuotes = True
-            _parser1.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
+            Using _parser1 As New Microsoft.VisualBasic.FileIO.TextFieldParser(stPathFile, System.Text.Encoding.UTF8)
+                _parser1.Delimiters = New String() {stSeparator}
+                _parser1.HasFieldsEnclosedInQuotes = True
+                _parser1.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
+            End Using
 
-            Dim _parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(stPathFile, System.Text.Encoding.UTF8)
-            _parser.Delimiters = New String() {stSeparator}
-            _parser.HasFieldsEnclosedInQuotes = True
-            _parser.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
+            Using _parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(stPathFile, System.Text.Encoding.UTF8)
+                _parser.Delimiters = New String() {stSeparator}
+                _parser.HasFieldsEnclosedInQuotes = True
+                _parser.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
 
-            Do Until _parser.EndOfData
-                Try
-                    cligneCorresponding.Add(New List(Of String)(_parser.ReadFields()))
-                Catch ee As Exception
-                End Try
-            Loop
-            _parser.Close()
-            _parser.Dispose()
+                Do Until _parser.EndOfData
+                    Try
+                        cligneCorresponding.Add(New List(Of String)(_parser.ReadFields()))
+                    Catch ee As Exception
+                    End Try
+                Loop
+                _parser.Close()
+                _parser.Dispose()
+            End Using
         Catch ex As Exception
             MsgBox(Err.Description)
         End Try
@@ -228,7 +230,7 @@ Public Class ServiceDependencies
             Dim tbPath() As String = stPath.Split("|")
             For Each stRootFolder As String In tbPath
                 Dim oEdmFolderRoot As IEdmFolder5 = edmVault.GetFolderFromPath(stRootFolder)
-                UpdateLabelForm(myCADstandard.mcmyCAD.Traduction("Dependencies.msg45: " & stRootFolder))
+                UpdateLabelForm(myCADstandard.mcmyCAD.Traduction("Dependencies.msg45") & ": " & stRootFolder)
                 CreateFileList(oEdmFolderRoot, clFileList)
             Next
 
@@ -386,9 +388,9 @@ Public Class ServiceDependencies
                                 stLogIsModify &= myCADstandard.mcmyCAD.Traduction2("Dependencies.msg69-1") & "<BR>"
                             Else
                                 stLogIsModify &= myCADstandard.mcmyCAD.Traduction2("Dependencies.msg69-2", IO.Path.GetFileName(stReference).ToLower, stNewNameref) & "<BR>"
-                                ' String.Replace is case-sensitive, so the name is only swapped
-                                ' where it appears exactly as written in stReference.
-                                stNewFileName = stNewFileName.Replace(IO.Path.GetFileName(stReference), stNewNameref)
+                                ' The name is swapped ignoring case, so it is found whatever
+                                ' the case of the new path.
+                                stNewFileName = Replace(stNewFileName, IO.Path.GetFileName(stReference), stNewNameref, 1, -1, vbTextCompare)
                             End If
                         End If
                         stLogIsModify &= stReference & myCADstandard.mcmyCAD.Traduction2("Dependencies.msg20-3") & stNewFileName & "<BR>"
@@ -478,7 +480,7 @@ suivant:
             Dim tbPath() As String = stPath.Split("|")
             For Each stRootFolder As String In tbPath
                 Dim oEdmFolderRoot As IEdmFolder5 = edmVault.GetFolderFromPath(stRootFolder)
-                UpdateLabelForm(myCADstandard.mcmyCAD.Traduction("Dependencies.msg45: " & stRootFolder))
+                UpdateLabelForm(myCADstandard.mcmyCAD.Traduction("Dependencies.msg45") & ": " & stRootFolder)
                 CreateFileList(oEdmFolderRoot, commands)
             Next
 
@@ -504,12 +506,12 @@ suivant:
                 Dim processFile As New List(Of FileAndParent)
                 processFile.AddRange(newCommand)
                 newCommand = New List(Of FileAndParent)
+                ' A wave joins commands before it is analysed, so its files are not queued again
+                ' and are returned along with the roots.
+                commands.AddRange(processFile)
                 For Each oFileAndParent As FileAndParent In processFile
                     AnalyseFileDependencies(oFileAndParent, commands, newCommand)
                 Next
-                ' A wave joins commands only after it has been analysed, so its files are returned
-                ' along with the roots.
-                commands.AddRange(processFile)
                 lIdx += 1
             Loop Until newCommand.Count = 0
 suivant:
