@@ -270,9 +270,9 @@ Namespace Talsaro.EPDM.DataRecovery
                         MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("msg216", "", "", "", "", "", ""), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
                     oSettingsCheckin = UcCheckinOptions1.GetSettingsCheckin
-                    oSettingsCheckin.LstArchiveFoldersID = lstIDs
-                    oSettingsCheckin.LstArchiveFoldersName = lstName
                     If oSettingsCheckin IsNot Nothing Then
+                        oSettingsCheckin.LstArchiveFoldersID = lstIDs
+                        oSettingsCheckin.LstArchiveFoldersName = lstName
                         oSettingsCheckin.blStoppedProcess = False
                         SaveConfigurationToConfigString(sSettings, oSettingsCheckin)
                     Else
@@ -449,8 +449,8 @@ Namespace Talsaro.EPDM.DataRecovery
                 swftxtRootFolderPath.Text = oFolder.LocalPath
             Catch ex As Exception
                 ' Erreur si la racine du fichier excel a été supprimée --> set par défaut à vide
-                MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("msg227", oSettingsImport.AxFolders.First.cFolderID, "", "", "", "", ""), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                swftxtExtractRootFolderPath.Text = ""
+                MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("msg227", If(oSettingsImport.AxFolders.Any, Convert.ToString(oSettingsImport.AxFolders.First.cFolderID), ""), "", "", "", "", ""), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                swftxtRootFolderPath.Text = ""
             End Try
 
 
@@ -480,6 +480,7 @@ Namespace Talsaro.EPDM.DataRecovery
             swftxtDataFile.Text = oSettingsImport.ExcelTemplatePath
             ' The saved sheet name is added as the only item so that SelectedItem can match it
             ' without opening the workbook.
+            swfcbxSheetName.Items.Clear()
             swfcbxSheetName.Items.Add(oSettingsImport.SheetName)
             swfcbxSheetName.SelectedItem = oSettingsImport.SheetName
             swfcbColumnsName.Text = oSettingsImport.ColumnName
@@ -506,7 +507,7 @@ Namespace Talsaro.EPDM.DataRecovery
 
             Dim s As String = String.Empty
             For Each c In oSettingsImport.lstColNameDate
-                s &= ";"
+                s &= c & ";"
             Next
             If s <> String.Empty Then
                 swftbTypeDate.Text = s.Substring(0, s.Length - 1)
@@ -518,6 +519,7 @@ Namespace Talsaro.EPDM.DataRecovery
                 swfbSettingModel.Tag = oSettingsImport.clOptTemplates
             Else
                 Dim newOptionFileTemplate As New clDeclare.FilesTemplatesOptions()
+                swfbSettingModel.Tag = newOptionFileTemplate
             End If
 
             ' The check-in options go back into the Tag, where the check-in dialog reads them the
