@@ -19,7 +19,7 @@ Partial Public Class frmDataRecovery
             Dim efolder As IEdmFolder5 = oVault.GetObject(EdmObjectType.EdmObject_Folder, oSettingsExtract.AxFolders.First.cFolderID)
             Me.swftxtExtractRootFolderPath.Text = efolder.LocalPath
         Catch ex As Exception
-            MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("msg227", Convert.ToString(oSettingsExtract.AxFolders.First.cFolderID), "", "", "", "", ""), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("msg227", If(oSettingsExtract.AxFolders.Any, Convert.ToString(oSettingsExtract.AxFolders.First.cFolderID), ""), "", "", "", "", ""), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.swftxtExtractRootFolderPath.Text = ""
         End Try
 
