@@ -84,6 +84,9 @@ Partial Public Class frmDataRecovery
             myCADstandard.mcStandard.KillProcess(clStandard.e_Process.FARO, True, False, 0)
 
         Catch ex As Exception
+            myCADstandard.myCAD_WriteInLog("Erreur dans: 'frmDataRecovery_FormClosing'", False, Nothing)
+            myCADstandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+            If Not AutoMode Then System.Windows.Forms.MessageBox.Show(Me, ex.Message, "DataRecovery", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -244,7 +247,7 @@ Partial Public Class frmDataRecovery
                 SettingsID = Environment.MachineName
             End If
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(Me, ex.Message, "DataRecovery", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            If Not AutoMode Then System.Windows.Forms.MessageBox.Show(Me, ex.Message, "DataRecovery", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
             myCADstandard.myCAD_WriteInLog("Erreur dans: 'Form1_Load'", False, Nothing)
             myCADstandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
@@ -335,6 +338,9 @@ Partial Public Class frmDataRecovery
             End Using
             Return o
         Catch ex As Exception
+            myCADstandard.myCAD_WriteInLog("Erreur dans: 'DeSerialize'", False, Nothing)
+            myCADstandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+            If Not AutoMode Then System.Windows.Forms.MessageBox.Show(Me, ex.Message, "DataRecovery", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
             Return Nothing
         Finally
             If ed IsNot Nothing Then
