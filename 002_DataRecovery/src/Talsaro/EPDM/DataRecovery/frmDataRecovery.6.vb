@@ -151,6 +151,7 @@ Partial Public Class frmDataRecovery
         Catch ex As Exception
             myCADstandard.myCAD_WriteErrInLog(ex, Err)
             MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("msgError") + ControlChars.NewLine + ex.ToString, Me.Name, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         End Try
 
         Return True
@@ -266,7 +267,7 @@ Partial Public Class frmDataRecovery
             If File.Exists(swftxtDestExcelExtract.Text) AndAlso New IO.FileInfo(swftxtDestExcelExtract.Text).IsReadOnly Then
                 MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("Dependencies.msg68"), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
-            ElseIf swfrbTypeFiles.Checked = True AndAlso swftxtColumnConfig.Text = "" Then
+            ElseIf swfrbTypeFiles.Checked = True AndAlso (swftxtColunmExport.Text = "" OrElse swftxtColumnConfig.Text = "") Then
                 MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("msg086"), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             ElseIf swfrbTypeFolders.Checked = True AndAlso swftxtColunmExportFolder.Text = "" Then
@@ -333,6 +334,7 @@ Partial Public Class frmDataRecovery
         Catch ex As Exception
             myCADstandard.myCAD_WriteErrInLog(ex, Err)
             MessageBox.Show(Me, myCADstandard.mcmyCAD.Traduction2("msgError") + ControlChars.NewLine + ex.ToString, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         End Try
 
         Return True
