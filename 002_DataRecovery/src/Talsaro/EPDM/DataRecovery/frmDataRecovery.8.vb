@@ -21,12 +21,12 @@ Partial Public Class frmDataRecovery
     Private Sub CreateReport(ByVal blshow As Boolean, oDateTime As DateTime)
         Try
             Dim stPath As String = ""
-            Dim blDo As Boolean = True
+            Dim blDo As Boolean = False
             ' On the first report of a run, a new timestamped folder is created under the
             ' configured report path, or under %Temp% when none is set. Later reports go straight
             ' into PathRapport. Hour and minute are not zero-padded, so 9:05 gives "_9.5".
             If PathRapport = String.Empty Then
-                blDo = False
+                blDo = True
                 If rtOptions.Configuration.General_PathReport <> String.Empty Then
                     Dim ofolder As IO.DirectoryInfo = IO.Directory.CreateDirectory(rtOptions.Configuration.General_PathReport & "\" & _
                       "DataRecovery" & "_" & Format(Date.Now.Date, "yyyy-MM-dd_") & Date.Now.Hour & "." & Date.Now.Minute)
@@ -59,7 +59,7 @@ Partial Public Class frmDataRecovery
 
             End With
         Catch ex As Exception
-
+            myCADstandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
     End Sub
 
@@ -427,12 +427,18 @@ Partial Public Class frmDataRecovery
             ' The third argument opens the workbook read-only, so nothing can be saved back to the
             ' file.
             Dim oBook As Microsoft.Office.Interop.Excel.Workbook = xlApp.Workbooks.Open(stExcelFile, , True)
-            swfcbxSheetName.Items.Clear()
+            Dim lstSheets As New List(Of String)
             For Each oExcel As Microsoft.Office.Interop.Excel.Worksheet In oBook.Sheets
-                swfcbxSheetName.Items.Add(oExcel.Name)
+                lstSheets.Add(oExcel.Name)
             Next
-            ' An Excel workbook always holds at least one sheet, so index 0 exists.
-            swfcbxSheetName.SelectedIndex = 0
+            Me.Invoke(New MethodInvoker(Sub()
+                                            swfcbxSheetName.Items.Clear()
+                                            For Each stSheet As String In lstSheets
+                                                swfcbxSheetName.Items.Add(stSheet)
+                                            Next
+                                            ' An Excel workbook always holds at least one sheet, so index 0 exists.
+                                            swfcbxSheetName.SelectedIndex = 0
+                                        End Sub))
             oBook.Close()
             If xlApp IsNot Nothing AndAlso xlApp.Visible = False Then
                 xlApp.Quit()
