@@ -424,7 +424,7 @@ Namespace Talsaro.EPDM.DataRecovery
             End If
         End Sub
 
-        Private Sub UserPanel4_Click(sender As Object, e As PaintEventArgs) Handles UserPanel4.Click
+        Private Sub UserPanel4_Click_1(sender As Object, e As EventArgs) Handles UserPanel4.Click
             Panel2.Select()
         End Sub
 
@@ -547,6 +547,8 @@ Namespace Talsaro.EPDM.DataRecovery
                 End If
             Catch ex As Exception
                 myCADstandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+            Finally
+                frmModels.Dispose()
             End Try
         End Sub
 
