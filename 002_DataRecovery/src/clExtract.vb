@@ -129,6 +129,7 @@ Public Class clExtract
                     RetrieveAllFiles(folder, _glFilesAndParent)
                 ElseIf clSettings.TypeExtraction = ExtractionType.eFolders Then
                     Dim edmFolder As EPDM.Interop.epdm.IEdmFolder5 = CType(oVault.GetObject(EPDM.Interop.epdm.EdmObjectType.EdmObject_Folder, folder.cFolderID), EPDM.Interop.epdm.IEdmFolder5)
+                    Min = 0
                     ' Min is 0 here, so the chosen root folder gets level 0 and its direct
                     ' subfolders level 1.
                     _glFolders.Add(New FolderAndLevel(edmFolder, Min))
@@ -141,7 +142,7 @@ Public Class clExtract
 
             OldCulture = System.Threading.Thread.CurrentThread.CurrentCulture
             ' Excel interop runs under en-US. OldCulture is put back just before the successful
-            ' return.
+            ' return and in the Catch.
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
 
             If ExcelApp Is Nothing Then
@@ -314,6 +315,8 @@ Public Class clExtract
                 ' A new run saves the filled template as the destination file. SaveClasseur
                 ' handles a path that cannot be written.
                 SaveClasseur(objWorkBook, stExcelFile)
+                ' SaveAs may have used a numbered name, so the path is taken from the workbook.
+                If Not String.Equals(objWorkBook.FullName, _ssExcelTemplateFile, StringComparison.OrdinalIgnoreCase) Then stExcelFile = objWorkBook.FullName
             End If
 
             objWorkBook.Close()
@@ -336,6 +339,16 @@ Public Class clExtract
         Catch ex As Exception
             myCADStandard.myCAD_WriteInLog("Error in ExecuteExctractVars")
             myCADStandard.myCAD_WriteErrInLog(ex, Err)
+            If OldCulture IsNot Nothing Then Threading.Thread.CurrentThread.CurrentCulture = OldCulture
+            If ExcelApp IsNot Nothing Then
+                Try
+                    ExcelApp.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelApp)
+                Catch
+                End Try
+                ExcelApp = Nothing
+                myCADStandard.mcStandard.KillProcess(clStandard.e_Process.eExcel)
+            End If
             Return False
         Finally
             ' Resets the busy flag on every exit, including the early returns and failures.
@@ -416,12 +429,13 @@ Public Class clExtract
     Public Function ProcessExtractFolders(ByRef edmFolder As EPDM.Interop.epdm.IEdmFolder6, ByRef glHeaders As List(Of String), ByRef lstValue As List(Of String), _glFolders As List(Of FolderAndLevel)) As Boolean
         Dim glFilesHeadersAndVars As List(Of HeaderAndValue)
 
+        ' Exits before Try, so Finally does not clear the busy flag of the running extraction.
+        If bWorkInProgress Then Exit Function
+
         Try
             glFilesHeadersAndVars = New List(Of HeaderAndValue)()
             myCADStandard.myCAD_WriteInLog("ProcessReprise: Start")
 
-            ' Exit Function still runs Finally, but skips the end log line.
-            If bWorkInProgress Then Exit Function
             bWorkInProgress = True
             StopProcess = False
 
@@ -563,11 +577,12 @@ Public Class clExtract
                                 rglFilesHeadersAndVars.Add(New HeaderAndValue(glHeaders(j), " ", ""))
                         End Select
                     Catch ex As Exception
-                        ' Only this error code adds a blank entry. For any other error, no entry
-                        ' is added for this header.
+                        ' Every error adds a blank entry, so the row keeps one entry per header.
                         If (Err.Number = -2147220910) Then
                             value = Nothing
                             'aucune variable de carte n'a cette valeur de config
+                            rglFilesHeadersAndVars.Add(New HeaderAndValue(glHeaders(j), " ", ""))
+                        Else
                             rglFilesHeadersAndVars.Add(New HeaderAndValue(glHeaders(j), " ", ""))
                         End If
                     End Try
@@ -615,11 +630,13 @@ Public Class clExtract
     Public Function ProcessExractNew(ByRef r_iedmFolder As EPDM.Interop.epdm.IEdmFolder6, ByRef glHeaders As List(Of String), ByRef lstValue As List(Of String), _glFilesAndParent As List(Of FileAndParent)) As Boolean
         Dim glFilesHeadersAndVars As List(Of HeaderAndValue)
 
+        ' Exits before Try, so Finally does not clear the busy flag of the running extraction.
+        If bWorkInProgress Then Exit Function
+
         Try
             glFilesHeadersAndVars = New List(Of HeaderAndValue)()
             myCADStandard.myCAD_WriteInLog("ProcessReprise: Start")
 
-            If bWorkInProgress Then Exit Function
             bWorkInProgress = True
             StopProcess = False
 
@@ -713,6 +730,8 @@ Public Class clExtract
                     End If
 
                     rglFilesHeadersAndVars = New List(Of HeaderAndValue)()
+                    bFileExtractedOk = False
+                    bAddFileNotFind = False
 
                     If StopProcess = True Then
                         myCADStandard.myCAD_WriteInLog("ProcessFolder: Cancel by user")
@@ -888,7 +907,7 @@ Public Class clExtract
 
                         'ECRITURE VALEUR DANS EXCEL
                         If InsertToExcelFileNew(_ssSheetName, rglFilesHeadersAndVars, sPath, lstValue) = True Then
-                            bFileExtractedOk = True
+                            bFileExtractedOk = Not bAddFileNotFind
                             ReportOk.AddItem($"{stPathFile} - {stConfig}", myCADStandard.mcmyCAD.Traduction2("msg077"), myCADStandard.mcmyCAD.Traduction2("msg038"))
                         Else
                             ReportError.AddItem($"{stPathFile} - {stConfig}", myCADStandard.mcmyCAD.Traduction2("msg078"), myCADStandard.mcmyCAD.Traduction2("msg039") & sPath)
