@@ -180,6 +180,12 @@ Public Class clImport
             myCADstandard.myCAD_WriteInLog("Error in ExecuteFillcard")
             myCADstandard.myCAD_WriteErrInLog(ex, Err)
             ExecuteFillcard = False
+        Finally
+            If (_objSQLConn IsNot Nothing) Then
+                _objSQLConn.Close()
+                _objSQLCmd = Nothing
+                _objSQLConn = Nothing
+            End If
         End Try
     End Function
 
@@ -270,6 +276,7 @@ Public Class clImport
         Catch ex As Exception
             myCADstandard.myCAD_WriteInLog("Error in ProcessReprise")
             myCADstandard.myCAD_WriteErrInLog(ex, Err)
+            bWorkInProgress = False
             bReturn = False
         End Try
         myCADstandard.myCAD_WriteInLog("ProcessReprise: End")
@@ -442,6 +449,7 @@ Definecfg:
                                 Continue For
                             Else
                                 stComment &= myCADstandard.mcmyCAD.Traduction2("msg130") & "<BR>"
+                                bHaveFile = False
                                 While ePDMSearchFile IsNot Nothing
                                     ' When brackets were turned into wildcards, the pattern can
                                     ' match other names. So bFindExt forces an exact,
@@ -450,16 +458,16 @@ Definecfg:
                                     If bFindExt = True Then
                                         Select Case clSettings.TypeExtension
                                             Case clDeclare.ExtensionType.eWithoutExt
-                                                ' A mismatch jumps to NoFound, which leaves the
-                                                ' result loop. The remaining results of this search
-                                                ' are not processed, and the row is judged on
-                                                ' bReturn as it stands.
+                                                ' A mismatch skips this result and moves on to the
+                                                ' next result of this search.
                                                 If Path.GetFileNameWithoutExtension(ePDMSearchFile.Path).ToLower <> stPairLine.Key.ToLower Then
-                                                    GoTo NoFound
+                                                    ePDMSearchFile = iedmSearch5.GetNextResult
+                                                    Continue While
                                                 End If
                                             Case clDeclare.ExtensionType.eWithExt
                                                 If Path.GetFileName(ePDMSearchFile.Path).ToLower <> stPairLine.Key.ToLower Then
-                                                    GoTo NoFound
+                                                    ePDMSearchFile = iedmSearch5.GetNextResult
+                                                    Continue While
                                                 End If
                                             Case clDeclare.ExtensionType.eFullPath
                                                 If ePDMSearchFile.Path <> stPairLine.Key.ToLower Then
@@ -1210,6 +1218,7 @@ NoFileFind:
                 Catch ex As Exception
                     myCADstandard.myCAD_WriteErrInLog(ex, Err)
                     myCADstandard.myCAD_WriteInLog(iedmCurrentFile.FullPath & " msgError " & ex.Message)
+                    bOk = False
                 End Try
 
             Case clDeclare.ConfigurationType.eDefinedConfig
@@ -1250,6 +1259,7 @@ NoFileFind:
                 Catch ex As Exception
                     myCADstandard.myCAD_WriteErrInLog(ex, Err)
                     myCADstandard.myCAD_WriteInLog(iedmCurrentFile.FullPath & " msgError " & ex.Message)
+                    bOk = False
                 End Try
 
             Case clDeclare.ConfigurationType.eFoundInSearch
@@ -1409,7 +1419,7 @@ NoFileFind:
 
                     myCADstandard.myCAD_WriteInLog(iedmCurFile.LockPath & ": " & sErrName)
                     ReportError.AddItem(iedmCurFile.LockPath, myCADstandard.mcmyCAD.Traduction2("msg040"), myCADstandard.mcmyCAD.Traduction2("msg045") & sErrDesc & ", " & sErrName)
-                    lsPathOk.Remove(iedmCurFile.GetLocalPath(iedmCurFile.ID))
+                    lsPathOk.Remove(iedmCurFile.GetLocalPath(erreur.mlFolderID))
                 Catch ex As Exception
                     myCADstandard.myCAD_WriteErrInLog(ex, Err)
                 End Try
@@ -1482,6 +1492,9 @@ NoFileFind:
 
         Try
             'DBConnection
+            If _objSQLConn IsNot Nothing Then
+                _objSQLConn.Close()
+            End If
             _objSQLConn = New OleDb.OleDbConnection
             _objSQLConn.ConnectionString = clSettings.ConnectionSQL
             _objSQLConn.Open()
@@ -1491,9 +1504,9 @@ NoFileFind:
 
             _oForm.lblTraitement.Text = myCADstandard.mcmyCAD.Traduction2("msg143") & "0 / " & _glFileNameRevision.Count
             _oForm.swfProgress.Style = ProgressBarStyle.Blocks
-            _oForm.swfProgress.Tag = _glFilesToUnlock.Count
+            _oForm.swfProgress.Tag = _glFileNameRevision.Count
             _oForm.swfProgress.Minimum = 0
-            _oForm.swfProgress.Maximum = _glFilesToUnlock.Count
+            _oForm.swfProgress.Maximum = _glFileNameRevision.Count
             _oForm.swfProgress.Value = 0
             _oForm.swfProgress.Refresh()
 
@@ -1535,7 +1548,7 @@ NoFileFind:
                     If SetAndIncrementRevision(_iedmGlobalVault, rec.ePDMFile, rec.Revision, stErrorRev, True) = False Then
                         myCADstandard.myCAD_WriteInLog(myCADstandard.mcmyCAD.Traduction2("msg123") & stErrorRev)
                         itemCurrent += 1
-                        _oForm.lblTraitement.Text = myCADstandard.mcmyCAD.Traduction2("msg143") & itemCurrent & " / " & _glFilesToUnlock.Count
+                        _oForm.lblTraitement.Text = myCADstandard.mcmyCAD.Traduction2("msg143") & itemCurrent & " / " & _glFileNameRevision.Count
                         _oForm.lblTraitement.Refresh()
                         bOk = False
                         Continue For
@@ -1543,7 +1556,7 @@ NoFileFind:
                 Else
                     myCADstandard.myCAD_WriteInLog(rec.ePDMFile.Name & ": " & myCADstandard.mcmyCAD.Traduction2("msg111"))
                     itemCurrent += 1
-                    _oForm.lblTraitement.Text = myCADstandard.mcmyCAD.Traduction2("msg143") & itemCurrent & " / " & _glFilesToUnlock.Count
+                    _oForm.lblTraitement.Text = myCADstandard.mcmyCAD.Traduction2("msg143") & itemCurrent & " / " & _glFileNameRevision.Count
                     _oForm.lblTraitement.Refresh()
                     bOk = False
                     Continue For
@@ -1574,6 +1587,10 @@ NoFileFind:
         Catch ex As Exception
             myCADstandard.myCAD_WriteInLog("Error in MAJRevisions")
             myCADstandard.myCAD_WriteErrInLog(ex, Err)
+        Finally
+            If _objSQLConn IsNot Nothing Then
+                _objSQLConn.Close()
+            End If
         End Try
 
     End Sub
@@ -1624,10 +1641,10 @@ NoFileFind:
             Dim lstVer As EdmRevNo() = New EdmRevNo(-1) {}
             iedmRevisionMgr.GetRevisionNumbers(lID, lstVer)
 
-            ' The component ID is the single character after the first "%" in the first revision
-            ' number's data. For example, data "Rev%2" gives 2. A non-digit there fails the
+            ' The component ID is the run of digits after the first "%" in the first revision
+            ' number's data. For example, data "Rev%2" gives 2. No digit there fails the
             ' conversion, which lands in the Catch and returns False.
-            Dim lstIDComponent As Integer = lstVer(0).mbsData.Substring(lstVer(0).mbsData.IndexOf("%") + 1, 1) ''only version test
+            Dim lstIDComponent As Integer = New String(lstVer(0).mbsData.Substring(lstVer(0).mbsData.IndexOf("%") + 1).TakeWhile(Function(c) Char.IsDigit(c)).ToArray()) ''only version test
 
             Dim lstComponent As EdmRevComponent2()
             iedmRevisionMgr.GetRevisionNumberComponents2(lstIDComponent, lstComponent)
@@ -1923,7 +1940,7 @@ NoFileFind:
                 Exit Sub
             End If
 
-            sComment &= myCADstandard.mcmyCAD.Traduction2("msg205") & "<BR>"
+            sComment = myCADstandard.mcmyCAD.Traduction2("msg205") & "<BR>"
 
             Dim stNewKey As String
             If stLine.Key.StartsWith("\") Then
@@ -2527,7 +2544,7 @@ Setting:
                     If AutoMode = False Then
                         MessageBox.Show(myCADstandard.mcmyCAD.Traduction2("frmDataRecovery.swflImportConfig.Text") & " " & String.Format(myCADstandard.mcmyCAD.Traduction2("msg094"), ssIndexValueConfig), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Else
-                        myCADstandard.myCAD_WriteInLog(myCADstandard.mcmyCAD.Traduction2("frmDataRecovery.swflImportConfig.Text") & " " & String.Format(myCADstandard.mcmyCAD.Traduction2("msg094")))
+                        myCADstandard.myCAD_WriteInLog(myCADstandard.mcmyCAD.Traduction2("frmDataRecovery.swflImportConfig.Text") & " " & String.Format(myCADstandard.mcmyCAD.Traduction2("msg094"), ssIndexValueConfig))
                     End If
                     xlWorkBook.Close()
                     xlWorkSheet = Nothing
@@ -2556,7 +2573,7 @@ Setting:
                     If AutoMode = False Then
                         MessageBox.Show(myCADstandard.mcmyCAD.Traduction2("frmDataRecovery.swfcbCreateFiles.Text") & " " & String.Format(myCADstandard.mcmyCAD.Traduction2("msg094"), ssIndexValueTemplate), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Else
-                        myCADstandard.myCAD_WriteInLog(myCADstandard.mcmyCAD.Traduction2("frmDataRecovery.swfcbCreateFiles.Text") & " " & String.Format(myCADstandard.mcmyCAD.Traduction2("msg094", ssIndexValueTemplate)))
+                        myCADstandard.myCAD_WriteInLog(myCADstandard.mcmyCAD.Traduction2("frmDataRecovery.swfcbCreateFiles.Text") & " " & String.Format(myCADstandard.mcmyCAD.Traduction2("msg094"), ssIndexValueTemplate))
                     End If
                     xlWorkBook.Close()
                     xlWorkSheet = Nothing
@@ -2586,7 +2603,7 @@ Setting:
                     If AutoMode = False Then
                         MessageBox.Show(myCADstandard.mcmyCAD.Traduction2("frmDataRecovery.swfcbUpdateRev.Text") & " " & String.Format(myCADstandard.mcmyCAD.Traduction2("msg094"), ssIndexValueRev), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Else
-                        myCADstandard.myCAD_WriteInLog(myCADstandard.mcmyCAD.Traduction2("frmDataRecovery.swfcbUpdateRev.Text") & " " & String.Format(myCADstandard.mcmyCAD.Traduction2("msg094")))
+                        myCADstandard.myCAD_WriteInLog(myCADstandard.mcmyCAD.Traduction2("frmDataRecovery.swfcbUpdateRev.Text") & " " & String.Format(myCADstandard.mcmyCAD.Traduction2("msg094"), ssIndexValueRev))
                     End If
                     xlWorkBook.Close()
                     xlWorkSheet = Nothing
