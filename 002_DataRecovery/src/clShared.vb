@@ -21,7 +21,7 @@ Public Class clShared
                         Case DateTime.Now.Hour < CInt(TimeToStop.Split(":"c)(0))
                             Return False
                         Case DateTime.Now.Hour > CInt(TimeToStop.Split(":"c)(0))
-                            If DateStart.Hour > CInt(TimeToStop.Split(":"c)(0)) Then
+                            If DateStart.Hour > CInt(TimeToStop.Split(":"c)(0)) OrElse (DateStart.Hour = CInt(TimeToStop.Split(":"c)(0)) AndAlso DateStart.Minute >= CInt(TimeToStop.Split(":"c)(1))) Then
                                 If DateStart.Day = DateTime.Now.Day Then Return False
                             End If
                             Return True
