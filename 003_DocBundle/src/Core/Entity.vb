@@ -10,8 +10,8 @@ Public MustInherit Class Entity
     Public Property Id As Integer
 
     ''' <summary>
-    ''' Reads each public property of this type from obj as well. obj must be of this type or
-    ''' derived from it, or GetValue throws. Comparison stops at the first difference.
+    ''' Reads each public property of this type from obj as well. If obj is not of this type or
+    ''' derived from it, returns False. Comparison stops at the first difference.
     ''' </summary>
     Public Overrides Function Equals(obj As Object) As Boolean
 
@@ -22,6 +22,10 @@ Public MustInherit Class Entity
         Dim value2 As Object
 
         lF = Me.GetType.GetProperties()
+
+        If obj Is Nothing OrElse Not Me.GetType().IsInstanceOfType(obj) Then
+            Return False
+        End If
 
         Dim i As Integer = 0
         While lresult AndAlso i < lF.Length
