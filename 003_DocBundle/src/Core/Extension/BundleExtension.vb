@@ -363,17 +363,18 @@ Namespace Core.Extension
                             For i As Integer = 1 To indexes.Count - 1
                                 ' Maps a position in pdfs back to a document. It subtracts the fly
                                 ' leaf and summary that were inserted at the front, which gives a
-                                ' 1-based position, and docs(index - 1) reads it. Example: with
-                                ' both front parts on, pdfs(5) gives index 3, which is docs(2).
+                                ' 0-based position, and docs(index) reads it. Example: with
+                                ' both front parts on, pdfs(5) gives index 3, which is docs(3).
                                 ' This relies on the document PDFs being in the same order as
                                 ' GetAllFoundedDocuments.
                                 Dim index = indexes(i) - If(settings.AddSummaryPage, 1, 0) - If(settings.AddFlyLeaf, 1, 0)
-                                Dim doc As Document = docs(index - 1)
-                                ' pageNumber is the last page of this repeated copy in the merged
-                                ' file: start page plus page count minus one. Example: a copy
-                                ' starting on page 12 with 1 page gives 12. gotoPage is the first
-                                ' copy's start page minus one, so a start page of 4 gives 3.
-                                Dim path = doc.GetPageNumber(context) + doc.GetNumberOfPdfPage(context) - 1
+                                Dim doc As Document = docs(index)
+                                ' pageNumber and gotoPage are 0-based page indexes of the merged
+                                ' file. pageNumber is the last page of this repeated copy: start
+                                ' page plus page count minus two. Example: a copy starting on page
+                                ' 12 with 1 page gives 11. gotoPage is the first copy's start page
+                                ' minus one, so a start page of 4 gives 3.
+                                Dim path = doc.GetPageNumber(context) + doc.GetNumberOfPdfPage(context) - 2
                                 Dim go = firstDoc.GetPageNumber(context) - 1
                                 ' This entry's path is replaced by a JSON object that Concat
                                 ' receives in place of a file path. The doubled braces are literal
@@ -643,16 +644,16 @@ Namespace Core.Extension
                             bundle.RaiseEventInfo("DocBundle.msg085", "", "")
                             _Shared.PDF_mgr.Concat(New List(Of String) From {bundle.GetFlyLeafAsPdf(context, ""), summaryPdfFilePath}, summaryPdfFilePath1, "", Nothing)
                             IO.File.Copy(summaryPdfFilePath1, summaryPdfFilePath, True)
-                            If settings.AddWaterMark Then
-                                summaryPdfFilePath = AddWatermark(summaryPdfFilePath, settings, context, bundle)
-                            End If
-                            If isEdmFolder Then
-                                bundle.RaiseEventInfo("DocBundle.msg095", summaryPdfFilePath, "")
-                                Tools.PDM.PdmMgr.Instance.UnLockFile(summaryPdfFilePath, context.EdmVault)
-                            End If
-                            If openresult Then
-                                Process.Start(summaryPdfFilePath)
-                            End If
+                        End If
+                        If settings.AddWaterMark Then
+                            summaryPdfFilePath = AddWatermark(summaryPdfFilePath, settings, context, bundle)
+                        End If
+                        If isEdmFolder Then
+                            bundle.RaiseEventInfo("DocBundle.msg095", summaryPdfFilePath, "")
+                            Tools.PDM.PdmMgr.Instance.UnLockFile(summaryPdfFilePath, context.EdmVault)
+                        End If
+                        If openresult Then
+                            Process.Start(summaryPdfFilePath)
                         End If
                 End Select
             End If
@@ -815,12 +816,12 @@ Namespace Core.Extension
             ' corner at 97.5, 221.
             Dim rect = New Drawing.RectangleF(((htmlDocument.PageSettings.Width - dimension) / 2), ((htmlDocument.PageSettings.Height - dimension) / 2), dimension, dimension)
 
-            Dim oFrom As New Uri(targetPdfPath)
-            Dim oTo As New Uri(OutPath)
+            Dim oFrom As New Uri(IO.Path.Combine(folderPath, fileNameWithoutExtension & ".PDF"))
+            Dim oTo As New Uri(IO.Path.GetDirectoryName(targetPdfPath) & IO.Path.DirectorySeparatorChar)
 
             Dim strPath As String = Uri.UnescapeDataString(oFrom.MakeRelativeUri(oTo).ToString())
 
-            strPath.Replace("/"c, IO.Path.DirectorySeparatorChar)
+            strPath = strPath.Replace("/"c, IO.Path.DirectorySeparatorChar)
 
             Dim link = New Syncfusion.Pdf.Interactive.PdfFileLinkAnnotation(rect, IO.Path.Combine(strPath, IO.Path.GetFileName(targetPdfPath))) With {.Color = Drawing.Color.Transparent}
 
