@@ -80,7 +80,7 @@ Namespace Core.Extension
         Private Function Match(condition As Condition, path As String) As Boolean
             Dim sbPath As New System.Text.StringBuilder(path)
             path = Nothing
-            Dim arrExt As String() = condition.Extensions.Trim.Split(","c)
+            Dim arrExt As String() = condition.Extensions.Trim.Split(","c).Select(Function(e) e.Trim).ToArray
             Dim i As Integer = 0
             Dim outMatch As Boolean = False
             condition = Nothing
