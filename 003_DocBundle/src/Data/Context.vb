@@ -234,7 +234,7 @@ Public Class Context
 
     Private Sub LoadSectionForCopiedFilesAsReferences()
         Dim referencedFiles As List(Of Object) = PdmMgr.Instance.GetReferencedFiles(EdmVault, EdmFileId, EdmParentFolderId, "", "", True, Nothing)
-        If referencedFiles Is Nothing OrElse referencedFiles.Count <= 0 Then
+        If referencedFiles Is Nothing OrElse referencedFiles.Count <= 0 OrElse Data.Bundles Is Nothing OrElse Data.Bundles.Count <= 0 Then
             Exit Sub
         End If
         Dim bundle As Bundle = Data.Bundles(0)
