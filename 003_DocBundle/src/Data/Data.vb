@@ -114,7 +114,7 @@ Public Class Data : Implements ICloneable
     End Function
 
     ''' <summary>
-    ''' Compares the lists property by property, so obj must be a Data. After the first unequal
+    ''' Compares the lists property by property; obj of any other type is never equal. After the first unequal
     ''' pair, the remaining properties are not compared.
     ''' </summary>
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
@@ -122,6 +122,7 @@ Public Class Data : Implements ICloneable
         Dim _CurrentValue As Object
         Dim Properties = Me.GetType.GetProperties
         Dim _Continue As Boolean = True
+        If obj Is Nothing OrElse obj.GetType IsNot Me.GetType Then Return False
         For index As Integer = 0 To Properties.Length - 1 Step 1
             If _Continue = True Then
                 _Value = Properties(index).GetValue(obj)
