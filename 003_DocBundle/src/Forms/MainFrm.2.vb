@@ -19,7 +19,7 @@ Partial Public Class MainFrm
             ' within 20 pixels of its bottom edge; SB_LINEUP (0) below scrolls up, so items can be
             ' dragged to rows that are scrolled out of view.
             SendMessage(TreeView1.Handle, &H115, 1, 1)
-        ElseIf (p.Y < TreeView1.Top + 20.0F) Then
+        ElseIf (p.Y < 20.0F) Then
             SendMessage(TreeView1.Handle, &H115, 0, 1)
         End If
     End Sub
@@ -41,6 +41,7 @@ Partial Public Class MainFrm
         End If
         ' DoDragDrop blocks until the drop completes or is cancelled.
         DoDragDrop(e.Item, DragDropEffects.Copy)
+        Dragging = False
     End Sub
 
     Private Sub TreeView1_DragEnter(sender As Object, e As DragEventArgs) Handles TreeView1.DragEnter
@@ -181,6 +182,7 @@ Partial Public Class MainFrm
         RemoveHandler presenter.ProgressStart, _dProgressStart
         RemoveHandler presenter.ProgressEnd, _dProgressEnd
         RemoveHandler presenter.ProgressStep, _dProgressStep
+        RemoveHandler presenter.Enable, _dEnable
     End Sub
 
     Private Sub OnProgressStart(maximum As Integer)
