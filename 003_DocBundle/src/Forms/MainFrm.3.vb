@@ -487,8 +487,8 @@ Partial Public Class MainFrm
         Try
             Do
                 DisableFrmDuringGeneration(False)
-            Loop While ToolStripButton9.Enabled = True
-            swfupPanel1.Enabled = False
+            Loop While CBool(Me.Invoke(Function() ToolStripButton9.Enabled = True))
+            Me.Invoke(Sub() swfupPanel1.Enabled = False)
             AddPresenterHandlers()
 
             Dim ignoreNotFoundFiles As Boolean
