@@ -433,7 +433,7 @@ Partial Public Class MainFrm
     Private Sub AddSection()
         Dim indexSection = 0
         Dim nodes As List(Of TreeNode) = GetAllSelectedNodes()
-        If nodes IsNot Nothing OrElse nodes.Count = 1 Then
+        If nodes IsNot Nothing AndAlso nodes.Count = 1 Then
             Try
                 If nodes(0).ImageIndex = 0 Then
                     Dim tmp As Core.Section = TryCast(nodes(0).Tag, Section)
