@@ -503,7 +503,7 @@ Namespace Forms
             Try
                 Dim selectedNodes = GetAllSelectedNodes()
                 ' With one section node selected, only that section is refreshed. Any other count
-                ' reloads the whole view. Exceptions here are dropped without logging.
+                ' reloads the whole view. Exceptions here are logged.
                 If selectedNodes.Count = 1 Then
                     If selectedNodes(0).ImageIndex = 0 Or selectedNodes(0).ImageIndex = 21 Then
                         Dim section = TryCast(selectedNodes(0).Tag, Section)
@@ -517,7 +517,7 @@ Namespace Forms
                 End If
 
             Catch ex As Exception
-
+                FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
             End Try
         End Sub
 
