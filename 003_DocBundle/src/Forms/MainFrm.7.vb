@@ -111,8 +111,8 @@ Partial Public Class MainFrm
     End Sub
 
     ''' <summary>
-    ''' Adds each document under its section's node; documents that fail with either of the two COM
-    ''' error codes below are collected, removed again through RemoveCmd and reported together.
+    ''' Adds each document under its section's node; documents that fail to be added are
+    ''' collected, removed again through RemoveCmd and reported together.
     ''' </summary>
     Public Sub DocumentsAdded(documents As List(Of Document), context As Context, refresh As Boolean) Implements IMainView.DocumentsAdded
         If InvokeRequired Then
@@ -140,7 +140,8 @@ Partial Public Class MainFrm
                 Catch comEx As COMException When (comEx.HResult = -2147220927) OrElse (comEx.HResult = -2147220973)
                     ids.Add(document)
                 Catch ex As Exception
-
+                    FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
+                    ids.Add(document)
                 Finally
                     OnProgressStep("")
                 End Try
@@ -491,8 +492,11 @@ Partial Public Class MainFrm
                     Dim lastShiftSelectNodeType = CType(_LastShiftSelectNode.Tag, Node)
 
                     If TypeOf (selectedNodeType) Is Section AndAlso TypeOf (lastShiftSelectNodeType) Is Section Then
-                        ' Section ranges are taken by index from the root collection of the tree.
-                        treeNodeCollection = TreeView1.Nodes
+                        ' Section ranges are taken by index from the collection both nodes share,
+                        ' the root collection of the tree for root sections.
+                        If selectedNode.Parent Is _LastShiftSelectNode.Parent Then
+                            treeNodeCollection = If(selectedNode.Parent Is Nothing, TreeView1.Nodes, selectedNode.Parent.Nodes)
+                        End If
 
                     ElseIf TypeOf (selectedNodeType) Is Document AndAlso TypeOf (lastShiftSelectNodeType) Is Document Then
                         Dim thisParent = CType(selectedNode.Parent, TreeNode)
@@ -549,13 +553,13 @@ Partial Public Class MainFrm
             Return
         End If
 
-        SeemSelect(aNode)
-
         If Not _IsControlKeyHolded Then
             CallRecursive(TreeView1, Sub(aTreeNode)
                                          SeemDeselect(aTreeNode)
                                      End Sub)
         End If
+
+        SeemSelect(aNode)
     End Sub
 
     Private Sub SeemSelect(aTreeNode As TreeNode)
