@@ -66,30 +66,32 @@ Partial Public Class MainFrm
 
     Private Sub TreeView1_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseMove
         Try
-            Dim oGraphic As System.Drawing.Graphics = TreeView1.CreateGraphics
-            Dim oTreeViewSelect As TreeViewSelect = _TreeViewSelect
-            If oTreeViewSelect Is Nothing Then oTreeViewSelect = New TreeViewSelect
-            ' If no MouseDown has been recorded, the anchor defaults to (0,0).
-            Dim down As Point = oTreeViewSelect.Location
-            oTreeViewSelect.MouseLocation = e.Location
-            _TreeViewSelect = oTreeViewSelect
-            If e.Button = System.Windows.Forms.MouseButtons.Left Then
-                ' The box is normalised so that dragging up or left still gives a positive size.
-                ' For example, a down point of (40,10) and a mouse position of (15,50) give X 15,
-                ' Y 10, width 25 and height 40.
-                Dim oSelectRectanglePosX As Integer = Math.Min(down.X, e.X)
-                Dim oSelectRectanglePosY As Integer = Math.Min(down.Y, e.Y)
-                Dim oSelectRectangleWidth As Integer = Math.Abs(e.X - down.X)
-                Dim oSelectRectangleHeight As Integer = Math.Abs(e.Y - down.Y)
-                ' Refresh erases the previous dotted box first. Graphics from CreateGraphics do
-                ' not persist, so any repaint also removes the box.
-                TreeView1.Refresh()
-                Dim drawPen As Pen = New Pen(Color.Black, 1)
-                drawPen.DashStyle = Drawing2D.DashStyle.Dot
-                oGraphic.DrawRectangle(drawPen, oSelectRectanglePosX, oSelectRectanglePosY, oSelectRectangleWidth, oSelectRectangleHeight)
-                oTreeViewSelect.BoxSelect = New Rectangle(New Point(oSelectRectanglePosX, oSelectRectanglePosY), New Size(oSelectRectangleWidth, oSelectRectangleHeight))
+            Using oGraphic As System.Drawing.Graphics = TreeView1.CreateGraphics
+                Dim oTreeViewSelect As TreeViewSelect = _TreeViewSelect
+                If oTreeViewSelect Is Nothing Then oTreeViewSelect = New TreeViewSelect
+                ' If no MouseDown has been recorded, the anchor defaults to (0,0).
+                Dim down As Point = oTreeViewSelect.Location
+                oTreeViewSelect.MouseLocation = e.Location
                 _TreeViewSelect = oTreeViewSelect
-            End If
+                If e.Button = System.Windows.Forms.MouseButtons.Left Then
+                    ' The box is normalised so that dragging up or left still gives a positive size.
+                    ' For example, a down point of (40,10) and a mouse position of (15,50) give X 15,
+                    ' Y 10, width 25 and height 40.
+                    Dim oSelectRectanglePosX As Integer = Math.Min(down.X, e.X)
+                    Dim oSelectRectanglePosY As Integer = Math.Min(down.Y, e.Y)
+                    Dim oSelectRectangleWidth As Integer = Math.Abs(e.X - down.X)
+                    Dim oSelectRectangleHeight As Integer = Math.Abs(e.Y - down.Y)
+                    ' Refresh erases the previous dotted box first. Graphics from CreateGraphics do
+                    ' not persist, so any repaint also removes the box.
+                    TreeView1.Refresh()
+                    Using drawPen As Pen = New Pen(Color.Black, 1)
+                        drawPen.DashStyle = Drawing2D.DashStyle.Dot
+                        oGraphic.DrawRectangle(drawPen, oSelectRectanglePosX, oSelectRectanglePosY, oSelectRectangleWidth, oSelectRectangleHeight)
+                    End Using
+                    oTreeViewSelect.BoxSelect = New Rectangle(New Point(oSelectRectanglePosX, oSelectRectanglePosY), New Size(oSelectRectangleWidth, oSelectRectangleHeight))
+                    _TreeViewSelect = oTreeViewSelect
+                End If
+            End Using
         Catch ex As Exception
             FormLogger.Instance(IsTaskMode, _Shared.Standard, CType(EdmVault, EPDM.Interop.epdm.IEdmVault11)).Log(Me, ex)
         End Try
