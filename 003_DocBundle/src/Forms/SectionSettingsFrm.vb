@@ -104,7 +104,8 @@ Partial Public Class SectionSettingsFrm
                     RaiseEvent ValidateCmd()
 
                 Catch ex As Exception
-                    ' A failure while undoing a new section returns without logging.
+                    ' A failure while undoing a new section is logged and the form stays open.
+                    FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
                     Return
                 End Try
 
