@@ -35,7 +35,14 @@ Public Class FooterSettingForm
                     Dim rightFooterTxt = "2/12"
                     ' The date is empty when disabled. FormatDate is used as a .NET custom date
                     ' format, so characters that are not specifiers appear as written.
-                    Dim date1 = If(EnableDate, Now.ToString(FormatDate), "")
+                    Dim date1 As String = ""
+                    If EnableDate Then
+                        Try
+                            date1 = Now.ToString(FormatDate)
+                        Catch ex As FormatException
+                            date1 = FormatDate
+                        End Try
+                    End If
                     Dim number = "3/4"
 
                     Dim rightText As String
@@ -88,9 +95,18 @@ Public Class FooterSettingForm
                     ' rule. Extending 20 past each side keeps the ends of the band off the page.
                     e.Graphics.DrawLine(penGray, New Point(-20, 170), New Point(printDocument1.DefaultPageSettings.PaperSize.Width + 20, 170))
 
+                    customFont.Dispose()
+                    customFont2.Dispose()
+                    blackPen.Dispose()
+                    penGray.Dispose()
+
                 End Sub
             ' Each call builds a new PrintDocument and hands it to the control to render.
+            Dim previousDocument = FooterPrintPreviewControl.Document
             FooterPrintPreviewControl.Document = printDocument1
+            If previousDocument IsNot Nothing Then
+                previousDocument.Dispose()
+            End If
 
         End If
 
@@ -113,8 +129,8 @@ Public Class FooterSettingForm
     End Function
 
     Private Shared Function GetCenterX(printDocument As PrintDocument, mySize As SizeF) As Double
-        ' Example: paper width 850 and text width 60 gives 425 - 60 = 365.
-        Return printDocument.DefaultPageSettings.PaperSize.Width / 2 - mySize.Width
+        ' Example: paper width 850 and text width 60 gives 425 - 30 = 395.
+        Return printDocument.DefaultPageSettings.PaperSize.Width / 2 - mySize.Width / 2
     End Function
 
     Private bShown As Boolean
