@@ -71,7 +71,7 @@ Public Class PreviewForm
                 swftxtWordDoc.Tag = value
                 ' Tag keeps the vault-relative path that is read back, and Text shows it joined to
                 ' the vault root. EdmVault must already be set.
-                swftxtWordDoc.Text = Path.Combine(EdmVault.RootFolderPath, value)
+                swftxtWordDoc.Text = Path.Combine(EdmVault.RootFolderPath, value.TrimStart("\"c, "/"c))
             End If
         End Set
     End Property
@@ -89,9 +89,9 @@ Public Class PreviewForm
             If Not value Is Nothing Then
                 Dim currentItem As ListViewItem
                 For Each item In value
-                    ' Only entries with exactly one semicolon are loaded, so a name or value
-                    ' containing ';' is dropped.
-                    Dim kvp() As String = item.Split(";"c)
+                    ' Only the first semicolon separates the name from the value, so a value
+                    ' containing ';' is kept whole.
+                    Dim kvp() As String = item.Split(New Char() {";"c}, 2)
                     If kvp.Count = 2 Then
                         ' Image index 0 is the Var.png icon in ImageList1.
                         currentItem = ListViewVar.Items.Add(kvp(0), 0)
@@ -125,6 +125,7 @@ Public Class PreviewForm
         }
         ' The editor opens modally with this form as owner and receives the current HTML.
         editor.ShowDialog(Me)
+        editor.Dispose()
     End Sub
 
     ' Evènement - Modifier le contenu
