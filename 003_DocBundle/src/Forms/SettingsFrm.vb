@@ -31,6 +31,7 @@ Public Class SettingsFrm
     Public Property MainFrm As MainFrm
     Private ChangeLanguage As Boolean
     Dim _DClose As FormClosedEventHandler = Sub() Me.Close()
+    Private _DJustCreatedClosing As FormClosedEventHandler = Sub() RaiseEvent JustCreatedBundleClosing()
     Private Load As Boolean = False
     Private StartLanguage As Integer
     Private _DefaultFavorite As String = String.Empty
@@ -308,7 +309,8 @@ Public Class SettingsFrm
                     EnablePdfBundleType()
                     ShowMainFrm(False, True, ChangeLanguage)
 
-                    AddHandler Me.FormClosed, Sub() RaiseEvent JustCreatedBundleClosing()
+                    RemoveHandler Me.FormClosed, _DJustCreatedClosing
+                    AddHandler Me.FormClosed, _DJustCreatedClosing
             End Select
         Catch ex As Exception
             FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
@@ -691,6 +693,7 @@ Public Class SettingsFrm
             .ParentView = Me
 
             .ShowDialog(Me)
+            .Dispose()
         End With
     End Sub
 
@@ -733,6 +736,7 @@ Public Class SettingsFrm
             .IntercalaireVars = RedirectVars
             .IntercalaireWord = RedirectWord
             .ShowDialog(Me)
+            .Dispose()
         End With
     End Sub
 
@@ -806,9 +810,8 @@ Public Class SettingsFrm
         rbHTML.Enabled = swfcbAddSummaryFolder.Checked
         rdPDF.Enabled = swfcbAddSummaryFolder.Checked
 
-        ' UserPanel4 is also set by rbHTML_CheckedChanged; whichever handler ran last decides its
-        ' state.
-        UserPanel4.Enabled = swfcbAddSummaryFolder.Checked
+        ' UserPanel4 and UserPanel6 follow the rule applied in rbHTML_CheckedChanged.
+        rbHTML_CheckedChanged(sender, e)
 
     End Sub
 
@@ -1006,6 +1009,7 @@ Public Class SettingsFrm
             .IntercalaireVars = IntercalaireVars
             .IntercalaireWord = IntercalaireWord
             .ShowDialog(Me)
+            .Dispose()
         End With
     End Sub
 
@@ -1032,6 +1036,7 @@ Public Class SettingsFrm
             Me.DocPublicationOptions = frm.ucDocPublicationOptions.StoreData()
             CashOfConversions = Nothing
         End If
+        frm.Dispose()
     End Sub
 
     Public Property InsertIntercalaire As Boolean Implements ISettingsView.InsertIntercalaire
