@@ -77,6 +77,7 @@ Public Class WindowsFormTools
         ShowMsgForm.StartPosition = FormStartPosition.CenterScreen
 
         Dim x = ShowMsgForm.ShowDialog()
+        ShowMsgForm.Dispose()
 
         Return x
     End Function
