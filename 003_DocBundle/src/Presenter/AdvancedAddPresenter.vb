@@ -113,6 +113,10 @@ Public Class AdvancedAddPresenter
     End Sub
 
     Public Overrides Sub RemoveViewHandlers()
+        RemoveHandler _View.AddConditionCmd, AddressOf OnAddConditionCmd
+        RemoveHandler _View.AddAsmCmdForMock, AddressOf OnAddAsmCmdForMock
+        RemoveHandler _View.AddeFileCmdForMock, AddressOf OnAddeFileCmdForMock
+        RemoveHandler _View.AnalyseModeChanged, AddressOf OnAnalyseModeChanged
         RemoveHandler _View.DeleteConditionCmd, _dDeleteConditionCmd
         RemoveHandler _View.ValidateAdvancedAddSettingsCmd, _dValidateAdvancedAddSettingsCmd
         RemoveHandler _View.AddAsmCmd, _dAddAsmCmd
