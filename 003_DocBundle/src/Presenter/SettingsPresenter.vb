@@ -125,6 +125,7 @@ Namespace Presenter
                 _Shared.CashOfIntercalaire.RemoveAll(Function(m) m.Item6 = 0)    'Tuple.Create(SectionId, UnmDocId, EdmFileId, Path, Version, htmlOrword)
             End If
             _View.Id = _Service.UpdateContextFromView()
+            UpdateFooterSettingContext()
             ' With no file yet, one is created and its id is stored in both the view and the
             ' context. Otherwise the existing file is renamed. The context is saved in either
             ' case.
