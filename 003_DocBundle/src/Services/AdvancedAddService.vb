@@ -127,6 +127,10 @@ Namespace Services
 
 
         Private Sub AddCondition(condition As Condition, ByRef conditions As List(Of Condition))
+            If (conditions Is Nothing) Then
+                conditions = New List(Of Condition)
+            End If
+
             condition.Id = GenerateId(conditions)
             conditions.Add(condition)
         End Sub
@@ -304,7 +308,7 @@ Namespace Services
         Private Sub CleanCondition(condition As Condition)
             Dim currentAdvanced As AdvancedAddSettings = GetAdvancedAdd(_View.Id)
 
-            condition.AdvancedAddSettingsId = currentAdvanced.Id
+            condition.AdvancedAddSettingsId = If(currentAdvanced Is Nothing, _View.Id, currentAdvanced.Id)
             ' The favorite's stored id is cleared so it is not used to match a condition already
             ' in the view. The condition is bound to the settings being edited.
             condition.Id = 0
