@@ -21,7 +21,7 @@ Namespace Services
         ''' </summary>
         Public Function GetChildren(ByVal sectionId As Integer) As List(Of Core.Document)
             If sectionId <= 0 Then
-                Throw New ArgumentNullException("sectionId")
+                Throw New ArgumentOutOfRangeException("sectionId")
             End If
             Return GetById(sectionId).GetDocumentChildren(_Context)
         End Function
