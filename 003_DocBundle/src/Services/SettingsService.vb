@@ -135,7 +135,7 @@ Namespace Services
             Dim file = DirectCast(_Context.EdmVault, EPDM.Interop.epdm.IEdmVault7).GetFileFromPath(pdmFullPath, parentFolder)
             If file Is Nothing Then
                 Throw New Core.DocBundleException(Core.DocBundleErrorCode.CANNOT_CHOOSE_NO_PDM_FILE, Nothing)
-            ElseIf Not Core.Extension.FileExtensionBuilder.Filter1("", "", "", "", False, False).ToLower.Contains(System.IO.Path.GetExtension(file.Name).ToLower) Then
+            ElseIf Not IsExtensionInFilter(Core.Extension.FileExtensionBuilder.Filter1("", "", "", "", False, False), System.IO.Path.GetExtension(file.Name)) Then
                 Throw New Core.DocBundleException(Core.DocBundleErrorCode.NOCOMPATIBLE_FLYLEAF, Nothing)
             End If
             ' The view gets the new file, but the ConvertedFlyLeaf reset below is made on the
@@ -147,6 +147,14 @@ Namespace Services
             'force to generate converted file
             Me.GetSettings.ConvertedFlyLeaf = String.Empty
         End Sub
+
+        Private Function IsExtensionInFilter(ByVal filter As String, ByVal extension As String) As Boolean
+            If String.IsNullOrEmpty(filter) OrElse String.IsNullOrEmpty(extension) Then Return False
+            For Each token As String In filter.Split({"|"c, ";"c, ","c, " "c}, StringSplitOptions.RemoveEmptyEntries)
+                If String.Equals(token.Trim().TrimStart("*"c), extension, StringComparison.OrdinalIgnoreCase) Then Return True
+            Next
+            Return False
+        End Function
 
         Public Sub AddWaterMarkImage(ByVal edmStrLst As EPDM.Interop.epdm.EdmStrLst5)
             Dim pdmFullPath As String = PdmMgr.Instance.GetValues(edmStrLst)(0)
