@@ -10,7 +10,7 @@ Namespace Tools.Convert
 
     ''' <summary>
     ''' Keeps one converter per data context and vault. The publishing engine is shared by all
-    ''' instances and outlives replacement of the instance.
+    ''' instances and outlives replacement of the instance on the same vault.
     ''' </summary>
     Public Class Converter
         Implements IDisposable
@@ -18,8 +18,8 @@ Namespace Tools.Convert
         Private Shared _Instance As Converter
         Private _EdmVault As EPDM.Interop.epdm.EdmVault5
         ''' <summary>
-        ''' Shared, so after the instance is replaced for another vault, the engine built with the
-        ''' first vault is still reused until Clear or Dispose resets it.
+        ''' Shared. Replacing the instance for another vault disposes it, so the next call builds
+        ''' one for the new vault.
         ''' </summary>
         Private Shared _GenerateDoc As DocPublication_2014.DocPublication.GenerateDoc
         Private _Standard As myPDMStandard2013.Standard
@@ -43,6 +43,7 @@ Namespace Tools.Convert
             Get
                 ' Rebuilt when the context changes or the context now points at a different vault.
                 If _Instance Is Nothing OrElse Not _Instance._Context Is context OrElse Not _Instance._EdmVault Is context.EdmVault Then
+                    If Not _Instance Is Nothing AndAlso Not _Instance._EdmVault Is context.EdmVault Then _Instance.Dispose()
                     _Instance = New Converter(context)
                 End If
                 Return _Instance
@@ -110,6 +111,8 @@ Namespace Tools.Convert
                 Exit Sub
             End If
 
+            If edmFile Is Nothing Then Exit Sub
+
             RaiseEvent Convertion(pathIn, Path.GetExtension(pathOut))
 
             ' This is a substring test on one string, so ".tif" matches and ".tiff" does not.
@@ -147,7 +150,7 @@ Namespace Tools.Convert
             ' Same extension, compared ignoring case, returns the input without conversion. PDFs
             ' go through CheckSigning, which may return another path.
             If extension.ToUpper.Equals(Path.GetExtension(pathIn).ToUpper) Then
-                If extension = ".PDF" Then
+                If extension.ToUpper = ".PDF" Then
                     pathOut = _Shared.PDF_mgr.CheckSigning(pathIn, CommentConvert)
                 Else
                     pathOut = pathIn
