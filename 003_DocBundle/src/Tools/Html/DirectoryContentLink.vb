@@ -90,7 +90,7 @@ Namespace Tools.Html
             ' Only subfolders are walked, so files directly in directoryPath get no link.
             ' directoryPath needs a parent, whose full name is the link base.
             For Each di As DirectoryInfo In directoryInfo.GetDirectories()
-                ProcessDirecory(di, sb, directoryInfo.Parent.FullName)
+                ProcessDirecory(di, sb, directoryInfo.Parent.FullName.TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar))
             Next
             File.WriteAllText(pathHtml, sb.ToString())
             Return New FileInfo(pathHtml)
