@@ -21,9 +21,9 @@ Namespace Tools.Serialize
 
             Dim formatter As New SoapFormatter()
 
-            Dim fs As FileStream = File.Create(outPath)
-            formatter.Serialize(fs, obj)
-            fs.Close()
+            Using fs As FileStream = File.Create(outPath)
+                formatter.Serialize(fs, obj)
+            End Using
 
         End Sub
 
@@ -35,10 +35,9 @@ Namespace Tools.Serialize
 
             Dim formatter As New SoapFormatter()
 
-            Dim fs As FileStream = File.OpenRead(outPath)
-            Dim obj As T = formatter.Deserialize(fs)
-            fs.Close()
-            Return obj
+            Using fs As FileStream = File.OpenRead(outPath)
+                Return formatter.Deserialize(fs)
+            End Using
 
         End Function
 
@@ -93,9 +92,9 @@ Namespace Tools.Serialize
             End If
 
             Dim formatter As New DataContractJsonSerializer(GetType(T))
-            Dim fs As FileStream = File.Create(outPath)
-            formatter.WriteObject(fs, obj)
-            fs.Close()
+            Using fs As FileStream = File.Create(outPath)
+                formatter.WriteObject(fs, obj)
+            End Using
 
         End Sub
 
@@ -106,10 +105,9 @@ Namespace Tools.Serialize
             End If
 
             Dim formatter As New DataContractJsonSerializer(GetType(T))
-            Dim fs As FileStream = File.OpenRead(outPath)
-            Dim obj As T = formatter.ReadObject(fs)
-            fs.Close()
-            Return obj
+            Using fs As FileStream = File.OpenRead(outPath)
+                Return formatter.ReadObject(fs)
+            End Using
 
         End Function
 
