@@ -145,10 +145,9 @@ Public Class _Shared
         Get
             'Init
             If _swDocMgr Is Nothing Then
-                ' This reads the _Standard field, not the Standard property. Standard must
-                ' therefore be read at least once before the first use of swDocMgr, or _Standard
-                ' is Nothing here.
-                _swDocMgr = New SWDocumentManager(_Shared.RD_PASSWORD, _Standard.oLogFile)
+                ' This reads the Standard property, so Standard is created here if it has not
+                ' been read yet.
+                _swDocMgr = New SWDocumentManager(_Shared.RD_PASSWORD, Standard.oLogFile)
 
                 If System.IO.File.Exists(NLS_PATH) Then _Standard.mcmyCAD.LoadXmlFromPath(NLS_PATH)
                 ' This replaces _Standard.oLogFile with a newly created log file. The manager
