@@ -121,7 +121,7 @@ Public Class ClPrintSW
     ''' <summary>
     ''' Opens and prints one document. If the first open returns Nothing, SolidWorks is restarted
     ''' once and the open retried. Messages from the retry go to stCommentConvert and, if it also
-    ''' fails, to stErrorComment. Any exception returns False without logging.
+    ''' fails, to stErrorComment. Any exception is logged, added to stErrorComment, and returns False.
     ''' </summary>
     Public Function SWGenerate(ByVal v_sSourceFullPath As String, ByRef stCommentConvert As String, ByRef stErrorComment As String) As Boolean
         Dim blRestart, retPrint As Boolean
@@ -150,6 +150,9 @@ Public Class ClPrintSW
             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPrinter-msg071"))
             Return retPrint
         Catch ex As Exception
+            myPDMStandard.myCAD_WriteInLog("SWGenerate")
+            myPDMStandard.myCAD_WriteErrInLog(ex, Err)
+            stErrorComment = stErrorComment & "<BR>" & ex.Message
             Return False
 
         End Try
@@ -1007,13 +1010,13 @@ Public Class ClPrintSW
                 dbThickness = myPDMStandard.mcMath.ConvertStrToDbl(stThickness, Nothing, True)
 
                 ' -1 marks a missing entry. Values are read in millimetres and passed divided by
-                ' 1000, so 0.5 becomes 0.0005. inNumber advances only for entries found, so the
-                ' n-th value found goes to the n-th code in inSWCode, whatever its name. A ninth
-                ' value found throws and is logged by the catch, and later names are left unset.
+                ' 1000, so 0.5 becomes 0.0005. inNumber advances for every name, so each value
+                ' goes to the code in inSWCode at its name's position. A value found for a ninth
+                ' name throws and is logged by the catch, and later names are left unset.
                 If dbThickness <> -1 Then
                     Call swModelDoc.SetUserPreferenceDoubleValue(inSWCode(inNumber), (dbThickness / 1000))
-                    inNumber += 1
                 End If
+                inNumber += 1
 
             Next
         Catch ex As Exception
@@ -1228,6 +1231,7 @@ Public Class ClPrintSW
                 stValue = stValue.Split(New Char() {CChar("@")})(0)
                 stDynamicValue = stDynamicValue & stValue & "@" & v_sFilePath & """"
                 stResultat = stDynamicValue
+                stValue = ""
             End If
 
             'Cas de la variable windows
@@ -1244,27 +1248,28 @@ Public Class ClPrintSW
 
                 Select Case CInt(stValue)
                     Case 1
-                        stDynamicValue = swModelDoc(2)
+                        stDynamicValue = swModelDoc.SummaryInfo(2)
                     Case 2
-                        stDynamicValue = swModelDoc(4)
+                        stDynamicValue = swModelDoc.SummaryInfo(4)
                     Case 3
-                        stDynamicValue = swModelDoc(8)
+                        stDynamicValue = swModelDoc.SummaryInfo(8)
                     Case 4
-                        stDynamicValue = swModelDoc(9)
+                        stDynamicValue = swModelDoc.SummaryInfo(9)
                     Case 5
-                        stDynamicValue = swModelDoc(5)
+                        stDynamicValue = swModelDoc.SummaryInfo(5)
                     Case 6
-                        stDynamicValue = swModelDoc(3)
+                        stDynamicValue = swModelDoc.SummaryInfo(3)
                     Case 7
                         stDynamicValue = System.IO.Path.GetFileNameWithoutExtension(v_sFilePath)
                     Case 8
                         stDynamicValue = System.IO.Path.GetDirectoryName(v_sFilePath)
                     Case 9
-                        stDynamicValue = swModelDoc(1)
+                        stDynamicValue = swModelDoc.SummaryInfo(1)
                     Case 10
-                        stDynamicValue = swModelDoc(0)
+                        stDynamicValue = swModelDoc.SummaryInfo(0)
                 End Select
                 stResultat = stResultat & stDynamicValue
+                stValue = ""
             End If
 
             ' A leading $ reads the document-level custom property named by the rest of the text,
@@ -1273,6 +1278,7 @@ Public Class ClPrintSW
                 stValue = Mid$(stValue, 2)
                 stDynamicValue = swModelDoc.CustomInfo2("", stValue)
                 stResultat = stResultat & stDynamicValue
+                stValue = ""
             End If
 
             ' Plain text is taken as it is; an expression gives the value it resolves to.
