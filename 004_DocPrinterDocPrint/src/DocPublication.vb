@@ -273,6 +273,7 @@ Public Class PrintDoc
                 End If
 
             Catch e As Exception
+                myPDMStandard.myCAD_WriteErrInLog(e, Err)
             End Try
 
             ' Report ---------------------------------------------
@@ -376,6 +377,7 @@ Public Class PrintDoc
                             tmpEdmFile.GetFileCopy(_redmCmd.mlParentWnd, tmpFileAndParent.Version, tmpEdmFolder.ID, 21)
                         Catch ex As Exception
                             Dim stErrorMessage As String = myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg015") & ex.Message
+                            myPDMStandard.myCAD_WriteInLog(stErrorMessage, False)
                         End Try
                     End Try
                 Else
@@ -390,6 +392,7 @@ Public Class PrintDoc
                             tmpEdmFile.GetFileCopy(_redmCmd.mlParentWnd, tmpEdmFile.CurrentVersion, tmpEdmFolder.ID, 21)
                         Catch ex As Exception
                             Dim stErrorMessage As String = myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg015") & ex.Message
+                            myPDMStandard.myCAD_WriteInLog(stErrorMessage, False)
                         End Try
                     End Try
                 End If
