@@ -233,6 +233,7 @@ Partial Public Class frmDocPrintOptionSW
             ' the current one.
             rtcmTaskConfigMng = bfrmMappingWidth.getOptionsFormat
         End If
+        bfrmMappingWidth.Dispose()
         bfrmMappingWidth = Nothing
         me.TopMost = oldTopMost
     End Sub
@@ -342,6 +343,8 @@ Partial Public Class frmDocPrintOptionSW
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("swfcbPrintersListFormat_SelectedIndexChanged")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
+            tsspbJauge.Visible = False
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -399,6 +402,7 @@ Partial Public Class frmDocPrintOptionSW
             rtcmTaskConfigMng = bfrmMapping.getOptionsFormat
         End If
         bfrmMapping.Close()
+        bfrmMapping.Dispose()
         bfrmMapping = Nothing
         me.TopMost = oldTopMost
     End Sub
@@ -454,6 +458,7 @@ Partial Public Class frmDocPrintOptionSW
                 swfcbPrinterColorOne.Checked = False
                 swfcbPrinterColorOne.Enabled = False
             End If
+            swfbSavePrinterSettingsOne.Enabled = True
         Catch ex As Exception
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
         End Try
