@@ -30,8 +30,9 @@ Public Class frmMappingSizes
             FormatsDS.ReadXmlSchema(XmlSchemaStream)
             FormatsDS.EnforceConstraints = True
             If _rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.MappingFormat_MappingFormatSize Is Nothing Then
+                ' The defaults stay unsaved until the user saves: a resource stream cannot be
+                ' serialised with the task settings, and the print reads the same defaults.
                 FormatsDS.ReadXml(XmlMappingStream, Data.XmlReadMode.Auto)
-                _rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.MappingFormat_MappingFormatSize = XmlMappingStream
             Else
                 Try
                     XmlMappingStream = _rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.MappingFormat_MappingFormatSize
@@ -40,8 +41,11 @@ Public Class frmMappingSizes
                     XmlMappingStream.Position = 0
                     FormatsDS.ReadXml(_rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.MappingFormat_MappingFormatSize, Data.XmlReadMode.Auto)
                 Catch ex As Exception
+                    myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                    FormatsDS.Clear()
+                    XmlMappingStream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("DocPrinter.XMLFormatSize.xml")
                     FormatsDS.ReadXml(XmlMappingStream, Data.XmlReadMode.Auto)
-                    _rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.MappingFormat_MappingFormatSize = XmlMappingStream
+                    _rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.MappingFormat_MappingFormatSize = Nothing
                 End Try
             End If
 
@@ -74,12 +78,17 @@ Public Class frmMappingSizes
     End Sub
 
     ''' <summary>
-    ''' Any cell data error, not only adding a row, shows this message and closes the dialog, so
-    ''' unsaved edits are lost.
+    ''' A value that cannot be parsed shows its error and keeps the dialog open; any other cell
+    ''' data error shows this message and closes the dialog, so unsaved edits are lost.
     ''' </summary>
     Private Sub swfdgvFormats_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles swfdgvFormats.DataError
         'Bloquage de la possibilitée d'ajouter un format
         Try
+            If TypeOf e.Exception Is FormatException Then
+                myPDMStandard.mcControl.ShowMessage(e.Exception.Message, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me, "")
+                e.Cancel = True
+                Return
+            End If
             myPDMStandard.mcControl.ShowMessage("Vous ne pouvez pas ajouter de format", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me, "")
             Me.Close()
         Catch ex As Exception

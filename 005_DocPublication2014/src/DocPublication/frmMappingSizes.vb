@@ -68,11 +68,11 @@ Public Class frmMappingSizes
             'Libelle des colonnes
             NomColonne = _myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg101", "", "", "", "", "", "").Split(","c)
             ' Labels are assigned by column position from one comma-separated translated string.
-            ' That string needs at least one label per column. The fourth column, index 3, is
-            ' widened to 150.
+            ' A column past the end of that string keeps its own name. The fourth column, index 3,
+            ' is widened to 150.
             Dim indice As Integer = 0
             For Each objetGridView As DataGridViewColumn In swfdgvFormats.Columns
-                objetGridView.HeaderText = NomColonne(indice)
+                If indice < NomColonne.Length Then objetGridView.HeaderText = NomColonne(indice)
                 If indice = 3 Then
                     objetGridView.Width = 150
                 End If
