@@ -40,6 +40,7 @@ Public Class frmMappingWidth
             Dim FileSchemaStreamXML As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("DocPrinter.XMLFormatWidth.xml")
 
             FormatsDS.ReadXmlSchema(FileSchemaStreamXSD)
+            FileSchemaStreamXSD.Dispose()
 
             ' Rows that break the embedded schema's constraints make ReadXml throw, which ends up
             ' in the Catch below.
@@ -47,10 +48,10 @@ Public Class frmMappingWidth
 
             If _rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.MappingFormat_MappingFormatWidth Is Nothing Then
                 FormatsDS.ReadXml(FileSchemaStreamXML, XmlReadMode.Auto)
-                ' This resource stream has just been read to its end; the rewind below handles the
-                ' next opening.
-                _rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.MappingFormat_MappingFormatWidth = FileSchemaStreamXML
+                ' The defaults stay unsaved until the user saves: a resource stream cannot be
+                ' serialised with the task settings, and the print reads the same defaults.
             Else
+                If FileSchemaStreamXML IsNot Nothing Then FileSchemaStreamXML.Dispose()
                 FileSchemaStreamXML = _rtcmTaskConfigMng.Configuration.oOptionsPrintSolidWorks.MappingFormat_MappingFormatWidth
                 ' The stored stream may already have been read to its end by an earlier opening of
                 ' this dialog, so it is rewound before ReadXml.
@@ -111,7 +112,7 @@ Public Class frmMappingWidth
             swfdgvWidth.ReadOnly = True
             swfdgvWidth.GridColor = Color.Beige
             swfdgvWidth.ForeColor = Color.Gray
-            swfbSavePrinterFormats.Enabled = False
+            swfbSavePrinterFormats.Enabled = True
         Else
             swfdgvWidth.ReadOnly = False
             swfdgvWidth.GridColor = Color.Black
