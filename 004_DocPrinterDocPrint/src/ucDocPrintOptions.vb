@@ -87,11 +87,12 @@ Public Class ucDocPrintOptions
             End Select
 
            
-            ' Reached only when every step above succeeded; any exception skips it silently.
+            ' Reached only when every step above succeeded; any exception skips it and is logged.
             blLoad = True
             
         Catch ex As Exception
-
+            myPDMStandard.myCAD_WriteInLog("Error in LoadData")
+            myPDMStandard.myCAD_WriteErrInLog(ex, Err)
         End Try
     End Sub
 
@@ -116,14 +117,14 @@ Public Class ucDocPrintOptions
             Dim _StoredData As String = ""
 
             ' Sauvegarder la configuration de la tâche
-            Try
-                rtcmTaskConfigMng.SaveConfigurationToConfigString(_StoredData)
-            Catch ex As Exception
-            End Try
+            If Not rtcmTaskConfigMng.SaveConfigurationToConfigString(_StoredData) Then
+                Throw New InvalidOperationException("The DocPrinter settings could not be serialised.")
+            End If
 
-            ' If saving throws, the error is ignored and whatever _StoredData holds is returned.
+            ' If saving fails, the error is passed to the caller and nothing is returned.
             Return _StoredData
         Catch ex As Exception
+            Throw
         End Try
     End Function
 
@@ -138,6 +139,7 @@ Public Class ucDocPrintOptions
             rtcmTaskConfigMng = frmDlg.GetOptions
         End If
 
+        frmDlg.Dispose()
         frmDlg = Nothing
 
     End Sub
