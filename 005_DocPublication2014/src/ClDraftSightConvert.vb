@@ -276,7 +276,7 @@ Public Class ClDraftSightConvert
                                             If dblength = 0 And dbWidth = 0 Then
                                                 myPDMstandard.myCAD_WriteInLog(myPDMstandard.mcmyCAD.Traduction2("DocPublication.msg107"))
                                                 myPDMstandard.myCAD_WriteInLog(myPDMstandard.mcmyCAD.Traduction2("DocPublication.msg108") & v_rtcmTaskConfigMng.Configuration.PDF_Drafsight_MappingFormatAutoDefault)
-                                                GetFormatSizebyName(v_rtcmTaskConfigMng.Configuration.PDF_Drafsight_MappingFormatAutoDefault, dblength, dbWidth)
+                                                GetFormatSizebyName(v_rtcmTaskConfigMng.Configuration.PDF_Drafsight_MappingFormatAutoDefault, dbWidth, dblength)
                                             End If
                                         End If
 
@@ -294,11 +294,12 @@ Public Class ClDraftSightConvert
                     Next
                     Dim oListNotePDF As List(Of clInfoNote) = Nothing
                     ' Every sheet is recoloured, not just the active one. oListNotePDF keeps only
-                    ' the notes of the last sheet visited.
+                    ' the notes of the active sheet.
                     If v_rtcmTaskConfigMng.Configuration.PDF_Drafsight_Version = 0 AndAlso blExportMonochrome Then
                         For Each objsheet In objsheets
                             objsheet.Activate()
-                            oListNotePDF = SetColorMonochrome(dsDoc)
+                            Dim oListNoteSheet As List(Of clInfoNote) = SetColorMonochrome(dsDoc)
+                            If objsheet Is actifsheetlayout Then oListNotePDF = oListNoteSheet
                         Next
                         ' Recolouring activates each sheet in turn, so the originally active sheet
                         ' is activated again before the picture and the export.
@@ -396,7 +397,7 @@ Public Class ClDraftSightConvert
                     If dblength = 0 AndAlso dbWidth = 0 Then
                         myPDMstandard.myCAD_WriteInLog(myPDMstandard.mcmyCAD.Traduction2("DocPublication.msg107"))
                         myPDMstandard.myCAD_WriteInLog(myPDMstandard.mcmyCAD.Traduction2("DocPublication.msg108") & v_rtcmTaskConfigMng.Configuration.PDF_Drafsight_MappingFormatAutoDefault)
-                        GetFormatSizebyName(v_rtcmTaskConfigMng.Configuration.PDF_Drafsight_MappingFormatAutoDefault, dblength, dbWidth)
+                        GetFormatSizebyName(v_rtcmTaskConfigMng.Configuration.PDF_Drafsight_MappingFormatAutoDefault, dbWidth, dblength)
                     End If
                     Dim blprocess As Boolean = Me.ExportPDF(dsExportDocument, exportFileName, listSheet, dbWidth, dblength)
 
@@ -461,7 +462,7 @@ Public Class ClDraftSightConvert
                                             If dblength = 0 And dbWidth = 0 Then
                                                 myPDMstandard.myCAD_WriteInLog(myPDMstandard.mcmyCAD.Traduction2("DocPublication.msg107"))
                                                 myPDMstandard.myCAD_WriteInLog(myPDMstandard.mcmyCAD.Traduction2("DocPublication.msg108") & v_rtcmTaskConfigMng.Configuration.PDF_Drafsight_MappingFormatAutoDefault)
-                                                GetFormatSizebyName(v_rtcmTaskConfigMng.Configuration.PDF_Drafsight_MappingFormatAutoDefault, dblength, dbWidth)
+                                                GetFormatSizebyName(v_rtcmTaskConfigMng.Configuration.PDF_Drafsight_MappingFormatAutoDefault, dbWidth, dblength)
                                             End If
                                         End If
 
@@ -472,6 +473,7 @@ Public Class ClDraftSightConvert
                                 End Try
                             End If
                             If blFormatAuto Then
+                                objsheet.Activate()
                                 getAutoFormat(dsDoc, oListNotePDF, dbWidth, dblength)
                             End If
                             ' The index counts exported sheets only. Base "Plan" with separator
@@ -567,9 +569,7 @@ Public Class ClDraftSightConvert
             End Select
 
 
-            ' Reached only when no branch returned early. The paths that return early above do not
-            ' pass this close.
-            dsApp.CloseDocument(docName, False)
+            ' The document is closed in Finally, on every exit path.
             Return blCheck
 
         Catch ex As Exception
@@ -579,6 +579,7 @@ Public Class ClDraftSightConvert
         Finally
             ' Errors are ignored so the Finally block cannot hide the result or the original
             ' exception.
+            Try : dsApp.CloseDocument(docName, False) : Catch : End Try
             Try : dsApp.Visible = False : Catch : End Try
         End Try
 
@@ -674,6 +675,8 @@ Public Class ClDraftSightConvert
                     ' Sizes are rounded to whole numbers by CInt and matched as width x length.
                     ' 420 by 297 gives "ISO_A3_(420.00_x_297.00_MM)".
                     Dim stWidthHeightAbv As String = GetCorrespondingFormat(CInt(dbWidth), CInt(dblength), False)
+                    If dbWidth = 11 AndAlso dblength = 8.5 Then stWidthHeightAbv = "ANSI_A_(11.00_x_8.50_Inches)"
+                    If dbWidth = 8.5 AndAlso dblength = 11 Then stWidthHeightAbv = "ANSI_A_(8.50_x_11.00_Inches)"
                     exportSettings.PaperSize = stWidthHeightAbv
                     ' The name is tried with underscores first. If the size read back does not
                     ' equal the form with spaces, that form is assigned instead.
