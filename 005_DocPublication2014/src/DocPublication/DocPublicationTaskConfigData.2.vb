@@ -198,8 +198,8 @@ Namespace DocPublication
                 ' A second entry is added only when SecondaryPDFDirectory is neither Nothing nor
                 ' empty.
                 If SecondaryPDFDirectory IsNot Nothing AndAlso SecondaryPDFDirectory <> "" Then
-                    Dim oClone As Object = oSettings.Clone()
-                    oSettings.Path_Directory = SecondaryPDFDirectory
+                    Dim oClone As SettingsExportPath = CType(oSettings.Clone(), SettingsExportPath)
+                    oClone.Path_Directory = SecondaryPDFDirectory
                     lstSettings.Add(oClone)
                 End If
                 ConvertOptionToSettingsExportPath = lstSettings
@@ -246,6 +246,8 @@ Namespace DocPublication
                         blGenerateOffice = True
                     Case eTaskGenerateMethode.Excel
                         blGenerateOffice = True
+                    Case eTaskGenerateMethode.DrafSight
+                        blGenerateDrafsight = True
                 End Select
                 tasGenrationMethode = -1
             End If
