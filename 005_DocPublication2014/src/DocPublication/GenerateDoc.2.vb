@@ -49,20 +49,25 @@ Partial Public Class GenerateDoc
             myFolder.Refresh()
             Dim versionfile As Integer
             Dim IsDrw3DOrPart As Boolean
+            ' Starts from the caller's allowCheckout and is widened for this file only when a
+            ' specific version is asked for.
+            Dim blAllowLocked As Boolean = allowCheckout
 
             'verify if user whant local version of file in vault'
             If TaskConfigMngDocPublication.Configuration.GetLocalVersion = True Then
                 myPDMStandard.myCAD_WriteInLog("Export de la version local du fichier :")
                 ' A Version above zero means the caller asked for that exact version.
-                ' GetLocalVersion and allowCheckout are class fields that are set here and never
-                ' reset in this method, so they stay True for later files handled by the same
-                ' instance.
+                ' GetLocalVersion is a class field that is set here for a specific version and
+                ' cleared otherwise, so later files handled by the same instance do not inherit it.
+                ' The lock exception applies to this file only and leaves allowCheckout as the
+                ' caller set it.
                 If tmpFileAndParent.Version > 0 Then
                     GetLocalVersion = True
-                    allowCheckout = True
+                    blAllowLocked = True
                     versionfile = tmpFileAndParent.Version
                     myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg043-2") & tmpFileAndParent.Version & "/" & myFile.CurrentVersion)
                 Else
+                    GetLocalVersion = False
                     versionfile = myFile.CurrentVersion
                     myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg043-1") & myFile.CurrentVersion & "/" & myFile.CurrentVersion)
                 End If
@@ -71,11 +76,11 @@ Partial Public Class GenerateDoc
                 versionfile = myFile.CurrentVersion
                 myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg043-1") & versionfile & "/" & versionfile)
             End If
-            ' Conversion goes ahead when the file is not locked, or when a specific version was
-            ' asked for and the lock sits on another computer. VB "Or" evaluates both sides, so
-            ' LockedOnComputer is always read. Every other locked case falls to the Else branch
-            ' below.
-            If myFile.IsLocked = False Or (allowCheckout = True AndAlso myFile.LockedOnComputer <> My.Computer.Name) Then
+            ' Conversion goes ahead when the file is not locked, or when the caller allows
+            ' checkout or a specific version was asked for, and the lock sits on another
+            ' computer. VB "Or" evaluates both sides, so LockedOnComputer is always read. Every
+            ' other locked case falls to the Else branch below.
+            If myFile.IsLocked = False Or (blAllowLocked = True AndAlso myFile.LockedOnComputer <> My.Computer.Name) Then
                 If TaskConfigMngDocPublication.Configuration.GetRefVersion = True Then
                     Try
                         ' When GetRefVersion is set, the first attempt uses flag value 5. Any
@@ -211,7 +216,7 @@ Partial Public Class GenerateDoc
             ' check. For those types TypeFileSourceEnable keeps its default value, and no
             ' first-stage export runs.
             Select Case System.IO.Path.GetExtension(FilePath).ToLower
-                Case ".edrwx", ".eprtx", ".easmx", ".stl", ".step", ".stp", ".stpz", ".par", ".psm", ".asm", ".x_b", ".x_t", ".xmt", ".xmt_txt", ".obj", ".prt", ".jt", ".iges", ".igs", ".hsf", ".hmf", ".dxf", ".dwg", ".ASM", ".ASM.*", ".NEU", ".NEU.*", ".PRT", ".PRT.*", ".XAS", ".XPR", ".3DXML", ".CATPart", ".CATProduct", ".cal", ".ct1", ".ipt", ".iam", ".sat", ".sab", ".sldprt", ".sldasm", ".slddrw", ".eprt", ".easm", ".edrw", ".prtdot", ".asmdot", ".drwdot"
+                Case ".edrwx", ".eprtx", ".easmx", ".stl", ".step", ".stp", ".stpz", ".par", ".psm", ".asm", ".x_b", ".x_t", ".xmt", ".xmt_txt", ".obj", ".prt", ".jt", ".iges", ".igs", ".hsf", ".hmf", ".dxf", ".dwg", ".asm", ".asm.*", ".neu", ".neu.*", ".prt", ".prt.*", ".xas", ".xpr", ".3dxml", ".catpart", ".catproduct", ".cal", ".ct1", ".ipt", ".iam", ".sat", ".sab", ".sldprt", ".sldasm", ".slddrw", ".eprt", ".easm", ".edrw", ".prtdot", ".asmdot", ".drwdot"
                     IsDrw3DOrPart = True
                 Case Else
                     IsDrw3DOrPart = False
