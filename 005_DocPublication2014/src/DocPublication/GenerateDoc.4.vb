@@ -67,7 +67,7 @@ Partial Public Class GenerateDoc
 
             End If
         Else
-            GroupReportError.AddItem(stPath, myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg020"), myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg080"), GetMemoryValue)
+            GroupReportError.AddItem(stPath, myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg020"), myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg080-1"), GetMemoryValue)
             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg080-1"))
             tmpFileAndParent.Comment &= vbNewLine & vbTab & myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg080-1")
             tmpFileAndParent.Status = myPDMStandard2013.clPDM.StatusTaskPropertiesFiles.TaskErrorWithAskingUser
