@@ -174,7 +174,7 @@ Partial Public Class GenerateDoc
             End If
 
             Dim stPatternName As String = SettingFile.GetPatialName(oSourceFielConverter, myPDMStandard)
-            If Not String.IsNullOrEmpty(gftmpGeneratedFile.LayerName) Then stPatternName = stPatternName.Replace("I#LayerName", gftmpGeneratedFile.LayerName)
+            stPatternName = stPatternName.Replace("I#LayerName", gftmpGeneratedFile.LayerName)
             If Not String.IsNullOrEmpty(gftmpGeneratedFile.Extension) Then stPatternName = stPatternName.Replace("I#NewFileExtension", gftmpGeneratedFile.Extension)
             If SettingFile.OverWriteOldVersion = DocPublicationTaskConfigData.enmReplaceType.Move Then
               Call myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg041-3") & stPatternName, False)
@@ -183,14 +183,13 @@ Partial Public Class GenerateDoc
             End If
 
             ' An empty pattern would make Contains match every file with this extension. So
-            ' nothing is moved or deleted, and the method returns True here.
+            ' nothing is moved or deleted, and the new file is still added below.
             If stPatternName = "" Then
               Call myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg044-4"), False)
-              Return True
             End If
             'J'ajoute un retour à la ligne
             Dim stfileList As String = vbNewLine
-            If tmp_oEdmFolder Is Nothing = False Then
+            If stPatternName <> "" AndAlso tmp_oEdmFolder Is Nothing = False Then
               Dim tmeEdmPosFile As IEdmPos5 = tmp_oEdmFolder.GetFirstFilePosition()
               While Not tmeEdmPosFile.IsNull
                 Dim tmpEDMFile As IEdmFile5 = tmp_oEdmFolder.GetNextFile(tmeEdmPosFile)
@@ -255,13 +254,13 @@ Partial Public Class GenerateDoc
             End Try
           End If
           If tmp_oEdmFolder Is Nothing Then
-            tmp_oEdmFolder = _riedmOnCmdVault.GetFolderFromPath(sFinalPath)
+            tmp_oEdmFolder = _riedmOnCmdVault.GetFolderFromPath(IO.Path.GetDirectoryName(sFinalPath))
             If tmp_oEdmFolder Is Nothing Then
-              If Not myPDMStandard.mcPdm.CheckAndCreateFolder(sFinalPath, _riedmOnCmdVault) Then
+              If Not myPDMStandard.mcPdm.CheckAndCreateFolder(IO.Path.GetDirectoryName(sFinalPath), _riedmOnCmdVault) Then
                 stErrorPath &= "<BR>" & myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg091") & sFinalPath
               Else
                 If sFinalPath.ToLower.Contains(_riedmOnCmdVault.RootFolderPath.ToLower) Then
-                  tmp_oEdmFolder = _riedmOnCmdVault.GetFolderFromPath(sFinalPath)
+                  tmp_oEdmFolder = _riedmOnCmdVault.GetFolderFromPath(IO.Path.GetDirectoryName(sFinalPath))
                 Else
                   tmp_oEdmFolder = Nothing
                 End If
