@@ -227,9 +227,10 @@ Partial Public Class GenerateDoc
             Catch ex As Exception
                 stErrorPath &= "<BR>" & myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg039") & ": " & ex.Message
                 myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg039") & ": " & ex.Message)
-                ' A failed add only restores the original name; execution still continues into the
-                ' deletion block.
+                ' A failed add restores the original name and returns before the deletion
+                ' block.
                 edmFileTomove.Rename(0, stOldName, True)
+                Return False
             End Try
 
             Try
@@ -359,10 +360,9 @@ Partial Public Class GenerateDoc
                 myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg049") & ex.Message)
                 myPDMStandard.myCAD_WriteInLog(Format(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg050"), CStr(intCopy)))
                 System.Threading.Thread.Sleep(1000)
-            Finally
-                ' Finally also runs on Exit Do, so intCopy drops on every pass, including the
-                ' successful one. A copy that works on the first pass leaves intCopy at 2.
                 intCopy -= 1
+            Finally
+                ' Only a failed pass lowers intCopy, so a successful pass leaves it above 0.
                 fiFinalFileComputed = Nothing
                 fiFinalfile = Nothing
             End Try
