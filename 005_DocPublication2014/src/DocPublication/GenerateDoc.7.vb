@@ -116,6 +116,8 @@ Partial Public Class GenerateDoc
                     myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg057") & ex.Message)
                 End Try
             Next
+            iedmEnumVarPDF.CloseFile(True)
+            iedmEnumVarSource.CloseFile(False)
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Error in CopyVars")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
@@ -248,7 +250,8 @@ Partial Public Class GenerateDoc
                     TaskConfigMngDocPublication.Configuration.UpdateDataWord = True
                     Return WordGeneratePDF(newEpdmFile.GetLocalPath(ActionFolderPathID), tmpFile)
                 Catch ex As Exception
-                    ' This path returns False without writing to the log.
+                    ' This path writes the error to the log and returns False.
+                    myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocBundle.msg144", edmFolderFile.LocalPath) & vbNewLine & ex.Message)
                     Return False
                 End Try
             End If
@@ -272,10 +275,11 @@ Partial Public Class GenerateDoc
 
         WordGeneratePDF = False
 
+        Dim oDoc As Microsoft.Office.Interop.Word.Document = Nothing
         Try
             ' Opened read-only with no conversion prompt, so the source in the vault folder is not
             ' modified.
-            Dim oDoc As Microsoft.Office.Interop.Word.Document = WordApplication.Documents.Open(v_sSourceFullPath, False, True)
+            oDoc = WordApplication.Documents.Open(v_sSourceFullPath, False, True)
 
             If TaskConfigMngDocPublication.Configuration.UpdateDataWord Then
                 Try
@@ -327,13 +331,20 @@ Partial Public Class GenerateDoc
 
             ' Closing with False discards changes, so refreshed fields are never saved back to the
             ' source file.
-            WordApplication.ActiveDocument.Close(False)
+            oDoc.Close(False)
+            oDoc = Nothing
 
             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg060"))
             Return True
         Catch ex As Exception
             WordGeneratePDF = False
             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg061") & ex.Message)
+            If oDoc IsNot Nothing Then
+                Try
+                    oDoc.Close(False)
+                Catch
+                End Try
+            End If
         End Try
     End Function
 
@@ -347,10 +358,12 @@ Partial Public Class GenerateDoc
 
         PublisherGeneratePDF = False
 
+        Dim oPubliApp As Microsoft.Office.Interop.Publisher.Application = Nothing
+        Dim oDoc As Microsoft.Office.Interop.Publisher.Document = Nothing
         Try
             ' A separate Publisher instance is started for each conversion and quit when it ends.
-            Dim oPubliApp As New Microsoft.Office.Interop.Publisher.Application
-            Dim oDoc As Microsoft.Office.Interop.Publisher.Document = oPubliApp.Open(v_sSourceFullPath, True, True)
+            oPubliApp = New Microsoft.Office.Interop.Publisher.Application
+            oDoc = oPubliApp.Open(v_sSourceFullPath, True, True)
             Dim enFixedFormatIntent As Microsoft.Office.Interop.Publisher.PbFixedFormatIntent
 
             ' Only quality values 0 to 3 are mapped to an intent.
@@ -378,6 +391,18 @@ Partial Public Class GenerateDoc
         Catch ex As Exception
             PublisherGeneratePDF = False
             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg061") & ex.Message)
+            If oDoc IsNot Nothing Then
+                Try
+                    oDoc.Close()
+                Catch
+                End Try
+            End If
+            If oPubliApp IsNot Nothing Then
+                Try
+                    oPubliApp.Quit()
+                Catch
+                End Try
+            End If
         End Try
     End Function
 
@@ -391,9 +416,11 @@ Partial Public Class GenerateDoc
 
         VisioGeneratePDF = False
 
+        Dim oVisioApp As Microsoft.Office.Interop.Visio.Application = Nothing
+        Dim oDoc As Microsoft.Office.Interop.Visio.Document = Nothing
         Try
-            Dim oVisioApp As New Microsoft.Office.Interop.Visio.Application
-            Dim oDoc As Microsoft.Office.Interop.Visio.Document = oVisioApp.Documents.Open(v_sSourceFullPath)
+            oVisioApp = New Microsoft.Office.Interop.Visio.Application
+            oDoc = oVisioApp.Documents.Open(v_sSourceFullPath)
 
             ' Intent is print when Visio_FormatStandard is set and screen otherwise, cast to
             ' Integer as the interop signature requires. Pages are exported from 1 to -1 with
@@ -402,12 +429,26 @@ Partial Public Class GenerateDoc
                                      TaskConfigMngDocPublication.Configuration.Visio_ColorAsBlack, TaskConfigMngDocPublication.Configuration.Visio_IncludeBackground,
                                      TaskConfigMngDocPublication.Configuration.Visio_IncludeDocProperties, TaskConfigMngDocPublication.Configuration.Visio_DocStructureTags, TaskConfigMngDocPublication.Configuration.Visio_UseISO19005_1)
             oDoc.Close()
+            oDoc = Nothing
             oVisioApp.Quit()
+            oVisioApp = Nothing
             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg060"))
             Return True
         Catch ex As Exception
             VisioGeneratePDF = False
             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg061") & ex.Message)
+            If oDoc IsNot Nothing Then
+                Try
+                    oDoc.Close()
+                Catch
+                End Try
+            End If
+            If oVisioApp IsNot Nothing Then
+                Try
+                    oVisioApp.Quit()
+                Catch
+                End Try
+            End If
         End Try
     End Function
 End Class
