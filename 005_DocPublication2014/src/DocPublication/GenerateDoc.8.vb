@@ -9,8 +9,9 @@ Partial Public Class GenerateDoc
         myPDMStandard.myCAD_WriteInLog("-------------------------------------")
         myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg059-1"))
         PowerPointGeneratePDF = False
+        Dim appPowerPoint As Microsoft.Office.Interop.PowerPoint.Application = Nothing
         Try
-            Dim appPowerPoint As New Microsoft.Office.Interop.PowerPoint.Application
+            appPowerPoint = New Microsoft.Office.Interop.PowerPoint.Application
             ' The file is opened read-only, not as untitled, and with a window.
             Dim presentation_ = appPowerPoint.Presentations.Open(v_sSourceFullPath, MsoTriState.msoTrue, MsoTriState.msoFalse, MsoTriState.msoTrue)
             ' Print intent is used when PowerPoint_FormatStandard is set, and screen intent
@@ -24,6 +25,12 @@ Partial Public Class GenerateDoc
         Catch ex As Exception
             PowerPointGeneratePDF = False
             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg061") & ex.Message)
+            If appPowerPoint IsNot Nothing Then
+                Try
+                    appPowerPoint.Quit()
+                Catch exQuit As Exception
+                End Try
+            End If
         End Try
     End Function
 
@@ -129,7 +136,7 @@ Partial Public Class GenerateDoc
                     Dim stGeneratedNameFiles(0) As String
                     Dim NbrMultiSheet As Integer = appExcel.ActiveWorkbook.Sheets.Count
                     For i = 1 To NbrMultiSheet
-                        Dim sheet As Excel.Worksheet = appExcel.ActiveWorkbook.Sheets(i)
+                        Dim sheet As Object = appExcel.ActiveWorkbook.Sheets(i)
                         ' Only the xlSheetHidden state is skipped and logged. Any other visibility
                         ' value is exported.
                         If sheet.Visible <> Excel.XlSheetVisibility.xlSheetHidden Then
@@ -155,7 +162,7 @@ Partial Public Class GenerateDoc
                     Dim soTmpNameWorksheets As New List(Of String)
 
                     For i = 1 To NbrMultiSheet
-                        Dim sheet As Excel.Worksheet = appExcel.ActiveWorkbook.Sheets(i)
+                        Dim sheet As Object = appExcel.ActiveWorkbook.Sheets(i)
                         If sheet.Visible <> Excel.XlSheetVisibility.xlSheetHidden Then
                             soTmpNameWorksheets.Add(sheet.Name)
                         Else
