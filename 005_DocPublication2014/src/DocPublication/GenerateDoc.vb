@@ -523,7 +523,6 @@ Partial Public Class GenerateDoc
 #End Region
 
             'END TASK
-            myPDMStandard.mcIO.DeleteFolder(stFolderTempDocPub)
             ' blres records failure or cancellation, so the return value is its inverse.
             If blres Then
                 Return False
@@ -579,6 +578,10 @@ Partial Public Class GenerateDoc
                 End If
             Catch
 
+            End Try
+            Try
+                myPDMStandard.mcIO.DeleteFolder(stFolderTempDocPub)
+            Catch
             End Try
 
         End Try
