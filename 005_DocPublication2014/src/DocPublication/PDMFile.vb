@@ -25,7 +25,9 @@ Public Class PDMFile
         Dim sSqlRequest As String
         Dim sVariableValue As String = ""
 
-        _Connection.Open()
+        If _Connection.State <> System.Data.ConnectionState.Open Then
+            _Connection.Open()
+        End If
 
 
         sSqlRequest = "select valuetext from variablevalue"
@@ -89,6 +91,9 @@ Public Class PDMFile
             sSqlRequest = sSqlRequest & "null,null,null,'" & VarValue.Replace("'", "''") & "',0)"
         End If
         dtrVariableValue.Close()
+        ocmComand = _Connection.CreateCommand
+        ocmComand.CommandText = sSqlRequest
+        ocmComand.ExecuteNonQuery()
         Return True
     End Function
 
