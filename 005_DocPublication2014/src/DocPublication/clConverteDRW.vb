@@ -47,6 +47,7 @@ Public Class clConverteDRW
             ' Reached only when every copy succeeded. On any failure the exception is swallowed
             ' and the helper keeps running from spath.
             sTempPathTool = stFolderTempDocPub
+            Init = True
         Catch ex As Exception
 
         End Try
@@ -75,7 +76,7 @@ Public Class clConverteDRW
         End If
         ' stTempExport arrives as a folder and leaves ByRef as the full output file path.
         pdmStandard.mcIO.CreateFolder(stTempExport)
-        stTempExport = Path.Combine(stTempExport, Path.GetFileNameWithoutExtension(fileToConvert) & "." & extension.ToLower)
+        stTempExport = Path.Combine(stTempExport, Path.GetFileNameWithoutExtension(fileToConvert) & "." & extension.ToLower.TrimStart("."c))
         scomment = scomment & "<BR>eDrawings -> " & pdmStandard.mcmyCAD.Traduction("DocPublication.msg118", "", "", "", "", "") & extension
 
         pdmStandard.myCAD_WriteInLog(pdmStandard.mcmyCAD.Traduction("DocPublication.msg118", "", "", "", "", "") & extension & "  -> " & stTempExport, False, Nothing)
@@ -180,7 +181,7 @@ Public Class clConverteDRW
     ''' code adds a message to scomment.
     ''' </summary>
     Private Function StarteDrawingConvertor(fileToConvert As String, extension As String, stTempExport As String, ByRef scomment As String, sizeArgument As String) As Boolean
-        Dim p As New Process
+        Using p As New Process
         p.StartInfo.LoadUserProfile = True
         p.StartInfo.UseShellExecute = True
         p.StartInfo.CreateNoWindow = False
@@ -205,6 +206,7 @@ Public Class clConverteDRW
                 scomment = scomment & "<BR>Errornospecified"
 
         End Select
+        End Using
         Return False
     End Function
 
