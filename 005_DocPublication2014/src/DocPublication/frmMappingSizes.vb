@@ -81,7 +81,8 @@ Public Class frmMappingSizes
 
 
         Catch ex As Exception
-
+            swfbSavePrinterFormats.Enabled = False
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
