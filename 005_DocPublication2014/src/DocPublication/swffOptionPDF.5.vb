@@ -262,26 +262,26 @@ Partial Public Class swffOptionPDF
         ' -- add column two
         Dim columnLayer As New System.Windows.Forms.DataGridViewTextBoxColumn
         columnLayer.HeaderText = myCADStandard.mcmyCAD.Traduction2("DocPublication.MappingColon.1")
-        column.Name = "LayerVar"
+        columnLayer.Name = "LayerVar"
         columnLayer.Width = 375
         swfdgvMappingVar.Columns.Add(columnLayer)
 
         Dim columnLayerBis As New System.Windows.Forms.DataGridViewTextBoxColumn
         columnLayerBis.HeaderText = myCADStandard.mcmyCAD.Traduction2("DocPublication.MappingColon.1")
-        column.Name = "LayerName"
+        columnLayerBis.Name = "LayerName"
         columnLayerBis.Width = 700
         swfdgvLayerSW.Columns.Add(columnLayerBis)
 
         Dim columnLayerBisBis As New System.Windows.Forms.DataGridViewTextBoxColumn
         columnLayerBisBis.HeaderText = myCADStandard.mcmyCAD.Traduction2("DocPublication.MappingColon.2")
-        column.Name = "LayerNameMap"
+        columnLayerBisBis.Name = "LayerNameMap"
         columnLayerBisBis.Width = 250
         swfdgvMappingLayersName.Columns.Add(columnLayerBisBis)
 
 
         Dim columnLayerBisBisBis As New System.Windows.Forms.DataGridViewTextBoxColumn
         columnLayerBisBisBis.HeaderText = myCADStandard.mcmyCAD.Traduction2("DocPublication.MappingColon.3")
-        column.Name = "LayerFinalNameMap"
+        columnLayerBisBisBis.Name = "LayerFinalNameMap"
         columnLayerBisBisBis.Width = 250
         swfdgvMappingLayersName.Columns.Add(columnLayerBisBisBis)
         UserPanelLayer.Height = 200
