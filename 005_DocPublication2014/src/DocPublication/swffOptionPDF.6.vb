@@ -285,6 +285,7 @@ Partial Public Class swffOptionPDF
                 Next itmColor
             End If
             'Picture
+            swftbInsertImagePathName.Text = AllSettings.InsertImagePathName
             If File.Exists(swftbInsertImagePathName.Text) = True Then
                 Dim fold As IEdmFolder5 = Nothing
                 Dim fil As IEdmFile5 = edmVault.GetFileFromPath(swftbInsertImagePathName.Text, fold)
