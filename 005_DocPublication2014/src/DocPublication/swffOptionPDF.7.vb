@@ -11,7 +11,7 @@ Partial Public Class swffOptionPDF
         ' Any error in this handler ends in the msg096 message instead of propagating.
         On Error GoTo ErrSub
         ' The dialog's own TopMost setting is cleared while the colour dialogs are open and
-        ' restored after a pair has been added.
+        ' restored before the handler returns.
         Dim top = Me.TopMost
         Me.TopMost = False
 
@@ -19,10 +19,10 @@ Partial Public Class swffOptionPDF
         colorDialog.CustomColors = {}
         ' The same dialog is shown twice. The first pick is the colour to replace, and the second,
         ' which opens on that colour, is its replacement. Cancelling either adds nothing.
-        If colorDialog.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        If colorDialog.ShowDialog <> Windows.Forms.DialogResult.OK Then Me.TopMost = top : Exit Sub
         Dim oldColor As Color = colorDialog.Color
 
-        If colorDialog.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        If colorDialog.ShowDialog <> Windows.Forms.DialogResult.OK Then Me.TopMost = top : Exit Sub
         Dim newColor As Color = colorDialog.Color
 
         Dim ColorToRemove() As String = {oldColor.R, oldColor.G, oldColor.B}
@@ -37,6 +37,7 @@ Partial Public Class swffOptionPDF
         Me.TopMost = top
         Exit Sub
 ErrSub:
+        Me.TopMost = top
         System.Windows.Forms.MessageBox.Show(ralreTiaStandard.mcmyCAD.Traduction2("DocPublication.msg096", "", "", "", "", "", ""), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
@@ -130,10 +131,11 @@ ErrSub:
     Private Sub swfnudInsertImageWidth_ValueChanged(sender As Object, e As EventArgs) Handles swfnudInsertImageWidth.ValueChanged
         Try
             If swfcbInsertImageRadio.Checked = True Then
-                Dim bmp As Bitmap = System.Drawing.Image.FromFile(swftbInsertImagePathName.Text)
-                If bmp Is Nothing Then Exit Sub
-                Dim ratioBmp As Double = bmp.Width / bmp.Height
-                swfnudInsertImageHeight.Value = Convert.ToDouble(swfnudInsertImageWidth.Value) / ratioBmp
+                Using bmp As Bitmap = System.Drawing.Image.FromFile(swftbInsertImagePathName.Text)
+                    If bmp Is Nothing Then Exit Sub
+                    Dim ratioBmp As Double = bmp.Width / bmp.Height
+                    swfnudInsertImageHeight.Value = Convert.ToDouble(swfnudInsertImageWidth.Value) / ratioBmp
+                End Using
             End If
         Catch ex As Exception
         End Try
@@ -338,7 +340,7 @@ ErrSub:
     ''' Fills the three format combos from the size-mapping XML. The embedded XMLFormatSize.xml
     ''' resource is used when no mapping is stored. Each child of the root contributes its Name
     ''' attribute, and a node without one is skipped by the inner Catch. A load failure in
-    ''' xmlDoc.Load is outside both Try blocks, so it propagates.
+    ''' xmlDoc.Load is not caught, so it propagates.
     ''' </summary>
     Private Sub LoadListMapping()
         Dim xmlDoc As New Xml.XmlDocument()
@@ -352,7 +354,11 @@ ErrSub:
             TmpStreamfile.Position = 0
         End If
 
-        xmlDoc.Load(TmpStreamfile)
+        Try
+            xmlDoc.Load(TmpStreamfile)
+        Finally
+            If TmpStreamfile IsNot Nothing AndAlso TmpStreamfile IsNot rtcmTaskConfigMng.Configuration.PDF_Drafsight_MappingFormat Then TmpStreamfile.Dispose()
+        End Try
         Dim cModelNode As Xml.XmlNode = xmlDoc.DocumentElement
 
         ' Cleared first so reloading after the mapping dialog does not duplicate entries.
