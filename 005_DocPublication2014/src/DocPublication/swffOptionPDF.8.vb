@@ -109,7 +109,7 @@ Partial Public Class swffOptionPDF
                     swfdgvMappingLayersName.Rows(swfdgvMappingLayersName.Rows.Count - 1).Cells(0).Value = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
 
                     ' --- Proposer une traduction
-                    Dim ElmtTrouve As String() = rtcmTaskConfigMng.Configuration.oOptionsSolidWorks.LayerMappingName_Items.Find(Function(p) p(0).ToLower = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+                    Dim ElmtTrouve As String() = rtcmTaskConfigMng.Configuration.oOptionsSolidWorks.LayerMappingName_Items.Find(Function(p) p(0).ToLower = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString.ToLower)
                     ' With no stored translation, the target defaults to the same name, so the
                     ' layer keeps its name.
                     If ElmtTrouve Is Nothing Then
@@ -173,7 +173,7 @@ Partial Public Class swffOptionPDF
     ''' row in either layer grid.
     ''' </summary>
     Private Sub UpdateRowName()
-        For Each DataGridViewRow1 As DataGridViewRow In swfdgvMappingLayersName.Rows
+        For Each DataGridViewRow1 As DataGridViewRow In swfdgvMappingLayersName.Rows.Cast(Of DataGridViewRow).ToList()
             Dim isExiste As Boolean = False
             For Each DataGridViewRow2 As DataGridViewRow In swfdgvMappingVar.Rows
                 If DataGridViewRow2.Cells(1).Tag = DataGridViewRow1.Cells(0).Value Then
@@ -266,7 +266,7 @@ Partial Public Class swffOptionPDF
     ''' those IDs, and the field is left blank if the lookup throws.
     ''' </summary>
     Private Sub swfbTamponParam_Click(sender As Object, e As EventArgs) Handles swfbTamponParam.Click
-        Dim swfTampon As New swffTampon(edmVault, myCADStandard)
+        Using swfTampon As New swffTampon(edmVault, myCADStandard)
 		If rtcmTaskConfigMng.Configuration.PDF_Drafsight_InsertImageID <> 0 Then
 			Try
 				Dim File As IEdmFile5
@@ -308,6 +308,7 @@ Partial Public Class swffOptionPDF
 			rtcmTaskConfigMng.Configuration.PDF_Drafsight_InsertImageX = CInt(swfTampon.swfnudInsertImageX.Value)
 			rtcmTaskConfigMng.Configuration.PDF_Drafsight_InsertImageRotate = CInt(swfTampon.swfnudInsertImageRotate.Value)
 		End If
+        End Using
 	End Sub
 
     Private Sub swfcbAnalyseBlock_CheckedChanged(sender As Object, e As EventArgs) Handles swfcbAnalyseBlock.CheckedChanged
