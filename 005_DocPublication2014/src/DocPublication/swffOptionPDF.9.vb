@@ -226,12 +226,18 @@ Partial Public Class swffOptionPDF
     End Sub
 
     Private Sub swfedrwtxtLarg_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swfedrwtxtLarg.TextChanged
-        Me.swfedrwtxtLarg.Text = Val(Me.swfedrwtxtLarg.Text)
+        If Not IsNumeric(Me.swfedrwtxtLarg.Text) Then
+            Me.swfedrwtxtLarg.Text = Val(Me.swfedrwtxtLarg.Text)
+            Me.swfedrwtxtLarg.SelectionStart = Me.swfedrwtxtLarg.TextLength
+        End If
         Me.SelectFormatbySize(True)
     End Sub
 
     Private Sub swfedrwtxtHaut_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swfedrwtxtHaut.TextChanged
-        Me.swfedrwtxtHaut.Text = Val(Me.swfedrwtxtHaut.Text)
+        If Not IsNumeric(Me.swfedrwtxtHaut.Text) Then
+            Me.swfedrwtxtHaut.Text = Val(Me.swfedrwtxtHaut.Text)
+            Me.swfedrwtxtHaut.SelectionStart = Me.swfedrwtxtHaut.TextLength
+        End If
         Me.SelectFormatbySize(True)
     End Sub
 
