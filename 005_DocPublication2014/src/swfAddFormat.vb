@@ -316,6 +316,7 @@ Public Class swfAddFormat
         JPEG_Jpg.ImageIndex = 1
 
         Dim PNG_Png As System.Windows.Forms.ListViewItem = swflvExportFormats.Items.Add("PNG (*.png)")
+        PNG_Png.Name = "PNG (*.png)"
         PNG_Png.SubItems.Add(myPDMStandard.mcmyCAD.Traduction2("DocPublication.Format.msg045", "", "", "", "", "", ""))
         PNG_Png.ToolTipText = myPDMStandard.mcmyCAD.Traduction2("DocPublication.Format.msg070", "", "", "", "", "", "") & " (Portable Network Graphics)"
         PNG_Png.Group = group04
