@@ -159,7 +159,7 @@ Public Class swfAddRules
         Else
             ' The stored value is added as an item so a saved combination such as "PDF;DXF" can be
             ' displayed in the DropDownList.
-            swfcbTypeExport.Items.Add(oRule.Path_TypeFormat)
+            swfcbTypeExport.Items.Add(oRule.Path_TypeFormat.Replace("3DVIA", "SOLIDWORKS COMPOSER"))
             ' A stored "3DVIA" is shown under the "SOLIDWORKS COMPOSER" entry, and SaveData writes
             ' back whatever text is shown.
             swfcbTypeExport.Text = oRule.Path_TypeFormat.Replace("3DVIA", "SOLIDWORKS COMPOSER")
@@ -236,6 +236,7 @@ Public Class swfAddRules
     Private Sub swftsbAddVar_Click(sender As Object, e As EventArgs) Handles swftsbAddVar.Click
         oFormVar.cbSource.Text = ""
         oFormVar.ucfVarInfo.TextValueWithIDCounter = ""
+        oFormVar.swfcbCustomVal.Checked = False
         If (oFormVar.ShowDialog() = DialogResult.OK) Then
             If oFormVar.cbSource.Text = "" Then Exit Sub
 
@@ -416,10 +417,9 @@ Public Class swfAddRules
         oFormlstFormat.ListBox1.Items.Add("IFC2x3")
 
         For i = 0 To oFormlstFormat.ListBox1.Items.Count - 1
-            ' Matching is by substring, so a text of "HTML" also preselects "HTM" and
-            ' "Parasolid-binary" also preselects "Parasolid". When the text is the translated
-            ' "all" entry, every format is preselected.
-            If swfcbTypeExport.Text.Contains(CType(oFormlstFormat.ListBox1.Items(i), String)) Or swfcbTypeExport.Text = _myCADstandard.mcmyCAD.Traduction2("swfAddRules.swfcbTypeSource.Text") Then
+            ' Matching is by whole format name within the ";"-separated text. When the text is
+            ' the translated "all" entry, every format is preselected.
+            If Array.IndexOf(swfcbTypeExport.Text.Split(";"c), CType(oFormlstFormat.ListBox1.Items(i), String)) >= 0 Or swfcbTypeExport.Text = _myCADstandard.mcmyCAD.Traduction2("swfAddRules.swfcbTypeSource.Text") Then
                 oFormlstFormat.ListBox1.SetSelected(i, True)
             End If
         Next
@@ -519,6 +519,7 @@ Public Class swfAddRules
         Dim oLsv As ListViewItem = ListViewVar.SelectedItems(0)
         oFormVar.cbSource.Text = oLsv.Text
         oFormVar.ucfVarInfo.TextValueWithIDCounter = oLsv.SubItems(1).Text
+        oFormVar.swfcbCustomVal.Checked = False
 
         ' A value that is only the variable's own name between bars is a plain mapping. Anything
         ' else is a custom value.
