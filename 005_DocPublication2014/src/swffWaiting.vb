@@ -74,7 +74,11 @@ Public Class Thread_StartSW
 
         Catch ex As Exception
             ' If creation by ProgID throws, the interop class is constructed directly instead.
-            iSwApp = New SolidWorks.Interop.sldworks.SldWorks()
+            Try
+                iSwApp = New SolidWorks.Interop.sldworks.SldWorks()
+            Catch ex2 As Exception
+                iSwApp = Nothing
+            End Try
 
         End Try
 
