@@ -18,6 +18,7 @@ Public Class uceDrawingsOptions
         swfcbVieweDrawings.Items.Add("DocPublication.View06")
         swfcbVieweDrawings.Items.Add("DocPublication.View07")
         swfcbVieweDrawings.Items.Add("DocPublication.View08")
+        Return True
     End Function
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
