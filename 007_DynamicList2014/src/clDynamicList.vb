@@ -127,22 +127,24 @@ Public Class clFunction
                             If ocbValueSearch IsNot Nothing Then
                                 If ocbValueSearch.Items.Count = 1 Then
                                     ocbValueSearch.SelectedItem = ocbValueSearch.Items(0)
-                                    If Convert.ToBoolean(oLabel.Tag) Then
-                                        oLabel.Visible = False
+                                    If Convert.ToBoolean(olbvarValueSearch.Tag) Then
+                                        olbvarValueSearch.Visible = False
                                         ocbValueSearch.Visible = False
                                     End If
                                     blLoadAuto = False
                                     StartEventCombo(ocbValueSearch, olbvarValueSearch)
                                 Else
-                                    oLabel.Visible = True
+                                    olbvarValueSearch.Visible = True
                                     ocbValueSearch.Visible = True
                                     indexCb = indexCb + 1
                                     For indexClear As Integer = indexCb To MaxIndex + 1
                                         _Format = Format(indexClear, "00#")
                                         oControlSearch = GetControlByName("swfcbValue" & _Format, _Controls)
-                                        If oControlSearch IsNot Nothing Then
+                                        If TypeOf oControlSearch Is ComboBox Then
                                             DirectCast(oControlSearch, ComboBox).Items.Clear()
                                             DirectCast(oControlSearch, ComboBox).Text = ""
+                                        ElseIf TypeOf oControlSearch Is ucList Then
+                                            DirectCast(oControlSearch, ucList).swflbItems.Items.Clear()
                                         End If
                                     Next
                                 End If
@@ -159,6 +161,7 @@ Public Class clFunction
                 End If
 
             Catch ex As Exception
+                MsgBox(ex.Message)
             Finally
                 blLoadAuto = False
             End Try
