@@ -82,7 +82,7 @@ Public Class cuGroup
 
                     Next
                     ' Drops the trailing ";" added after the last level.
-                    stVar = Microsoft.VisualBasic.Left(stVar, Len(stVar) - 1)
+                    If stVar <> "" Then stVar = Microsoft.VisualBasic.Left(stVar, Len(stVar) - 1)
                     itmGrop.SubItems.Add(stVar)
 
                 ElseIf SwfAddGrp.swfrbTypeOleDB.Checked = True Then
@@ -132,6 +132,8 @@ Public Class cuGroup
 
                 SwfAddGrp.Close()
             End If
+            toolTip1.Dispose()
+            SwfAddGrp.Dispose()
         Catch ex As Exception
             myEpdmStandard.myCAD_WriteInLog("Error in swftsAddGroup_Click", False)
             myEpdmStandard.myCAD_WriteErrInLog(ex, Err)
@@ -168,7 +170,7 @@ Public Class cuGroup
                     If e.Control Then
                         If Not CopyListView Is Nothing Then
                             CopyListView.Text = myEpdmStandard.mcmyCAD.Traduction2("frmTaskOptions.DynamicList_newGroup.Text")
-                            swflvGroup.Items.Add(CopyListView.Clone())
+                            swflvGroup.Items.Add(ClonePastedGroup())
                         End If
                     End If
 
@@ -374,7 +376,7 @@ Public Class cuGroup
 
                     Next
 
-                    stVarName = Microsoft.VisualBasic.Left(stVarName, Len(stVarName) - 1)
+                    If stVarName <> "" Then stVarName = Microsoft.VisualBasic.Left(stVarName, Len(stVarName) - 1)
 
                     itmGrop.SubItems(6).Text = stVarName
 
@@ -404,8 +406,8 @@ Public Class cuGroup
                     Next
 
                     ' Drops the trailing ";" from both joined lists.
-                    stPathName_Query = Microsoft.VisualBasic.Left(stPathName_Query, Len(stPathName_Query) - 1)
-                    stVarName = Microsoft.VisualBasic.Left(stVarName, Len(stVarName) - 1)
+                    If stPathName_Query <> "" Then stPathName_Query = Microsoft.VisualBasic.Left(stPathName_Query, Len(stPathName_Query) - 1)
+                    If stVarName <> "" Then stVarName = Microsoft.VisualBasic.Left(stVarName, Len(stVarName) - 1)
 
                     itmGrop.SubItems(5).Text = stPathName_Query
                     itmGrop.SubItems(6).Text = stVarName
@@ -414,6 +416,8 @@ Public Class cuGroup
                 Dim stGrpinfo As New myPDMtools.TaskConfigData.DynamicListGroup(SwfAddGrp.swftbName.Text, stWording, SwfAddGrp.swftbDescription.Text, enType, stPathName, stPathName_Query, stVarName, SwfAddGrp.swftxtSeparator.Text, SwfAddGrp.swfcbList.Checked, SwfAddGrp.swftxtSeparatorList.Text, enTypeQuery, SwfAddGrp.swfcbLstODBC.Text, SwfAddGrp.swftbUserODBC.Text, SwfAddGrp.swftbPassWordODBC.Text)
                 itmGrop.Tag = stGrpinfo
             End If
+            toolTip1.Dispose()
+            SwfAddGrp.Dispose()
         Catch ex As Exception
             myEpdmStandard.myCAD_WriteInLog("Error in swftsModifyGroup_Click", False)
             myEpdmStandard.myCAD_WriteErrInLog(ex, Err)
@@ -476,7 +480,7 @@ Public Class cuGroup
 
         Try
             ' Create the DbCommand.
-            Dim command As New System.Data.OleDb.OleDbCommand(insertSQL)
+            Using command As New System.Data.OleDb.OleDbCommand(insertSQL)
             ' The result list is replaced on every call. After a failure it holds only the rows
             ' read before the error.
             stQueryResult = New List(Of String)
@@ -485,16 +489,16 @@ Public Class cuGroup
 
             _connection.Open()
 
-            Dim reader As System.Data.OleDb.OleDbDataReader
-
-            reader = command.ExecuteReader()
+            Using reader As System.Data.OleDb.OleDbDataReader = command.ExecuteReader()
 
             Do While reader.Read
                 stQueryResult.Add(reader(0).ToString)
             Loop
             reader.Close()
+            End Using
 
             _connection.Close()
+            End Using
         Catch ex As Exception
             myEpdmStandard.myCAD_WriteInLog("Error in Get_Query", False)
             myEpdmStandard.myCAD_WriteErrInLog(ex, Err)
@@ -567,6 +571,7 @@ Public Class cuGroup
             ' With no groups, Nothing is stored instead of an empty list.
             If Me.swflvGroup.Items.Count = 0 Then
                 r_rtcmTaskConfigMng.Configuration.DynamicList_GroupList = Nothing
+                r_rtcmTaskConfigMng.Configuration.DynamicList_OnlyActiveConfig = DynamicList_swfcbOnlyActiveConfig.Checked
                 Return True
             End If
 
@@ -699,9 +704,18 @@ Public Class cuGroup
             ' confused with its source.
             CopyListView.Text = myEpdmStandard.mcmyCAD.Traduction2("frmTaskOptions.DynamicList_newGroup.Text")
             ' A fresh clone is added each time, so the same copy can be pasted more than once.
-            swflvGroup.Items.Add(CopyListView.Clone())
+            swflvGroup.Items.Add(ClonePastedGroup())
         End If
     End Sub
+
+    Private Function ClonePastedGroup() As ListViewItem
+        Dim itmNew As ListViewItem = CType(CopyListView.Clone(), ListViewItem)
+        Dim grp As myPDMtools.TaskConfigData.DynamicListGroup = CType(CopyListView.Tag, myPDMtools.TaskConfigData.DynamicListGroup)
+        If grp IsNot Nothing Then
+            itmNew.Tag = New myPDMtools.TaskConfigData.DynamicListGroup(itmNew.Text, grp.Wording, grp.Description, grp.Type, grp.PathName, grp.QueryOledb, grp.Var, grp.CSVSeparator, grp.LastMenuIsList, grp.SeparatorLastMenu, grp.TypeQuery, grp.sConnectorODBC, grp.sUserODBC, grp.sPassWordODBC)
+        End If
+        Return itmNew
+    End Function
     ''' <summary>
     ''' Copy needs a selection, and Paste needs something copied first.
     ''' </summary>
