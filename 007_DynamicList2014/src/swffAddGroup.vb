@@ -224,7 +224,7 @@ Public Class swffAddGroup
                 End If
             End If
 
-            Dim stFile As New FileIO.TextFieldParser(sPath, System.Text.Encoding.Default)
+            Using stFile As New FileIO.TextFieldParser(sPath, System.Text.Encoding.Default)
             stFile.Delimiters = New String() {stSeparator}
             stFile.HasFieldsEnclosedInQuotes = True
             stFile.TextFieldType = FileIO.FieldType.Delimited
@@ -238,6 +238,7 @@ Public Class swffAddGroup
             stFile.Dispose()
 
             Return iSize
+            End Using
         Catch ex As Exception
             Me.myEpdmStandard.myCAD_WriteInLog("Error in GetLevelMax_csv", False, Nothing)
             Me.myEpdmStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
@@ -283,20 +284,23 @@ Public Class swffAddGroup
             End Try
 
             eApplication.Visible = False
-            eApplication.Workbooks.Open(sPath, False, True)
-            eWorksheet = eApplication.ActiveWorkbook.Worksheets(1)
+            Dim iSize As Integer
+            Try
+                eApplication.Workbooks.Open(sPath, False, True)
+                eWorksheet = eApplication.ActiveWorkbook.Worksheets(1)
 
-            ' Reads only row 1 of the first worksheet, in a workbook opened read-only.
-            Dim iSize As Integer = ColsCount(eWorksheet)
-
-            ' The workbook is closed, Excel quits and the COM object is released, in that order,
-            ' before KillProcess is called for Excel.
-            eApplication.Workbooks.Close()
-            eWorksheet = Nothing
-            eApplication.Quit()
-            Marshal.ReleaseComObject(eApplication)
-            eApplication = Nothing
-            Me.myEpdmStandard.mcStandard.KillProcess(clStandard.e_Process.Excel, True, False, 0)
+                ' Reads only row 1 of the first worksheet, in a workbook opened read-only.
+                iSize = ColsCount(eWorksheet)
+            Finally
+                ' The workbook is closed, Excel quits and the COM object is released, in that order,
+                ' before KillProcess is called for Excel.
+                eApplication.Workbooks.Close()
+                eWorksheet = Nothing
+                eApplication.Quit()
+                Marshal.ReleaseComObject(eApplication)
+                eApplication = Nothing
+                Me.myEpdmStandard.mcStandard.KillProcess(clStandard.e_Process.Excel, True, False, 0)
+            End Try
 
             Return iSize
         Catch ex As Exception
@@ -355,7 +359,7 @@ Public Class swffAddGroup
                 End If
             End If
 
-            Dim stFile As New StreamReader(sPath)
+            Using stFile As New StreamReader(sPath)
             Dim sLine As String = ""
             Dim iSize, i As Integer
             iSize = 0
@@ -378,6 +382,7 @@ Public Class swffAddGroup
             stFile.Dispose()
 
             Return iSize + 1
+            End Using
         Catch ex As Exception
             Me.myEpdmStandard.myCAD_WriteInLog("Error in getLevelMax_Text", False, Nothing)
             Me.myEpdmStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
@@ -719,7 +724,7 @@ Public Class swffAddGroup
     End Sub
 
     Private Sub swflvQuery_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles swflvQuery.MouseClick
-        Dim MyBol As Boolean = swflvQuery.SelectedItems.Item(0).Selected
+        Dim MyBol As Boolean = swflvQuery.SelectedItems.Count <> 0
 
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
             If MyBol Then
@@ -896,7 +901,7 @@ Public Class swffAddGroup
 
         ' Puts the query list and toolbar back at their designer positions (y 183 and 155) once
         ' the connection editor is shown again.
-        Me.swflvQuery.Height -= 100
+        Me.swflvQuery.Height -= 30
         Me.swflvQuery.Location = New Point(10, 183)
         Me.swftsIco.Location = New Point(14, 155)
     End Sub
