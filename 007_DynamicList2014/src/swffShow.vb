@@ -465,6 +465,10 @@ Public Class swffShow
                     End Select
                 Catch ex As Exception
                     Console.WriteLine(ex.Message)
+                    MsgBox(Err.Description)
+                    myPDMStandard.myCAD_WriteInLog("*** Erreur dans la fonction 'Work' ***")
+                    myPDMStandard.myCAD_WriteErrInLog(ex, Err)
+                    Return False
                 End Try
 
             Else
@@ -564,7 +568,7 @@ Public Class swffShow
         Dim maxval As Integer
         Do
             line = reader.ReadLine()
-            If line = "" Then Return 0
+            If line = "" Then reader.Close() : Return 0
 
             For i = 1 To line.Length()
                 ' Counting stops at the first character that is not a tab, so only leading tabs
@@ -589,8 +593,9 @@ Public Class swffShow
     ''' </summary>
     Private Function ReadCsvFile(stPathFile As String, stSeparator As String) As Integer
         Dim Resp As Integer = -1
+        Dim reader As Microsoft.VisualBasic.FileIO.TextFieldParser = Nothing
         Try
-            Dim reader As New Microsoft.VisualBasic.FileIO.TextFieldParser(stPathFile, System.Text.Encoding.Default)
+            reader = New Microsoft.VisualBasic.FileIO.TextFieldParser(stPathFile, System.Text.Encoding.Default)
             reader.Delimiters = New String() {stSeparator}
             reader.HasFieldsEnclosedInQuotes = True
             reader.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
@@ -652,6 +657,7 @@ Public Class swffShow
             myPDMStandard.myCAD_WriteInLog("*** Erreur dans la fonction 'ReadCsvFile' ***")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
         Finally
+            If reader IsNot Nothing Then reader.Close()
             swfpProgress.Visible = False
         End Try
         Return Resp
@@ -663,9 +669,9 @@ Public Class swffShow
     ''' </summary>
     Private Function ReadExcelFile(stPathFile As String) As Integer
         Dim Resp As Integer = -1
+        Dim xlApp As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
             myPDMStandard.myCAD_WriteInLog("Read excel file " & stPathFile)
-            Dim xlApp As Microsoft.Office.Interop.Excel.Application
 
             Try
                 xlApp = New Microsoft.Office.Interop.Excel.Application
@@ -728,6 +734,19 @@ Public Class swffShow
             MsgBox(Err.Description)
             myPDMStandard.myCAD_WriteInLog("*** Erreur dans la fonction 'ReadExcelFile' ***")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
+            If xlApp IsNot Nothing Then
+                Try
+                    xlApp.Workbooks.Close()
+                Catch
+                End Try
+                Try
+                    xlApp.Quit()
+                    Marshal.ReleaseComObject(xlApp)
+                    xlApp = Nothing
+                Catch
+                End Try
+                myPDMStandard.mcStandard.KillProcess(2)
+            End If
         Finally
             swfpProgress.Value = 0
             swfpProgress.Visible = False
@@ -880,6 +899,7 @@ Public Class swffShow
     ''' through NbLevel. It returns Nothing after an error.
     ''' </summary>
     Public Function SetMenuByTab(ByVal stPathMD As String, ByRef NbLevel As Integer, ocomb As ComboBox, blOutVault As Boolean) As TreeView
+        Dim reader As StreamReader = Nothing
         Try
             Dim LevelMax As Integer = 20
             Dim col As New Collection
@@ -891,7 +911,7 @@ Public Class swffShow
             End If
 
             ' This file is read as UTF-7, while GetLevelMax_Text reads the same file as UTF-8.
-            Dim reader As New StreamReader(stPathMD, System.Text.Encoding.UTF7)
+            reader = New StreamReader(stPathMD, System.Text.Encoding.UTF7)
             ' Index is the level, so at most LevelMax levels; Lvl(n) holds the last node seen at
             ' level n and is the parent for the next level n+1 line.
             Dim Lvl(LevelMax) As TreeNode
@@ -924,6 +944,7 @@ Public Class swffShow
             MsgBox(Err.Description)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
             myPDMStandard.myCAD_WriteInLog("*** Erreur dans la fonction 'SetMenuByTab' ***")
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Function
 
