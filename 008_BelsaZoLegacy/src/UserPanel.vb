@@ -228,6 +228,9 @@ Public Class UserPanel
 
     Private mAlwaysRefresh As Boolean = False
 
+    ' Palette held before greying, so it can be put back when the panel is enabled again.
+    Private mEnabledColors As Color() = Nothing
+
     Private pIcon(9) As Image
     ''' <summary>
     ''' Extends one pixel beyond every edge so the background fill covers the whole control; it is
@@ -304,13 +307,12 @@ Public Class UserPanel
                             mExpandHight = Me.Height
                         End If
                         If Me.Expand Then
-                            ' Assigning Expand re-enters swfpAll_MouseDown with Nothing, so one
-                            ' title click raises mcAfterExpandChange twice: once from the nested
-                            ' call and again at the end here.
-                            Me.Expand = False
+                            ' Sets the field rather than Expand, whose setter would re-enter
+                            ' swfpAll_MouseDown; mcAfterExpandChange is raised at the end here.
+                            mExpand = False
                             Me.Height = 26
                         Else
-                            Me.Expand = True
+                            mExpand = True
                             Me.Height = mExpandHight
                         End If
                         RaiseEvent mcExpandChange(Me, Me.Expand)
@@ -626,9 +628,12 @@ Public Class UserPanel
 
             Dim iRound As Integer = 4
 
-            ' Property setters pass Nothing here; with no Graphics the call returns at this point,
-            ' so their change shows on the next Paint message.
-            If e Is Nothing Then Return
+            ' Property setters pass Nothing here; with no Graphics the call requests a repaint and
+            ' returns, so their change shows on the next Paint message.
+            If e Is Nothing Then
+                Me.Invalidate()
+                Return
+            End If
             If Me.Width = 0 Or Me.Height = 0 Then Return
 
             ' Unless AlwaysRefresh is set, painting is skipped while the panel has no form or
@@ -659,7 +664,9 @@ Public Class UserPanel
             End If
 
             With oGraphics
-                .FillRectangle(New SolidBrush(Me.BackColor), oRectangle)
+                Using oBackBrush As New SolidBrush(Me.BackColor)
+                    .FillRectangle(oBackBrush, oRectangle)
+                End Using
             End With
 
             Dim iOffsetTitleBorder As Integer
@@ -681,13 +688,19 @@ Public Class UserPanel
                 Case inBorderSyle.BorderDefault, inBorderSyle.AsTitle
                     Dim oBackGrandientTitleUp As New LinearGradientBrush(oRectangleTitleUP, Me.mBackColorTitle1, oLineColor, LinearGradientMode.Vertical)
                     Dim oBackGrandientTitleDown As New LinearGradientBrush(oRectangleTitleDOWN, oLineColor, Me.mBackColorTitle2, LinearGradientMode.Vertical)
-                    oGraphics.FillRoundedRectangle(New SolidBrush(oLineColor), oRectangleTitle, iRound)
-                    oGraphics.DrawRoundedRectangle(New Pen(mBorderColor), oRectangleTitle, iRound)
-                    ' An inner outline in BackColor, one pixel in, separates the fill from the
-                    ' border.
-                    oGraphics.DrawRoundedRectangle(New Pen(Me.BackColor), Rectangle.Inflate(oRectangleTitle, -1, -1), iRound)
+                    Using oLineBrush As New SolidBrush(oLineColor), oBorderPen As New Pen(mBorderColor), oInnerPen As New Pen(Me.BackColor)
+                        oGraphics.FillRoundedRectangle(oLineBrush, oRectangleTitle, iRound)
+                        oGraphics.DrawRoundedRectangle(oBorderPen, oRectangleTitle, iRound)
+                        ' An inner outline in BackColor, one pixel in, separates the fill from the
+                        ' border.
+                        oGraphics.DrawRoundedRectangle(oInnerPen, Rectangle.Inflate(oRectangleTitle, -1, -1), iRound)
+                    End Using
+                    oBackGrandientTitleUp.Dispose()
+                    oBackGrandientTitleDown.Dispose()
                 Case inBorderSyle.SingleBorder, inBorderSyle.BorderNone, inBorderSyle.BorderNoneTitle
-                    oGraphics.FillRectangle(New SolidBrush(Me.BackColor), oRectangleTitle)
+                    Using oTitleBrush As New SolidBrush(Me.BackColor)
+                        oGraphics.FillRectangle(oTitleBrush, oRectangleTitle)
+                    End Using
             End Select
 
             Dim o As Font
@@ -703,162 +716,168 @@ Public Class UserPanel
             Else
                 iTextPosition = 30
             End If
-            Select Case PanelStyle
-                Case inBorderSyle.BorderNone
-                    ' The title text is vertically centred on y = 13, half of the 26-pixel
-                    ' collapsed height.
-                    oGraphics.DrawString(mText, mFont, New SolidBrush(Me.mBorderColor), iTextPosition - 5, 13 - oHGraphics.Height / 2)
+            Using oBorderBrush As New SolidBrush(Me.mBorderColor), oOutlineBrush As New SolidBrush(mFontOutlineColor), oFontBrush As New SolidBrush(mFontColor),
+                  oBackPen As New Pen(Me.BackColor, 2), oLinePen As New Pen(oLineColor, 1), oBorderWidthPen As New Pen(mBorderColor, mBorderWidht), oIconPen As New Pen(Color.FromArgb(33, 85, 130), 1)
+                Select Case PanelStyle
+                    Case inBorderSyle.BorderNone
+                        ' The title text is vertically centred on y = 13, half of the 26-pixel
+                        ' collapsed height.
+                        oGraphics.DrawString(mText, mFont, oBorderBrush, iTextPosition - 5, 13 - oHGraphics.Height / 2)
 
-                Case inBorderSyle.SingleBorder
-                    oGraphics.DrawString(mText, mFont, New SolidBrush(Me.mBorderColor), iTextPosition - 5, 13 - oHGraphics.Height / 2)
-                Case Else
-                    If ColorStyle <> inColorStyle.Custom Then
-                        ' Four copies offset by one pixel in each direction draw a halo in
-                        ' mFontOutlineColor under the final text, which is drawn at +1; Custom
-                        ' skips the halo.
-                        oGraphics.DrawString(mText, mFont, New SolidBrush(mFontOutlineColor), iTextPosition + 0, 13 - oHGraphics.Height / 2)
-                        oGraphics.DrawString(mText, mFont, New SolidBrush(mFontOutlineColor), iTextPosition + 2, 13 - oHGraphics.Height / 2)
-                        oGraphics.DrawString(mText, mFont, New SolidBrush(mFontOutlineColor), iTextPosition + 1, 14 - oHGraphics.Height / 2)
-                        oGraphics.DrawString(mText, mFont, New SolidBrush(mFontOutlineColor), iTextPosition + 1, 12 - oHGraphics.Height / 2)
-                    End If
-                    oGraphics.DrawString(mText, mFont, New SolidBrush(mFontColor), iTextPosition + 1, 13 - oHGraphics.Height / 2)
-            End Select
+                    Case inBorderSyle.SingleBorder
+                        oGraphics.DrawString(mText, mFont, oBorderBrush, iTextPosition - 5, 13 - oHGraphics.Height / 2)
+                    Case Else
+                        If ColorStyle <> inColorStyle.Custom Then
+                            ' Four copies offset by one pixel in each direction draw a halo in
+                            ' mFontOutlineColor under the final text, which is drawn at +1; Custom
+                            ' skips the halo.
+                            oGraphics.DrawString(mText, mFont, oOutlineBrush, iTextPosition + 0, 13 - oHGraphics.Height / 2)
+                            oGraphics.DrawString(mText, mFont, oOutlineBrush, iTextPosition + 2, 13 - oHGraphics.Height / 2)
+                            oGraphics.DrawString(mText, mFont, oOutlineBrush, iTextPosition + 1, 14 - oHGraphics.Height / 2)
+                            oGraphics.DrawString(mText, mFont, oOutlineBrush, iTextPosition + 1, 12 - oHGraphics.Height / 2)
+                        End If
+                        oGraphics.DrawString(mText, mFont, oFontBrush, iTextPosition + 1, 13 - oHGraphics.Height / 2)
+                End Select
 
 
-            Select Case PanelStyle
-                Case inBorderSyle.BorderDefault
-                    Dim iOffsetBorder As Single
-                    ' The pen is centred on the rectangle edge, so shifting by half the width
-                    ' keeps the stroke inside the control. For example, width 3 gives offset 1 and
-                    ' a rectangle Width - 3 wide.
-                    iOffsetBorder = mBorderWidht / 2 - 0.5
-                    oGraphics.DrawRoundedRectangle(New Pen(mBorderColor, mBorderWidht), New Rectangle(iOffsetBorder, iOffsetBorder, Me.Width - mBorderWidht, Me.Height - mBorderWidht), iRound)
-                    If Expand Then
-                        Select Case mColorStyle
-                            Case inColorStyle.Classic
+                Select Case PanelStyle
+                    Case inBorderSyle.BorderDefault
+                        Dim iOffsetBorder As Single
+                        ' The pen is centred on the rectangle edge, so shifting by half the width
+                        ' keeps the stroke inside the control. For example, width 3 gives offset 1 and
+                        ' a rectangle Width - 3 wide.
+                        iOffsetBorder = mBorderWidht / 2 - 0.5
+                        oGraphics.DrawRoundedRectangle(oBorderWidthPen, New Rectangle(iOffsetBorder, iOffsetBorder, Me.Width - mBorderWidht, Me.Height - mBorderWidht), iRound)
+                        If Expand Then
+                            Select Case mColorStyle
+                                Case inColorStyle.Classic
 
-                                If Me.Enabled Then
-                                    oGraphics.DrawImage(Me.pIcon(2), 5, 2, 20, 20)
-                                Else
-                                    oGraphics.DrawImage(Me.pIcon(3), 5, 2, 20, 20)
-                                End If
-                                ' The thick BackColor ellipse trims the square icon to a circle;
-                                ' the thinner oLineColor ellipse just outside it draws a ring.
-                                oGraphics.DrawEllipse(New Pen(Me.BackColor, 2), 5, 2, 19, 19)
-                                oGraphics.DrawEllipse(New Pen(oLineColor, 1), 4, 1, 21, 21)
+                                    If Me.Enabled Then
+                                        oGraphics.DrawImage(Me.pIcon(2), 5, 2, 20, 20)
+                                    Else
+                                        oGraphics.DrawImage(Me.pIcon(3), 5, 2, 20, 20)
+                                    End If
+                                    ' The thick BackColor ellipse trims the square icon to a circle;
+                                    ' the thinner oLineColor ellipse just outside it draws a ring.
+                                    oGraphics.DrawEllipse(oBackPen, 5, 2, 19, 19)
+                                    oGraphics.DrawEllipse(oLinePen, 4, 1, 21, 21)
 
-                            Case inColorStyle.Custom
-                                oGraphics.DrawImage(Me.pIcon(4), 10, 8)
-                        End Select
-                    Else
-                        Select Case Me.mColorStyle
-                            Case inColorStyle.Classic
+                                Case inColorStyle.Custom
+                                    oGraphics.DrawImage(Me.pIcon(4), 10, 8)
+                            End Select
+                        Else
+                            Select Case Me.mColorStyle
+                                Case inColorStyle.Classic
 
-                                If Me.Enabled Then
-                                    oGraphics.DrawImage(Me.pIcon(1), 5, 3, 20, 20)
-                                Else
-                                    oGraphics.DrawImage(Me.pIcon(3), 5, 3, 20, 20)
-                                End If
-                                oGraphics.DrawEllipse(New Pen(Me.BackColor, 2), 5, 2, 19, 19)
-                                oGraphics.DrawEllipse(New Pen(oLineColor, 1), 4, 1, 21, 21)
+                                    If Me.Enabled Then
+                                        oGraphics.DrawImage(Me.pIcon(1), 5, 3, 20, 20)
+                                    Else
+                                        oGraphics.DrawImage(Me.pIcon(3), 5, 3, 20, 20)
+                                    End If
+                                    oGraphics.DrawEllipse(oBackPen, 5, 2, 19, 19)
+                                    oGraphics.DrawEllipse(oLinePen, 4, 1, 21, 21)
 
-                            Case inColorStyle.Custom
-                                oGraphics.DrawImage(Me.pIcon(5), 10, 8)
-                        End Select
-                    End If
+                                Case inColorStyle.Custom
+                                    oGraphics.DrawImage(Me.pIcon(5), 10, 8)
+                            End Select
+                        End If
 
-                Case inBorderSyle.BorderNoneTitle
-                    ' A vertical strip from below the icon to the bottom; with Height 15 the
-                    ' rectangle has zero height, LinearGradientBrush throws, and the Catch ends
-                    ' this paint.
-                    Dim oRectPoint As New Rectangle(6, 15, 14, Me.Height - 15)
-                    Dim oBruh As Brush
+                    Case inBorderSyle.BorderNoneTitle
+                        ' A vertical strip from below the icon to the bottom; with Height 15 the
+                        ' rectangle has zero height, LinearGradientBrush throws, and the Catch ends
+                        ' this paint.
+                        Dim oRectPoint As New Rectangle(6, 15, 14, Me.Height - 15)
+                        Dim oBruh As Brush
 
-                    If Me.Enabled Then
-                        oBruh = New Drawing2D.LinearGradientBrush(oRectPoint, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
+                        If Me.Enabled Then
+                            oBruh = New Drawing2D.LinearGradientBrush(oRectPoint, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
+                            oGraphics.FillRectangle(oBruh, oRectPoint)
+                            oGraphics.DrawImage(Me.pIcon(0), 3, 3, 20, 20)
+                        Else
+                            oBruh = New Drawing2D.LinearGradientBrush(oRectPoint, Color.Gainsboro, BackColor, LinearGradientMode.Vertical)
+                            oGraphics.FillRectangle(oBruh, oRectPoint)
+                            oGraphics.DrawImage(Me.pIcon(3), 3, 3, 20, 20)
+                        End If
+                        oBruh.Dispose()
+                        oGraphics.DrawEllipse(oBackPen, 3, 3, 19, 19)
+                    Case inBorderSyle.BorderNone
+                        If Expand Then
+                            Select Case mColorStyle
+                                Case inColorStyle.Classic
+                                    Dim oRectPoint As New Rectangle(6, 15, 14, Me.Height - 15)
+                                    Dim oBruh As Brush = New Drawing2D.LinearGradientBrush(oRectPoint, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
+                                    oGraphics.FillRectangle(oBruh, oRectPoint)
+                                    oBruh.Dispose()
+                                    If Me.Enabled Then
+                                        oGraphics.DrawImage(Me.pIcon(2), 3, 3, 20, 20)
+                                    Else
+                                        oGraphics.DrawImage(Me.pIcon(3), 3, 3, 20, 20)
+                                    End If
+                                    oGraphics.DrawEllipse(oBackPen, 3, 3, 19, 19)
+
+                                Case inColorStyle.Custom
+                                    oGraphics.FillEllipse(Brushes.Beige, 5, 5, 16, 16)
+                                    oGraphics.DrawEllipse(oIconPen, 5, 5, 16, 16)
+                                    oGraphics.DrawImage(Me.pIcon(6), 9, 9)
+                            End Select
+                        Else
+                            Select Case mColorStyle
+                                Case inColorStyle.Classic
+                                    If Me.Enabled Then
+                                        oGraphics.DrawImage(Me.pIcon(1), 3, 3, 20, 20)
+                                        oGraphics.DrawEllipse(oBackPen, 3, 3, 19, 19)
+                                    Else
+                                        oGraphics.DrawImage(Me.pIcon(3), 3, 3, 20, 20)
+                                    End If
+
+                                Case inColorStyle.Custom
+                                    oGraphics.FillEllipse(Brushes.Beige, 5, 5, 16, 16)
+                                    oGraphics.DrawEllipse(oIconPen, 5, 5, 16, 16)
+                                    oGraphics.DrawImage(Me.pIcon(6), 9, 9)
+                            End Select
+                        End If
+
+                    Case inBorderSyle.AsTitle
+                        oGraphics.DrawRoundedRectangle(oBorderWidthPen, New Rectangle(mBorderWidht / 2 - 0.5, mBorderWidht / 2 - 0.5, Me.Width - mBorderWidht, Me.Height - mBorderWidht), iRound)
+
+                        If Expand Then
+                            Select Case Me.mColorStyle
+                                Case inColorStyle.Classic
+
+                                    If Me.Enabled Then
+                                        oGraphics.DrawImage(Me.pIcon(0), 5, 2, 20, 20)
+                                    Else
+                                        oGraphics.DrawImage(Me.pIcon(3), 5, 2, 20, 20)
+                                    End If
+                                    oGraphics.DrawEllipse(oBackPen, 5, 2, 19, 19)
+                                    oGraphics.DrawEllipse(oLinePen, 4, 1, 21, 21)
+                                Case inColorStyle.Custom
+                                    oGraphics.DrawImage(Me.pIcon(6), 10, 8)
+                            End Select
+                        End If
+                    Case inBorderSyle.SingleBorder
+                        Dim oRectPoint As New Rectangle(8, 15, 10, Me.Height - 15)
+                        Dim oBruh As Brush
+
+                        If Me.Enabled Then
+                            oBruh = New Drawing2D.LinearGradientBrush(oRectPoint, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
+                        Else
+                            oBruh = New Drawing2D.LinearGradientBrush(oRectPoint, Color.Gainsboro, BackColor, LinearGradientMode.Vertical)
+                        End If
+
                         oGraphics.FillRectangle(oBruh, oRectPoint)
-                        oGraphics.DrawImage(Me.pIcon(0), 3, 3, 20, 20)
-                    Else
-                        oBruh = New Drawing2D.LinearGradientBrush(oRectPoint, Color.Gainsboro, BackColor, LinearGradientMode.Vertical)
-                        oGraphics.FillRectangle(oBruh, oRectPoint)
-                        oGraphics.DrawImage(Me.pIcon(3), 3, 3, 20, 20)
-                    End If
-                    oGraphics.DrawEllipse(New Pen(Me.BackColor, 2), 3, 3, 19, 19)
-                Case inBorderSyle.BorderNone
-                    If Expand Then
-                        Select Case mColorStyle
-                            Case inColorStyle.Classic
-                                Dim oRectPoint As New Rectangle(6, 15, 14, Me.Height - 15)
-                                Dim oBruh As Brush = New Drawing2D.LinearGradientBrush(oRectPoint, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
-                                oGraphics.FillRectangle(oBruh, oRectPoint)
-                                If Me.Enabled Then
-                                    oGraphics.DrawImage(Me.pIcon(2), 3, 3, 20, 20)
-                                Else
-                                    oGraphics.DrawImage(Me.pIcon(3), 3, 3, 20, 20)
-                                End If
-                                oGraphics.DrawEllipse(New Pen(Me.BackColor, 2), 3, 3, 19, 19)
+                        oBruh.Dispose()
 
-                            Case inColorStyle.Custom
-                                oGraphics.FillEllipse(Brushes.Beige, 5, 5, 16, 16)
-                                oGraphics.DrawEllipse(New Pen(Color.FromArgb(33, 85, 130), 1), 5, 5, 16, 16)
-                                oGraphics.DrawImage(Me.pIcon(6), 9, 9)
-                        End Select
-                    Else
-                        Select Case mColorStyle
-                            Case inColorStyle.Classic
-                                If Me.Enabled Then
-                                    oGraphics.DrawImage(Me.pIcon(1), 3, 3, 20, 20)
-                                    oGraphics.DrawEllipse(New Pen(Me.BackColor, 2), 3, 3, 19, 19)
-                                Else
-                                    oGraphics.DrawImage(Me.pIcon(3), 3, 3, 20, 20)
-                                End If
-
-                            Case inColorStyle.Custom
-                                oGraphics.FillEllipse(Brushes.Beige, 5, 5, 16, 16)
-                                oGraphics.DrawEllipse(New Pen(Color.FromArgb(33, 85, 130), 1), 5, 5, 16, 16)
-                                oGraphics.DrawImage(Me.pIcon(6), 9, 9)
-                        End Select
-                    End If
-
-                Case inBorderSyle.AsTitle
-                    oGraphics.DrawRoundedRectangle(New Pen(mBorderColor, mBorderWidht), New Rectangle(mBorderWidht / 2 - 0.5, mBorderWidht / 2 - 0.5, Me.Width - mBorderWidht, Me.Height - mBorderWidht), iRound)
-
-                    If Expand Then
-                        Select Case Me.mColorStyle
-                            Case inColorStyle.Classic
-
-                                If Me.Enabled Then
-                                    oGraphics.DrawImage(Me.pIcon(0), 5, 2, 20, 20)
-                                Else
-                                    oGraphics.DrawImage(Me.pIcon(3), 5, 2, 20, 20)
-                                End If
-                                oGraphics.DrawEllipse(New Pen(Me.BackColor, 2), 5, 2, 19, 19)
-                                oGraphics.DrawEllipse(New Pen(oLineColor, 1), 4, 1, 21, 21)
-                            Case inColorStyle.Custom
-                                oGraphics.DrawImage(Me.pIcon(6), 10, 8)
-                        End Select
-                    End If
-                Case inBorderSyle.SingleBorder
-                    Dim oRectPoint As New Rectangle(8, 15, 10, Me.Height - 15)
-                    Dim oBruh As Brush
-
-                    If Me.Enabled Then
-                        oBruh = New Drawing2D.LinearGradientBrush(oRectPoint, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
-                    Else
-                        oBruh = New Drawing2D.LinearGradientBrush(oRectPoint, Color.Gainsboro, BackColor, LinearGradientMode.Vertical)
-                    End If
-
-                    oGraphics.FillRectangle(oBruh, oRectPoint)
-
-                    If Me.Enabled Then
-                        oGraphics.DrawImage(Me.pIcon(7), 3, 3, 20, 20)
-                    Else
-                        oGraphics.DrawImage(Me.pIcon(8), 3, 3, 20, 20)
-                    End If
+                        If Me.Enabled Then
+                            oGraphics.DrawImage(Me.pIcon(7), 3, 3, 20, 20)
+                        Else
+                            oGraphics.DrawImage(Me.pIcon(8), 3, 3, 20, 20)
+                        End If
 
 
-                    oGraphics.DrawEllipse(New Pen(Me.BackColor, 2), 4, 4, 17, 17)
-            End Select
+                        oGraphics.DrawEllipse(oBackPen, 4, 4, 17, 17)
+                End Select
+            End Using
 
         Catch ex As Exception
 
@@ -947,8 +966,15 @@ Public Class UserPanel
             If Me.FindForm Is Nothing Then Return
             Select Case ColorStyle
                 Case inColorStyle.Custom
+                    If Me.Enabled AndAlso mEnabledColors IsNot Nothing Then
+                        mFontColor = mEnabledColors(0)
+                        mFontOutlineColor = mEnabledColors(1)
+                        mBackColorTitle1 = mEnabledColors(2)
+                        mBackColorTitle2 = mEnabledColors(3)
+                        mBorderColor = mEnabledColors(4)
+                    End If
                 ' Classic overwrites the colours and the title font set through the properties;
-                ' Custom keeps them as they are.
+                ' Custom keeps them, restoring the ones held before greying.
                 Case inColorStyle.Classic
                     mFontColor = Color.FromArgb(30, 30, 30)
                     mFontOutlineColor = Color.White
@@ -973,13 +999,18 @@ Public Class UserPanel
             End Select
 
             ' Greying is applied to whatever palette is current; in Classic the next call while
-            ' enabled restores the colours above.
+            ' enabled restores the colours above, in Custom the held ones.
             If Not Me.Enabled Then
+                If mEnabledColors Is Nothing Then
+                    mEnabledColors = New Color() {mFontColor, mFontOutlineColor, mBackColorTitle1, mBackColorTitle2, mBorderColor}
+                End If
                 mFontColor = GetGreyValue(mFontColor)
                 mFontOutlineColor = GetGreyValue(mFontOutlineColor)
                 mBackColorTitle1 = GetGreyValue(mBackColorTitle1)
                 mBackColorTitle2 = GetGreyValue(mBackColorTitle2)
                 mBorderColor = GetGreyValue(mBorderColor)
+            Else
+                mEnabledColors = Nothing
             End If
         Catch ex As Exception
 

@@ -39,7 +39,7 @@ Namespace Part008
                 Assert.False(tagged.Visible)
                 Assert.True(kept.Visible)
                 Assert.Equal({False}, changes)
-                Assert.Equal({False, False}, afters)
+                Assert.Equal({False}, afters)
 
                 ClickAt(panel, 5)
                 Assert.True(panel.Expand)
@@ -91,6 +91,8 @@ Namespace Part008
                     Dim band As Color = bmp.GetPixel(380, 12)
                     Assert.True(band.R = band.G AndAlso band.G = band.B, band.ToString)
                 End Using
+                panel.Enabled = True
+                Assert.Equal(Color.FromArgb(200, 0, 0).ToArgb, panel.BackColorTitle1.ToArgb)
             End Using
         End Sub
 
