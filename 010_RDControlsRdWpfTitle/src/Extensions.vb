@@ -29,7 +29,7 @@ Friend Module Extensions
         ' A missing file leaves the box unchanged and raises nothing.
         If IO.File.Exists(_path) Then
             Dim Range As New System.Windows.Documents.TextRange(_rtb.Document.ContentStart, _rtb.Document.ContentEnd)
-            Using FStream As New FileStream(_path, FileMode.OpenOrCreate)
+            Using FStream As New FileStream(_path, FileMode.Open, FileAccess.Read)
                 Range.Load(FStream, System.Windows.DataFormats.Rtf)
             End Using
         End If
@@ -70,15 +70,19 @@ Friend Module Extensions
     Public Function MeasureLength(_Label As System.Windows.Controls.Label) As Single
         Try
             ' Use 10 as height on this. 
-            Dim bmp As New System.Drawing.Bitmap(10, 10)
-            ' Get the graphics area for the bitmap
-            Dim grafArea As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
-            ' set the page units to points
-            grafArea.PageUnit = System.Drawing.GraphicsUnit.Point
+            Using bmp As New System.Drawing.Bitmap(10, 10)
+                ' Get the graphics area for the bitmap
+                Using grafArea As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
+                    ' set the page units to points
+                    grafArea.PageUnit = System.Drawing.GraphicsUnit.Point
 
-            ' The width is in points because PageUnit is Point. The content goes through CStr
-            ' first.
-            Return grafArea.MeasureString(CStr(_Label.Content), New System.Drawing.Font(_Label.FontFamily.Source, CSng(_Label.FontSize))).Width
+                    ' The width is in points because PageUnit is Point. The content goes through CStr
+                    ' first.
+                    Using fnt As New System.Drawing.Font(_Label.FontFamily.Source, CSng(_Label.FontSize))
+                        Return grafArea.MeasureString(CStr(_Label.Content), fnt).Width
+                    End Using
+                End Using
+            End Using
         Catch ex As Exception
             ' Any failure, such as content that CStr cannot convert, gives a fixed width of 300
             ' points.
