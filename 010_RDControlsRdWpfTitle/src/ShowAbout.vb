@@ -9,6 +9,7 @@ Public Class ShowAbout
 	Private ProductName As String
 	Private Version As String
    Private SuiteName As String
+   Private AboutError As Exception
 
 #End Region
 
@@ -44,8 +45,10 @@ Public Class ShowAbout
    Public Sub Show()
       Dim newThread As New Thread(AddressOf AboutForm)
       newThread.SetApartmentState(ApartmentState.STA)
+      AboutError = Nothing
       newThread.Start()
       newThread.Join()
+      If AboutError IsNot Nothing Then Throw AboutError
 
    End Sub
 
@@ -57,7 +60,7 @@ Public Class ShowAbout
 
       Catch ex As Exception
          rdStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
-         Throw ex
+         AboutError = ex
       End Try
    End Sub
 
