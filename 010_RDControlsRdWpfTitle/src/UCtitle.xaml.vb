@@ -416,7 +416,7 @@ Public Class UserControlTitle
                     ScaleUp.BeginAnimation(ScaleTransform.ScaleXProperty, animation)
                     ScaleUp.BeginAnimation(ScaleTransform.ScaleYProperty, animation)
                 Case 1
-                    animation.From = 1.2
+                    animation.From = 1.1
                     animation.To = 1.0
 
                     Shadow.Color = Colors.Black
