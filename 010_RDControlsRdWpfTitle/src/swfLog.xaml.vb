@@ -73,6 +73,8 @@ Public Class swfLog
                 End If
             Catch ex As Exception
                 swcLog.Text = "File error : " & ex.Message
+            Finally
+                IO.File.Delete(MyLogFileNameTempo)
             End Try
         Catch ex As Exception
             CType(TT_Global.rdStandard, myPDMStandard2013.StandardShared).myCAD_WriteErrInLog(ex, Err, Nothing)
@@ -81,7 +83,7 @@ Public Class swfLog
 
     Private Sub swcDeleteAll_Click(sender As Object, e As RoutedEventArgs) Handles swcDeleteAll.Click
         ' "*.*" takes every file in the folder, not only those starting with ProductName.
-        Dim MyListLogFiles() As String = IO.Directory.GetFiles(IO.Path.Combine(IO.Path.GetTempPath, "solteMexLogFiles"), "*.*")
+        Dim MyListLogFiles() As String = If(IO.Directory.Exists(IO.Path.Combine(IO.Path.GetTempPath, "solteMexLogFiles")), IO.Directory.GetFiles(IO.Path.Combine(IO.Path.GetTempPath, "solteMexLogFiles"), "*.*"), New String() {})
         Dim curlog As String
         Dim ii As Integer = 0
 
