@@ -227,6 +227,9 @@ Public Class ucOptionRevisionTable
         'Remplacer ?
         rtcmTaskConfigMng.Configuration.ReplaceVersion = swfcbReplace.Checked
 
+        ' The displayed menu name is saved with the ticked box, also when it was never edited.
+        If swfckbAddMenu.Checked Then rtcmTaskConfigMng.Configuration.NameCommandMenu = txtCmdMenu.Text
+
 
         ' Unlike the other fields, row height is not kept up to date while editing. It is read
         ' from the text box only here, at save time.
@@ -344,6 +347,7 @@ Public Class ucOptionRevisionTable
         For i As Integer = swflvVar.SelectedItems.Count - 1 To 0 Step -1
             swflvVar.SelectedItems.Item(i).Remove()
         Next
+        RefreshListColunm()
 
     End Sub
 
