@@ -128,12 +128,14 @@ Public Class ClDmApplication
       If rkSolidWorksBase Is Nothing Then
         Return -1
       End If
+      rkSolidWorksBase.Close()
 
       ' The loop runs upward and each key found overwrites the result, so the highest year wins.
       ' With keys for 2018 and 2020, the result is 2020. Years after 2020 are never seen.
       For i As Integer = 2000 To 2020
         rkSolidWorks = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\SolidWorks\SolidWorks " & i.ToString)
         If Not rkSolidWorks Is Nothing Then
+          rkSolidWorks.Close()
           inRetVal = i
         End If
       Next
