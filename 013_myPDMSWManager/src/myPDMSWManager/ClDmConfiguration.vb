@@ -60,8 +60,9 @@ Public Class ClDmConfiguration
   ''' manager, or fails. Callers must check for Nothing.
   ''' </summary>
   Public Function GetConfigurationNames(PathName As String) As String()
+    Dim swDocument As SwDMDocument13 = Nothing
     Try
-      Dim swDocument As SwDMDocument13 = mcDocument.GetDocument(PathName, True, SwDmDocumentOpenError.swDmDocumentOpenErrorFail)
+      swDocument = mcDocument.GetDocument(PathName, True, SwDmDocumentOpenError.swDmDocumentOpenErrorFail)
       If swDocument Is Nothing Then Return Nothing
 
       Dim swConfigurationMgr As SwDMConfigurationMgr = swDocument.ConfigurationManager
@@ -74,6 +75,8 @@ Public Class ClDmConfiguration
 
     Catch ex As Exception
       GetRDStandard(0).myCAD_WriteErrInLog(ex, Err, Nothing)
+    Finally
+      If Not swDocument Is Nothing Then swDocument.CloseDoc()
     End Try
     Return Nothing
   End Function
