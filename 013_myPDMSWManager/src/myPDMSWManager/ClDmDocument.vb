@@ -137,7 +137,9 @@ Partial Public Class ClDmDocument
         Try
             Dim objSwdmDocument As SwDMDocument13 = GetDocument(PathName)
             If Not objSwdmDocument Is Nothing Then
-                Return GetVersionName(objSwdmDocument.GetVersion)
+                Dim Version As Integer = objSwdmDocument.GetVersion
+                objSwdmDocument.CloseDoc()
+                Return GetVersionName(Version)
             End If
             Return Nothing
         Catch ex As Exception
@@ -325,9 +327,10 @@ Partial Public Class ClDmDocument
     Public Function GetPreviewBitmap2(ByVal PathName As String, Optional ByVal ConfigurationOrSheetName As String = "") As Image
         Dim bm As Image = Nothing
         Dim picture As stdole.StdPicture = Nothing
+        Dim doc As SwDMDocument13 = Nothing
         Try
             'Get the preview bitmap.
-            Dim doc As SwDMDocument13 = GetDocument(PathName)
+            doc = GetDocument(PathName)
             If doc Is Nothing Then
                 Return Nothing
             End If
@@ -374,6 +377,7 @@ Partial Public Class ClDmDocument
 
         Catch ex As Exception
             rd_Global.GetRDStandard(0).myCAD_WriteErrInLog(ex, Err, Nothing)
+            If doc IsNot Nothing Then doc.CloseDoc()
         End Try
         ' bm is returned even after a logged exception, so it may hold an image converted before
         ' the failure.
