@@ -115,10 +115,11 @@ Namespace myPDMSWManager
         ''' list, or an error is logged; otherwise a Collection of opened documents.
         ''' </summary>
         Public Function GetReferencedDocumentsInDrawing(ByVal PathName As String) As Collection
+            Dim myDrawing As SwDMDocument13 = Nothing
             Try
                 If mcDocument.GetDocumentTypeByName(PathName) <> SolidWorks.Interop.swdocumentmgr.SwDmDocumentType.swDmDocumentDrawing Then Return Nothing
                 '----------------------------------------------------------
-                Dim myDrawing As SwDMDocument13 = mcDocument.GetDocument(PathName, True, SolidWorks.Interop.swdocumentmgr.SwDmDocumentOpenError.swDmDocumentOpenErrorFail)
+                myDrawing = mcDocument.GetDocument(PathName, True, SolidWorks.Interop.swdocumentmgr.SwDmDocumentOpenError.swDmDocumentOpenErrorFail)
                 Dim myReferencedDocs As New Collection
 
                 If myDrawing Is Nothing Then Return Nothing
@@ -141,10 +142,13 @@ Namespace myPDMSWManager
                     End If
                 Next
                 myDrawing.CloseDoc()
+                myDrawing = Nothing
 
                 Return myReferencedDocs
             Catch ex As Exception
                 rd_Global.GetRDStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+            Finally
+                If myDrawing IsNot Nothing Then myDrawing.CloseDoc()
             End Try
             Return Nothing
         End Function
@@ -155,11 +159,13 @@ Namespace myPDMSWManager
         ''' </summary>
         Public Function ExportBomTable(ByVal PathName As String, ByVal FolderName As String) As Integer
             Dim myCont As Integer = 0
+            Dim swDmDoc As SwDMDocument13 = Nothing
+            Dim TmoFile As System.IO.StreamWriter = Nothing
 
             Try
                 If mcDocument.GetDocumentTypeByName(PathName) <> SolidWorks.Interop.swdocumentmgr.SwDmDocumentType.swDmDocumentDrawing Then Return myCont
                 '----------------------------------------------------------
-                Dim swDmDoc As SwDMDocument13 = mcDocument.GetDocument(PathName, True, SolidWorks.Interop.swdocumentmgr.SwDmDocumentOpenError.swDmDocumentOpenErrorFail)
+                swDmDoc = mcDocument.GetDocument(PathName, True, SolidWorks.Interop.swdocumentmgr.SwDmDocumentOpenError.swDmDocumentOpenErrorFail)
                 If swDmDoc Is Nothing Then Return myCont
                 Dim tableNames As Array = swDmDoc.GetTableNames(SolidWorks.Interop.swdocumentmgr.SwDmTableType.swDmTableTypeBOM)
                 If tableNames Is Nothing Then Return myCont
@@ -180,7 +186,7 @@ Namespace myPDMSWManager
                     ' only the latest content.
                     If System.IO.File.Exists(csvFileName) Then System.IO.File.Delete(csvFileName)
                     '-------------------------------------------------------------------------------
-                    Dim TmoFile As New System.IO.StreamWriter(csvFileName, False, System.Text.Encoding.UTF8)
+                    TmoFile = New System.IO.StreamWriter(csvFileName, False, System.Text.Encoding.UTF8)
                     sCsvline = ""
                     stCell_Value = ""
                     For irow As Integer = 0 To swDmTabCsv.GetRowCount - 1
@@ -198,12 +204,17 @@ Namespace myPDMSWManager
                     Next
                     '--------------------------------------------------------------
                     TmoFile.Close()
+                    TmoFile = Nothing
                 Next
                 swDmDoc.CloseDoc()
+                swDmDoc = Nothing
 
                 Return myCont
             Catch ex As Exception
                 rd_Global.GetRDStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+            Finally
+                If TmoFile IsNot Nothing Then TmoFile.Close()
+                If swDmDoc IsNot Nothing Then swDmDoc.CloseDoc()
             End Try
             Return 0
         End Function
@@ -212,11 +223,13 @@ Namespace myPDMSWManager
         ''' </summary>
         Public Function ExportBomTable2(ByVal PathName As String, ByVal FolderName As String, ByRef stCSVPathNames As ArrayList) As Integer
             Dim myCont As Integer = 0
+            Dim swDmDoc As SwDMDocument13 = Nothing
+            Dim TmoFile As System.IO.StreamWriter = Nothing
 
             Try
                 If mcDocument.GetDocumentTypeByName(PathName) <> SolidWorks.Interop.swdocumentmgr.SwDmDocumentType.swDmDocumentDrawing Then Return myCont
                 '----------------------------------------------------------
-                Dim swDmDoc As SwDMDocument13 = mcDocument.GetDocument(PathName, True, SolidWorks.Interop.swdocumentmgr.SwDmDocumentOpenError.swDmDocumentOpenErrorFail)
+                swDmDoc = mcDocument.GetDocument(PathName, True, SolidWorks.Interop.swdocumentmgr.SwDmDocumentOpenError.swDmDocumentOpenErrorFail)
                 If swDmDoc Is Nothing Then Return myCont
                 Dim tableNames As Array = swDmDoc.GetTableNames(SolidWorks.Interop.swdocumentmgr.SwDmTableType.swDmTableTypeBOM)
                 If tableNames Is Nothing Then Return myCont
@@ -235,7 +248,7 @@ Namespace myPDMSWManager
                     csvFileName = csvFile & "-" & tname & ".csv"
                     If System.IO.File.Exists(csvFileName) Then System.IO.File.Delete(csvFileName)
                     '-------------------------------------------------------------------------------
-                    Dim TmoFile As New System.IO.StreamWriter(csvFileName, False, System.Text.Encoding.UTF8)
+                    TmoFile = New System.IO.StreamWriter(csvFileName, False, System.Text.Encoding.UTF8)
                     sCsvline = ""
                     stCell_Value = ""
                     For irow As Integer = 0 To swDmTabCsv.GetRowCount - 1
@@ -251,15 +264,20 @@ Namespace myPDMSWManager
                     Next
                     '--------------------------------------------------------------
                     TmoFile.Close()
+                    TmoFile = Nothing
                     ' Paths are appended, never cleared, so stCSVPathNames must already exist and
                     ' keeps earlier entries, including those written before a logged error.
                     stCSVPathNames.Add(csvFileName)
                 Next
                 swDmDoc.CloseDoc()
+                swDmDoc = Nothing
 
                 Return myCont
             Catch ex As Exception
                 rd_Global.GetRDStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+            Finally
+                If TmoFile IsNot Nothing Then TmoFile.Close()
+                If swDmDoc IsNot Nothing Then swDmDoc.CloseDoc()
             End Try
             Return 0
         End Function
