@@ -229,6 +229,7 @@ Public Class ClDmProperties
                     Else
                         If stCustomPropertyName.ToLower = PropertyName.ToLower Then
                             blContainsProperty = True
+                            PropertyName = stCustomPropertyName
                             Exit For
                         End If
                     End If
@@ -311,6 +312,7 @@ Public Class ClDmProperties
                 For Each stCustomPropertyName As String In astCustomPropertyNames
                     If stCustomPropertyName.ToLower = PropertyName.ToLower Then
                         blContainsProperty = True
+                        PropertyName = stCustomPropertyName
                         Exit For
                     End If
                 Next
@@ -380,6 +382,7 @@ Public Class ClDmProperties
                 For Each stCustomPropertyName As String In astCustomPropertyNames
                     If stCustomPropertyName.ToLower = PropertyName.ToLower Then
                         blContainsProperty = True
+                        PropertyName = stCustomPropertyName
                         Exit For
                     End If
                 Next
@@ -432,8 +435,8 @@ Public Class ClDmProperties
         End Try
     End Function
     ''' <summary>
-    ''' blCaseSensitiv only changes how existence is decided, which in turn chooses between
-    ''' SetCustomProperty and AddCustomProperty.
+    ''' blCaseSensitiv changes how existence is decided, which in turn chooses between
+    ''' SetCustomProperty and AddCustomProperty. A match writes to the stored name.
     ''' </summary>
     Function SetCustomProperty2(ByRef swDocument As SolidWorks.Interop.swdocumentmgr.SwDMDocument13, ByVal PropertyName As String, ByVal PropertyType As SwDmCustomInfoType, ByVal PropertyValue As String, Optional ByVal blCaseSensitiv As Boolean = True) As Boolean
         Try
@@ -453,6 +456,7 @@ Public Class ClDmProperties
                         ' catch.
                         If stCustomPropertyName.ToLower = PropertyName.ToLower Then
                             blContainsProperty = True
+                            PropertyName = stCustomPropertyName
                             Exit For
                         End If
                     End If
