@@ -84,12 +84,12 @@ Public Class Assembly
             If swAssemblyDoc.GetType <> SwDocumentTypes_e.swDocASSEMBLY Then Return -1
             Dim swComponent As SldWorks.Component2 = CType(swAssemblyDoc.GetActiveConfiguration, SldWorks.Configuration).GetRootComponent
             '1.traverse all components
-            Dim inLevelCount As Integer
+            Dim inLevelCount As Integer = 1
             ' The traversal needs this collection, but its contents are discarded.
             Dim clComponents As New Collection
             TraverseComponent(swComponent, clComponents, True, inLevelCount)
             '2.return level count
-            Return inLevelCount
+            Return inLevelCount - 1
         Catch ex As Exception
             GetRDStandard(0).myCAD_WriteErrInLog(ex, Err(), Nothing)
             Return -1
@@ -163,10 +163,13 @@ Public Class Assembly
         '--------------------------------------------------------------
         Dim Children As Array = CType(swComponent.GetChildren, Array)
         Dim swChildComp As SldWorks.Component2
+        Dim inCurrentLevel As Integer = inLevel
         For Each swChildComp In Children
-            If blSubLevel = True Or inLevel = 1 Then
+            If blSubLevel = True Or inCurrentLevel = 1 Then
                 clComponents.Add(swChildComp)
-                TraverseComponent(swChildComp, clComponents, blSubLevel, inLevel)
+                Dim inChildLevel As Integer = inCurrentLevel + 1
+                TraverseComponent(swChildComp, clComponents, blSubLevel, inChildLevel)
+                If inChildLevel > inLevel Then inLevel = inChildLevel
             End If
         Next swChildComp
     End Sub
