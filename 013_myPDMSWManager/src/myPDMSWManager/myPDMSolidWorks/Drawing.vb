@@ -212,7 +212,7 @@ Public Class Drawing
     ''' figure.
     ''' </summary>
     Public Function GetFormat(ByVal swSheet As Global.SolidWorks.Interop.sldworks.Sheet) As Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e
-        Dim iFormat As Double
+        Dim iFormat As Double = Global.SolidWorks.Interop.swconst.swDwgPaperSizes_e.swDwgPapersUserDefined
 
         Try
 
