@@ -44,7 +44,7 @@ Public Class Feature
 
         Dim swFeat As Global.SolidWorks.Interop.sldworks.Feature, iLoop As Integer
         Try
-            For iLoop = 0 To swDocLoc.GetFeatureCount - 4
+            For iLoop = 0 To swDocLoc.GetFeatureCount - 1
                 swFeat = swDocLoc.FeatureByPositionReverse(iLoop)
                 If swFeat.Name = stName Then Return swFeat
             Next
