@@ -67,11 +67,11 @@ Public Class SettingsExportTIFPSDJPG
         rdTIFPSDJPGScreenCapture = swApp.GetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture)
         rdTIFPSDJPGPrintCapture = swApp.GetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture)
         ' Both sheet toggles read 405 and both size toggles read 406, so each pair starts out
-        ' equal.
+        ' as opposites.
         rdTIFPSDJPGAllSheets = swApp.GetUserPreferenceToggle(405)
-        rdTIFPSDJPGCurrentSheet = swApp.GetUserPreferenceToggle(405)
+        rdTIFPSDJPGCurrentSheet = Not swApp.GetUserPreferenceToggle(405)
         rdTIFPSDJPGUseSheetSize = swApp.GetUserPreferenceToggle(406)
-        rdTIFPSDJPGUsePrintSize = swApp.GetUserPreferenceToggle(406)
+        rdTIFPSDJPGUsePrintSize = Not swApp.GetUserPreferenceToggle(406)
         rdTIFPSDJPGPrintPad = swApp.GetUserPreferenceToggle(530)
         rdTIFPSDJPGIncludeLayers = swApp.GetUserPreferenceToggle(583)
         rdTIFPSDJPGPrintCaptureDPI = swApp.GetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintDPI)
@@ -90,14 +90,13 @@ Public Class SettingsExportTIFPSDJPG
         swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffCompressionScheme, rdTIFPSDJPGTiffCompressTiff)
         swApp.SetUserPreferenceIntegerValue(385, CInt(rdTIFPSDJPGTiffCompressJPG))
         ' This write and the next one target the same preference, so rdTIFPSDJPGPrintCapture
-        ' decides the stored value. The same holds for the 405 and 406 pairs below, where the
-        ' second property wins.
+        ' decides the stored value. 405 and 406 are written from rdTIFPSDJPGAllSheets and
+        ' rdTIFPSDJPGUseSheetSize, which hold the preference as it is; the current-sheet and
+        ' print-size properties are their opposites.
         swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture, rdTIFPSDJPGScreenCapture)
         swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffScreenOrPrintCapture, rdTIFPSDJPGPrintCapture)
         swApp.SetUserPreferenceToggle(405, rdTIFPSDJPGAllSheets)
-        swApp.SetUserPreferenceToggle(405, rdTIFPSDJPGCurrentSheet)
         swApp.SetUserPreferenceToggle(406, rdTIFPSDJPGUseSheetSize)
-        swApp.SetUserPreferenceToggle(406, rdTIFPSDJPGUsePrintSize)
         swApp.SetUserPreferenceToggle(530, rdTIFPSDJPGPrintPad)
         swApp.SetUserPreferenceToggle(583, rdTIFPSDJPGIncludeLayers)
         swApp.SetUserPreferenceIntegerValue(Global.SolidWorks.Interop.swconst.swUserPreferenceIntegerValue_e.swTiffPrintDPI, rdTIFPSDJPGPrintCaptureDPI)
