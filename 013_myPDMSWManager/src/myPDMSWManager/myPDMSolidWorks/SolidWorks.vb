@@ -78,7 +78,6 @@ Public Class SolidWorks
             ' "name yyyy-MM-dd HH.mm.ss.log".
             Dim stFile As String = stName & " " & Format(Date.Now, "yyyy-MM-dd HH.mm.ss") & ".log"
             stFile = stFile.Replace(":", ".")
-            stFile = stFile.Replace("Z", "")
             ' Files go to a solteMexLogFiles folder under %Temp%, which is created on first use.
             Dim stFolder As String = Path.Combine(Environment.GetEnvironmentVariable("Temp"), "solteMexLogFiles")
             If System.IO.Directory.Exists(stFolder) = False Then System.IO.Directory.CreateDirectory(stFolder)
