@@ -66,7 +66,7 @@ Public Class Topology
     Public Function GetOriginMathTransform(ByRef swApp As SldWorks) As MathTransform
         Try
             Dim swMathUtil As MathUtility = swApp.GetMathUtility
-            Dim dbOrigin(14) As Double
+            Dim dbOrigin(15) As Double
 
 
             'Translation
@@ -84,9 +84,10 @@ Public Class Topology
             dbOrigin(10) = 0 'Translationx
             dbOrigin(11) = 0 'Translationx
             'Scale
-            dbOrigin(12) = 0
+            dbOrigin(12) = 1
             dbOrigin(13) = 0
             dbOrigin(14) = 0
+            dbOrigin(15) = 0
             Return swMathUtil.CreateTransform(dbOrigin)
 
         Catch ex As Exception
@@ -129,8 +130,8 @@ Public Class Topology
             Return Math.Acos(swVectorFirstFace.Dot(swVectorSecondFace))
         Catch ex As Exception
             GetRDStandard.myCAD_WriteErrInLog(ex, Err)
-            ' Errors return 0, while non-planar faces return -1.
-            Return 0
+            ' Errors and non-planar faces both return -1.
+            Return -1
         End Try
     End Function
 
@@ -249,7 +250,7 @@ Public Class Topology
                         ' CInt rounding down. A dbPrecision of zero makes CInt overflow, so the
                         ' method returns Nothing.
                         nbPoints = CInt(distance / dbPrecision) + 1
-                        For i = 1 To nbPoints
+                        For i = 1 To nbPoints - 1
                             destX = lastPoint(0) + (Ax / nbPoints * i)
                             destY = lastPoint(1) + (Ay / nbPoints * i)
                             destZ = lastPoint(2) + (Az / nbPoints * i)
@@ -535,7 +536,7 @@ Public Class Topology
                 Case swSketchSegments_e.swSketchSPLINE
                     Dim swSegment As SketchSpline
                     swSegment = swSketchSegment
-                    Dim swPoints() As SketchPoint
+                    Dim swPoints() As Object
                     swPoints = swSegment.GetPoints2
                     swStart = swPoints(LBound(swPoints))
                     swEnd = swPoints(UBound(swPoints))
