@@ -28,7 +28,7 @@ Public Class SingleInstance
 
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -37,7 +37,7 @@ End Class
 Public NotInheritable Class clShared
     Public Const AppId As String = "375F4C27-DFEF-4573-8A04-94A2E935FE04"
     ''' <summary>
-    ''' Must be assigned before Execute is called, or the forwarded path is dropped inside the Try.
+    ''' Must be assigned before Execute is called, or the forwarded path is not opened and Execute throws.
     ''' </summary>
     Public Shared MainViewForm As swffMain
 End Class
