@@ -279,6 +279,7 @@ Partial Public Class clInfo
                 oListView.Items.Add(myPDMStandard.mcmyCAD.Traduction("msg12", "", "", "", "", "")).SubItems.Add(oDoc.Title)
 
                 oDoc.CloseDoc()
+                Return True
             End If
 
         Catch ex As Exception
@@ -529,6 +530,9 @@ Partial Public Class clInfo
 
                 Case ".DXF", ".DWG", ".SLDLFP", ".PRTDOT", ".ASMDOT", ".DRWDOT"
                     MsgBox(myPDMStandard.mcmyCAD.Traduction("msg30", "", "", "", "", ""), MsgBoxStyle.Exclamation)
+                    If oDoc IsNot Nothing Then
+                        oDoc.CloseDoc()
+                    End If
                     ' These types get a message and no search. Exit Function returns False, the
                     ' default for a Boolean function.
                     Exit Function
@@ -680,6 +684,7 @@ Partial Public Class clInfo
                     NewItem.SubItems.Add(FileWu.File.CurrentState.Name)
                 Next
             End If
+            Return True
 
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Error in AllReferencesPDM", False, Nothing)
@@ -755,6 +760,7 @@ Partial Public Class clInfo
                     cpt = cpt + 1
                 Next
             End If
+            oDoc.CloseDoc()
 
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("ReferencesExterne", False, Nothing)

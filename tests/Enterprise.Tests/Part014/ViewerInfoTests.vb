@@ -54,7 +54,7 @@ Namespace Part014
             Dim info = Viewer014.Info()
             Dim part = Viewer014.Write(Part016.Std016.NewFolder(), "bracket.sldprt", "<Summary Author=""Ann"" Title=""Bracket"" Keywords=""steel""/>")
             Dim lv As New ListView
-            info.DefineSummary(lv, part)
+            Assert.True(info.DefineSummary(lv, part))
             Assert.Contains("Author|Ann", Viewer014.Rows(lv))
             Assert.Contains("Keywords|steel", Viewer014.Rows(lv))
             Assert.Contains("Title|Bracket", Viewer014.Rows(lv))
@@ -77,6 +77,16 @@ Namespace Part014
             Assert.Equal({"Part|" & part & "|Intact", "Part|" & missing & "|Broken"}, Viewer014.Rows(lv))
             info.DefineWhereUsed(lv, part, folder, New ProgressBar)
             Assert.Equal({"Drawing|" & drawing & "|Found"}, Viewer014.Rows(lv))
+        End Sub
+
+        <Fact>
+        Public Sub VaultReferencesReportSuccessOnlyForAVaultFile()
+            Dim info = Viewer014.Info()
+            Dim vault = Part016.Vault016.NewVault()
+            Part016.Vault016.AddFile(vault, "bracket.sldprt")
+            Dim refs As New ListView, used As New ListView
+            Assert.True(info.AllReferencesPDM(Path.Combine(vault.RootFolderPath, "bracket.sldprt"), refs, used, vault))
+            Assert.False(info.AllReferencesPDM(Path.Combine(vault.RootFolderPath, "gone.sldprt"), refs, used, vault))
         End Sub
 
         <Fact>
