@@ -78,7 +78,7 @@ Public Class swffInfoPart
     Private Sub _FonctionHideAllOtherViewer()
         Try
 
-            For i = 0 To oformParent.swfEDrawingView.eDrawingControlWrapper.ComponentCount("") Step 1
+            For i = 0 To oformParent.swfEDrawingView.eDrawingControlWrapper.ComponentCount("") - 1 Step 1
                 Dim compname As String = oformParent.swfEDrawingView.eDrawingControlWrapper.ComponentName("", i)
                 ' Components with an empty name are left in their current state.
                 If compname <> "" Then
@@ -143,7 +143,7 @@ Public Class swffInfoPart
             ' path is not in the vault.
             edmFile = edmVault.GetFileFromPath(PathComponent, edmFold)
             If edmFile IsNot Nothing Then
-                Dim adresse As String = "conisio://" & edmVault.Name & "/properties?projectid=" & edmFold.ID & "&documentid=" & edmFile.ID & "&objecttype=1"">Proprietes"
+                Dim adresse As String = "conisio://" & edmVault.Name & "/properties?projectid=" & edmFold.ID & "&documentid=" & edmFile.ID & "&objecttype=1"
                 Dim proccess As New Process
                 proccess.StartInfo.FileName = adresse
                 proccess.Start()
