@@ -42,6 +42,10 @@ Partial Public Class swffMain
                 myPDMStandard.SetLanguage(_rcmConfigManagement.Configuration.General_Language)
                 TraductionsThisForm()
             Catch ex As Exception
+                ' The constructor loads the options before the title bar is created.
+                If swftTitle IsNot Nothing Then swftTitle.mcShowLog = True
+                myPDMStandard.myCAD_WriteInLog("Error in LoadPDMOptions")
+                myPDMStandard.myCAD_WriteErrInLog(ex, Err)
             End Try
             If odll IsNot Nothing Then
                 odll.Dispose()
@@ -327,6 +331,7 @@ Partial Public Class swffMain
         Catch ex As Exception
             swftTitle.mcShowLog = True
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
+            If sShortName IsNot Nothing AndAlso sShortName.EndsWith("\") Then Return sShortName.Substring(0, sShortName.Length - 1)
             Return sShortName
         End Try
     End Function
@@ -401,6 +406,7 @@ Partial Public Class swffMain
         End If
     End Sub
     Private Sub swflvReferences_DoubleClick(sender As Object, e As EventArgs) Handles swflvReferences.DoubleClick
+        If swflvReferences.SelectedItems.Count = 0 Then Return
         Dim selectedItem As ListViewItem = swflvReferences.SelectedItems(0)
         If selectedItem IsNot Nothing Then
             ' Column 1 holds the full path. Only files that exist locally are opened.
@@ -412,6 +418,7 @@ Partial Public Class swffMain
         End If
     End Sub
     Private Sub swflvWhereUsed_DoubleClick(sender As Object, e As EventArgs) Handles swflvWhereUsed.DoubleClick
+        If swflvWhereUsed.SelectedItems.Count = 0 Then Return
         Dim selectedItem As ListViewItem = swflvWhereUsed.SelectedItems(0)
         If selectedItem IsNot Nothing Then
             Dim stFIle As String = selectedItem.SubItems(1).Text
