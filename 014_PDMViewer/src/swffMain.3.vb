@@ -853,7 +853,7 @@ Partial Public Class swffMain
                 lrEdmFile = _riemVault.GetFileFromPath(lrListView.SelectedItems(0).SubItems(1).Text, lrEdmFolder)
 
                 If Not lrEdmFile Is Nothing Then
-                    path = "conisio://" & _riemVault.Name & "/properties?projectid=" & lrEdmFolder.ID & "&documentid=" & lrEdmFile.ID & "&objecttype=1"">Proprietes"
+                    path = "conisio://" & _riemVault.Name & "/properties?projectid=" & lrEdmFolder.ID & "&documentid=" & lrEdmFile.ID & "&objecttype=1"
                     lProcess = New Process()
                     lProcess.StartInfo.FileName = path
                     lProcess.Start()
