@@ -97,6 +97,44 @@ Namespace Part001
         End Sub
 
         <Fact>
+        Public Sub AFileCheckedOutHereIsCheckedInWhateverTheCaseTheVaultGivesTheComputerName()
+            Dim r As New Run001()
+            Dim name = My.Computer.Name
+            Dim data = Path.Combine(r.Vault.RootFolderPath, "vault.pdm.xml")
+            Dim x = XDocument.Load(data)
+            x.Root.Element("files").Elements("file").Single(Function(f) CInt(f.Attribute("id")) = r.BobFile.ID).SetAttributeValue("lockedOn", If(name = name.ToUpper, name.ToLower, name.ToUpper))
+            x.Save(data)
+            Dim args = r.Run("CheckinByUser", Run001.Computer(checkIn:="\Parts"), r.Vault, "nightly", False, r.Group, 0, 0)
+            r.BobFile.Refresh()
+            Assert.False(r.BobFile.IsLocked)
+            Assert.Equal(1, CInt(args(5)))
+        End Sub
+
+        <Fact>
+        Public Sub AFileCheckedOutHereByAnOwnerWithNoStoredPasswordLeavesTheOtherFilesToBeCheckedInOnce()
+            Dim r As New Run001()
+            Dim data = Path.Combine(r.Vault.RootFolderPath, "vault.pdm.xml")
+            Dim x = XDocument.Load(data)
+            x.Root.Element("users").Add(<user id="4" name="carol" fullName="Carol" initials="CA" email="" password="c4r0l"/>)
+            x.Save(data)
+            Dim parts As IEdmFolder5 = r.Vault.GetFolderFromPath(Path.Combine(r.Vault.RootFolderPath, "Parts"))
+            Dim src = Path.Combine(Part016.Std016.NewFolder(), "plate.txt")
+            File.WriteAllText(src, "v1")
+            Dim carolFile As IEdmFile5 = r.Vault.GetObject(EdmObjectType.EdmObject_File, parts.AddFile(0, src))
+            carolFile.UnlockFile(0, "added")
+            Dim asCarol As New EdmVault5
+            asCarol.Login("carol", "c4r0l", r.Vault.RootFolderPath)
+            CType(asCarol.GetObject(EdmObjectType.EdmObject_File, carolFile.ID), IEdmFile5).LockFile(parts.ID, 0)
+            Dim args = r.Run("CheckinByUser", Run001.Computer(checkIn:="\Parts"), r.Vault, "nightly", False, r.Group, 0, 0)
+            r.BobFile.Refresh()
+            carolFile.Refresh()
+            Assert.False(r.BobFile.IsLocked)
+            Assert.True(carolFile.IsLocked)
+            Assert.Equal(1, CInt(args(5)))
+            Assert.Equal("OK", r.Group.GetItems.Single().Result)
+        End Sub
+
+        <Fact>
         Public Sub TheSecondListChecksInAndKeepsTheFilesCheckedOut()
             Dim r As New Run001()
             Dim version = r.BobFile.CurrentVersion
