@@ -88,11 +88,11 @@ Namespace Part002
         End Sub
 
         ''' <summary>A file of the vault whose revision scheme counts with the given mask.</summary>
-        Private Shared Function RevisedFile(ByVal r As Run002, ByVal mask As String) As IEdmFile6
+        Private Shared Function RevisedFile(ByVal r As Run002, ByVal mask As String, Optional ByVal schemeId As Integer = 1, Optional ByVal componentId As Integer = 1) As IEdmFile6
             Dim data = Path.Combine(r.Vault.RootFolderPath, "vault.pdm.xml")
             Dim x = XDocument.Load(data)
             If x.Root.Element("revisions") Is Nothing Then x.Root.Add(<revisions/>)
-            x.Root.Element("revisions").Add(<scheme id="1" name="Rev" format="%1"><component id="1" name="Letter" data=<%= mask %>/></scheme>)
+            x.Root.Element("revisions").Add(<scheme id=<%= schemeId %> name="Rev" format=<%= "%" & componentId %>><component id=<%= componentId %> name="Letter" data=<%= mask %>/></scheme>)
             x.Save(data)
             Return CType(Part016.Vault016.AddFile(r.Vault, "plate.txt").File, IEdmFile6)
         End Function
@@ -110,6 +110,17 @@ Namespace Part002
             Assert.False(import.SetAndIncrementRevision(r.Vault, f, "12", err, True))
             f.Refresh()
             Assert.Equal("4", f.CurrentRevision)
+        End Sub
+
+        <Fact>
+        Public Sub ARevisionSchemeWhoseComponentIdHasTwoDigitsSetsTheCounterOfThatComponent()
+            Dim r As New Run002()
+            Dim f = RevisedFile(r, "%C", 2, 12)
+            Dim import As New clImport(r.Std, Nothing, r.Vault, Nothing, "", "", Nothing, Stopwatch.StartNew())
+            Dim err = ""
+            Assert.True(import.SetAndIncrementRevision(r.Vault, f, "C", err, True))
+            ' C is the third letter; the revision is then incremented once.
+            Assert.Equal("4", XDocument.Load(Path.Combine(r.Vault.RootFolderPath, "vault.pdm.xml")).Root.Element("files").Elements("file").Single(Function(e) CInt(e.Attribute("id")) = f.ID).Attribute("revCounter").Value)
         End Sub
 
     End Class

@@ -80,6 +80,24 @@ Namespace Part002
         End Sub
 
         <Fact>
+        Public Sub AnExtensionListWithARepeatAndATrailingSeparatorCollectsEachListedFileOnce()
+            Dim r As New Run002()
+            Dim job = CType(r.Vault.RootFolder, IEdmFolder5).AddFolder(0, "Job")
+            For Each name In {"a.sldprt", "b.txt"}
+                Dim src = Path.Combine(Part016.Std016.NewFolder(), name)
+                File.WriteAllText(src, name)
+                job.AddFile(0, src)
+            Next
+            Dim checkIn = FormatterServices.GetUninitializedObject(GetType(clCopy).Assembly.GetType("DataRecovery.ServiceCheckIn"))
+            SetField(checkIn, "_myCADstandard", r.Std)
+            SetField(checkIn, "_iedmGlobalVault", r.Vault)
+            checkIn.OptionsCheckin = New myPDMStandard2013.ucCheckinOptions.SettingCheckIn With {.CheckExtension = True, .ListExtension = "sldprt;SLDPRT;"}
+            Dim files As New List(Of FileAndParent)
+            Invoke(checkIn, "GetAllFilesToArchive", {job, files})
+            Assert.Equal({"a.sldprt"}, files.Select(Function(f) f.EpdmFile.Name))
+        End Sub
+
+        <Fact>
         Public Sub ASheetRowIsWrittenToTheCardOfEveryConfigurationAndAnUnknownColumnIsReported()
             Dim r As New Run002()
             AddData(r, "variables", <variable id="901" name="Description" type="1"/>, <variable id="902" name="Made" type="4"/>)
@@ -237,6 +255,26 @@ Namespace Part002
             frame.EpdmFile.Refresh()
             Assert.Equal(2, frame.EpdmFile.CurrentVersion)
             Assert.False(frame.EpdmFile.IsLocked)
+        End Sub
+
+        <Fact>
+        Public Sub TwoReferencedFilesThatReferenceEachOtherAreAnalysedOnce()
+            Dim r As New Run002()
+            Dim deps = CType(FormatterServices.GetUninitializedObject(GetType(ServiceDependencies)), ServiceDependencies)
+            References(r, deps)
+            deps.AddChildRerencesToProcess = True
+            Dim root As IEdmFolder5 = r.Vault.RootFolder
+            Dim a = root.AddFolder(0, "A")
+            Dim b = root.AddFolder(0, "B")
+            Dim y = b.LocalPath & "\y.sldasm"
+            Dim z = b.LocalPath & "\z.sldasm"
+            For Each doc In {({a, "x.sldasm", y, z}), ({b, "y.sldasm", z}), ({b, "z.sldasm", y})}
+                Dim src = Path.Combine(Part016.Std016.NewFolder(), CStr(doc(1)))
+                File.WriteAllText(src, "<CadDocument version=""2015""><Summary/>" & String.Concat(doc.Skip(2).Select(Function(p) "<Reference path=""" & CStr(p) & """/>")) & "</CadDocument>")
+                CType(r.Vault.GetObject(EdmObjectType.EdmObject_File, CType(doc(0), IEdmFolder5).AddFile(0, src)), IEdmFile5).UnlockFile(0, "added")
+            Next
+            Dim found = deps.AnalyseDependencies(a.LocalPath)
+            Assert.Equal({"x.sldasm", "y.sldasm", "z.sldasm"}, found.Select(Function(f) f.EpdmFile.Name).OrderBy(Function(n) n))
         End Sub
 
         <Fact>
