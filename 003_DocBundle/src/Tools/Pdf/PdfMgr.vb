@@ -945,7 +945,8 @@ Namespace Tools.Pdf
                             ' The positions are in points from the left edge. For Left, the global
                             ' number is at 50, the section number at width-60 and the date at 95.
                             ' For Right, the global number is at width-60, the section number at
-                            ' 50 and the date at width-180.
+                            ' 50 and the date at width-180. For Center, the global number is
+                            ' centred on width/2.
                             Select Case footerSetting.Dialing
                                 Case Dialing.Left
                                     textPositionX = Margin
@@ -962,7 +963,7 @@ Namespace Tools.Pdf
 
                             ' The footer text is drawn 15 points above the bottom edge. iTextSharp
                             ' page indexes here are one-based.
-                            iTextSharp.text.pdf.ColumnText.ShowTextAligned(stamper.GetOverContent(index), iTextSharp.text.pdf.PdfContentByte.ALIGN_LEFT, New iTextSharp.text.Phrase($"{index}/{pageTotal}", textFont), textPositionX, 15, 0)
+                            iTextSharp.text.pdf.ColumnText.ShowTextAligned(stamper.GetOverContent(index), If(footerSetting.Dialing = Dialing.Center, iTextSharp.text.pdf.PdfContentByte.ALIGN_CENTER, iTextSharp.text.pdf.PdfContentByte.ALIGN_LEFT), New iTextSharp.text.Phrase($"{index}/{pageTotal}", textFont), textPositionX, 15, 0)
 
                             ' Section numbers and the date are drawn only when Dialing is
                             ' non-zero.
@@ -1008,8 +1009,15 @@ Namespace Tools.Pdf
 
                                 If footerSetting.EnableDate Then
                                     ' The date is the time of stamping, formatted with FormatDate
-                                    ' in the current culture.
-                                    iTextSharp.text.pdf.ColumnText.ShowTextAligned(stamper.GetOverContent(index), iTextSharp.text.pdf.PdfContentByte.ALIGN_LEFT, New iTextSharp.text.Phrase(DateTime.Now.ToString(footerSetting.FormatDate), fontGray), textPositionXDate, 15, 0)
+                                    ' in the current culture; a format that is not valid is
+                                    ' written as it is.
+                                    Dim dateText As String
+                                    Try
+                                        dateText = DateTime.Now.ToString(footerSetting.FormatDate)
+                                    Catch ex As FormatException
+                                        dateText = footerSetting.FormatDate
+                                    End Try
+                                    iTextSharp.text.pdf.ColumnText.ShowTextAligned(stamper.GetOverContent(index), iTextSharp.text.pdf.PdfContentByte.ALIGN_LEFT, New iTextSharp.text.Phrase(dateText, fontGray), textPositionXDate, 15, 0)
                                 End If
                             End If
 
