@@ -145,6 +145,7 @@ Namespace Part003
             Dim localPath = file.GetLocalPath(docs.ID)
             Dim matches = Function(c As Condition) c.Match(vault, file.ID, file, docs.ID, localPath, Nothing, Nothing)
             Assert.True(matches(New Condition With {.OnlyExtensions = True, .Extensions = "slddrw,pdf"}))
+            Assert.True(matches(New Condition With {.OnlyExtensions = True, .Extensions = "slddrw, pdf"}))
             Assert.False(matches(New Condition With {.OnlyExtensions = True, .Extensions = "txt"}))
             ' A trailing star looks for the word anywhere in the path, here the folder's name.
             Assert.True(matches(New Condition With {.OnlyExtensions = True, .Extensions = "docs*"}))

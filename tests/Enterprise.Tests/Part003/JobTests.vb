@@ -272,12 +272,68 @@ Namespace Part003
             Dim html = File.ReadAllText(Path.Combine(root.LocalPath, "Out.html"))
             Assert.Contains("Out" & Path.DirectorySeparatorChar & "Plans" & Path.DirectorySeparatorChar & "A.PDF", html)
             Assert.False(File.Exists(outPath & ".zip"))
-            ' With a PDF summary instead, the summary lists the section's files.
+            ' With a PDF summary instead, the summary lists the section's files and is checked in.
             service.GetSettings().FolderSummary = FolderSummaryType.PDF
             service.GetBundle().GenerateAsFolder(service.Context, outPath & "2", True, service, False)
             Dim summary As New Syncfusion.Pdf.Parsing.PdfLoadedDocument(Path.Combine(root.LocalPath, "Out2.pdf"))
             Assert.Matches("(?s)Plans.*A", summary.Pages(0).ExtractText())
             summary.Close(True)
+            Assert.False(vault.GetFileFromPath(Path.Combine(root.LocalPath, "Out2.pdf")).IsLocked)
+        End Sub
+
+        <Fact>
+        Public Sub ARepeatedDocumentBecomesAPageThatLeadsBackToItsFirstCopy()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf", "B.pdf")
+            Dim wizard = OpenWizard(vault, root, fileId)
+            wizard.RedirectToOriginalPage = True
+            wizard.RedirectHtmlContent = "<p>Back to |I#name|</p>"
+            wizard.RaiseValidateCmd(True)
+            Dim service = Editor(vault, root, fileId)
+            service.AddSection("One", 0)
+            service.AddSection("Two", 0)
+            service.AddFiles({Path.Combine(docs.LocalPath, "A.pdf")}, SectionOf(service, "One").Id)
+            service.AddFiles({Path.Combine(docs.LocalPath, "B.pdf"), Path.Combine(docs.LocalPath, "A.pdf")}, SectionOf(service, "Two").Id)
+            service.taskInstance = New EdmTaskInstance(vault, "DocBundle")
+            DocBundle._Shared.ReportOk = New myPDMStandard2013.myPDMReport.MyReportGroup("", 0, "OK", Nothing)
+            DocBundle._Shared.MessageReport = ""
+            Dim result = service.GetBundle().GenerateAsPdf(service.Context, Path.Combine(root.LocalPath, "Plans.pdf"), True, service)
+            ' The summary, A, B, then the page that stands for A's second copy: named after A, it holds the only link.
+            Dim pdf As New Syncfusion.Pdf.Parsing.PdfLoadedDocument(result)
+            Dim lastPage = pdf.Pages(pdf.Pages.Count - 1).ExtractText()
+            pdf.Close(True)
+            Assert.Matches("Back to A", lastPage)
+            Dim links = PdfSharp.Pdf.IO.PdfReader.Open(result, PdfSharp.Pdf.IO.PdfDocumentOpenMode.ReadOnly).Pages.Cast(Of PdfSharp.Pdf.PdfPage)().Select(Function(p) p.Annotations.Count)
+            Assert.Equal({0, 0, 0, 1}, links)
+        End Sub
+
+        <Fact>
+        Public Sub InAFolderBundleARepeatedDocumentLinksToTheFileOfItsFirstCopy()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId, True)
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf")
+            Dim wizard = OpenWizard(vault, root, fileId)
+            wizard.Zip = False
+            wizard.RedirectToOriginalPage = True
+            wizard.RedirectHtmlContent = "<p>See the first copy</p>"
+            wizard.RaiseValidateCmd(True)
+            Dim service = Editor(vault, root, fileId)
+            service.AddSection("One", 0)
+            service.AddSection("Two", 0)
+            service.AddFiles({Path.Combine(docs.LocalPath, "A.pdf")}, SectionOf(service, "One").Id)
+            service.AddFiles({Path.Combine(docs.LocalPath, "A.pdf")}, SectionOf(service, "Two").Id)
+            service.taskInstance = New EdmTaskInstance(vault, "DocBundle")
+            DocBundle._Shared.ReportOk = New myPDMStandard2013.myPDMReport.MyReportGroup("", 0, "OK", Nothing)
+            DocBundle._Shared.MessageReport = ""
+            Dim outPath = Path.Combine(root.LocalPath, "Out")
+            service.GetBundle().GenerateAsFolder(service.Context, outPath, True, service, False)
+            ' The second copy is a one-page PDF whose file link, relative to it, reaches the first.
+            Dim redirect = Path.Combine(outPath, "Two", "A.PDF")
+            Dim link = PdfSharp.Pdf.IO.PdfReader.Open(redirect, PdfSharp.Pdf.IO.PdfDocumentOpenMode.ReadOnly).Pages(0).Annotations(0).Elements.GetDictionary("/A").Elements.GetDictionary("/F").Elements.GetString("/F")
+            Assert.Equal(Path.Combine(outPath, "One", "A.PDF"), Path.GetFullPath(Path.Combine(outPath, "Two", link)))
         End Sub
 
         <Fact>
