@@ -2357,9 +2357,9 @@ Public Class clPDM
                 ' Run the variable list
                 For Each Var In specificVarList
                     Dim stValue As String = ""
-                    ' Each entry has the form "target;source"; entries without exactly one ";" are
-                    ' skipped.
-                    Dim VarSplit As String() = Var.Split(";")
+                    ' Each entry has the form "target;source"; only the first ";" separates them,
+                    ' so a source containing ";" is kept whole. Entries without ";" are skipped.
+                    Dim VarSplit As String() = Var.Split(New Char() {";"c}, 2)
 
                     If VarSplit.Count = 2 Then
 
