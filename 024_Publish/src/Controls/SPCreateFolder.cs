@@ -80,18 +80,18 @@ namespace Publish.Controls
                 spclientContext.Credentials = context.Credentials;
 
                 var web = spclientContext.Web;
-
-                spclientContext.Load(web, wb => wb.ServerRelativeUrl);
-
-                spclientContext.ExecuteQuery();
-            
-                var folderPath = web.GetFolderByServerRelativeUrl(node.Tag.ToString());
+                Folder folderPath;
             
                 try
                 {
-                    // Loading happens inside the try because a missing or unreachable folder fails
-                    // only at ExecuteQuery; the error text is passed to the translation as its
-                    // first argument.
+                    // Loading happens inside the try because an unreachable site or a missing
+                    // folder fails only at ExecuteQuery; the error text is passed to the
+                    // translation as its first argument.
+                    spclientContext.Load(web, wb => wb.ServerRelativeUrl);
+
+                    spclientContext.ExecuteQuery();
+
+                    folderPath = web.GetFolderByServerRelativeUrl(node.Tag.ToString());
                     spclientContext.Load(folderPath);
                     spclientContext.Load(folderPath.Folders);
                     spclientContext.ExecuteQuery();
