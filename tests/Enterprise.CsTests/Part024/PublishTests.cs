@@ -77,6 +77,35 @@ namespace Enterprise.CsTests.Part024
         }
 
         [Fact]
+        public void AMissingRootFolderFailsTheAction()
+        {
+            var vault = new EdmVault5();
+            vault.Login("Admin", "", Path.Combine(root, "vault"));
+            string source = Path.Combine(root, "Plan.pdf");
+            File.WriteAllText(source, "%PDF-1.4 plan");
+            IEdmFolder5 folder = vault.RootFolder;
+            int fileId = folder.AddFile(0, source, "P200.pdf");
+
+            string site = Path.Combine(root, "sites", "docs").Replace('\\', '/');
+            var settings = new PublishConfigurationManagement<PublishConfigData>();
+            settings.Configuration.AppId = "app";
+            settings.Configuration.TenantId = "tenant";
+            settings.Configuration.CertificateThumbprint = certificate.Thumbprint;
+            settings.Configuration.SharePointURL = new Uri(site).AbsoluteUri;
+            settings.Configuration.RootSPFolderPath = site + "/Archive";
+            string setting = "";
+            settings.SaveConfigurationToConfigString(ref setting);
+
+            var action = new CardAction { SerializedActionSetting = setting };
+            var cmd = new EdmCmd { mpoVault = vault };
+            var data = new[] { new EdmCmdData { mlObjectID1 = fileId, mlObjectID2 = folder.ID } };
+            object extra = null;
+            var runData = new RunData();
+            Assert.False(new CardActionsCommandPublish().Run(action, Part019.OutsourcingTests.MakeStandard(), ref cmd, ref data, ref extra, ref runData));
+            Assert.Equal(ActionStatus.Failed, action.ActionStatus);
+        }
+
+        [Fact]
         public void WithoutTheCertificateNothingIsPublished()
         {
             var vault = new EdmVault5();

@@ -167,6 +167,54 @@ namespace Enterprise.CsTests.Part028
         }
 
         [Fact]
+        public void Editor_WithNoCounters_SwitchesBackToSimpleMode()
+        {
+            using (var form = new System.Windows.Forms.Form())
+            using (var editor = new SmartCounterWeb.Controls.UserControls.ucMain())
+            {
+                form.Controls.Add(editor);
+                form.Show();
+                var loading = editor.LoadDatas(controller, 1);
+                var watch = System.Diagnostics.Stopwatch.StartNew();
+                while (!loading.IsCompleted && watch.ElapsedMilliseconds < 20000) System.Windows.Forms.Application.DoEvents();
+                Assert.Empty(viewModel.SmartCounters);
+                System.Windows.Forms.RadioButton Radio(string name) => editor.Controls.Find(name, true).OfType<System.Windows.Forms.RadioButton>().Single();
+                Radio("swfrbAdvancedCounter").Checked = true;
+                Radio("swfrbSimpleCounter").Checked = true;
+                Assert.True(Radio("swfrbSimpleCounter").Checked);
+            }
+        }
+
+        [Fact]
+        public void AdvancedParts_MoveDownAsABlock_AndTheFirstNumberKeepsNoEnd()
+        {
+            var dash = new SmartCounter("") { Type = SmartCounterType.Text, Value = "-", Level = 1 };
+            var slash = new SmartCounter("") { Type = SmartCounterType.Text, Value = "/", Level = 2 };
+            var number = new SmartCounter("") { Type = SmartCounterType.Number, StartValue = "1", EndValue = "", Level = 3 };
+            var counter = new SmartCounter("Parts") { Type = SmartCounterType.ListOfCounter, SubCounters = { dash, slash, number } };
+            var source = new System.Windows.Forms.BindingSource { DataSource = new System.ComponentModel.BindingList<SmartCounter> { counter } };
+            using (var form = new System.Windows.Forms.Form())
+            using (var editor = new SmartCounterWeb.Controls.UserControls.ucAdvancedCounter())
+            {
+                form.Controls.Add(editor);
+                form.Show();
+                editor.SetupBindings(ref source);
+                var list = editor.Controls.Find("swflvHightCounter", true).OfType<System.Windows.Forms.ListView>().Single();
+                void Move(string button, params int[] rows)
+                {
+                    foreach (System.Windows.Forms.ListViewItem item in list.Items) item.Selected = rows.Contains(item.Index);
+                    typeof(SmartCounterWeb.Controls.UserControls.ucAdvancedCounter).GetMethod(button, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(editor, new object[] { null, EventArgs.Empty });
+                }
+
+                Move("swfftsbDown_Click", 0, 1);
+                Assert.Equal((1, 2, 3), (number.Level, dash.Level, slash.Level));
+                Move("swfftsbUp_Click", 1);
+                Assert.Equal((1, 2, 3), (dash.Level, number.Level, slash.Level));
+                Assert.Equal("", number.EndValue);
+            }
+        }
+
+        [Fact]
         public void Counters_ExportedAsXml_AreImportedBack()
         {
             viewModel.AddCounter("Exported");
