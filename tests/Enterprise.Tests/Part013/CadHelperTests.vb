@@ -204,6 +204,33 @@ Namespace Part013
         End Sub
 
         <Fact>
+        Public Sub Model_helpers_count_assembly_levels_keep_the_top_level_and_find_the_first_feature_by_name()
+            Dim part = Cad013.Part()
+            Dim subAsm = Cad013.Write("sub.sldasm", "<Configuration name=""Default"" active=""true""/><Reference path=""" & part & """/>")
+            Dim top = Cad013.Write("levels.sldasm", "<Configuration name=""Default"" active=""true""/><Reference path=""" & subAsm & """/><Reference path=""" & part & """/>" &
+                                   "<Feature name=""Origin"" type=""OriginProfileFeature""/><Feature name=""Mate1"" type=""MateCoincident""/>")
+            Dim doc As ModelDoc2 = New SwApplication().OpenDocument2(New SldWorks, top)
+            Dim helper As New myPDMSWManager.myPDMSolidWorks.Assembly(Nothing)
+            Assert.Equal(2, helper.GetAssemblyLevelCount(doc))
+            Assert.Equal(2, helper.GetComponentsInCollection(doc, False).Count)
+            Assert.Equal(3, helper.GetComponentsInCollection(doc, True).Count)
+            Assert.Equal("Origin", New myPDMSWManager.myPDMSolidWorks.Feature().GetFeatureByName(doc, "Origin").Name)
+        End Sub
+
+        <Fact>
+        Public Sub Raster_export_settings_for_the_current_sheet_only_apply_as_the_current_sheet()
+            Dim app As New SldWorks
+            app.SetUserPreferenceToggle(405, True)
+            rd_Global.swApp = app
+            Dim tif As New SettingsExportTIFPSDJPG
+            tif.ReadSettings()
+            tif.rdTIFPSDJPGAllSheets = False
+            tif.rdTIFPSDJPGCurrentSheet = True
+            tif.ApplySettings()
+            Assert.False(app.GetUserPreferenceToggle(405))
+        End Sub
+
+        <Fact>
         Public Sub A_document_saved_by_the_2015_program_reads_its_version_name()
             Dim dm As New SWDocumentManager("key", Nothing, "")
             Assert.Equal("SolidWorks 2015", dm.mcDocument.GetFileVersionNameByPathName(Cad013.Part()))
