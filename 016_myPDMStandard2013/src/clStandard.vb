@@ -276,7 +276,6 @@ Public MustInherit Class StandardShared
             Dim stTargetLogFile As String
             stTargetLogFile = stname & " " & Format(Date.Now, "yyyy-MM-dd HH.mm.ss") & ".log"
             stTargetLogFile = stTargetLogFile.Replace(":", ".")
-            stTargetLogFile = stTargetLogFile.Replace("Z", "")
             If stTargetFolder = "" Then
                 stTargetFolder = IO.Path.Combine(Environment.GetEnvironmentVariable("Temp"), "myPDMtoolsLogFiles")
                 If Not IO.Directory.Exists(stTargetFolder) Then

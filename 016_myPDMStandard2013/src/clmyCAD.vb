@@ -988,7 +988,6 @@ Public Class clmyCAD
             ' the same second write to the same file, and the second truncates it.
             Dim stDate As String = stName & " " & Format(Now, "yyyy-MM-dd HH.mm.ss") & ".log"
             stDate = stDate.Replace(":", ".")
-            stDate = stDate.Replace("Z", "")
             Dim TempsDirectory As String = System.IO.Path.Combine(Environment.GetEnvironmentVariable("Temp"), "myPDMtoolsLogFiles")
 
 

@@ -254,7 +254,6 @@ Namespace myPDMReport
                 If stName = "" Then stName = System.Windows.Forms.Application.ProductName
                 Dim stPathLog = stName & " " & DateTime.Now.ToString("yyyy-MM-dd HH.mm.ss") & ".log"
                 stPathLog = stPathLog.Replace(":", ".")
-                stPathLog = stPathLog.Replace("Z", "")
                 Dim stTemp = System.IO.Path.Combine(Environment.GetEnvironmentVariable("Temp"), "myPDMtoolsLogFiles")
                 If Not System.IO.Directory.Exists(stTemp) Then
                     System.IO.Directory.CreateDirectory(stTemp)

@@ -224,12 +224,10 @@ Friend Class ucTaskOption
                             iedmTaskPropeties.SetValEx("myPDMtools-Settings", configString)
                             Try
                                 ' The pattern gives "<TaskName> yyyy-MM-dd HH.mm.ss.mpt". The date
-                                ' pattern holds no ':' and no 'Z', so the two replacements only
-                                ' affect the task name, where every ':' becomes '.' and every
-                                ' capital Z is removed.
+                                ' pattern holds no ':', so the replacement only affects the task
+                                ' name, where every ':' becomes '.'.
                                 Dim mpt As String = iedmTaskPropeties.TaskName & " " & Format(DateTime.Now, "yyyy-MM-dd HH.mm.ss") & ".mpt"
                                 mpt = mpt.Replace(":", ".")
-                                mpt = mpt.Replace("Z", "")
                                 ' stPathTask may hold a folder token such as the %temp% default,
                                 ' so it is resolved and the folder created before the path is
                                 ' built.
