@@ -78,6 +78,17 @@ Namespace Part004
         End Sub
 
         <Fact>
+        Public Sub A_property_copied_from_a_property_the_part_lacks_is_written_empty()
+            Dim p As New Print004()
+            Dim part = Part013.Cad013.Part()
+            Dim doc = CType(p.App.OpenDoc6(part, 1, 0, "", 0, 0), ModelDoc2)
+            p.Settings.UpdateProperties = True
+            p.Settings.UpdatePropertiesList = New List(Of String()) From {({"Finish copy", "$Finish"})}
+            Assert.True(p.Engine.SWGenerate(part, "", ""))
+            Assert.Equal("", doc.CustomInfo2("", "Finish copy"))
+        End Sub
+
+        <Fact>
         Public Sub Sheets_are_chosen_by_the_numbers_given_all_or_the_active_one()
             Dim s = New Print004().Settings
             s.PrintAllSheets = False
@@ -117,6 +128,52 @@ Namespace Part004
             Assert.Equal(0.004, weight(55), 6)
             p.Settings.ReducePrinter = True
             Assert.Equal(frmDocPrintOptionSW.enFormatSize.A3, p.Engine.GetFormatSizeName(sheet("Sheet4")))
+        End Sub
+
+        <Fact>
+        Public Sub A_line_weight_missing_from_the_saved_mapping_leaves_the_others_on_their_own_weights()
+            Dim p As New Print004()
+            Dim drw = CType(p.App.OpenDoc6(p.Drawing("paper=""10"" width=""0.841"" height=""0.594"""), 3, 0, "", 0, 0), DrawingDoc)
+            ' The saved widths of an A1 sheet printed on A3 give no value for the first weight, Thin.
+            p.Settings.MappingFormat_MappingFormatWidth = New MemoryStream(Text.Encoding.UTF8.GetBytes(
+                "<Formats><Format Name=""A1""><Convert Size=""A1-&gt;A3""><Normal>0.5</Normal><Thick6>4</Thick6></Convert></Format></Formats>"))
+            p.Engine.SetThickness(CType(drw.GetCurrentSheet(), Sheet), frmDocPrintOptionSW.enFormatSize.A1, frmDocPrintOptionSW.enFormatSize.A3)
+            Dim low, current, high As Double
+            drw.Extension.GetUserPreferenceDoubleValueRange(49, low, current, high)
+            Assert.Equal(0.0005, current, 6)
+            drw.Extension.GetUserPreferenceDoubleValueRange(55, low, current, high)
+            Assert.Equal(0.004, current, 6)
+        End Sub
+
+        <Fact>
+        Public Sub The_settings_stay_saveable_after_the_mapping_dialogs_are_opened_and_closed_unsaved()
+            Dim config As New DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)
+            config.Configuration.oOptionsPrintSolidWorks.PrintersListOne = "PDF"
+            Using sizes As New frmMappingSizes(Part016.Std016.Create(), config)
+                sizes.Show()
+                sizes.Close()
+            End Using
+            Using widths As New frmMappingWidth(Part016.Std016.Create(), config)
+                widths.Show()
+                widths.Close()
+            End Using
+            Dim stored = ""
+            Assert.True(config.SaveConfigurationToConfigString(stored))
+            Dim back As New DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)
+            Assert.True(back.LoadConfigurationFromConfigString(stored))
+            Assert.Equal("PDF", back.Configuration.oOptionsPrintSolidWorks.PrintersListOne)
+        End Sub
+
+        <Fact>
+        Public Sub The_standard_line_width_conversion_turned_off_can_be_turned_on_again()
+            Dim config As New DocPrintTaskConfigurationManagement(Of DocPrintTaskConfigData)
+            config.Configuration.oOptionsPrintSolidWorks.MappingFormat_ConvertWidth = False
+            Using dialog As New frmMappingWidth(Part016.Std016.Create(), config)
+                dialog.Show()
+                CType(dialog.Controls.Find("swfcbConvertWidth", True).Single(), Windows.Forms.CheckBox).Checked = True
+                CType(dialog.Controls.Find("swfbSavePrinterFormats", True).Single(), Windows.Forms.Button).PerformClick()
+            End Using
+            Assert.True(config.Configuration.oOptionsPrintSolidWorks.MappingFormat_ConvertWidth)
         End Sub
 
         <Fact>

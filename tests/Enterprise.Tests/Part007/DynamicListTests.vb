@@ -219,6 +219,37 @@ Namespace Part007
         End Sub
 
         <Fact>
+        Public Sub OptionsPageKeepsAPastedGroupUnderItsNewNameAndTheCheckBoxWithoutGroups()
+            Dim card As New Card007
+            Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            config.Configuration.DynamicList_GroupList = New List(Of DynamicListGroup) From {Group("a.txt")}
+            Using host As New Form
+                Dim page As New cuGroup With {.Dock = DockStyle.Fill}
+                host.Controls.Add(page)
+                host.Show()
+                page.loadData(card.Vault, config, Part016.Std016.Create())
+                Dim groups = CType(Card007.Find(page, "swflvGroup"), ListView)
+                groups.Items(0).Selected = True
+                Dim menu = Function(name As String) GetType(cuGroup).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                menu("CopierToolStripMenuItem_Click").Invoke(page, {Nothing, EventArgs.Empty})
+                menu("CollerToolStripMenuItem_Click").Invoke(page, {Nothing, EventArgs.Empty})
+
+                Dim saved As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+                Assert.True(page.storeData(saved))
+                Assert.NotEqual("Materials", groups.Items(1).Text)
+                Assert.Equal({"Materials", groups.Items(1).Text}, saved.Configuration.DynamicList_GroupList.Select(Function(g) g.Name).ToArray())
+                Assert.Equal("a.txt", saved.Configuration.DynamicList_GroupList(1).PathName)
+
+                ' A page with no group still keeps the only-active-configuration choice.
+                page.loadData(card.Vault, New myPDMtools_SaveLoadOptions(Of TaskConfigData), Part016.Std016.Create())
+                CType(Card007.Find(page, "DynamicList_swfcbOnlyActiveConfig"), CheckBox).Checked = True
+                Assert.True(page.storeData(saved))
+                Assert.Null(saved.Configuration.DynamicList_GroupList)
+                Assert.True(saved.Configuration.DynamicList_OnlyActiveConfig)
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub LastLevelAsAListGivesItsCheckedValuesJoined()
             Dim card As New Card007
             Dim enumVar = card.File.GetEnumeratorVariable()
