@@ -408,7 +408,7 @@ Partial Public Class GenerateDoc
                 Return False
             End If
         Else
-            GroupReportError.AddItem(_Filepath, myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg020"), myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg080"), GetMemoryValue)
+            GroupReportError.AddItem(_Filepath, myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg020"), myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg080-1"), GetMemoryValue)
             myPDMStandard.ralreTia_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg080-1"))
             tmpFileAndParent.Comment &= vbCrLf & vbTab & myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg080-1")
             tmpFileAndParent.Status = clPDM.StatusTaskPropertiesFiles.Converted_KO
