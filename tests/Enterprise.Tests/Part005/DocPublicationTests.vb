@@ -248,6 +248,52 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub ASheetSizedZeroByZeroIsExportedOnTheDefaultFormatTheRightWayRound()
+            Dim mng As New DocPublicationTaskConfigurationManagement(Of DocPublicationTaskConfigData)
+            mng.Configuration.PDF_Drafsight_MappingFormatAutoDefault = "A3"
+            Dim convert = CType(FormatterServices.GetUninitializedObject(GetType(ClDraftSightConvert)), ClDraftSightConvert)
+            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            GetType(ClDraftSightConvert).GetField("myPDMstandard", flags).SetValue(convert, Part016.Std016.Create())
+            GetType(ClDraftSightConvert).GetField("v_rtcmTaskConfigMng", flags).SetValue(convert, mng)
+            GetType(ClDraftSightConvert).GetField("dsApp", flags).SetValue(convert, Activator.CreateInstance(Type.GetType("DraftSight.Interop.dsAutomation.Application, DraftSight.Interop.dsAutomation")))
+            convert.intTypeExport = ClDraftSightConvert.TypeExport.ActiveSheet
+            Dim pdf = Path.Combine(Part016.Std016.NewFolder(), "plan.pdf")
+            ' The card gives the active sheet 0 by 0, so the default format's size (A3, 420 wide, 297 high) applies.
+            Dim sizes As New List(Of String()) From {({"Sheet1", "0", "0"})}
+            Assert.True(convert.ConvertFile(Pub005.Dwg(), pdf, "", New List(Of GenerateDoc.GeneratedFile), 0, 0, sizes, "-"))
+            Dim page = PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).Pages(0)
+            Assert.Equal(420.0, Math.Round(page.Width.Millimeter))
+            Assert.Equal(297.0, Math.Round(page.Height.Millimeter))
+        End Sub
+
+        <Fact>
+        Public Sub APdfIsPublishedIntoTheVaultWhenOldVersionsAreMovedByAnEmptyCommonName()
+            Dim root = "pub005v-" & Guid.NewGuid().ToString("N")
+            Directory.CreateDirectory(root)
+            Dim vault As New EdmVault5
+            vault.LoginAuto(Path.GetFullPath(root), 0)
+            Dim part = Pub005.AddFile(vault, Part013.Cad013.Part())
+            CType(vault.RootFolder, IEdmFolder5).AddFolder(0, "PDF")
+            Dim settings = Pub005.Options(Sub(c)
+                                              c.blGenerateSW = True
+                                              c.lstExportPath = New List(Of DocPublicationTaskConfigData.SettingsExportPath) From {
+                                                  New DocPublicationTaskConfigData.SettingsExportPath With {
+                                                      .Path_Directory = root & "\PDF",
+                                                      .OverWriteOldVersion = DocPublicationTaskConfigData.enmReplaceType.Move,
+                                                      .Move_Type = DocPublicationTaskConfigData.enmMoveSuffixe.None,
+                                                      .Move_CommonName = ""}}
+                                          End Sub)
+            Dim engine = Pub005.NewEngine(vault, settings)
+            engine.TaskAction = True
+            engine.DoWork(New List(Of ePDMFile) From {part}, "", New EdmTaskInstance(vault, "Publish"), Nothing)
+            Dim folder As IEdmFolder5 = Nothing
+            Dim pdf = vault.GetFileFromPath(Path.Combine(vault.RootFolderPath, "PDF", "bracket.PDF"), folder)
+            Assert.NotNull(pdf)
+            Assert.False(pdf.IsLocked)
+            Directory.Delete(root, True)
+        End Sub
+
+        <Fact>
         Public Sub AWordDocumentIsExportedToPdf()
             Dim files = Pub005.ConvertAndList(Pub005.Docx("note.docx"), "note.pdf", Pub005.Options(Sub(c) c.blGenerateOffice = True))
             Assert.Equal({"note.PDF"}, files)

@@ -51,6 +51,32 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub AnOldOptionStringThatGeneratedWithDraftSightStillDoesAfterTheUpgrade()
+            Dim old = Pub005.Options(Sub(c) c.tasGenrationMethode = eTaskGenerateMethode.DrafSight)
+            Dim mng As New DocPublicationTaskConfigurationManagement(Of DocPublicationTaskConfigData)
+            Assert.True(mng.LoadConfigurationFromConfigString(old))
+            mng.Configuration.ConvertOldOptionsFormat()
+            Assert.True(mng.Configuration.blGenerateDrafsight)
+        End Sub
+
+        <Fact>
+        Public Sub APngFormatChosenInTheFormatDialogIsStillChosenWhenTheDialogOpensAgain()
+            Dim mng As New DocPublicationTaskConfigurationManagement(Of DocPublicationTaskConfigData)
+            For Each run In {1, 2}
+                Using dialog As New swfAddFormat(Part016.Std016.Create())
+                    dialog.loadData(mng)
+                    dialog.Show()
+                    Windows.Forms.Application.DoEvents()
+                    Dim formats = CType(dialog.Controls.Find("swflvExportFormats", True).Single(), Windows.Forms.ListView)
+                    If run = 1 Then formats.Items.Cast(Of Windows.Forms.ListViewItem)().Single(Function(i) i.Text = "PNG (*.png)").Checked = True
+                    mng = dialog.getOptionsFormat
+                    dialog.Close()
+                End Using
+            Next
+            Assert.Contains("PNG (*.png)", mng.Configuration.StListExportSW.Split("|"c))
+        End Sub
+
+        <Fact>
         Public Sub TheCadOptionDialogKeepsTheLayersAndTheCardVariablesThatSwitchThem()
             Dim mng As New DocPublicationTaskConfigurationManagement(Of DocPublicationTaskConfigData)
             Dim vault = Part016.Vault016.NewVault()
