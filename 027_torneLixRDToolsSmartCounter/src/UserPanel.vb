@@ -73,6 +73,8 @@ Partial Public Class UserPanel
     Private mBorderStyle As inBorderSyle = inBorderSyle.BorderDefault
     Private mColorStyle As inColorStyle = inColorStyle.Classic
     Private mAlwaysRefresh As Boolean = False
+    ' Palette held before greying, so it can be put back when the panel is enabled again.
+    Private mEnabledColors As Color() = Nothing
 
     ''' <summary>
     ''' There are ten slots, indexed by e_Icons, whose nine values run from 0 to 8.
@@ -335,14 +337,12 @@ Partial Public Class UserPanel
                         ' recorded as the expanded height.
                         If Me.Height > 30 Then mExpandHight = Me.Height
                         If Expand = True Then
-                            ' Assigning Expand re-enters this method through the setter with
-                            ' no arguments. That inner pass already resizes, shows or hides
-                            ' the children and raises mcAfterExpandChange, and then this outer
-                            ' pass carries on.
-                            Expand = False
+                            ' Sets the field rather than Expand, whose setter would re-enter
+                            ' this method; mcAfterExpandChange is raised at the end here.
+                            mExpand = False
                             Me.Height = 26
                         Else
-                            Expand = True
+                            mExpand = True
                             Me.Height = mExpandHight
                         End If
                         RaiseEvent mcExpandChange(Me, Expand)
@@ -370,9 +370,12 @@ Partial Public Class UserPanel
     Private Sub swfpAll_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         Try
             Dim iShadowValue As Integer = 4
-            ' Property setters call this with no arguments, so it returns here and draws
-            ' nothing. Their changes appear at the next real Paint event.
-            If e Is Nothing Then Exit Sub
+            ' Property setters call this with no arguments, so it requests a repaint and
+            ' returns here. Their changes appear at the next real Paint event.
+            If e Is Nothing Then
+                Me.Invalidate()
+                Exit Sub
+            End If
             If Me.Width = 0 Or Me.Height = 0 Then Exit Sub
             ' Unless AlwaysRefresh is set, nothing is drawn while there is no visible form or
             ' the parent is hidden.
@@ -393,7 +396,9 @@ Partial Public Class UserPanel
                 PreviousTimeStamp = 1
                 Call SetColor()
             End If
-            oGraphics.FillRectangle(New SolidBrush(BackColor), oRectangle)
+            Using oBackBrush As New SolidBrush(BackColor)
+                oGraphics.FillRectangle(oBackBrush, oRectangle)
+            End Using
             Dim iWidth As Integer = BorderWidht
             Dim oRect As Rectangle = New Rectangle(oRectangleTitle.X + iWidth, oRectangleTitle.Y + iWidth, oRectangleTitle.Width - iWidth * 2, oRectangleTitle.Height - iWidth * 2)
             ' The header is split into an upper and a lower half. With a height of 24, each
@@ -410,170 +415,181 @@ Partial Public Class UserPanel
                 Case inBorderSyle.BorderDefault, inBorderSyle.AsTitle
                     brush = New LinearGradientBrush(oRect2, mBackColorTitle1, oColorMiddle, LinearGradientMode.Vertical)
                     brush2 = New LinearGradientBrush(oRect3, oColorMiddle, mBackColorTitle2, LinearGradientMode.Vertical)
-                    oGraphics.FillRoundedRectangle(New SolidBrush(oColorMiddle), oRectangleTitle, iShadowValue)
-                    oGraphics.DrawRoundedRectangle(New Pen(mBorderColor), oRectangleTitle, iShadowValue)
-                    ' A one-pixel inner outline in the background colour, inset inside the
-                    ' border line.
-                    oGraphics.DrawRoundedRectangle(New Pen(BackColor), Rectangle.Inflate(oRectangleTitle, -1, -1), iShadowValue)
+                    Using oMiddleBrush As New SolidBrush(oColorMiddle), oBorderPen As New Pen(mBorderColor), oInnerPen As New Pen(BackColor)
+                        oGraphics.FillRoundedRectangle(oMiddleBrush, oRectangleTitle, iShadowValue)
+                        oGraphics.DrawRoundedRectangle(oBorderPen, oRectangleTitle, iShadowValue)
+                        ' A one-pixel inner outline in the background colour, inset inside the
+                        ' border line.
+                        oGraphics.DrawRoundedRectangle(oInnerPen, Rectangle.Inflate(oRectangleTitle, -1, -1), iShadowValue)
+                    End Using
+                    brush.Dispose()
+                    brush2.Dispose()
                 Case inBorderSyle.BorderNone, inBorderSyle.BorderNoneTitle, inBorderSyle.SingleBorder
                     brush3 = New SolidBrush(BackColor)
                     oGraphics.FillRectangle(brush3, oRectangleTitle)
+                    brush3.Dispose()
             End Select
             Dim Titlesize As SizeF
             Titlesize = oGraphics.MeasureString(mText, mFont)
-            Select Case PanelStyle
-                Case inBorderSyle.BorderNone, inBorderSyle.SingleBorder, inBorderSyle.BorderNoneTitle
-                    ' The text is centred on row 13 of the header. A text height of 18 gives Y
-                    ' = 13 - 9 = 4.
-                    oGraphics.DrawString(mText, mFont, New SolidBrush(mBorderColor), 25, 13 - Titlesize.Height / 2)
-                Case Else 'BorderDefault, AsTitle
-                    If Not ColorStyle = inColorStyle.Custom Then
-                        ' The text is drawn four times, one pixel left, right, down and up, in
-                        ' the outline colour. The main text then goes over it at (31, 13),
-                        ' which leaves a halo. Custom style skips the halo.
-                        oGraphics.DrawString(mText, mFont, New SolidBrush(mFontOutlineColor), 30, 13 - Titlesize.Height / 2)
-                        oGraphics.DrawString(mText, mFont, New SolidBrush(mFontOutlineColor), 32, 13 - Titlesize.Height / 2)
-                        oGraphics.DrawString(mText, mFont, New SolidBrush(mFontOutlineColor), 31, 14 - Titlesize.Height / 2)
-                        oGraphics.DrawString(mText, mFont, New SolidBrush(mFontOutlineColor), 31, 12 - Titlesize.Height / 2)
-                    End If
-                    oGraphics.DrawString(mText, mFont, New SolidBrush(mFontColor), 31, 13 - Titlesize.Height / 2)
-            End Select
+            Using oBorderBrush As New SolidBrush(mBorderColor), oOutlineBrush As New SolidBrush(mFontOutlineColor), oFontBrush As New SolidBrush(mFontColor),
+                  oBackPen As New Pen(BackColor, 2), oMiddlePen As New Pen(oColorMiddle, 1), oBorderWidthPen As New Pen(mBorderColor, mBorderWidht), oIconPen As New Pen(Color.FromArgb(33, 85, 130), 1)
+                Select Case PanelStyle
+                    Case inBorderSyle.BorderNone, inBorderSyle.SingleBorder, inBorderSyle.BorderNoneTitle
+                        ' The text is centred on row 13 of the header. A text height of 18 gives Y
+                        ' = 13 - 9 = 4.
+                        oGraphics.DrawString(mText, mFont, oBorderBrush, 25, 13 - Titlesize.Height / 2)
+                    Case Else 'BorderDefault, AsTitle
+                        If Not ColorStyle = inColorStyle.Custom Then
+                            ' The text is drawn four times, one pixel left, right, down and up, in
+                            ' the outline colour. The main text then goes over it at (31, 13),
+                            ' which leaves a halo. Custom style skips the halo.
+                            oGraphics.DrawString(mText, mFont, oOutlineBrush, 30, 13 - Titlesize.Height / 2)
+                            oGraphics.DrawString(mText, mFont, oOutlineBrush, 32, 13 - Titlesize.Height / 2)
+                            oGraphics.DrawString(mText, mFont, oOutlineBrush, 31, 14 - Titlesize.Height / 2)
+                            oGraphics.DrawString(mText, mFont, oOutlineBrush, 31, 12 - Titlesize.Height / 2)
+                        End If
+                        oGraphics.DrawString(mText, mFont, oFontBrush, 31, 13 - Titlesize.Height / 2)
+                End Select
 
-            Select Case mBorderStyle
-                Case inBorderSyle.BorderDefault
-                    ' A pen of width w is centred on the edge, so the rectangle is moved in by
-                    ' w/2 and shrunk by w to keep the line inside the control. For w = 3, the
-                    ' offset is 1 and the width is Width - 3.
-                    oGraphics.DrawRoundedRectangle(New Pen(mBorderColor, mBorderWidht), New Rectangle(CInt(mBorderWidht / 2 - 0.5), CInt(mBorderWidht / 2 - 0.5), CInt(Me.Width - mBorderWidht), CInt(Me.Height - mBorderWidht)), iShadowValue)
-                    If Expand = True Then
-                        Select Case ColorStyle
-                            Case inColorStyle.Classic
-                                If Me.Enabled = True Then
-                                    oGraphics.DrawImage(pIcon(e_Icons.Expanded), 5, 2, 20, 20)
-                                Else
-                                    oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 5, 2, 20, 20)
-                                End If
-                                ' A ring in the background colour trims the icon's edge, and a
-                                ' ring in the middle colour frames it just outside.
-                                oGraphics.DrawEllipse(New Pen(BackColor, 2), 5, 2, 19, 19)
-                                oGraphics.DrawEllipse(New Pen(oColorMiddle, 1), 4, 1, 21, 21)
-                            Case Else
-                                oGraphics.DrawImage(pIcon(e_Icons.ArrowUp), 10, 8)
-                        End Select
-                    Else
-                        Select Case mColorStyle
-                            Case inColorStyle.Classic
-                                If Me.Enabled = True Then
-                                    oGraphics.DrawImage(pIcon(e_Icons.Collapsed), 5, 3, 20, 20)
-                                Else
-                                    oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 5, 3, 20, 20)
-                                End If
-                                oGraphics.DrawEllipse(New Pen(BackColor, 2), 5, 2, 19, 19)
-                                oGraphics.DrawEllipse(New Pen(oColorMiddle, 1), 4, 1, 21, 21)
-                            Case Else
-                                oGraphics.DrawImage(pIcon(e_Icons.ArrowDown), 10, 8)
-                        End Select
-                    End If
+                Select Case mBorderStyle
+                    Case inBorderSyle.BorderDefault
+                        ' A pen of width w is centred on the edge, so the rectangle is moved in by
+                        ' w/2 and shrunk by w to keep the line inside the control. For w = 3, the
+                        ' offset is 1 and the width is Width - 3.
+                        oGraphics.DrawRoundedRectangle(oBorderWidthPen, New Rectangle(CInt(mBorderWidht / 2 - 0.5), CInt(mBorderWidht / 2 - 0.5), CInt(Me.Width - mBorderWidht), CInt(Me.Height - mBorderWidht)), iShadowValue)
+                        If Expand = True Then
+                            Select Case ColorStyle
+                                Case inColorStyle.Classic
+                                    If Me.Enabled = True Then
+                                        oGraphics.DrawImage(pIcon(e_Icons.Expanded), 5, 2, 20, 20)
+                                    Else
+                                        oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 5, 2, 20, 20)
+                                    End If
+                                    ' A ring in the background colour trims the icon's edge, and a
+                                    ' ring in the middle colour frames it just outside.
+                                    oGraphics.DrawEllipse(oBackPen, 5, 2, 19, 19)
+                                    oGraphics.DrawEllipse(oMiddlePen, 4, 1, 21, 21)
+                                Case Else
+                                    oGraphics.DrawImage(pIcon(e_Icons.ArrowUp), 10, 8)
+                            End Select
+                        Else
+                            Select Case mColorStyle
+                                Case inColorStyle.Classic
+                                    If Me.Enabled = True Then
+                                        oGraphics.DrawImage(pIcon(e_Icons.Collapsed), 5, 3, 20, 20)
+                                    Else
+                                        oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 5, 3, 20, 20)
+                                    End If
+                                    oGraphics.DrawEllipse(oBackPen, 5, 2, 19, 19)
+                                    oGraphics.DrawEllipse(oMiddlePen, 4, 1, 21, 21)
+                                Case Else
+                                    oGraphics.DrawImage(pIcon(e_Icons.ArrowDown), 10, 8)
+                            End Select
+                        End If
 
-                Case inBorderSyle.BorderNoneTitle
-                    ' A vertical band below the icon, from Y 15 to the bottom, fading from the
-                    ' lower title colour into the background.
-                    Dim oRect4 As Rectangle = New Rectangle(6, 15, 14, Me.Height - 15)
-                    Dim brush4 As Brush
-                    If Me.Enabled = True Then
-                        brush4 = New LinearGradientBrush(oRect4, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
+                    Case inBorderSyle.BorderNoneTitle
+                        ' A vertical band below the icon, from Y 15 to the bottom, fading from the
+                        ' lower title colour into the background.
+                        Dim oRect4 As Rectangle = New Rectangle(6, 15, 14, Me.Height - 15)
+                        Dim brush4 As Brush
+                        If Me.Enabled = True Then
+                            brush4 = New LinearGradientBrush(oRect4, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
+                            oGraphics.FillRectangle(brush4, oRect4)
+                            oGraphics.DrawImage(pIcon(e_Icons.Simple), 3, 3, 20, 20)
+                        Else
+                            brush4 = New LinearGradientBrush(oRect4, Color.Gainsboro, BackColor, LinearGradientMode.Vertical)
+                            oGraphics.FillRectangle(brush4, oRect4)
+                            oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 3, 3, 20, 20)
+                        End If
+                        brush4.Dispose()
+                        oGraphics.DrawEllipse(oBackPen, 3, 3, 19, 19)
+
+                    Case inBorderSyle.BorderNone
+                        If Expand = True Then
+                            Select Case ColorStyle
+                                Case inColorStyle.Classic
+                                    Dim oRect4 As Rectangle = New Rectangle(6, 15, 14, Me.Height - 15)
+                                    Dim brush4 As Brush = New LinearGradientBrush(oRect4, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
+                                    oGraphics.FillRectangle(brush4, oRect4)
+                                    brush4.Dispose()
+                                    If Me.Enabled = True Then
+                                        oGraphics.DrawImage(pIcon(e_Icons.Expanded), 3, 3, 20, 20)
+                                    Else
+                                        oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 3, 3, 20, 20)
+                                    End If
+                                    oGraphics.DrawEllipse(oBackPen, 3, 3, 19, 19)
+                                Case Else
+                                    ' Custom style draws a fixed beige disc with a fixed blue
+                                    ' outline and ignores the Enabled state.
+                                    oGraphics.FillEllipse(Brushes.Beige, 5, 5, 16, 16)
+                                    oGraphics.DrawEllipse(oIconPen, 5, 5, 16, 16)
+                                    oGraphics.DrawImage(pIcon(e_Icons.Arrow), 9, 9)
+                            End Select
+
+                        Else
+                            Select Case mColorStyle
+                                Case inColorStyle.Classic
+                                    If Me.Enabled = True Then
+                                        oGraphics.DrawImage(pIcon(e_Icons.Collapsed), 3, 3, 20, 20)
+                                        oGraphics.DrawEllipse(oBackPen, 3, 3, 19, 19)
+                                    Else
+                                        oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 3, 3, 20, 20)
+                                    End If
+                                Case Else
+                                    oGraphics.FillEllipse(Brushes.Beige, 5, 5, 16, 16)
+                                    oGraphics.DrawEllipse(oIconPen, 5, 5, 16, 16)
+                                    oGraphics.DrawImage(pIcon(e_Icons.Arrow), 9, 9)
+
+                            End Select
+                        End If
+                    Case inBorderSyle.AsTitle
+                        oGraphics.DrawRoundedRectangle(oBorderWidthPen, New Rectangle(CInt(mBorderWidht / 2 - 0.5), CInt(mBorderWidht / 2 - 0.5), CInt(Me.Width - mBorderWidht), CInt(Me.Height - mBorderWidht)), iShadowValue)
+                        If Expand = True Then
+                            Select Case ColorStyle
+                                Case inColorStyle.Classic
+                                    If Me.Enabled = True Then
+                                        oGraphics.DrawImage(pIcon(e_Icons.Simple), 5, 2, 20, 20)
+                                    Else
+                                        oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 5, 2, 20, 20)
+                                    End If
+                                    oGraphics.DrawEllipse(oBackPen, 5, 2, 19, 19)
+                                    oGraphics.DrawEllipse(oMiddlePen, 4, 1, 21, 21)
+                                Case Else
+                                    oGraphics.DrawImage(pIcon(e_Icons.Arrow), 10, 8)
+                            End Select
+                        Else
+                            Select Case ColorStyle
+                                Case inColorStyle.Classic
+                                    If Me.Enabled = True Then
+                                        oGraphics.DrawImage(pIcon(e_Icons.Simple), 5, 2, 20, 20)
+                                    Else
+                                        oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 5, 2, 20, 20)
+                                    End If
+                                    oGraphics.DrawEllipse(oBackPen, 5, 2, 19, 19)
+                                    oGraphics.DrawEllipse(oMiddlePen, 4, 1, 21, 21)
+                                Case Else
+                                    oGraphics.DrawImage(pIcon(e_Icons.Arrow), 10, 8)
+                            End Select
+                        End If
+
+                    Case inBorderSyle.SingleBorder
+                        Dim oRect4 As Rectangle = New Rectangle(8, 15, 10, Me.Height - 15)
+                        Dim brush4 As Brush
+                        If Me.Enabled = True Then
+                            brush4 = New LinearGradientBrush(oRect4, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
+                        Else
+                            brush4 = New LinearGradientBrush(oRect4, Color.Gainsboro, BackColor, LinearGradientMode.Vertical)
+                        End If
                         oGraphics.FillRectangle(brush4, oRect4)
-                        oGraphics.DrawImage(pIcon(e_Icons.Simple), 3, 3, 20, 20)
-                    Else
-                        brush4 = New LinearGradientBrush(oRect4, Color.Gainsboro, BackColor, LinearGradientMode.Vertical)
-                        oGraphics.FillRectangle(brush4, oRect4)
-                        oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 3, 3, 20, 20)
-                    End If
-                    oGraphics.DrawEllipse(New Pen(BackColor, 2), 3, 3, 19, 19)
-
-                Case inBorderSyle.BorderNone
-                    If Expand = True Then
-                        Select Case ColorStyle
-                            Case inColorStyle.Classic
-                                Dim oRect4 As Rectangle = New Rectangle(6, 15, 14, Me.Height - 15)
-                                Dim brush4 As Brush = New LinearGradientBrush(oRect4, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
-                                oGraphics.FillRectangle(brush4, oRect4)
-                                If Me.Enabled = True Then
-                                    oGraphics.DrawImage(pIcon(e_Icons.Expanded), 3, 3, 20, 20)
-                                Else
-                                    oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 3, 3, 20, 20)
-                                End If
-                                oGraphics.DrawEllipse(New Pen(BackColor, 2), 3, 3, 19, 19)
-                            Case Else
-                                ' Custom style draws a fixed beige disc with a fixed blue
-                                ' outline and ignores the Enabled state.
-                                oGraphics.FillEllipse(Brushes.Beige, 5, 5, 16, 16)
-                                oGraphics.DrawEllipse(New Pen(Color.FromArgb(33, 85, 130), 1), 5, 5, 16, 16)
-                                oGraphics.DrawImage(pIcon(e_Icons.Arrow), 9, 9)
-                        End Select
-
-                    Else
-                        Select Case mColorStyle
-                            Case inColorStyle.Classic
-                                If Me.Enabled = True Then
-                                    oGraphics.DrawImage(pIcon(e_Icons.Collapsed), 3, 3, 20, 20)
-                                    oGraphics.DrawEllipse(New Pen(BackColor, 2), 3, 3, 19, 19)
-                                Else
-                                    oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 3, 3, 20, 20)
-                                End If
-                            Case Else
-                                oGraphics.FillEllipse(Brushes.Beige, 5, 5, 16, 16)
-                                oGraphics.DrawEllipse(New Pen(Color.FromArgb(33, 85, 130), 1), 5, 5, 16, 16)
-                                oGraphics.DrawImage(pIcon(e_Icons.Arrow), 9, 9)
-
-                        End Select
-                    End If
-                Case inBorderSyle.AsTitle
-                    oGraphics.DrawRoundedRectangle(New Pen(mBorderColor, mBorderWidht), New Rectangle(CInt(mBorderWidht / 2 - 0.5), CInt(mBorderWidht / 2 - 0.5), CInt(Me.Width - mBorderWidht), CInt(Me.Height - mBorderWidht)), iShadowValue)
-                    If Expand = True Then
-                        Select Case ColorStyle
-                            Case inColorStyle.Classic
-                                If Me.Enabled = True Then
-                                    oGraphics.DrawImage(pIcon(e_Icons.Simple), 5, 2, 20, 20)
-                                Else
-                                    oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 5, 2, 20, 20)
-                                End If
-                                oGraphics.DrawEllipse(New Pen(BackColor, 2), 5, 2, 19, 19)
-                                oGraphics.DrawEllipse(New Pen(oColorMiddle, 1), 4, 1, 21, 21)
-                            Case Else
-                                oGraphics.DrawImage(pIcon(e_Icons.Arrow), 10, 8)
-                        End Select
-                    Else
-                        Select Case ColorStyle
-                            Case inColorStyle.Classic
-                                If Me.Enabled = True Then
-                                    oGraphics.DrawImage(pIcon(e_Icons.Simple), 5, 2, 20, 20)
-                                Else
-                                    oGraphics.DrawImage(pIcon(e_Icons.SimpleDisable), 5, 2, 20, 20)
-                                End If
-                                oGraphics.DrawEllipse(New Pen(BackColor, 2), 5, 2, 19, 19)
-                                oGraphics.DrawEllipse(New Pen(oColorMiddle, 1), 4, 1, 21, 21)
-                            Case Else
-                                oGraphics.DrawImage(pIcon(e_Icons.Arrow), 10, 8)
-                        End Select
-                    End If
-
-                Case inBorderSyle.SingleBorder
-                    Dim oRect4 As Rectangle = New Rectangle(8, 15, 10, Me.Height - 15)
-                    Dim brush4 As Brush
-                    If Me.Enabled = True Then
-                        brush4 = New LinearGradientBrush(oRect4, mBackColorTitle2, BackColor, LinearGradientMode.Vertical)
-                    Else
-                        brush4 = New LinearGradientBrush(oRect4, Color.Gainsboro, BackColor, LinearGradientMode.Vertical)
-                    End If
-                    oGraphics.FillRectangle(brush4, oRect4)
-                    If Me.Enabled = True Then
-                        oGraphics.DrawImage(pIcon(e_Icons.Bobble), 3, 3, 20, 20)
-                    Else
-                        oGraphics.DrawImage(pIcon(e_Icons.BobbleDisable), 3, 3, 20, 20)
-                    End If
-                    oGraphics.DrawEllipse(New Pen(BackColor, 2), 4, 4, 17, 17)
-            End Select
+                        brush4.Dispose()
+                        If Me.Enabled = True Then
+                            oGraphics.DrawImage(pIcon(e_Icons.Bobble), 3, 3, 20, 20)
+                        Else
+                            oGraphics.DrawImage(pIcon(e_Icons.BobbleDisable), 3, 3, 20, 20)
+                        End If
+                        oGraphics.DrawEllipse(oBackPen, 4, 4, 17, 17)
+                End Select
+            End Using
         Catch ex As Exception
         End Try
     End Sub
@@ -627,9 +643,18 @@ Partial Public Class UserPanel
             ' paint.
             If Me.FindForm Is Nothing Then Exit Sub
             Select Case ColorStyle
+                Case inColorStyle.Custom
+                    If Me.Enabled = True AndAlso mEnabledColors IsNot Nothing Then
+                        mFontColor = mEnabledColors(0)
+                        mFontOutlineColor = mEnabledColors(1)
+                        mBackColorTitle1 = mEnabledColors(2)
+                        mBackColorTitle2 = mEnabledColors(3)
+                        mBorderColor = mEnabledColors(4)
+                    End If
                 ' Classic overwrites any colours set through the colour properties each time
                 ' this runs: on EnabledChanged, on a ColorStyle or PanelStyle change, and on
-                ' the first paint. Only Custom keeps them.
+                ' the first paint. Only Custom keeps them, restoring the ones held before
+                ' greying.
                 Case inColorStyle.Classic
                     mFontColor = Color.FromArgb(30, 30, 30)
                     mFontOutlineColor = Color.White
@@ -656,11 +681,16 @@ Partial Public Class UserPanel
             ' A disabled panel gets a grey version of each colour. The border (150, 140, 130)
             ' becomes (140, 140, 140).
             If Me.Enabled = False Then
+                If mEnabledColors Is Nothing Then
+                    mEnabledColors = New Color() {mFontColor, mFontOutlineColor, mBackColorTitle1, mBackColorTitle2, mBorderColor}
+                End If
                 mFontColor = GetGreyValue(mFontColor)
                 mFontOutlineColor = GetGreyValue(mFontOutlineColor)
                 mBackColorTitle1 = GetGreyValue(mBackColorTitle1)
                 mBackColorTitle2 = GetGreyValue(mBackColorTitle2)
                 mBorderColor = GetGreyValue(mBorderColor)
+            Else
+                mEnabledColors = Nothing
             End If
         Catch ex As Exception
         End Try
