@@ -581,10 +581,8 @@ Public Class clExtract
                         If (Err.Number = -2147220910) Then
                             value = Nothing
                             'aucune variable de carte n'a cette valeur de config
-                            rglFilesHeadersAndVars.Add(New HeaderAndValue(glHeaders(j), " ", ""))
-                        Else
-                            rglFilesHeadersAndVars.Add(New HeaderAndValue(glHeaders(j), " ", ""))
                         End If
+                        rglFilesHeadersAndVars.Add(New HeaderAndValue(glHeaders(j), " ", ""))
                     End Try
                 Next
 
