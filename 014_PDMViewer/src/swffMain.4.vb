@@ -626,10 +626,9 @@ Partial Public Class swffMain
 
             Case "tsbEdrawingToolsExplode"
 
-                ' EMVMarkupViewState is reached late-bound through CObj, and its explode value is
-                ' cast to EMVViewState to serve as the ViewState key. This needs Option Strict
-                ' Off.
-                swfEDrawingView.eDrawingControlWrapper.ViewState(CType(CObj(swfEDrawingView.eDrawingControlWrapper).EMVMarkupViewState.eMVMarkupExplode, EMVViewState)) = tsbEdrawingToolsExplode.Checked
+                ' The explode value of EMVMarkupViewState is cast to EMVViewState to serve as the
+                ' ViewState key.
+                swfEDrawingView.eDrawingControlWrapper.ViewState(CType(EMVMarkupViewState.eMVMarkupExplode, EMVViewState)) = tsbEdrawingToolsExplode.Checked
 
         End Select
 
