@@ -157,8 +157,12 @@ Partial Public Class swffMain
 
         Catch ex As Exception
 
-            myPDMStandard.mcmyCAD.LoadXml("PDMViewer.NLSViewer.xml")
-            MessageBox.Show(myPDMStandard.mcmyCAD.Traduction2("msg50", "", "", "", "", "", ""), "PDMViewer", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Try
+                myPDMStandard.mcmyCAD.LoadXml("PDMViewer.NLSViewer.xml")
+                MessageBox.Show(myPDMStandard.mcmyCAD.Traduction2("msg50", "", "", "", "", "", ""), "PDMViewer", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Catch
+                MessageBox.Show(ex.Message, "PDMViewer", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
             ' Any failure while starting ends the whole process, so no half-built form is ever
             ' shown.
             myPDMStandard = Nothing
