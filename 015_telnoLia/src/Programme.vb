@@ -333,22 +333,23 @@ Module Programme
         End Try
     End Function
     ''' <summary>
-    ''' True when every filter value stored in the favourite equals the current setting in the
-    ''' "SelectFilesAndFolders" section. A value missing from the file defaults to the current
-    ''' setting and so counts as equal. Returns False at the first difference and on error.
+    ''' True when every filter value stored in the favourite equals the current setting:
+    ''' recursivity in the "SelectFilesAndFolders" section, the rest in "frmType". A value missing
+    ''' from the file defaults to the current setting and so counts as equal. Returns False at the
+    ''' first difference and on error.
     ''' </summary>
     Public Function IsSameFilter(ByVal stFileName As String) As Boolean
         Try
             If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbRecursivity.CheckState", myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbRecursivity.CheckState", False.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbRecursivity.CheckState", False.ToString, , stApplicationName) Then Return False
-            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbPart.Checked", myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbPart.Checked", True.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbPart.Checked", True.ToString, , stApplicationName) Then Return False
-            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbAssembly.Checked", myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbAssembly.Checked", True.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbAssembly.Checked", True.ToString, , stApplicationName) Then Return False
-            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbDrawing.Checked", myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbDrawing.Checked", True.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbDrawing.Checked", True.ToString, , stApplicationName) Then Return False
-            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbProperty.Checked", myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbProperty.Checked", False.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbProperty.Checked", False.ToString, , stApplicationName) Then Return False
-            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcboProperty.SelectedIndex", myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcboProperty.SelectedIndex", 0.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcboProperty.SelectedIndex", 0.ToString, , stApplicationName) Then Return False
-            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swftbPropertyName.Text", myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swftbPropertyName.Text", "", , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swftbPropertyName.Text", "", , stApplicationName) Then Return False
-            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swftbPropertyValue.Text", myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swftbPropertyValue.Text", "", , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swftbPropertyValue.Text", "", , stApplicationName) Then Return False
-            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbOther.Checked", myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbOther.Checked", "", , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swfcbOther.Checked", "", , stApplicationName) Then Return False
-            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swftbOther.Text", myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swftbOther.Text", "", , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("SelectFilesAndFolders", "swftbOther.Text", "", , stApplicationName) Then Return False
+            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbPart.Checked", myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcbPart.Checked", True.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcbPart.Checked", True.ToString, , stApplicationName) Then Return False
+            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbAssembly.Checked", myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcbAssembly.Checked", True.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcbAssembly.Checked", True.ToString, , stApplicationName) Then Return False
+            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbDrawing.Checked", myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcbDrawing.Checked", True.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcbDrawing.Checked", True.ToString, , stApplicationName) Then Return False
+            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbProperty.Checked", myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcbProperty.Checked", False.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcbProperty.Checked", False.ToString, , stApplicationName) Then Return False
+            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcboProperty.SelectedIndex", myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcboProperty.SelectedIndex", 0.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcboProperty.SelectedIndex", 0.ToString, , stApplicationName) Then Return False
+            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swftbPropertyName.Text", myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swftbPropertyName.Text", "", , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swftbPropertyName.Text", "", , stApplicationName) Then Return False
+            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swftbPropertyValue.Text", myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swftbPropertyValue.Text", "", , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swftbPropertyValue.Text", "", , stApplicationName) Then Return False
+            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swfcbOther.Checked", myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcbOther.Checked", True.ToString, , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swfcbOther.Checked", True.ToString, , stApplicationName) Then Return False
+            If GetXMLFile(stFileName, "SelectFilesAndFoldersFilter", "swftbOther.Text", myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swftbOther.Text", "", , stApplicationName)) <> myCADstandard.mcmyCAD.GetXMLSetting("frmType", "swftbOther.Text", "", , stApplicationName) Then Return False
 
 
             Return True
@@ -495,8 +496,8 @@ Module Programme
                                 AddFavoriteToFileListPDM(stName, clDocumentList, blRecursivity)
                             End If
                         Case 12
-                            ' The folder-mode flag becomes isFolderFilter, so CSV lines are added
-                            ' only in folder mode.
+                            ' The folder-mode flag becomes isFolderFilter, so folder mode adds the
+                            ' CSV folders and file mode its files.
                             AddCSVToFileList(stName, clDocumentList, blEnableProgressFolders)
                         Case Else
                             If blEnableProgressFolders = False Then
@@ -600,7 +601,8 @@ Module Programme
                 clInfoFile2.Comment = ""
                 clInfoFile2.TypeDoc = InfoFile.eTypeDoc.EpdmDocument
                 clInfoFile2.isFolder = True
-                clDocumentList.Add(clInfoFile2)
+                ' The recursive call below adds the subfolder when it exists on disk.
+                If IO.Directory.Exists(newSubFolder.LocalPath) = False Then clDocumentList.Add(clInfoFile2)
                 AddFolderToFolderListPDM(newSubFolder.LocalPath, clDocumentList)
             End While
 
@@ -610,10 +612,10 @@ Module Programme
         End Try
     End Sub
     ''' <summary>
-    ''' Expands a favourite file. Part, Assembly, Drawing and Other items are single files, and
-    ''' Folder items are searched with the current filter. Favorite items inside it are not
-    ''' followed, so favourites do not nest. A file is kept only if it is in the vault, not hidden,
-    ''' and passes CheckThisFile.
+    ''' Expands a favourite file. Part, Assembly, Drawing and Other items are single files (an Other
+    ''' item outside the vaults is a CSV list, read for its files), and Folder items are searched
+    ''' with the current filter. Favorite items inside it are not followed, so favourites do not
+    ''' nest. A file is kept only if it is in the vault, not hidden, and passes CheckThisFile.
     ''' </summary>
     Public Sub AddFavoriteToFileListPDM(ByVal stPathFavorite As String, ByRef clDocumentList As List(Of InfoFile), ByVal blRecursivity As Boolean)
         Try
@@ -654,6 +656,9 @@ Module Programme
                                 clDocumentList.Add(clInfoFile)
                             End If
                         End If
+                    ElseIf item = "Other" AndAlso System.IO.File.Exists(stPathName) AndAlso oVault.GetVaultNameFromPath(stPathName) = "" Then
+                        ' A CSV row is saved under Other; its file lies outside the vaults.
+                        AddCSVToFileList(stPathName, clDocumentList, False)
                     End If
                     Application.DoEvents()
                 Loop Until stPathName = ""
@@ -689,9 +694,9 @@ Module Programme
     End Sub
 
     ''' <summary>
-    ''' Reads one path per line and skips lines failing IsCorrectPathName. Entries are added only
-    ''' when isFolderFilter is True: existing directories as they are, other paths if CheckThisFile
-    ''' passes. Only IOException is caught here; other errors reach the caller.
+    ''' Reads one path per line and skips lines failing IsCorrectPathName. With isFolderFilter
+    ''' True only existing directories are added, as they are; otherwise only other paths, if
+    ''' CheckThisFile passes. Only IOException is caught here; other errors reach the caller.
     ''' </summary>
     Public Sub AddCSVToFileList(ByVal stPathCSV As String, ByRef clDocumentList As List(Of InfoFile), ByVal isFolderFilter As Boolean)
         Try
@@ -700,7 +705,7 @@ Module Programme
             While (sr.EndOfStream = False)
                 Dim line As String = sr.ReadLine
                 If myCADstandard.mcIO.IsCorrectPathName(line) = True Then
-                    If isFolderFilter = True Then
+                    If isFolderFilter = System.IO.Directory.Exists(line) Then
                         If System.IO.Directory.Exists(line) Then
                             Dim clInfoFile As InfoFile = New InfoFile
                             clInfoFile.stFileName = line
@@ -917,9 +922,10 @@ Module Programme
 
     ''' <summary>
     ''' Adds one row and returns True. It returns False for an empty or "False" path, a path already
-    ''' listed, a vault file rejected by the filter, or a CSV with no valid line. Vault rows hold
-    ''' name, full path and status, then version, lock owner full name and vault name. Columns from
-    ''' 6 on are filled by AddViewProperties.
+    ''' listed, a path the vault knows neither as a folder nor as a file, a vault file rejected by
+    ''' the filter, or a CSV with no valid line. Vault rows hold name, full path and status, then
+    ''' version, lock owner full name and vault name. Columns from 6 on are filled by
+    ''' AddViewProperties.
     ''' </summary>
     Public Function AddFileOrFolder(ByVal oListView As ListView, ByVal stPathName As String, ByVal blEnlarge As Boolean, ByRef clExistItemsList As ArrayList, Optional ByVal intType As Integer = -1, Optional ByVal swfcmsDocumentList As ContextMenuStrip = Nothing) As Boolean
 
@@ -938,8 +944,12 @@ Module Programme
                     If oVault.IsLoggedIn = False Then oVault.LoginAuto(myCADEpdm.getVaultByPath(stPathName), 0)
             End Select
 
-            ' With blEnlarge False the list is cleared before the duplicate check.
-            If blEnlarge = False Then oListView.Items.Clear()
+            ' With blEnlarge False the list and the existing-items list are cleared before the
+            ' duplicate check.
+            If blEnlarge = False Then
+                oListView.Items.Clear()
+                clExistItemsList.Clear()
+            End If
             InitialyseSelectTypeFiles()
 
             If IsPresent(clExistItemsList, stPathName, intType) = True Then Return False
@@ -1038,6 +1048,8 @@ Module Programme
                         If intIcon > 5 Then intIcon = 9
                         oListItem.Group = oListView.Groups(intIcon)
 
+                    Else
+                        Return False
                     End If
             End Select
             oListView.Items(oListView.Items.Count - 1).Selected = True
@@ -1243,6 +1255,12 @@ Module Programme
             Dim oEpdmVault As IEdmVault5 = myCADEpdm.GetVault
             Dim sVaultName As String = ""
             If stFileName = "" Then Exit Sub
+            ' The list is cleared once here, and every entry is then appended.
+            If blEnlarge = False Then
+                oListView.Items.Clear()
+                clExistItemsList.Clear()
+                blEnlarge = True
+            End If
             myCADstandard.myCAD_WriteInLog("Add files list (SelectFilesAndFolders)", False)
             Dim intCount As Integer = 0
             Do
@@ -1337,11 +1355,16 @@ Module Programme
                 intCount += 1
                 stAdd = GetXMLFile(stFileName, "Other", "Item" & intCount.ToString, "")
                 If stAdd <> "" Then
-                    If oEpdmVault.IsLoggedIn = False Then
-                        sVaultName = oEpdmVault.GetVaultNameFromPath(stAdd)
-                        oEpdmVault.LoginAuto(sVaultName, 0)
+                    If System.IO.File.Exists(stAdd) AndAlso oEpdmVault.GetVaultNameFromPath(stAdd) = "" Then
+                        ' A CSV row is saved under Other; its file lies outside the vaults.
+                        AddFileOrFolder(oListView, stAdd, blEnlarge, clExistItemsList, 12, swfcmsDoc)
+                    Else
+                        If oEpdmVault.IsLoggedIn = False Then
+                            sVaultName = oEpdmVault.GetVaultNameFromPath(stAdd)
+                            oEpdmVault.LoginAuto(sVaultName, 0)
+                        End If
+                        AddFileOrFolder(oListView, stAdd, blEnlarge, clExistItemsList, , swfcmsDoc)
                     End If
-                    AddFileOrFolder(oListView, stAdd, blEnlarge, clExistItemsList, , swfcmsDoc)
                     If oProgressBar IsNot Nothing Then
                         oProgressBar.Value = oProgressBar.Maximum
                         oProgressBar.Refresh()
