@@ -83,6 +83,7 @@ Partial Public Class SelectFilesAndFolders
             mEnableProgressFolders = False
         End If
         FiTy.swfbApply.PerformClick()
+        FiTy.Dispose()
 
         RaiseEvent mcFilterChanged(Me, e)
     End Sub
@@ -209,7 +210,10 @@ Partial Public Class SelectFilesAndFolders
             If l_epdmFile IsNot Nothing Then
                 Dim l_Variable As IEdmEnumeratorVariable8 = l_epdmFile.GetEnumeratorVariable()
                 Dim l_Bitmap As IEdmBitmap5 = l_Variable.GetThumbnail()
-                If l_Bitmap Is Nothing Then Exit Sub
+                If l_Bitmap Is Nothing Then
+                    l_Variable.CloseFile(False)
+                    Exit Sub
+                End If
                 ' The thumbnail is painted straight onto this control's window at x 45, y 220. It
                 ' is not put into swfpbPreview.Image.
                 l_Bitmap.Draw(Handle.ToInt32(), 45, 220)
@@ -232,6 +236,9 @@ Partial Public Class SelectFilesAndFolders
             If SWpbPreview Is Nothing Then
                 Exit Sub
             Else
+                ' The window gets its own copy, as the list's preview image is disposed when the
+                ' selection changes.
+                SWpbPreview = CType(SWpbPreview.Clone, Image)
                 If l_form Is Nothing Then
                     l_form = New frmPreview(SWpbPreview)
                     l_form.Show(Me)
@@ -450,6 +457,8 @@ Partial Public Class SelectFilesAndFolders
 
         Catch ex As Exception
             myCADstandard.myCAD_WriteErrInLog(ex, Err)
+        Finally
+            sw.Close()
         End Try
     End Sub
 
