@@ -288,7 +288,7 @@ Partial Public Class SelectFilesAndFolders
             'Control path
             Select Case Path.GetExtension(file).ToUpper
                 Case ".TXT", ".PRN", ".CSV"
-                    Dim lStream As StreamReader
+                    Dim lStream As StreamReader = Nothing
                     Try
                         'open file
                         lStream = New StreamReader(file, System.Text.Encoding.Default)
@@ -312,6 +312,7 @@ Partial Public Class SelectFilesAndFolders
                             Exit Sub
                         End If
                     Catch ex As IO.IOException
+                        If lStream IsNot Nothing Then lStream.Dispose()
 
                         myCADstandard.mcControl.ShowMessage(ex.Message, MessageBoxButtons.OK, MessageBoxIcon.Warning, FindForm, "")
                         Exit Sub
@@ -375,7 +376,7 @@ Partial Public Class SelectFilesAndFolders
                                 ' A file counts as unavailable only when it is checked out by
                                 ' another user. A file checked out by the logged-in user just
                                 ' records ExtractBy and keeps its status.
-                                If lEPDMFile.IsLocked Then
+                                If lEPDMFile IsNot Nothing AndAlso lEPDMFile.IsLocked Then
                                     info.ExtractBy = lEPDMFile.LockedByUser.Name
                                     If lEPDMFile.IsLocked = True Then
                                         If lEPDMFile.LockedByUser.Name <> lEPDMuser.GetLoggedInUser.Name Then
@@ -515,7 +516,9 @@ Partial Public Class SelectFilesAndFolders
                     If Not swfpbPreview.Visible Then
                         swfpbPreview.Visible = True
                     End If
+                    Dim lOldPicture As Image = swfpbPreview.Image
                     swfpbPreview.Image = lPicture
+                    If lOldPicture IsNot Nothing AndAlso lOldPicture IsNot lPicture Then lOldPicture.Dispose()
                 End If
             End If
 
