@@ -34,14 +34,14 @@ Partial Public Class SelectFilesAndFolders
                     date1 = CDate(stX).ToOADate
                     date2 = CDate(stY).ToOADate
                     ' The later date returns 1, so newer items come first in this comparer.
-                    If date1 < date2 Then Return 1 Else Return -1
+                    Return date2.CompareTo(date1)
                 Case 4  'Taille
                     Dim size1, size2 As Integer
                     ' The last three characters are dropped before parsing, e.g. "1234 KB" gives
                     ' 1234.
                     size1 = CInt(Strings.Left(stX, Len(stX) - 3))
                     size2 = CInt(Strings.Left(stY, Len(stY) - 3))
-                    If size1 < size2 Then Return 1 Else Return -1
+                    Return size2.CompareTo(size1)
 
                 Case 5  'Numéro de version
                     ' An empty version counts as 0, so unversioned items sort with version 0.
@@ -50,7 +50,7 @@ Partial Public Class SelectFilesAndFolders
                     Dim Version1, Version2 As Integer
                     Version1 = CInt(stX)
                     Version2 = CInt(stY)
-                    If Version1 < Version2 Then Return 1 Else Return -1
+                    Return Version2.CompareTo(Version1)
 
                 ' Other columns compare as integers only when both cells are numeric; otherwise
                 ' they compare as text.
@@ -61,7 +61,7 @@ Partial Public Class SelectFilesAndFolders
                         Dim Version1, Version2 As Integer
                         Version1 = CInt(stX)
                         Version2 = CInt(stY)
-                        If Version1 < Version2 Then Return 1 Else Return -1
+                        Return Version2.CompareTo(Version1)
                     Else
                         Return String.Compare(stX, stY)
                     End If
@@ -96,12 +96,12 @@ Partial Public Class SelectFilesAndFolders
                     Dim date1, date2 As Double
                     date1 = CDate(stX).ToOADate
                     date2 = CDate(stY).ToOADate
-                    If date1 > date2 Then Return 1 Else Return -1
+                    Return date1.CompareTo(date2)
                 Case 4  'Taille
                     Dim size1, size2 As Integer
                     size1 = CInt(Strings.Left(stX, Len(stX) - 3))
                     size2 = CInt(Strings.Left(stY, Len(stY) - 3))
-                    If size1 > size2 Then Return 1 Else Return -1
+                    Return size1.CompareTo(size2)
 
                 Case 5  'Numéro de version
                     If stX = "" Then stX = "0"
@@ -109,7 +109,7 @@ Partial Public Class SelectFilesAndFolders
                     Dim Version1, Version2 As Integer
                     Version1 = CInt(stX)
                     Version2 = CInt(stY)
-                    If Version1 > Version2 Then Return 1 Else Return -1
+                    Return Version1.CompareTo(Version2)
 
                 Case Else
                     If stX = "" Then stX = "0"
@@ -119,7 +119,7 @@ Partial Public Class SelectFilesAndFolders
                         Dim Version1, Version2 As Integer
                         Version1 = CInt(stX)
                         Version2 = CInt(stY)
-                        If Version1 > Version2 Then Return 1 Else Return -1
+                        Return Version1.CompareTo(Version2)
 
                     Else
                         Return String.Compare(stY, stX)
