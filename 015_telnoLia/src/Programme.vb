@@ -1246,15 +1246,15 @@ Module Programme
     ''' <summary>
     ''' Loads a favourite file into the list. Groups are read in the order Part, Assembly, Drawing,
     ''' Folder, Favorite, Other, each from Item1 up to the first missing or empty item, and then the
-    ''' property columns are filled. As an Async Sub it cannot be awaited, and its errors are only
+    ''' property columns are filled. Callers can await the Task it returns; its errors are only
     ''' logged here.
     ''' </summary>
-    Public Async Sub AddFileListAsync(ByVal oListView As ListView, ByVal stFileName As String, ByVal blSubFolders As Boolean, ByVal blEnlarge As Boolean, ByVal oLabel As Label, ByVal clExistItemsList As ArrayList, ByVal swfcmsDoc As ContextMenuStrip)
+    Public Async Function AddFileListAsync(ByVal oListView As ListView, ByVal stFileName As String, ByVal blSubFolders As Boolean, ByVal blEnlarge As Boolean, ByVal oLabel As Label, ByVal clExistItemsList As ArrayList, ByVal swfcmsDoc As ContextMenuStrip) As Task
         Try
             Dim stAdd As String
             Dim oEpdmVault As IEdmVault5 = myCADEpdm.GetVault
             Dim sVaultName As String = ""
-            If stFileName = "" Then Exit Sub
+            If stFileName = "" Then Exit Function
             ' The list is cleared once here, and every entry is then appended.
             If blEnlarge = False Then
                 oListView.Items.Clear()
@@ -1383,7 +1383,7 @@ Module Programme
             myCADstandard.myCAD_WriteErrInLog(ex, Err)
         End Try
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Stop flag read by AddViewProperties before each row; AddFileListAsync resets it to False.

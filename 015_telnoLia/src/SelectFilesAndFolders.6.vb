@@ -33,7 +33,7 @@ Partial Public Class SelectFilesAndFolders
                         ' same case.
                         Select Case IO.Path.GetExtension(sFile).ToUpper
                             Case ".MCLST", ".MCFVT"
-                                AddFileListAsync(Me.swflvFiles, sFile, swfcbRecursivity.Checked, swfcbEnlarge.Checked, Label1, oFilesInList, swfcmsDocumentList)
+                                Await AddFileListAsync(Me.swflvFiles, sFile, swfcbRecursivity.Checked, swfcbEnlarge.Checked, Label1, oFilesInList, swfcmsDocumentList)
                             Case ".CSV"
                                 AddFileOrFolder(Me.swflvFiles, sFile, swfcbEnlarge.Checked, oFilesInList, 12, swfcmsDocumentList)
                             Case Else
