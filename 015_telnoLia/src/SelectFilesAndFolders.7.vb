@@ -56,77 +56,77 @@ Partial Public Class SelectFilesAndFolders
         ' path adds nothing and goes straight to the property refresh and SendVault.
         If System.IO.Path.GetExtension(stPath).ToUpper = ".TMP" Then
 
-            Dim SR As System.IO.StreamReader = New IO.StreamReader(stPath)
-            Dim sLine As String = ""
-            Dim Start As Boolean = True
-            Do
-                sLine = SR.ReadLine()
+            Using SR As System.IO.StreamReader = New IO.StreamReader(stPath)
+                Dim sLine As String = ""
+                Dim Start As Boolean = True
+                Do
+                    sLine = SR.ReadLine()
 
-                ' At end of file ReadLine returns Nothing, which VB string comparison treats as
-                ' equal to "", so the final pass skips this block before the loop condition ends
-                ' it.
-                If sLine <> "" Then
+                    ' At end of file ReadLine returns Nothing, which VB string comparison treats as
+                    ' equal to "", so the final pass skips this block before the loop condition ends
+                    ' it.
+                    If sLine <> "" Then
 
-                    ' Only the first non-empty line decides whether the saved settings switch to
-                    ' folder mode or to file mode with all type filters on.
-                    If blNoFilter And Start Then
-                        If IO.Directory.Exists(sLine) Then
-                            myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfrbFiles.Checked", False, "2025", stApplicationName, "", "")
-                            myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfrbFolders.Checked", True, "2025", stApplicationName, "", "")
-                            mEnableProgressFolders = True
+                        ' Only the first non-empty line decides whether the saved settings switch to
+                        ' folder mode or to file mode with all type filters on.
+                        If blNoFilter And Start Then
+                            If IO.Directory.Exists(sLine) Then
+                                myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfrbFiles.Checked", False, "2025", stApplicationName, "", "")
+                                myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfrbFolders.Checked", True, "2025", stApplicationName, "", "")
+                                mEnableProgressFolders = True
+                            Else
+                                myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfrbFiles.Checked", True, "2025", stApplicationName, "", "")
+                                myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfrbFolders.Checked", False, "2025", stApplicationName, "", "")
+                                mEnableProgressFolders = False
+                                myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbPart.Checked", True, "2025", stApplicationName, "", "")
+                                myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbAssembly.Checked", True, "2025", stApplicationName, "", "")
+                                myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbDrawing.Checked", True, "2025", stApplicationName, "", "")
+                                myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbOther.Checked", True, "2025", stApplicationName, "", "")
+                                myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbProperty.Checked", False, "2025", stApplicationName, "", "")
+                            End If
+                        End If
+
+
+                        If swfcbRecursivity.Checked Then
+                            ' In folder mode only paths without an extension are expanded. A path with
+                            ' an extension adds nothing in this branch.
+                            If Not mEnableProgressFolders Then
+                                Programme.AddFileOrFolder(Me.swflvFiles, sLine, Me.swfcbEnlarge.Checked, arDeleteItem, -1, Nothing)
+
+                            ElseIf System.IO.Path.GetExtension(sLine) = "" Then
+                                ' The list is seeded with the starting folder, so the loop below adds
+                                ' the folder itself as well as whatever AddFolderToFolderListPDM puts
+                                ' in the list.
+                                Dim arInfoFolder As List(Of InfoFile) = New List(Of InfoFile)
+                                Dim InfoFolder As InfoFile = New InfoFile
+
+                                InfoFolder.stFileName = sLine
+                                InfoFolder.FileStatus = InfoFile.eFileStatus.Ok
+                                InfoFolder.Comment = ""
+                                InfoFolder.TypeDoc = InfoFile.eTypeDoc.EpdmDocument
+                                InfoFolder.isFolder = True
+                                arInfoFolder.Add(InfoFolder)
+
+                                Programme.AddFolderToFolderListPDM(sLine, arInfoFolder)
+
+                                AddExistitemInList(Me.swflvFiles)
+
+                                For Each item As InfoFile In arInfoFolder
+                                    ' DoEvents lets the form repaint and also lets other UI handlers
+                                    ' run between items.
+                                    Application.DoEvents()
+                                    AddFileOrFolder(Me.swflvFiles, item.stFileName, Me.swfcbEnlarge.Checked, arDeleteItem, -1, Nothing)
+                                Next
+
+                            End If
                         Else
-                            myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfrbFiles.Checked", True, "2025", stApplicationName, "", "")
-                            myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfrbFolders.Checked", False, "2025", stApplicationName, "", "")
-                            mEnableProgressFolders = False
-                            myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbPart.Checked", True, "2025", stApplicationName, "", "")
-                            myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbAssembly.Checked", True, "2025", stApplicationName, "", "")
-                            myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbDrawing.Checked", True, "2025", stApplicationName, "", "")
-                            myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbOther.Checked", True, "2025", stApplicationName, "", "")
-                            myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbProperty.Checked", False, "2025", stApplicationName, "", "")
-                        End If
-                    End If
-
-
-                    If swfcbRecursivity.Checked Then
-                        ' In folder mode only paths without an extension are expanded. A path with
-                        ' an extension adds nothing in this branch.
-                        If Not mEnableProgressFolders Then
                             Programme.AddFileOrFolder(Me.swflvFiles, sLine, Me.swfcbEnlarge.Checked, arDeleteItem, -1, Nothing)
-
-                        ElseIf System.IO.Path.GetExtension(sLine) = "" Then
-                            ' The list is seeded with the starting folder, so the loop below adds
-                            ' the folder itself as well as whatever AddFolderToFolderListPDM puts
-                            ' in the list.
-                            Dim arInfoFolder As List(Of InfoFile) = New List(Of InfoFile)
-                            Dim InfoFolder As InfoFile = New InfoFile
-
-                            InfoFolder.stFileName = sLine
-                            InfoFolder.FileStatus = InfoFile.eFileStatus.Ok
-                            InfoFolder.Comment = ""
-                            InfoFolder.TypeDoc = InfoFile.eTypeDoc.EpdmDocument
-                            InfoFolder.isFolder = True
-                            arInfoFolder.Add(InfoFolder)
-
-                            Programme.AddFolderToFolderListPDM(sLine, arInfoFolder)
-
-                            AddExistitemInList(Me.swflvFiles)
-
-                            For Each item As InfoFile In arInfoFolder
-                                ' DoEvents lets the form repaint and also lets other UI handlers
-                                ' run between items.
-                                Application.DoEvents()
-                                AddFileOrFolder(Me.swflvFiles, item.stFileName, Me.swfcbEnlarge.Checked, arDeleteItem, -1, Nothing)
-                            Next
-
                         End If
-                    Else
-                        Programme.AddFileOrFolder(Me.swflvFiles, sLine, Me.swfcbEnlarge.Checked, arDeleteItem, -1, Nothing)
-                    End If
 
-                    Start = False
-                End If
-            Loop While sLine IsNot Nothing
-            SR.Close()
+                        Start = False
+                    End If
+                Loop While sLine IsNot Nothing
+            End Using
 
         End If
 
@@ -270,6 +270,7 @@ Partial Public Class SelectFilesAndFolders
         End Try
 
         fForm.TopMost = blTopMost
+        Opt.Dispose()
 
     End Sub
 
@@ -279,76 +280,84 @@ Partial Public Class SelectFilesAndFolders
     Public Delegate Sub mcFileRemovedEventHandler(ByVal sender As Object, ByVal e As EventArgs)
 
     Private Async Sub swfcbRecursivity_CheckedChanged(sender As Object, e As EventArgs) Handles swfcbRecursivity.CheckedChanged
-        ' When mcProgressFolders is False, no items are added, and only properties are refreshed.
-        If mcProgressFolders Then
+        Dim blUpdating As Boolean = False
+        Try
+            ' When mcProgressFolders is False, no items are added, and only properties are refreshed.
+            If mcProgressFolders Then
 
-            Dim stList As List(Of InfoFile) = New List(Of InfoFile)
+                Dim stList As List(Of InfoFile) = New List(Of InfoFile)
 
-            ' Items.Count converts to Boolean, so any nonzero count is True. When the box is
-            ' unchecked or the list is empty, the handler exits with no refresh and no event.
-            If swfcbRecursivity.Checked AndAlso Me.swflvFiles.Items.Count Then
-                For Each item As ListViewItem In Me.swflvFiles.Items
-                    Dim InfoFolder As InfoFile = New InfoFile
+                ' Items.Count converts to Boolean, so any nonzero count is True. When the box is
+                ' unchecked or the list is empty, the handler exits with no refresh and no event.
+                If swfcbRecursivity.Checked AndAlso Me.swflvFiles.Items.Count Then
+                    For Each item As ListViewItem In Me.swflvFiles.Items
+                        Dim InfoFolder As InfoFile = New InfoFile
 
-                    ' Sub-item 1 is read as the path, and every listed entry is treated as a
-                    ' folder.
-                    InfoFolder.stFileName = item.SubItems(1).Text
-                    InfoFolder.FileStatus = InfoFile.eFileStatus.Ok
-                    InfoFolder.Comment = ""
-                    InfoFolder.TypeDoc = InfoFile.eTypeDoc.EpdmDocument
-                    InfoFolder.isFolder = True
-                    stList.Add(InfoFolder)
+                        ' Sub-item 1 is read as the path, and every listed entry is treated as a
+                        ' folder.
+                        InfoFolder.stFileName = item.SubItems(1).Text
+                        InfoFolder.FileStatus = InfoFile.eFileStatus.Ok
+                        InfoFolder.Comment = ""
+                        InfoFolder.TypeDoc = InfoFile.eTypeDoc.EpdmDocument
+                        InfoFolder.isFolder = True
+                        stList.Add(InfoFolder)
 
-                    ' stList is shared across iterations, so each call receives the entries
-                    ' gathered so far.
-                    Programme.AddFolderToFolderListPDM(item.SubItems(1).Text, stList)
+                        ' stList is shared across iterations, so each call receives the entries
+                        ' gathered so far.
+                        Programme.AddFolderToFolderListPDM(item.SubItems(1).Text, stList)
 
-                Next
+                    Next
 
-                If Programme.oProgressBar IsNot Nothing Then
-                    Programme.oProgressBar.Minimum = 0
-                    Programme.oProgressBar.Value = 0
-                    Programme.oProgressBar.Style = ProgressBarStyle.Blocks
-                    ' With 3 entries, Maximum is 4 and Value ends at 3, so the increments never
-                    ' exceed Maximum.
-                    Programme.oProgressBar.Maximum = stList.Count + 1
-                    Programme.oProgressBar.Visible = True
-                    Programme.oProgressBar.Refresh()
-                End If
-
-                ' Redraw is suspended while many items are added. The matching EndUpdate comes
-                ' after the property refresh.
-                Me.swflvFiles.BeginUpdate()
-
-                Dim arDeleteItem As ArrayList = AddExistitemInList(swflvFiles)
-
-                For Each item As InfoFile In stList
-                    Application.DoEvents()
                     If Programme.oProgressBar IsNot Nothing Then
+                        Programme.oProgressBar.Minimum = 0
+                        Programme.oProgressBar.Value = 0
+                        Programme.oProgressBar.Style = ProgressBarStyle.Blocks
+                        ' With 3 entries, Maximum is 4 and Value ends at 3, so the increments never
+                        ' exceed Maximum.
+                        Programme.oProgressBar.Maximum = stList.Count + 1
+                        Programme.oProgressBar.Visible = True
                         Programme.oProgressBar.Refresh()
-                        With Programme.oProgressBar
-                            .Value += 1
-                        End With
-
                     End If
 
-                    AddFileOrFolder(Me.swflvFiles, item.stFileName, Me.swfcbEnlarge.Checked, arDeleteItem, -1, Nothing)
-                Next
+                    ' Redraw is suspended while many items are added. The matching EndUpdate comes
+                    ' after the property refresh.
+                    Me.swflvFiles.BeginUpdate()
+                    blUpdating = True
 
-                If Programme.oProgressBar IsNot Nothing Then
-                    Programme.oProgressBar.Value = 0
-                    Programme.oProgressBar.Visible = False
-                    Programme.oProgressBar.Refresh()
+                    Dim arDeleteItem As ArrayList = AddExistitemInList(swflvFiles)
+
+                    For Each item As InfoFile In stList
+                        Application.DoEvents()
+                        If Programme.oProgressBar IsNot Nothing Then
+                            Programme.oProgressBar.Refresh()
+                            With Programme.oProgressBar
+                                .Value += 1
+                            End With
+
+                        End If
+
+                        AddFileOrFolder(Me.swflvFiles, item.stFileName, Me.swfcbEnlarge.Checked, arDeleteItem, -1, Nothing)
+                    Next
+
+                    If Programme.oProgressBar IsNot Nothing Then
+                        Programme.oProgressBar.Value = 0
+                        Programme.oProgressBar.Visible = False
+                        Programme.oProgressBar.Refresh()
+                    End If
+
+                Else
+                    Exit Sub
                 End If
 
-            Else
-                Exit Sub
             End If
 
-        End If
+            blProcessStart = False
+            Await Programme.AddViewProperties(Me.swflvFiles, Me.swfcbRecursivity.Checked)
 
-        blProcessStart = False
-        Await Programme.AddViewProperties(Me.swflvFiles, Me.swfcbRecursivity.Checked)
+        Catch
+            If blUpdating Then Me.swflvFiles.EndUpdate()
+            Throw
+        End Try
 
         Me.swflvFiles.EndUpdate()
 
