@@ -44,10 +44,12 @@ Partial Public Class SelectFilesAndFolders
                 Case Else
                     ' Logs in only when no session is open yet.
                     If Not oVault.IsLoggedIn Then oVault.LoginAuto(sView, Me.Handle.ToInt32)
-                    stPath = oVault.BrowseForFolder(Me.Handle.ToInt32, myCADstandard.mcmyCAD.Traduction("msg25")).LocalPath
+                    Dim oFolder As IEdmFolder5 = oVault.BrowseForFolder(Me.Handle.ToInt32, myCADstandard.mcmyCAD.Traduction("msg25"))
+                    If oFolder IsNot Nothing Then stPath = oFolder.LocalPath
             End Select
             'remet le form devant car se retrouve derrière
             If ParentForm IsNot Nothing Then Me.ParentForm.Activate()
+            If stPath = "" Then Exit Sub
             myCADstandard.mcmyCAD.SaveXMLSetting("SelectFilesAndFolders",
                                                   "swffbdRootFolder.SelectedPath",
                                                    stPath,
@@ -121,6 +123,7 @@ Partial Public Class SelectFilesAndFolders
                 'enregistre les colonnes masquée.non masquée
                 SelectFilesAndFolders_MouseEnter(Nothing, Nothing) 'force la sauvegarde
             End If
+            oFrmSettings.Dispose()
             oForm.TopMost = blTopMost
         Catch ex As Exception
             myCADstandard.ralreTia_WriteErrInLog(ex, Err)
