@@ -198,7 +198,7 @@ Public Class ePDMConnecteur
             BatchGetter.AddSelection(_riemVault, strSelItem)
             ' The batch utility needs AddSelection, then CreateTree, then GetFiles in that order.
             ' CreateTree builds the file list that GetFiles transfers.
-            BatchGetter.CreateTree(_iParentWnd, EPDM.Interop.epdm.EdmGetCmdFlags.Egcf_SkipUnlockedActiveVersion)
+            BatchGetter.CreateTree(_iParentWnd, EPDM.Interop.epdm.EdmGetCmdFlags.Egcf_Lock Or EPDM.Interop.epdm.EdmGetCmdFlags.Egcf_SkipUnlockedActiveVersion)
             BatchGetter.GetFiles(_iParentWnd, vbNullString)
         Catch ex As Exception
             myCADstandard.myCAD_WriteInLog("ExtractFiles : " & ex.Message)
@@ -262,7 +262,7 @@ Public Class ePDMConnecteur
         Try
 
             For Each svfilePath As String In vsFilePath
-                ' Files that fail the lookup are left out of the batch without any log entry, and
+                ' Files that fail the lookup are logged and left out of the batch, and
                 ' files not found are skipped.
                 Try
 
@@ -278,7 +278,8 @@ Public Class ePDMConnecteur
 
                     End If
                 Catch ex As Exception
-
+                    myCADstandard.myCAD_WriteInLog("ArchiveFiles : " & svfilePath & " >> " & ex.Message)
+                    myCADstandard.myCAD_WriteErrInLog(ex, Err)
                 End Try
 
 
@@ -306,7 +307,7 @@ Public Class ePDMConnecteur
             ' The copy is fetched only when the file is not locked. EdmGet_Refs asks for
             ' referenced files as well.
             If Not ofile.edmFile.IsLocked Then
-                Dim version As Object = Nothing
+                Dim version As Object = intVersion
                 Dim folder As Object = Nothing
                 ofile.edmFile.GetFileCopy(0, version, folder, EPDM.Interop.epdm.EdmGetFlag.EdmGet_Refs)
                 intVersion = version
@@ -386,8 +387,8 @@ Public Class ePDMConnecteur
 
     ''' <summary>
     ''' Each path is tested on the local disk, and folders are tested first. A path that is neither
-    ''' an existing folder nor an existing file is skipped. File entries set only mlDocID and folder
-    ''' entries set only mlProjID.
+    ''' an existing folder nor an existing file is skipped. File entries set mlDocID and mlProjID, folder
+    ''' entries set only mlProjID, and files not found in the vault are skipped.
     ''' </summary>
     Public Sub GetCopyFileAndFolderFromVault(ByVal CAListFileAndFolder As ArrayList, ByVal blRecurcive As Boolean)
         Dim ofolderInfos As EPDM.Interop.epdm.IEdmFolder5
@@ -414,14 +415,17 @@ Public Class ePDMConnecteur
                         strSelItem(strSelItem.Length - 1).mlProjID = ofolderInfos.ID
                     End If
                 ElseIf System.IO.File.Exists(cur) Then
-                    If strSelItem Is Nothing Then
-                        ReDim strSelItem(0)
-                    Else
-                        ReDim Preserve strSelItem(strSelItem.Length)
-                    End If
                     ofolderInfos = Nothing
                     ofileInfo = _riemVault.GetFileFromPath(cur, ofolderInfos)
-                    strSelItem(strSelItem.Length - 1).mlDocID = ofileInfo.ID
+                    If Not ofileInfo Is Nothing Then
+                        If strSelItem Is Nothing Then
+                            ReDim strSelItem(0)
+                        Else
+                            ReDim Preserve strSelItem(strSelItem.Length)
+                        End If
+                        strSelItem(strSelItem.Length - 1).mlDocID = ofileInfo.ID
+                        strSelItem(strSelItem.Length - 1).mlProjID = ofolderInfos.ID
+                    End If
                 End If
 
 
@@ -620,9 +624,9 @@ Public Class ePDMConnecteur
 
     Public Sub AddFile(ByVal vsNewFilePath As String, ByVal vsSourceFilePath As String)
         Try
-            ' The target folder is the root of the new path. Example: C:\Vault\A\b.sldprt gives
-            ' C:\, and the source file is added to that folder.
-            Dim oFolder As EPDM.Interop.epdm.IEdmFolder6 = _riemVault.GetFolderFromPath(IO.Path.GetPathRoot(vsNewFilePath))
+            ' The target folder is the directory of the new path. Example: C:\Vault\A\b.sldprt gives
+            ' C:\Vault\A, and the source file is added to that folder.
+            Dim oFolder As EPDM.Interop.epdm.IEdmFolder6 = _riemVault.GetFolderFromPath(IO.Path.GetDirectoryName(vsNewFilePath))
             If Not oFolder Is Nothing Then
                 oFolder.AddFile(_iParentWnd, vsSourceFilePath, "", EPDM.Interop.epdm.EdmAddFlag.EdmAdd_Simple)
             End If
@@ -635,7 +639,7 @@ Public Class ePDMConnecteur
 
     ''' <summary>
     ''' Builds the path one segment at a time, each prefix ending in "\". It acts only once a prefix
-    ''' contains the vault root path (case-insensitive), reusing folders that exist and adding
+    ''' contains the vault root path and its "\" (case-insensitive), reusing folders that exist and adding
     ''' missing ones under the last folder reached. Example: with root C:\Vault and path
     ''' C:\Vault\P\Q, C:\ is skipped, C:\Vault\ resolves to the root, then P is added under it and Q
     ''' under P.
@@ -643,7 +647,7 @@ Public Class ePDMConnecteur
     Public Function CreatFolder(ByVal vsFolderPath As String) As EPDM.Interop.epdm.IEdmFolder5
         Dim strFolderPath As String = ""
         Dim lstFolderPath() As String = vsFolderPath.Split("\")
-        Dim strVaultRootFolder As String = _riemVault.RootFolderPath.ToLower
+        Dim strVaultRootFolder As String = _riemVault.RootFolderPath.ToLower.TrimEnd("\"c) & "\"
         Dim oFolder As EPDM.Interop.epdm.IEdmFolder5 = _riemVault.RootFolder
         Dim oEpdmFolder As EPDM.Interop.epdm.IEdmFolder5
         Try
@@ -676,8 +680,8 @@ Public Class ePDMConnecteur
     Public Sub CopyFile(ByVal vsSourceFilePath As String, ByVal vsNewFilePath As String)
 
         Try
-            ' Same lookup as AddFile: the folder comes from the root of vsNewFilePath.
-            Dim oFolder As EPDM.Interop.epdm.IEdmFolder6 = _riemVault.GetFolderFromPath(IO.Path.GetPathRoot(vsNewFilePath))
+            ' Same lookup as AddFile: the folder comes from the directory of vsNewFilePath.
+            Dim oFolder As EPDM.Interop.epdm.IEdmFolder6 = _riemVault.GetFolderFromPath(IO.Path.GetDirectoryName(vsNewFilePath))
             If Not oFolder Is Nothing Then
                 oFolder.AddFile(_iParentWnd, vsSourceFilePath, "", EPDM.Interop.epdm.EdmAddFlag.EdmAdd_Simple)
             End If
@@ -809,13 +813,12 @@ Public Class ePDMConnecteur
         Return oDicoMang
     End Function
     ''' <summary>
-    ''' True means only that the lookup did not raise; the returned file is not checked.
+    ''' True when the vault holds the path as a file or, for the folder picker, as a folder.
     ''' </summary>
     Public Function IsValidFile(ByVal stPathName As String) As Boolean
         Try
             Dim ofolderInfos As EPDM.Interop.epdm.IEdmFolder5 = Nothing
-            _riemVault.GetFileFromPath(stPathName, ofolderInfos)
-            Return True
+            Return _riemVault.GetFileFromPath(stPathName, ofolderInfos) IsNot Nothing OrElse _riemVault.GetFolderFromPath(stPathName) IsNot Nothing
         Catch ex As Exception
             myCADstandard.myCAD_WriteInLog("IsValidFile: " & ex.Message)
             myCADstandard.myCAD_WriteErrInLog(ex, Err)
