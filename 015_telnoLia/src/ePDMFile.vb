@@ -26,7 +26,7 @@ Friend Class Crypto
             Dim Buffer As Byte() = Encoding.GetBytes(stText)
             Encrypt = Convert.ToBase64String(DESEncrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
         Catch ex As Exception
-            Encrypt = ""
+            Throw
         End Try
     End Function
 
@@ -39,7 +39,7 @@ Friend Class Crypto
             Dim Buffer As Byte() = Convert.FromBase64String(stText)
             Return Encoding.GetString(DESDecrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
         Catch ex As Exception
-            Return ""
+            Throw
         End Try
     End Function
 
@@ -86,6 +86,7 @@ Public Class ePDMFile
         Dim lriedmVaultNewFolder As EPDM.Interop.epdm.IEdmFolder6 = _riemVault.GetFolderFromPath(IO.Path.GetDirectoryName(vNewPath))
         If lriedmVaultNewFolder IsNot Nothing Then
             _riedmFile.Move(0, _riedmParentFolder.ID, lriedmVaultNewFolder.ID, 0)
+            _riedmParentFolder = lriedmVaultNewFolder
             _riedmFile.Refresh()
         End If
     End Sub
