@@ -8,8 +8,8 @@ Public Class frmSettings
     Private oFormParent As SelectFilesAndFolders
 
     ''' <summary>
-    ''' Saves the configuration choices and the current column count. It then shows or hides the
-    ''' parent columns from the check state of each list row.
+    ''' Saves the configuration choices, shows or hides the parent columns from the check state of
+    ''' each list row, removes the columns whose row was deleted and then saves the column count.
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swfbApply.Click
         Dim bShowHide As Boolean = True
@@ -20,8 +20,6 @@ Public Class frmSettings
         myCADstandard.mcmyCAD.SaveXMLSetting("frmSettings", "swftNameConfig.Text", swftNameConfig.Text, "2025", "SelectFilesAndFolders", "", "")
 
         Dim Index As Integer
-        'Sauvegarde le nombre de colonnes
-        myCADstandard.mcmyCAD.SaveXMLSetting("SelectFilesAndFolders", "swflvFiles.Columns.Count", oFormParent.swflvFiles.Columns.Count.ToString, "2025", "SelectFilesAndFolders", "", "")
 
         'Suppression et Masquage des colonnes
         For Each item As ListViewItem In swflvColumnsList.Items
@@ -80,12 +78,21 @@ Public Class frmSettings
 
         'DELETE COLOUM
         For Each init As ColumnHeader In oFormParent.swflvFiles.Columns
-            ' Parent columns past the last list row are removed. With 8 list rows, a column at
-            ' index 8 or higher qualifies.
-            If init.Index > swflvColumnsList.Items.Count - 1 Then
+            ' Parent columns whose name matches no list row are removed.
+            Dim bKeep As Boolean = False
+            For Each row As ListViewItem In swflvColumnsList.Items
+                If row.Text = init.Text Then
+                    bKeep = True
+                    Exit For
+                End If
+            Next
+            If Not bKeep Then
                 oFormParent.swflvFiles.Columns.Remove(init)
             End If
         Next
+
+        'Sauvegarde le nombre de colonnes
+        myCADstandard.mcmyCAD.SaveXMLSetting("SelectFilesAndFolders", "swflvFiles.Columns.Count", oFormParent.swflvFiles.Columns.Count.ToString, "2025", "SelectFilesAndFolders", "", "")
 
         ' Set so the caller of ShowDialog sees OK.
         DialogResult = DialogResult.OK
@@ -264,8 +271,8 @@ Public Class frmSettings
             Case Keys.Delete
                 ' Goes backwards so that removing a row does not shift the rows still to visit.
                 For i As Integer = swflvColumnsList.SelectedItems.Count - 1 To 0 Step -1
-                    ' The Delete key keeps every row up to index 6.
-                    If swflvColumnsList.SelectedItems(i).Index > 6 Then
+                    ' The Delete key keeps rows 0 to 5.
+                    If swflvColumnsList.SelectedItems(i).Index > 5 Then
                         swflvColumnsList.SelectedItems(i).Remove()
                     End If
                 Next
@@ -287,9 +294,9 @@ restart:
         'on vérifie si la colonne existe dans la listview
         Dim index As Integer = 0
         For Each obj As ColumnHeader In oFormParent.swflvFiles.Columns
-            ' Duplicates are checked only from parent index 9 onward. A clash asks for the name
+            ' Duplicates are checked against every parent column. A clash asks for the name
             ' again.
-            If index >= 9 AndAlso obj.Text = newCol Then
+            If obj.Text = newCol Then
                 'cette colonne est déjà présente
                 myCADstandard.mcControl.ShowMessage(myCADstandard.mcmyCAD.Traduction("msg38", "", "", "", "", ""), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Me, "")
                 GoTo restart
