@@ -119,7 +119,7 @@ Public Class frmType
 
     Private Sub swfpDown_Paint(sender As Object, e As PaintEventArgs) Handles swfpDown.Paint
 
-        swfpDown.CreateGraphics().SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 
         Dim Left As Integer = swfbApply.Left - 20
         Dim wit As Integer = swfbCancel.Left - swfbApply.Left + swfbCancel.Width
@@ -135,6 +135,8 @@ Public Class frmType
                                                Color.FromKnownColor(KnownColor.ControlLightLight),
                                                Drawing2D.LinearGradientMode.Vertical,
                                                swfpDown.DisplayRectangle)
+        myLineGradientColor.Dispose()
+        myPen.Dispose()
 
     End Sub
 
@@ -150,9 +152,10 @@ Public Class frmType
                 Me.Visible = False
                 .TopMost = False
 
-                Dim ff As New frmSettings(myCADselect)
-                ff.swftbOptions.SelectTab(1)
-                ff.ShowDialog()
+                Using ff As New frmSettings(myCADselect)
+                    ff.swftbOptions.SelectTab(1)
+                    ff.ShowDialog()
+                End Using
             Catch ex As Exception
                 myCADstandard.myCAD_WriteInLog("miOptions_Click", False, Nothing)
                 myCADstandard.myCAD_WriteErrInLog(ex, Err, Nothing)
