@@ -229,7 +229,7 @@ Partial Public Class ClTaskPlanner
             End If
             Dim stPathUser, stPathAllUser As String
             stPathUser = Path.Combine(mcIO.GetUserDataFolderPath2(stVersion, stProductName, Nothing).Replace("myPDMtools", "solteMex"), "DataSettings.xml")
-            stPathAllUser = Path.Combine(mcIO.GetAllUserDataFolderPath2(stPathUser, stProductName, Nothing), "DataSettings.xml")
+            stPathAllUser = Path.Combine(mcIO.GetAllUserDataFolderPath2(stVersion, stProductName, Nothing), "DataSettings.xml")
             If CDbl(stVersion) = 0 Then
                 stPathUser = stPathUser.Replace(" 0\", "\")
                 stPathAllUser = stPathAllUser.Replace(" 0\", "\")
