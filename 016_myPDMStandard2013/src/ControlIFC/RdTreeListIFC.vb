@@ -79,6 +79,7 @@ Public Class RdTreeListIFC
             mcIFCName = swffValues.IFCCategory
             swffValues.Close()
         End If
+        swffValues.Dispose()
     End Sub
 
     Private Sub RdTreeListIFC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -113,6 +114,7 @@ Public Class RdTreeListIFC
                 mcIFCName = swffValues.IFCCategory
                 swffValues.Close()
             End If
+            swffValues.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "RdTreeListIFC", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
