@@ -148,7 +148,7 @@ Public Class swffAllValues
             swftvAllValues.Nodes.Clear()
 
             Dim CurrentNode As TreeNode
-            Dim FileReader As New StreamReader(fl)
+            Using FileReader As New StreamReader(fl)
             Do
                 Dim stRead As String = FileReader.ReadLine
                 ' An optional leading "No classification" line becomes its own root and is then
@@ -171,6 +171,7 @@ Public Class swffAllValues
 
 
             Loop While FileReader.EndOfStream = False
+            End Using
 		Catch err As System.Exception
             MessageBox.Show(err.ToString, "RdTreeListIFC", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
