@@ -639,7 +639,7 @@ Namespace myPDMtools
 		PDMRebuild = 2
 		DocPublicationAddList = 3
 		DocPrinter = 4
-		DocPrinterAddList = 4
+		DocPrinterAddList = 9
 		PDMReport = 5
 		DocBundle = 6
 		TaskActions = 7
