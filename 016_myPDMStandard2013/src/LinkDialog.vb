@@ -94,7 +94,7 @@ Private Sub LinkDialog_FormClosing(sender As Object, e As System.Windows.Forms.F
 
         ' Stored addresses are kept without the scheme, one per line; LoadUrls splits on
         ' whitespace, so the line feed separates them again.
-        If Not strVal.Contains(URL) Then
+        If Array.IndexOf(strVal.Split(Nothing), URL) < 0 Then
             If strVal.Length > 0 Then
                 strVal &= ControlChars.Lf
             End If
