@@ -92,8 +92,11 @@ Public Class OptionsmPDMtools
 					End If
 				End If
 				GetLocalInstallation(poVault, configurationFile.ffolder)
-				Return configurationFile.ffolder.LocalPath
+				Dim sLocalPath As String = configurationFile.ffolder.LocalPath
+				configurationFile.Dispose()
+				Return sLocalPath
 			End If
+			configurationFile.Dispose()
 			configurationFile = Nothing
 			Return ""
 		Catch ex As Exception
@@ -115,7 +118,7 @@ Public Class OptionsmPDMtools
 		Try
 			Dim oFolder2 As IEdmFolder5
 			oFolder2 = poVault.GetFolderFromPath(oFolder)
-			GetLocalInstallation(poVault, oFolder2)
+			Return GetLocalInstallation(poVault, oFolder2)
 		Catch ex As Exception
 			Return False
 		End Try
