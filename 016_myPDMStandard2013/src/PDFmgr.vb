@@ -59,6 +59,7 @@ Public Class PDFmgr
        ''' Add a watermark (text or image) on every page
        ''' </summary>
        Public Function AddWaterMark(path As String, waterMarkTextOrImagePath As String, ByRef Comment As String) As Boolean
+           Dim document As PdfLoadedDocument = Nothing
            Try
 				_mStandard.myCAD_WriteInLog(_mStandard.mcmyCAD.Traduction2("upStamp.msg009", waterMarkTextOrImagePath, path, "", "", "", ""), False, Nothing)
 				Comment += _mStandard.mcmyCAD.Traduction2("upStamp.msg009", waterMarkTextOrImagePath, path, "", "", "", "") & "<BR>"
@@ -66,7 +67,7 @@ Public Class PDFmgr
 				If String.IsNullOrEmpty(waterMarkTextOrImagePath) Then Return False
 
 				'Load the document.
-				Dim document As New PdfLoadedDocument(path)
+				document = New PdfLoadedDocument(path)
 				Dim textSize As SizeF
 				Dim image As PdfImage
 			
@@ -89,7 +90,7 @@ Public Class PDFmgr
 						' The bitmap is loaded on the first page and reused for the rest.
 						If image Is Nothing Then image = New PdfBitmap(waterMarkTextOrImagePath)
 						' The half-size negative offset centres the image on the new origin.
-						grap.DrawImage(image, New PointF(-image.Width / 2, -image.Height / 2))
+						grap.DrawImage(image, New PointF(-image.PhysicalDimension.Width / 2, -image.PhysicalDimension.Height / 2))
 					Else
 						' An empty SizeF means the text is not measured yet. It is measured
 						' once per call and reused, since the font and text are the same on
@@ -109,6 +110,7 @@ Public Class PDFmgr
            Catch ex As Exception
                _mStandard.mcmyCAD.myCAD_WriteInLog("AddWaterMark : " & ex.Message, False, Nothing)
                _mStandard.mcmyCAD.myCAD_WriteErrInLog(ex, Err, Nothing)
+               If document IsNot Nothing Then document.Close(True)
                ' The message is appended with an HTML line break so several results can be shown
                ' together.
                Comment += ex.Message & "<BR>"
@@ -117,6 +119,7 @@ Public Class PDFmgr
 		End Try
    End Function
    Public Function AddWaterMarkByPosition(path As String, waterMarkTextOrImagePath As String, ByRef Comment As String) As Boolean
+		Dim document As PdfLoadedDocument = Nothing
 			
 		Try
 				_mStandard.myCAD_WriteInLog(_mStandard.mcmyCAD.Traduction2("upStamp.msg009", waterMarkTextOrImagePath, path, "", "", "", ""), False, Nothing)
@@ -128,7 +131,7 @@ Public Class PDFmgr
 				If String.IsNullOrEmpty(waterMarkTextOrImagePath) Then Return True
 
 				'Load the document.
-				Dim document As New PdfLoadedDocument(path)
+				document = New PdfLoadedDocument(path)
 				Dim textSize As SizeF
 				Dim image As PdfImage
 
@@ -210,6 +213,7 @@ Public Class PDFmgr
                _mStandard.mcmyCAD.myCAD_WriteInLog("AddWaterMark : " & ex.Message, False, Nothing)
                _mStandard.mcmyCAD.myCAD_WriteErrInLog(ex, Err, Nothing)
                Comment += ex.Message & "<BR>"
+               If document IsNot Nothing Then document.Close(True)
                Return False
 
 		End Try
