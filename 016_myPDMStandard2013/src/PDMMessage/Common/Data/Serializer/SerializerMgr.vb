@@ -13,18 +13,18 @@ Namespace PDMMessage.Common.Data.Serializer
             If obj Is Nothing Then Throw New ArgumentNullException(NameOf(obj))
             If String.IsNullOrEmpty(outPath) Then Throw New ArgumentNullException(NameOf(outPath))
             Dim formatter As SoapFormatter = New SoapFormatter
-            Dim aStream As Stream = File.Create(outPath)
-            formatter.Serialize(aStream, obj)
-            aStream.Close()
+            Using aStream As Stream = File.Create(outPath)
+                formatter.Serialize(aStream, obj)
+            End Using
         End Sub
 
         Public Function DeserializeFromXml(outPath As String) As T Implements ISerializerMgr(Of T).DeserializeFromXml
             If String.IsNullOrEmpty(outPath) Then Throw New ArgumentNullException(NameOf(outPath))
             Dim formatter As SoapFormatter = New SoapFormatter
-            Dim aStream As Stream = File.OpenRead(outPath)
-            Dim obj = CType(formatter.Deserialize(aStream), T)
-            aStream.Close()
-            Return obj
+            Using aStream As Stream = File.OpenRead(outPath)
+                Dim obj = CType(formatter.Deserialize(aStream), T)
+                Return obj
+            End Using
         End Function
 
         Public Sub SerializeAsBinary(obj As T, outPath As String) Implements ISerializerMgr(Of T).SerializeAsBinary
@@ -58,9 +58,9 @@ Namespace PDMMessage.Common.Data.Serializer
             If obj Is Nothing Then Throw New ArgumentNullException(NameOf(obj))
             If String.IsNullOrEmpty(outPath) Then Throw New ArgumentNullException(NameOf(outPath))
             Dim formatter As DataContractJsonSerializer = New DataContractJsonSerializer(GetType(T))
-            Dim aStream As Stream = File.Create(outPath)
-            formatter.WriteObject(aStream, obj)
-            aStream.Close()
+            Using aStream As Stream = File.Create(outPath)
+                formatter.WriteObject(aStream, obj)
+            End Using
         End Sub
 
         Public Function DeserializeFromJson(outPath As String) As T Implements ISerializerMgr(Of T).DeserializeFromJson
@@ -68,10 +68,10 @@ Namespace PDMMessage.Common.Data.Serializer
             Dim formatter As DataContractJsonSerializer = New DataContractJsonSerializer(GetType(T))
 
             If File.Exists(outPath) Then
-                Dim aStream As Stream = File.OpenRead(outPath)
-                Dim obj = CType(formatter.ReadObject(aStream), T)
-                aStream.Close()
-                Return obj
+                Using aStream As Stream = File.OpenRead(outPath)
+                    Dim obj = CType(formatter.ReadObject(aStream), T)
+                    Return obj
+                End Using
             Else
                 Dim ms = New MemoryStream(Encoding.UTF8.GetBytes(outPath))
                 Dim obj = CType(formatter.ReadObject(ms), T)
