@@ -18,8 +18,8 @@ Namespace PDMMessage.Common.MVP.Models
         End Property
 
         Public Overrides Function Equals(obj As Object) As Boolean
-            If obj Is Nothing Then Throw New ArgumentNullException()
-            If Not TypeOf obj Is Model Then Throw New NotSupportedException()
+            If obj Is Nothing Then Return False
+            If Not TypeOf obj Is Model Then Return False
             Return CType(obj, Model).Id = Id
         End Function
 
