@@ -7,6 +7,7 @@ Namespace PDMMessage.Models
 ''' One default-recipient rule. Which fields matter depends on Type: the property fields feed
 ''' ConditionExpression and the folder fields feed FolderLocationExpression.
 ''' </summary>
+<Serializable()> _
 Public Class DefaultRecipient : Inherits Model
 
 #Region "Attributes"
