@@ -291,6 +291,7 @@ Namespace PDMMessage.Presenters
                         Me.UpdateUsersListInView(users)
                         Me.UpdateGroupsListInView(groups)
                     Catch ex As Exception
+                        Throw
                     Finally
                         Me._View.DisableViewWileLoading(False)
                     End Try
