@@ -50,7 +50,7 @@ Public Class FileAndParent
                 _EdmFile = If(_EdmFile, CType(vault.GetObject(EdmObjectType.EdmObject_File, EdmFileId), IEdmFile5))
                 Return _EdmFile
             Catch ex As Exception
-
+                System.Diagnostics.Trace.TraceError("EdmFile lookup failed for file id " & EdmFileId & ": " & ex.ToString())
                 Return Nothing
             End Try
 
