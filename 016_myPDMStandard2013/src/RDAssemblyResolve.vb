@@ -9,8 +9,8 @@ Public Class RDAssemblyResolve
         If Not AddHandle Or Force Then
 
             pathReference = path
+            If Not AddHandle Then AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf ResolveEventHandler
             AddHandle = True
-            AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf ResolveEventHandler
         End If
 
     End Sub
@@ -26,7 +26,7 @@ Public Class RDAssemblyResolve
 
     Public Shared Function ResolveEventHandler(ByVal sender As System.Object, ByVal args As System.ResolveEventArgs) As System.Reflection.Assembly
         Dim MyAssembly As Assembly
-        Dim nameLib As String = args.Name.Substring(0, args.Name.IndexOf(","))
+        Dim nameLib As String = args.Name.Split(","c)(0)
         Dim fullPath As String
         If (nameLib.Contains("DataRecovery") Or nameLib.Contains("CacheRefresh") Or nameLib.Contains("PDMProperties") Or nameLib.Contains("DocBundle") Or nameLib.Contains("PDMViewer") Or nameLib = "Registrations3") Then
             fullPath = System.IO.Path.Combine(pathReference, nameLib & ".exe")
