@@ -102,6 +102,8 @@ Public Class SelectUsersAndGroups
             selectPdmRecipientsForm.ShowDialog()
         End If
 
+        selectPdmRecipientsForm.Dispose()
+
     End Sub
 
     ''' <summary>
