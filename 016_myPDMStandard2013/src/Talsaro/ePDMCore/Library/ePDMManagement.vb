@@ -35,7 +35,7 @@ Public Class ePDMManagement
                     PArentFolder = _riedmVault.GetObject(EdmObjectType.EdmObject_Folder, ParentFolderId)
                 End If
 
-                ePDMFile = New ePDMFile(_riedmVault, TargetedFile, PArentFolder)
+                ePDMFile = New ePDMFile(_riedmVault, TargetedFile, If(FileFolder, PArentFolder))
 
             Case EdmCmdType.EdmCmd_CardButton
 
