@@ -23,8 +23,8 @@ Namespace Talsaro.ePDMCore.Library
         Private _ChildrenExternalRef As List(Of ePDMSWDoc)
         ''' <summary>
         ''' Matches on the extension text, testing ASM first. For example, "Base.SLDPRT" gives
-        ''' ".SLDPRT", which contains "PRT", so the result is Part. Unknow is returned only when
-        ''' reading the name throws.
+        ''' ".SLDPRT", which contains "PRT", so the result is Part. Unknow is returned when no
+        ''' extension matches or reading the name throws.
         ''' </summary>
         Public ReadOnly Property DocumentType As SolidWorksDocumentType
             Get
@@ -32,6 +32,7 @@ Namespace Talsaro.ePDMCore.Library
                     If Path.GetExtension(File.Name).ToUpper.Contains("ASM") Then Return SolidWorksDocumentType.Assembly
                     If Path.GetExtension(File.Name).ToUpper.Contains("PRT") Then Return SolidWorksDocumentType.Part
                     If Path.GetExtension(File.Name).ToUpper.Contains("DRW") Then Return SolidWorksDocumentType.Drawing
+                    Return SolidWorksDocumentType.unknow
                 Catch ex As Exception
                     Return SolidWorksDocumentType.unknow
                 End Try
