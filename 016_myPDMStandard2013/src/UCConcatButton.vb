@@ -71,7 +71,9 @@ Public Class UCConcatButton
                 }
                 CType(ocontrol, TextBox).Left = inFocusPosX
                 ' Width follows the measured text, so the block fits its content with no padding.
-                CType(ocontrol, TextBox).Width = CType(ocontrol.CreateGraphics.MeasureString(CType(ocontrol, TextBox).Text, New Font(ocontrol.Font.Name, 8.25)).Width, Integer)
+                Using oGraphics As Graphics = ocontrol.CreateGraphics, oFont As New Font(ocontrol.Font.Name, 8.25)
+                    CType(ocontrol, TextBox).Width = CType(oGraphics.MeasureString(CType(ocontrol, TextBox).Text, oFont).Width, Integer)
+                End Using
                 CType(ocontrol, TextBox).TextAlign = HorizontalAlignment.Center
                 swfpDefineName.Controls.Add(ocontrol)
                 ocontrol.Text = stValue
@@ -102,7 +104,9 @@ Public Class UCConcatButton
                 ' Width is the measured text at 9.25 plus 20 for the image, then capped by
                 ' MaximumSize. Text measuring 80 gives 100, and text measuring 120 gives 140, held
                 ' at 115.
-                ocontrol.Width = CType(ocontrol.CreateGraphics.MeasureString(ocontrol.Text, New Font(ocontrol.Font.Name, 9.25)).Width + 20, Integer)
+                Using oGraphics As Graphics = ocontrol.CreateGraphics, oFont As New Font(ocontrol.Font.Name, 9.25)
+                    ocontrol.Width = CType(oGraphics.MeasureString(ocontrol.Text, oFont).Width + 20, Integer)
+                End Using
                 ocontrol.Left = inFocusPosX
                 Me.swfttInfo.SetToolTip(ocontrol, stValue.TrimStart)
                 CType(ocontrol, Button).ImageList = Me.ImageList
@@ -168,7 +172,9 @@ Public Class UCConcatButton
                     ControlGotFocus(loButtons.Last.btButton)
                 End If
             Else
-                oTextBox.Width = oTextBox.CreateGraphics.MeasureString(oTextBox.Text, New Font(oTextBox.Font.Name, 8.25)).Width
+                Using oGraphics As Graphics = oTextBox.CreateGraphics, oFont As New Font(oTextBox.Font.Name, 8.25)
+                    oTextBox.Width = oGraphics.MeasureString(oTextBox.Text, oFont).Width
+                End Using
                 oTextBox.Tag = oTextBox.Text
                 Localize()
             End If
@@ -359,6 +365,9 @@ Public Class UCConcatButton
         Try
             ' Both collections are cleared together to keep them in step.
             loButtons.Clear()
+            For Each oControl As Control In swfpDefineName.Controls.Cast(Of Control).ToList()
+                oControl.Dispose()
+            Next
             swfpDefineName.Controls.Clear()
             Localize()
             RaiseEvent DeleteButton()
@@ -376,6 +385,7 @@ Public Class UCConcatButton
             Next
 
             swfpDefineName.Controls.Remove(sender)
+            sender.Dispose()
             Localize()
             If loButtons.Count > 0 Then
                 ControlGotFocus(loButtons.Last.btButton)
@@ -516,10 +526,12 @@ Public Class UCConcatButton
         If ocontrol IsNot Nothing Then
             If ocontrol.btButton IsNot Nothing Then
                 swfpDefineName.Controls.Remove(ocontrol.btButton)
+                ocontrol.btButton.Dispose()
                 loButtons.Remove(ocontrol)
             End If
             If ocontrol.tbTextBox IsNot Nothing Then
                 swfpDefineName.Controls.Remove(ocontrol.tbTextBox)
+                ocontrol.tbTextBox.Dispose()
                 loButtons.Remove(ocontrol)
             End If
             Localize()
@@ -534,7 +546,7 @@ Public Class UCConcatButton
         DeleteAllControls()
     End Sub
     Friend Sub ActivateTab()
-        swfpDefineName_MouseClick(Nothing, Nothing)
+        swfpDefineName_MouseClick(Nothing, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
     End Sub
     ''' <summary>
     ''' A left click on empty space puts the caret at the end of the rightmost text block. If the
@@ -589,6 +601,7 @@ Public Class UCConcatButton
             Dim stValue As String = ofForm.UcConcatFileNameEnLarge.UcConcatValue.GetValue(True)
             Me.ucConcatFileName.SetValue(stValue)
         End If
+        ofForm.Dispose()
     End Sub
 
     Private myPDMStandard As Standard
