@@ -33,12 +33,14 @@ Public Class WinFormPDMMessageNotificationService
             End If
 
         Catch ex As Exception
+            If Not task Then MessageBox.Show(ex.Message, "PDMMessage", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
     Private Sub OnShowPopupMail(ByVal sender As Object, ByVal e As PDMMessage.Services.PopupMailEventArgs)
-        Dim form As Form = New PopupMailForm With {.Vault = _Vault, .Args = e, .TopMost = True}
-        form.ShowDialog()
+        Using form As Form = New PopupMailForm With {.Vault = _Vault, .Args = e, .TopMost = True}
+            form.ShowDialog()
+        End Using
     End Sub
 
 
