@@ -121,10 +121,9 @@ Public Class clControl
             ' Pulls the window up so its bottom edge stays above the lowest screen edge: screens
             ' spanning 0..1080, Height 600 and Top 700 give 1080 - 700 = 380 < 600, so Top becomes
             ' 480.
-            If p2.Y - lgTop < p1.Y + lgHeight Then lgTop = p2.Y - (p1.Y + lgHeight)
-            ' The test holds only when Top is negative, and then Top becomes 0 even if a screen
-            ' extends above the primary one.
-            If p2.Y - lgTop > p2.Y Then lgTop = p2.Y - p2.Y
+            If p2.Y - lgTop < lgHeight Then lgTop = p2.Y - lgHeight
+            ' A Top above the highest screen edge is moved down to that edge.
+            If lgTop < p1.Y Then lgTop = p1.Y
 
             thisForm.Left = lgLeft
             thisForm.Top = lgTop
@@ -168,8 +167,8 @@ Public Class clControl
 
             If lgLeft < p1.X Then lgLeft = p1.X
             If lgLeft > p2.X - lgWidth Then lgLeft = p2.X - lgWidth
-            If p2.Y - lgTop < p1.Y + lgHeight Then lgTop = p2.Y - (p1.Y + lgHeight)
-            If p2.Y - lgTop > p2.Y Then lgTop = p2.Y - p2.Y
+            If p2.Y - lgTop < lgHeight Then lgTop = p2.Y - lgHeight
+            If lgTop < p1.Y Then lgTop = p1.Y
 
             thisForm.Left = lgLeft
             thisForm.Top = lgTop
@@ -236,8 +235,8 @@ Public Class clControl
 
             If lgLeft < p1.X Then lgLeft = p1.X
             If lgLeft > p2.X - lgWidth Then lgLeft = p2.X - lgWidth
-            If p2.Y - lgTop < p1.Y + lgHeight Then lgTop = p2.Y - (p1.Y + lgHeight)
-            If p2.Y - lgTop > p2.Y Then lgTop = p2.Y - p2.Y
+            If p2.Y - lgTop < lgHeight Then lgTop = p2.Y - lgHeight
+            If lgTop < p1.Y Then lgTop = p1.Y
 
             ' With NoPosition the clamped Left and Top are computed but discarded; size, TopMost
             ' and WindowState are still restored.
@@ -300,14 +299,14 @@ Public Class clControl
             If Version = "" Then
                 Version = "2025"
             End If
-            ' Unlike SaveFormState, bounds are written in every window state; a minimized form
-            ' stores its off-screen coordinates, which GetFormState later pulls back into the
-            ' screen box.
-            mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".WindowState", thisForm.WindowState, Version, ProductName, XmlPathFolder, "")
-            mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".Left", thisForm.Left, Version, ProductName, XmlPathFolder, "")
-            mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".Top", thisForm.Top, Version, ProductName, XmlPathFolder, "")
-            mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".Width", thisForm.Width, Version, ProductName, XmlPathFolder, "")
-            mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".Height", thisForm.Height, Version, ProductName, XmlPathFolder, "")
+            ' Unlike SaveFormState, bounds are written in every window state; outside the Normal
+            ' state the normal bounds are stored, and a minimized form is stored as Normal.
+            Dim rcBounds As System.Drawing.Rectangle = If(thisForm.WindowState = FormWindowState.Normal, thisForm.Bounds, thisForm.RestoreBounds)
+            mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".WindowState", If(thisForm.WindowState = FormWindowState.Minimized, FormWindowState.Normal, thisForm.WindowState), Version, ProductName, XmlPathFolder, "")
+            mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".Left", rcBounds.Left, Version, ProductName, XmlPathFolder, "")
+            mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".Top", rcBounds.Top, Version, ProductName, XmlPathFolder, "")
+            mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".Width", rcBounds.Width, Version, ProductName, XmlPathFolder, "")
+            mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".Height", rcBounds.Height, Version, ProductName, XmlPathFolder, "")
             mcmyCAD.SaveXMLSetting("FormState", thisForm.Name & Indice & ".TopMost", thisForm.TopMost, Version, ProductName, XmlPathFolder, "")
 
             If blInternalControls Then
