@@ -16,6 +16,8 @@ Public Class clDisplay
             oBrush = New LinearGradientBrush(oRectangle, colorUp, colorDown, Orientation)
 
             g.FillRectangle(oBrush, oRectangle)
+            oBrush.Dispose()
+            g.Dispose()
         Catch ex As Exception
             ralreTia_WriteErrInLog(ex, Err, Nothing)
         End Try
@@ -44,6 +46,9 @@ Public Class clDisplay
             ' right half.
             g.DrawArc(Pen, New Rectangle(inLeft, inTop, inHeight, inHeight), 90, 180)
             g.DrawArc(Pen, New Rectangle(inLeft + inWidth, inTop, inHeight, inHeight), 270, 180)
+            Pen.Dispose()
+            brush.Dispose()
+            g.Dispose()
         Catch ex As Exception
             ralreTia_WriteErrInLog(ex, Err, Nothing)
         End Try
