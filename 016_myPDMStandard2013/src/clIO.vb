@@ -102,7 +102,7 @@ Partial Public Class clIO
             oSPF.Emun = System.Environment.SpecialFolder.Personal : oSPF.stName = "%MyDocuments%" : coFolder.Add(oSPF)
             oSPF.Emun = System.Environment.SpecialFolder.ProgramFiles : oSPF.stName = "%ProgramFiles%" : coFolder.Add(oSPF)
             oSPF.Emun = System.Environment.SpecialFolder.Programs : oSPF.stName = "%Programs%" : coFolder.Add(oSPF)
-            oSPF.Emun = System.Environment.SpecialFolder.StartMenu : oSPF.stName = "%StartMenu%"
+            oSPF.Emun = System.Environment.SpecialFolder.StartMenu : oSPF.stName = "%StartMenu%" : coFolder.Add(oSPF)
             oSPF.Emun = System.Environment.SpecialFolder.Startup : oSPF.stName = "%Startup%" : coFolder.Add(oSPF)
             oSPF.Emun = System.Environment.SpecialFolder.System : oSPF.stName = "%System%" : coFolder.Add(oSPF)
             oSPF.Emun = System.Environment.SpecialFolder.Templates : oSPF.stName = "%Templates%" : coFolder.Add(oSPF)
@@ -157,7 +157,7 @@ Partial Public Class clIO
             oSPF.Emun = System.Environment.SpecialFolder.Personal : oSPF.stName = "%MyDocuments%" : coFolder.Add(oSPF)
             oSPF.Emun = System.Environment.SpecialFolder.ProgramFiles : oSPF.stName = "%ProgramFiles%" : coFolder.Add(oSPF)
             oSPF.Emun = System.Environment.SpecialFolder.Programs : oSPF.stName = "%Programs%" : coFolder.Add(oSPF)
-            oSPF.Emun = System.Environment.SpecialFolder.StartMenu : oSPF.stName = "%StartMenu%"
+            oSPF.Emun = System.Environment.SpecialFolder.StartMenu : oSPF.stName = "%StartMenu%" : coFolder.Add(oSPF)
             oSPF.Emun = System.Environment.SpecialFolder.Startup : oSPF.stName = "%Startup%" : coFolder.Add(oSPF)
             oSPF.Emun = System.Environment.SpecialFolder.System : oSPF.stName = "%System%" : coFolder.Add(oSPF)
             oSPF.Emun = System.Environment.SpecialFolder.Templates : oSPF.stName = "%Templates%" : coFolder.Add(oSPF)
@@ -491,16 +491,19 @@ Partial Public Class clIO
 
         'CREATE RESULTANT DOCUMENT
         Dim doc = New PdfDocument()
-        doc.PageSettings.Size = PdfPageSize.A4
+        Try
+            doc.PageSettings.Size = PdfPageSize.A4
 
-        'MERGE USING ARRAY OF FILENAMES
-        Dim files() As String = InFiles.ToArray()
-        PdfDocumentBase.Merge(doc, files)
+            'MERGE USING ARRAY OF FILENAMES
+            Dim files() As String = InFiles.ToArray()
+            PdfDocumentBase.Merge(doc, files)
 
-        'SAVE TO STREAM AND CLOSE
-        doc.Save(OutFile)
-        ' Close(True) releases the document and its resources once the file is written.
-        doc.Close(True)
+            'SAVE TO STREAM AND CLOSE
+            doc.Save(OutFile)
+        Finally
+            ' Close(True) releases the document and its resources, whether or not the file was written.
+            doc.Close(True)
+        End Try
     End Sub
 
     ''' <summary>
@@ -542,7 +545,7 @@ Partial Public Class clIO
                     Loop Until System.IO.File.Exists(stDestPath) Or iTryCopy1 = 0
                     ' Throwing sends control to the catch below, which logs the error and lets the
                     ' outer loop try again.
-                    If iTryCopy1 = 0 Then Throw New ApplicationException(vbTab & vbTab & my_Standard.mcmyCAD.Traduction2("DocBundle.msg183", "", "", "", "", "", ""))
+                    If Not System.IO.File.Exists(stDestPath) Then Throw New ApplicationException(vbTab & vbTab & my_Standard.mcmyCAD.Traduction2("DocBundle.msg183", "", "", "", "", "", ""))
                     Exit Do
 
                 Catch ex As Exception
@@ -552,9 +555,9 @@ Partial Public Class clIO
                     End If
                     my_Standard.myCAD_WriteInLog(vbTab & vbTab & my_Standard.mcmyCAD.Traduction2("DocBundle.msg184", "", "", "", "", "", "") & ex.Message, False, Nothing)
                     my_Standard.myCAD_WriteInLog(vbTab & vbTab & my_Standard.mcmyCAD.Traduction2("DocBundle.msg185", "", "", "", "", "", ""), False, Nothing)
+                    lTryCopy -= 1
                     System.Threading.Thread.Sleep(1000)
                 Finally
-                    lTryCopy -= 1
                     oFileTemp = Nothing
                     oFile = Nothing
                 End Try
