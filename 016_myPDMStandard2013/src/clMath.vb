@@ -1,4 +1,5 @@
 Imports System.Globalization
+Imports System.Text.RegularExpressions
 
 Partial Public Class clMath
     Inherits myPDMStandard2013.StandardShared
@@ -101,11 +102,13 @@ Public Function ConvertFractionToDbl(stValue As String) As Double
 
     Try
 
-        ' With no "/" the text goes straight to TryParse, and -1 is returned when it does not
+        ' With no "/" the text goes straight to ConvertStrToDbl, and -1 is returned when it does not
         ' parse.
         If InStr(stValue, "/") = 0 Then
-            'Pas de fraction !! on fait avec un simple Tryparse...
-            If Double.TryParse(stValue, dbNumeric) Then
+            'Pas de fraction !! on fait avec un simple ConvertStrToDbl...
+            Dim blParsed As Boolean
+            dbNumeric = ConvertStrToDbl(stValue, Nothing, blParsed)
+            If blParsed Then
                 Return dbNumeric
             Else
                 Return -1
@@ -114,6 +117,7 @@ Public Function ConvertFractionToDbl(stValue As String) As Double
 
         Dim ioStart As Integer = 1
 
+        stValue = Regex.Replace(stValue, "(\d)\s+(\d)", If(stValue.TrimStart().StartsWith("-"), "$1-$2", "$1+$2"))
         stValue = Replace(stValue, " ", "")
 
         Select Case Left(stValue, 1)
