@@ -152,7 +152,7 @@ Public Class clPDM
             Dim ssPaasword As String = String.Empty
 
             For Each ss In ssArr
-                Dim ssSplitEqual As String() = ss.Split("=")
+                Dim ssSplitEqual As String() = ss.Split(New Char() {"="c}, 2)
                 Select Case ssSplitEqual(0).ToLower
                     Case "Data Source".ToLower
                         ssDataSource = ssSplitEqual(1)
@@ -533,6 +533,13 @@ Public Class clPDM
                                 End If
                             End If
 
+                            If String.IsNullOrWhiteSpace(sVarValue) Then
+                                ePDMFile.Comment &= "-> " & clStandard.mcmyCAD.Traduction2("TaskProperties.msg065", sVarName) & "<BR>"
+                                clStandard.myCAD_WriteInLog(clStandard.mcmyCAD.Traduction2("TaskProperties.msg065", sVarName), False)
+                                ePDMFile.Status = clPDM.StatusTaskPropertiesFiles.KO
+                                Continue For
+                            End If
+
                             sVarValue = clStandard.mcIO.RemoveProhibitedCharacters(sVarValue, "_"c, "\/:*?""""<>|")
 
                             If ePDMFile.File.Name.ToLower = sVarValue.ToLower & stExt.ToLower Then
@@ -798,9 +805,10 @@ Public Class clPDM
     ''' </summary>
     Public Function ValidSQLConnection(ByVal ssConnectionString As String) As Boolean
         Try
-            Dim connection As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection(ssConnectionString)
-            connection.Open()
-            Return True
+            Using connection As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection(ssConnectionString)
+                connection.Open()
+                Return True
+            End Using
         Catch ex As Exception
             Return False
         End Try
@@ -1367,6 +1375,7 @@ Public Class clPDM
                     ' queries below then use configuration 0.
                     iConfigurationID = CInt(rd.GetValue(0))
                 End If
+                rd.Close()
             End If
 
             sqlCheckVarRevConfig = "select valuetext from variablevalue"
