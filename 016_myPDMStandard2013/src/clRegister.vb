@@ -111,8 +111,10 @@ Partial Public Class clRegister
             If (Not (Key Is Nothing)) Then
                 ' A key that exists but has no subkeys and no values is reported as not existing.
                 If (Key.SubKeyCount > 0) Or (Key.ValueCount > 0) Then
+                    Key.Close()
                     Return True
                 Else
+                    Key.Close()
                     Return False
                 End If
             Else
@@ -161,6 +163,7 @@ Partial Public Class clRegister
                 ' A String argument is stored as a REG_SZ value. Any existing value of the same
                 ' name is replaced.
                 CleRegistry.SetValue(Variable, Value)
+                CleRegistry.Close()
                 IsOK = True
             End If
             Return IsOK
@@ -200,7 +203,9 @@ Partial Public Class clRegister
                 ' must handle both.
                 Return New String() {}
             End If
-            Return Register.GetSubKeyNames
+            Dim Names As String() = Register.GetSubKeyNames
+            Register.Close()
+            Return Names
 
         Catch ex As Exception
             ralreTia_WriteErrInLog(ex, Err, Nothing)
@@ -229,13 +234,16 @@ Partial Public Class clRegister
             ' Encoding.Unicode writes UTF-16 with a byte-order mark, which is the encoding regedit
             ' reads for a "Version 5.00" file.
             Dim sWriter As New StreamWriter(stFiles, True, System.Text.Encoding.Unicode)
-            sWriter.WriteLine("Windows Registry Editor Version 5.00")
+            Try
+                sWriter.WriteLine("Windows Registry Editor Version 5.00")
 
-            ' Only the current user's branch is exported. If stPathReg does not exist, OpenSubKey
-            ' gives Nothing and the file holds only the header, yet True is still returned.
-            CopyTreeKey(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(stPathReg), sWriter)
-            sWriter.Flush()
-            sWriter.Close()
+                ' Only the current user's branch is exported. If stPathReg does not exist, OpenSubKey
+                ' gives Nothing and the file holds only the header, yet True is still returned.
+                CopyTreeKey(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(stPathReg), sWriter)
+                sWriter.Flush()
+            Finally
+                sWriter.Close()
+            End Try
 
             Return True
         Catch ex As Exception
@@ -246,8 +254,8 @@ Partial Public Class clRegister
     End Function
     ''' <summary>
     ''' Writes one key section and then its subkeys, depth-first, so each parent appears before its
-    ''' children. Any exception stops the export silently, which can leave a partial file while
-    ''' CreateRegFile still returns True.
+    ''' children. Any exception stops the export and is passed to CreateRegFile, which logs it
+    ''' and returns False.
     ''' </summary>
     Private Sub CopyTreeKey(ByVal regSource As Microsoft.Win32.RegistryKey, ByVal oRegFile As System.IO.StreamWriter)
 
@@ -268,7 +276,7 @@ Partial Public Class clRegister
                 regSource.Close()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -296,12 +304,12 @@ Partial Public Class clRegister
 
                 ElseIf regSource.GetValueKind(strValue) = Microsoft.Win32.RegistryValueKind.ExpandString Then
                     Dim strHex As String = "hex(2):"
-                    Dim strValues As String = regSource.GetValue(strValue)
+                    Dim strValues As String = regSource.GetValue(strValue, Nothing, Microsoft.Win32.RegistryValueOptions.DoNotExpandEnvironmentNames)
                     For i As Integer = 1 To Len(strValues)
                         Dim strCar As String = Mid(strValues, i, 1)
-                        ' Each character is written as its code followed by 00, then a final 00,00
-                        ' terminator. For example, "%A%" gives hex(2):25,00,41,00,25,00,00,00.
-                        strHex = strHex & Hex(Asc(strCar)) & ",00,"
+                        ' Each character is written as its two UTF-16 bytes, low byte first, then a
+                        ' final 00,00 terminator. For example, "%A%" gives hex(2):25,00,41,00,25,00,00,00.
+                        strHex = strHex & CharToHex(strCar)
                     Next
                     strHex = strHex & "00,00"
                     oRegFile.WriteLine("""" & strValue & """=" & strHex)
@@ -312,7 +320,7 @@ Partial Public Class clRegister
                         Dim strValue2 As String = strValues(i)
                         For j As Integer = 1 To Len(strValue2)
                             Dim strCar As String = Mid(strValue2, j, 1)
-                            strHex = strHex & Hex(Asc(strCar)) & ",00,"
+                            strHex = strHex & CharToHex(strCar)
                         Next
                         ' Each string is closed by 00,00. For example, {"a","b"} gives
                         ' hex(7):61,00,00,00,62,00,00,00,
@@ -321,20 +329,26 @@ Partial Public Class clRegister
 
                     oRegFile.WriteLine("""" & strValue & """=" & strHex)
                 ElseIf regSource.GetValueKind(strValue) = Microsoft.Win32.RegistryValueKind.QWord Then
-                    ' A QWord is written in the same quoted form as a string value. For example, 5
-                    ' gives "5".
-                    oRegFile.WriteLine("""" & strValue & """=""" & CStr(regSource.GetValue(strValue)) & """")
+                    ' A QWord is written as hex(b) with its eight bytes, low byte first. For example, 5
+                    ' gives hex(b):05,00,00,00,00,00,00,00.
+                    Dim qwBytes() As Byte = System.BitConverter.GetBytes(CLng(regSource.GetValue(strValue)))
+                    oRegFile.WriteLine("""" & strValue & """=hex(b):" & System.BitConverter.ToString(qwBytes).Replace("-", ","))
                 ElseIf regSource.GetValueKind(strValue) = Microsoft.Win32.RegistryValueKind.String Or _
                     regSource.GetValueKind(strValue) = Microsoft.Win32.RegistryValueKind.Unknown Then
-                    oRegFile.WriteLine("""" & strValue & """=""" & CStr(regSource.GetValue(strValue)) & """")
+                    oRegFile.WriteLine("""" & strValue & """=""" & Replace(Replace(CStr(regSource.GetValue(strValue)), "\", "\\"), """", "\""") & """")
                 End If
             Next
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
+
+    Private Function CharToHex(ByVal strCar As String) As String
+        Dim intCode As Integer = AscW(strCar)
+        Return (intCode And &HFF).ToString("X2") & "," & ((intCode >> 8) And &HFF).ToString("X2") & ","
+    End Function
 #End Region
 
 #Region "RENOMMER UNE SOUS-CLE : Function RenameSubKey(parentKey As RegistryKey, subKeyName As String, newSubKeyName As String) As Boolean"
@@ -365,13 +379,15 @@ Partial Public Class clRegister
         ' RecurseCopyKey throws.
         Dim sourceKey As RegistryKey = parentKey.OpenSubKey(keyNameToCopy)
         RecurseCopyKey(sourceKey, destinationKey)
+        sourceKey.Close()
+        destinationKey.Close()
         Return True
 
     End Function
     Private Sub RecurseCopyKey(sourceKey As RegistryKey, destinationKey As RegistryKey)
 
         For Each valueName As String In sourceKey.GetValueNames()
-            Dim objValue As Object = sourceKey.GetValue(valueName)
+            Dim objValue As Object = sourceKey.GetValue(valueName, Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames)
             Dim valKind As RegistryValueKind = sourceKey.GetValueKind(valueName)
             ' Passing the source kind keeps the stored type, so a DWord stays a DWord instead of
             ' being inferred from the boxed object.
@@ -384,6 +400,8 @@ Partial Public Class clRegister
             Dim sourceSubKey As RegistryKey = sourceKey.OpenSubKey(sourceSubKeyName)
             Dim destSubKey As RegistryKey = destinationKey.CreateSubKey(sourceSubKeyName)
             RecurseCopyKey(sourceSubKey, destSubKey)
+            sourceSubKey.Close()
+            destSubKey.Close()
         Next
 
     End Sub
