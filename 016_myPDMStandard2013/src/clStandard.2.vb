@@ -243,6 +243,7 @@ Partial Public Class clStandard
             Dim MyProcess As Process = New Process()
             MyProcess.StartInfo.FileName = Link
             MyProcess.Start()
+            Return True
         Catch ex As Exception
             myCAD_WriteErrInLog(ex, Err, Nothing)
             Return False
@@ -385,7 +386,7 @@ Partial Public Class clStandard
             TimeNow = VB.DateAndTime.Timer
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop Until Math.Abs(TimeNow + dbDelais) < VB.DateAndTime.Timer
+            Loop Until ((VB.DateAndTime.Timer - TimeNow + 86400) Mod 86400) > dbDelais
 
         Catch ex As Exception
             myCAD_WriteErrInLog(ex, Err, Nothing)
@@ -596,10 +597,13 @@ Partial Public Class clStandard
 
             'restart Explorer (this builds the desktop)
             Try
+                If oPathExplorer Is Nothing OrElse oPathExplorer.Count = 0 Then Shell("explorer.exe", vbNormalFocus)
                 oPathExplorer?.ForEach(Function(s) Shell("explorer.exe /open," & s, vbNormalFocus))
             Catch
                 Shell("explorer.exe,", vbNormalFocus)
             End Try
+
+            Return True
 
         Catch ex As Exception
             Return False
@@ -649,6 +653,8 @@ Partial Public Class clStandard
             End Try
 
             Shell("explorer.exe" + " " + """" + path + """", vbNormalFocus)
+
+            Return True
 
         Catch ex As Exception
             Return False
