@@ -41,8 +41,9 @@ Partial Public Class Standard
             Me.mcmyCAD.languageOptions = intLang
             Me.pLanguage = Me.mcmyCAD.Language
             Me.iLanguage = intLang
+            Return True
         Catch ex As Exception
-
+            Return False
         End Try
     End Function
 
@@ -301,6 +302,7 @@ Public MustInherit Class StandardShared
                 End If
                 DeleteLogFile(stTargetFolder, IntDay)
                 stLogPathFile = IO.Path.Combine(stTargetFolder, stTargetLogFile)
+                stLogPathCreated = stLogPathFile
                 CreateLogFile(stname, stLogPathFile, oTextStream)
                 pLogFile = oTextStream
             End If
