@@ -134,15 +134,15 @@ Public Class clStrings
                 If stEgality = "*" Then
                     blEgality = True
                 ElseIf stEgality.StartsWith("*") And stEgality.EndsWith("*") Then
-                    blEgality = stValue.Contains(stCond)
+                    blEgality = Regex.IsMatch(stValue, "^" & Regex.Escape(stEgality).Replace("\*", ".*") & "$", RegexOptions.Singleline)
                 ElseIf stEgality.StartsWith("*") Then
                     blEgality = stValue.EndsWith(stCond)
                 ElseIf stEgality.EndsWith("*") Then
                     blEgality = stValue.StartsWith(stCond)
                 Else
                     Dim Tb As String() = stEgality.Split("*"c)
-                    If CBool(Tb.Length = 2) Then
-                        blEgality = stValue.StartsWith(Tb(0)) AndAlso stValue.EndsWith(Tb(1))
+                    If CBool(Tb.Length >= 2) Then
+                        blEgality = Regex.IsMatch(stValue, "^" & Regex.Escape(stEgality).Replace("\*", ".*") & "$", RegexOptions.Singleline)
                     End If
                 End If
             Else
@@ -182,42 +182,42 @@ Public Class clStrings
                 If InAsc >= 48 AndAlso InAsc <= 57 Then
                     ' 0-9 Chiffres
                 ElseIf InAsc = 38 Then
-                    stCur = Replace(obTextBox.Text, stChar, "1")
+                    stCur = Replace(stCur, stChar, "1")
                 ElseIf InAsc = Asc("é") Then
-                    stCur = Replace(obTextBox.Text, stChar, "2")
+                    stCur = Replace(stCur, stChar, "2")
                 ElseIf InAsc = 34 Then
-                    stCur = Replace(obTextBox.Text, stChar, "3")
+                    stCur = Replace(stCur, stChar, "3")
                 ElseIf InAsc = 39 Then
-                    stCur = Replace(obTextBox.Text, stChar, "4")
+                    stCur = Replace(stCur, stChar, "4")
                 ElseIf InAsc = 40 Then
-                    stCur = Replace(obTextBox.Text, stChar, "5")
+                    stCur = Replace(stCur, stChar, "5")
                 ElseIf InAsc = 45 Then
-                    If Not WithOperator Then stCur = Replace(obTextBox.Text, stChar, "6")
+                    If Not WithOperator Then stCur = Replace(stCur, stChar, "6")
                 ElseIf InAsc = Asc("è") Then
-                    stCur = Replace(obTextBox.Text, stChar, "7")
+                    stCur = Replace(stCur, stChar, "7")
                 ElseIf InAsc = 95 Then
-                    stCur = Replace(obTextBox.Text, stChar, "8")
+                    stCur = Replace(stCur, stChar, "8")
                 ElseIf InAsc = Asc("ç") Then
-                    stCur = Replace(obTextBox.Text, stChar, "9")
+                    stCur = Replace(stCur, stChar, "9")
                 ElseIf InAsc = Asc("à") Then
-                    stCur = Replace(obTextBox.Text, stChar, "0")
+                    stCur = Replace(stCur, stChar, "0")
                 ElseIf InAsc = 61 Then
-                    stCur = Replace(obTextBox.Text, stChar, "+")
+                    stCur = Replace(stCur, stChar, "+")
                 ElseIf InAsc = 58 Then
-                    stCur = Replace(obTextBox.Text, stChar, "/")
+                    stCur = Replace(stCur, stChar, "/")
                 Else
                     Select Case InAsc
                         Case 44, 46, 13, 59 ' , . Entrée ;
-                            stCur = Replace(obTextBox.Text, stChar, stSeparateurDecimal)
+                            stCur = Replace(stCur, stChar, stSeparateurDecimal)
                         Case Else
                             If i = 1 And Not WithOperator Then
-                                stCur = Mid$(obTextBox.Text, i + 1)
+                                stCur = Replace(stCur, stChar, "")
                             End If
                             If i > 1 And i < Len(obTextBox.Text) And Not WithOperator Then
-                                stCur = Left$(obTextBox.Text, i - 1) & Mid$(obTextBox.Text, i + 1)
+                                stCur = Replace(stCur, stChar, "")
                             End If
                             If i = Len(obTextBox.Text) And Not WithOperator Then
-                                stCur = Left$(obTextBox.Text, i - 1)
+                                stCur = Replace(stCur, stChar, "")
                             End If
                     End Select
                 End If
