@@ -1157,7 +1157,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
 
                 Case "MenuStrip"
                     Dim o As MenuStrip = oControlParent
-                    For Each oMenu As ToolStripMenuItem In o.Items
+                    For Each oMenu As ToolStripItem In o.Items
                         If oMenu.GetType.Name = "ToolStripMenuItem" Then
                             oMenu.Text = Traduction(stFormName & "." & o.Name & "." & oMenu.Name & ".Text")
                             oMenu.ToolTipText = Traduction(stFormName & "." & o.Name & "." & oMenu.Name & ".ToolTipText")
@@ -1546,7 +1546,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
                     For Each oPage As Control In o.TabPages
                         CreateNLSNode(xmlDoc, xmlNodeTraduction, stformName & "." & o.Name & "." & oPage.Name & ".Text", oPage.Text)
                         If Not (oToolTip Is Nothing) Then
-                            CreateToolTip(xmlDoc, xmlNodeTraduction, stformName & "." & oControlParent.Name & ".ToolTip", oControlParent, oToolTip)
+                            CreateToolTip(xmlDoc, xmlNodeTraduction, stformName & "." & o.Name & "." & oPage.Name & ".ToolTip", oPage, oToolTip)
                         End If
                     Next
                 Case "ListView"
@@ -1575,8 +1575,8 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
                             CreateNLSNode(xmlDoc, xmlNodeTraduction, stformName & "." & o.Name & "." & OmenuItem.Name & ".Text", OmenuItem.Text)
                             If OmenuItem.ToolTipText <> "" Then
                                 CreateNLSNode(xmlDoc, xmlNodeTraduction, stformName & "." & o.Name & "." & OmenuItem.Name & ".ToolTipText", OmenuItem.ToolTipText)
-                                RecurciveMenuStrip(OmenuItem, xmlNodeTraduction, stformName & "." & o.Name)
                             End If
+                            RecurciveMenuStrip(OmenuItem, xmlNodeTraduction, stformName & "." & o.Name)
 
                         End If
                     Next
@@ -1608,6 +1608,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
             Next
             Return True
         Catch ex As Exception
+            mcStandard.myCAD_WriteErrInLog(ex, Err, mcStandard.pLogFile)
         End Try
     End Function
 
@@ -1646,7 +1647,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
                     For Each oPage As Control In o.TabPages
                         CreateNLSNode(xmlDoc, xmlNodeTraduction, stformName & "." & o.Name & "." & oPage.Name & ".Text", oPage.Text)
                         If Not (oToolTip Is Nothing) Then
-                            CreateToolTip(xmlDoc, xmlNodeTraduction, stformName & "." & oControlParent.Name & ".ToolTip", oControlParent, oToolTip)
+                            CreateToolTip(xmlDoc, xmlNodeTraduction, stformName & "." & o.Name & "." & oPage.Name & ".ToolTip", oPage, oToolTip)
                         End If
                     Next
                 Case "ListView"
@@ -1675,8 +1676,8 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
                             CreateNLSNode(xmlDoc, xmlNodeTraduction, stformName & "." & o.Name & "." & OmenuItem.Name & ".Text", OmenuItem.Text)
                             If OmenuItem.ToolTipText <> "" Then
                                 CreateNLSNode(xmlDoc, xmlNodeTraduction, stformName & "." & o.Name & "." & OmenuItem.Name & ".ToolTipText", OmenuItem.ToolTipText)
-                                RecurciveMenuStrip(OmenuItem, xmlNodeTraduction, stformName & "." & o.Name)
                             End If
+                            RecurciveMenuStrip(OmenuItem, xmlNodeTraduction, stformName & "." & o.Name)
 
                         End If
                     Next
@@ -1708,6 +1709,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
             Next
             Return True
         Catch ex As Exception
+            mcStandard.myCAD_WriteErrInLog(ex, Err, mcStandard.pLogFile)
         End Try
     End Function
 
@@ -1718,7 +1720,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
                 If oItemDropdown.GetType.Name = "ToolStripMenuItem" Then
                     OmenuItem = oItemDropdown
                     CreateNLSNode(xmlDoc, xmlRootNode, stFormName2 & "." & OmenuItem.Name & ".Text", OmenuItem.Text)
-                    If oToolStripMenuItem.ToolTipText <> "" Then
+                    If OmenuItem.ToolTipText <> "" Then
                         CreateNLSNode(xmlDoc, xmlRootNode, stFormName2 & "." & OmenuItem.Name & ".ToolTipText", OmenuItem.ToolTipText)
                     End If
                     RecurciveMenuStrip(OmenuItem, xmlRootNode, stFormName2 & "." & OmenuItem.Name)
@@ -1764,10 +1766,12 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
             ' run inside this method.
             System.Windows.Forms.Application.DoEvents()
             request.Timeout = 3000
-            If Not DirectCast(request.GetResponse(), HttpWebResponse).StatusCode = HttpStatusCode.OK Then
-                request.Abort()
-                Return False
-            End If
+            Using response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+                If Not response.StatusCode = HttpStatusCode.OK Then
+                    request.Abort()
+                    Return False
+                End If
+            End Using
             Return True
         Catch ex As Exception
             Return False
@@ -1792,10 +1796,12 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
             System.Windows.Forms.Application.DoEvents()
             request.Timeout = 3000
 
-            If Not DirectCast(request.GetResponse(), HttpWebResponse).StatusCode = HttpStatusCode.OK Then
-                request.Abort()
-                Throw New System.Net.WebException("001 : Pas de connexion internet")
-            End If
+            Using response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+                If Not response.StatusCode = HttpStatusCode.OK Then
+                    request.Abort()
+                    Throw New System.Net.WebException("001 : Pas de connexion internet")
+                End If
+            End Using
 
             Dim xmlFile As String = GetXmlFromFTP("XMLVersion.xml", "https://api.marketplace.example/api/XMLs/downloadFile/")
             Dim xmlTemp = FromUri(xmlFile, wClient)
@@ -1963,10 +1969,12 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
                 ' Any failure of the connectivity probe, including a timeout after 3 seconds, is
                 ' rethrown as the same WebException message.
                 request.Timeout = 3000
-                If Not DirectCast(request.GetResponse(), HttpWebResponse).StatusCode = HttpStatusCode.OK Then
-                    request.Abort()
-                    Throw New System.Net.WebException("001 : Pas de connexion internet")
-                End If
+                Using response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+                    If Not response.StatusCode = HttpStatusCode.OK Then
+                        request.Abort()
+                        Throw New System.Net.WebException("001 : Pas de connexion internet")
+                    End If
+                End Using
             Catch ex As Exception
                 request.Abort()
                 Throw New System.Net.WebException("001 : Pas de connexion internet")
@@ -2432,13 +2440,15 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
         Dim bytes = System.Text.Encoding.UTF8.GetBytes(postData)
         _request.ContentLength = bytes.Length
 
-        Dim stream_ = _request.GetRequestStream()
-        stream_.Write(bytes, 0, bytes.Length)
-        stream_.Close()
-        Dim response = _request.GetResponse()
-        ' GetResponse throws for error statuses, and AddStatTimeLab swallows that. Any success
-        ' code other than 200, such as 201, also gives False.
-        Return DirectCast(response, System.Net.HttpWebResponse).StatusCode = HttpStatusCode.OK
+        Using stream_ = _request.GetRequestStream()
+            stream_.Write(bytes, 0, bytes.Length)
+            stream_.Close()
+        End Using
+        Using response = _request.GetResponse()
+            ' GetResponse throws for error statuses, and AddStatTimeLab swallows that. Any success
+            ' code other than 200, such as 201, also gives False.
+            Return DirectCast(response, System.Net.HttpWebResponse).StatusCode = HttpStatusCode.OK
+        End Using
     End Function
 #End Region
 
@@ -2514,7 +2524,10 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
         Try
             Dim request As System.Net.HttpWebRequest = System.Net.WebRequest.Create(urlStat)
             request.Timeout = 3000
-            Dim statChecked As Boolean = DirectCast(request.GetResponse(), HttpWebResponse).StatusCode = HttpStatusCode.OK
+            Dim statChecked As Boolean
+            Using response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+                statChecked = response.StatusCode = HttpStatusCode.OK
+            End Using
             myCAD_WriteInLog("Stat = " & statChecked.ToString, False, mcStandard.pLogFile)
             Return statChecked
         Catch webExc As WebException
@@ -2777,7 +2790,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
                 End If
             End If
 
-            If lResult.Length > 16 Then lResult = lResult.Substring(0, 19)
+            If lResult.Length > 16 Then lResult = lResult.Substring(0, Math.Min(19, lResult.Length))
             ' return value
             Return lResult
         Catch ex As Exception
