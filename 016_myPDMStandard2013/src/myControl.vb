@@ -61,12 +61,12 @@ Friend Class myControl
     ''' expose them.
     ''' </summary>
     Private Sub oButton_KeyDown(sender As Object, e As Object) Handles oButton.KeyDown
-        If e.KeyCode = Keys.Delete Or e.KeyCode = Keys.IMENonconvert = Keys.Back Then
+        If e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Back Then
             oMain.Invoke(New EventSuppress(AddressOf oMain.ControlSuppress), oButton)
 
-        ElseIf e.KeyCode = Keys.Delete And e.Control = True Then
+        ElseIf e.KeyCode = Keys.C And e.Control = True Then
             oMain.Invoke(New EventCopy(AddressOf oMain.ControlCopy), oButton)
-        ElseIf e.KeyCode = Keys.Delete And e.Control = True Then
+        ElseIf e.KeyCode = Keys.V And e.Control = True Then
             oMain.Invoke(New EventPaste(AddressOf oMain.ControlPaste), oButton)
         ElseIf e.KeyCode = Keys.Enter And e.Control = True Then
             oMain.Invoke(New EventButtonClick(AddressOf oMain.EventButtonClick), oButton)
