@@ -170,7 +170,7 @@ Public Class MyReport
 
             End If
 
-            If System.IO.File.Exists(stPathSharedMyCAD) Then
+            If System.IO.Directory.Exists(stPathSharedMyCAD) Then
                 stPathSharedMyCAD = "file:///" & stPathSharedMyCAD
                 blCopyImage = False
             Else
@@ -442,19 +442,25 @@ Public Class MyReport
 
 
         Try
-            Dim bmp As Bitmap = New Bitmap(imgStream)
-            bmp.Save(System.IO.Path.Combine(stPathFolderImage, "MyCAD 16.png"))
+            Using bmp As Bitmap = New Bitmap(imgStream)
+                bmp.Save(System.IO.Path.Combine(stPathFolderImage, "MyCAD 16.png"))
+            End Using
         Catch ex As Exception
 
+        Finally
+            If imgStream IsNot Nothing Then imgStream.Dispose()
         End Try
 
 
         imgStream = oAssem.GetManifestResourceStream("myPDMStandard2013.MyCAD 64.png")
         Try
-            Dim bmp As Bitmap = New Bitmap(imgStream)
-            bmp.Save(System.IO.Path.Combine(stPathFolderImage, "MyCAD 64.png"))
+            Using bmp As Bitmap = New Bitmap(imgStream)
+                bmp.Save(System.IO.Path.Combine(stPathFolderImage, "MyCAD 64.png"))
+            End Using
         Catch ex As Exception
 
+        Finally
+            If imgStream IsNot Nothing Then imgStream.Dispose()
         End Try
 
 
@@ -554,7 +560,7 @@ Public Class MyReport
 
         ' Builds the HTML report from a saved XML file and returns its path, or an empty string
         ' when an error is logged. Unlike CreateReport, stPath is used as given.
-        Dim oTextStream As StreamWriter
+        Dim oTextStream As StreamWriter = Nothing
 
         Try
 
@@ -581,15 +587,15 @@ Public Class MyReport
             Try
                 oTextStream = New StreamWriter(stPath, False, New UnicodeEncoding())
             Catch ex As Exception
-                MessageBox.Show("")
+                Throw
             End Try
 
             'Add Begin
             AddTitle(oTextStream, stNameReportTools)
 
 
-            ' The closing tags and the writer's Close run only when the XML file exists and has a
-            ' Report node.
+            ' The closing tags are written only when the XML file exists and has a Report node. The
+            ' writer is closed in every case.
             If System.IO.File.Exists(stPathXml) Then
 
                 'Get Information in Xml
@@ -748,6 +754,8 @@ Public Class MyReport
         Catch ex As Exception
             MyCAD_WriteErrInLog(ex, Err)
             Return ""
+        Finally
+            If oTextStream IsNot Nothing Then oTextStream.Dispose()
         End Try
  
     End Function
