@@ -125,9 +125,15 @@ Public Class TreeListView
 
                 Case e_ListType.List
                     Dim oListViewItem As ListViewItem
+                    Dim j As Integer = 0
+                    Do While j < swflvListView.Items.Count
+                        oListViewItem = swflvListView.Items(j)
+                        If oListViewItem.StateImageIndex = 0 Then ExpandNode(oListViewItem)
+                        j += 1
+                    Loop
                     For Each oListViewItem In swflvListView.Items
-                        ' The indent is parked in Tag so Tree mode can restore it. Any child list
-                        ' a collapsed node held in Tag is replaced here.
+                        ' The indent is parked in Tag so Tree mode can restore it. Collapsed
+                        ' nodes were opened above, so no child list in Tag is lost here.
                         oListViewItem.Tag = oListViewItem.IndentCount
                         oListViewItem.IndentCount = 0
                         oListViewItem.StateImageIndex = 2
@@ -233,7 +239,7 @@ Public Class TreeListView
 
                 Case 1
                     ' The last item has nothing below it to hide, so it keeps its state.
-                    If oListItem.Index = swflvListView.Items.Count - 1 Then Exit Sub
+                    If oListItem.Index = swflvListView.Items.Count - 1 Then Exit Select
 
                     oParentItem.StateImageIndex = 0
                     ' Every following item deeper than inLevel counts as a descendant,
@@ -446,7 +452,7 @@ Public Class TreeListView
             mcProgressBar.Visible = True
         End If
 
-        If oParentItem.StateImageIndex = 1 Then
+        If oParentItem.StateImageIndex = 1 AndAlso oParentItem.Index < swflvListView.Items.Count - 1 Then
             oParentItem.StateImageIndex = 0
             Do
                 oListItem = swflvListView.Items(oListItem.Index + 1)
@@ -502,7 +508,8 @@ Public Class TreeListView
             Return inListType
         End Get
         Set(ByVal Value As e_ListType)
-            ' The conversion runs on every set, even when the value is unchanged.
+            ' The conversion runs only when the value changes.
+            If Value = inListType Then Exit Property
             inListType = Value
             ChangeListType()
         End Set
