@@ -282,6 +282,7 @@ Public Class swffProperties
             End Select
             swfControl.Tag = var
         End If
+        swff.Dispose()
         Me.TopMost = True
     End Sub
 
