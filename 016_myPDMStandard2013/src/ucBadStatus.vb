@@ -81,12 +81,17 @@ Public Class ucBadStatus
 
                 Dim DataGridComboBoxCell2 As DataGridViewComboBoxCell = New DataGridViewComboBoxCell
 
-                ' The list is reused for the child workflow's states; this list is not checked for
-                ' zero entries.
+                ' The list is reused for the child workflow's states; as for the parent, an empty
+                ' list drops the pair.
                 listOfStateOfParentFlux.Clear()
                 Dim wfSName2 As String = Nothing
                 wfSName2 = CStr(DataGridView3.Item(0, cpt).Value)
                 listOfStateOfParentFlux = Service.StatesOfWorkFlow(wfSName2, Me.edmVault, Me.myPDMStandard)
+                If listOfStateOfParentFlux.Count = 0 Then
+                    DataGridView1.Rows.RemoveAt(cpt)
+                    DataGridView3.Rows.RemoveAt(cpt)
+                    Continue For
+                End If
                 For Each etat As String In listOfStateOfParentFlux
                     DataGridComboBoxCell2.Items.Add(etat)
                 Next
