@@ -59,6 +59,7 @@ Public Class ucCheckinOptions
 
             Dim ocheckinObject = DeSerialize(sSettings, Me.GetType)
             oSettingsCheckin = CType(ocheckinObject, SettingCheckIn)
+            If oSettingsCheckin Is Nothing Then oSettingsCheckin = New SettingCheckIn
 
         Else
             oSettingsCheckin = New SettingCheckIn
