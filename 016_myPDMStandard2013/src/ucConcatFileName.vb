@@ -255,7 +255,7 @@ Public Property mcShowSysVar() As Boolean
                                 If Not swcCounter Is Nothing Then
                                     UcConcatValue.AddButton(UCConcatButton.TypeButton.Counter, swcCounter.Name, "|" & a & "|")
                                 Else
-                                    UcConcatValue.AddButton(UCConcatButton.TypeButton.Counter, a.Replace("Counter#", ""), "|" & a)
+                                    UcConcatValue.AddButton(UCConcatButton.TypeButton.Counter, a.Replace("Counter#", ""), "|" & a & "|")
                                 End If
                                 swcClassCounter = Nothing
                             End If
