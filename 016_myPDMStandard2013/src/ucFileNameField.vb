@@ -174,8 +174,10 @@ Public Class ucFileNameField
 
             ' Any edit resets the field to a regular style and black text, which clears any
             ' styling applied earlier.
+            Dim loOldFont As Font = _DefautFont
             _DefautFont = New Font(txtFields.Font.FontFamily, txtFields.Font.Size, FontStyle.Regular, txtFields.Font.Unit)
             txtFields.Font = _DefautFont
+            If loOldFont IsNot Nothing Then loOldFont.Dispose()
             txtFields.ForeColor = Color.Black
 
         Catch ex As Exception
