@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Text box with a "..." button that picks a vault folder and stores it relative to the vault root.
-''' loadData must run before the button is used, or the click fails inside the Try and nothing
-''' happens.
+''' loadData must run before the button is used, or the click fails inside the Try and its error
+''' is shown.
 ''' </summary>
 Public Class ucPathVault
 
@@ -35,7 +35,7 @@ Public Class ucPathVault
                 txtFields.Text = sPath.Replace(_riedmVault.RootFolderPath, "") + "\"
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -45,8 +45,12 @@ Public Class ucPathVault
     ''' </summary>
     Protected Overridable Sub txtFields_TextChanged(sender As Object, e As EventArgs) Handles txtFields.TextChanged
         Try
-            _DefautFont = New Font(txtFields.Font.FontFamily, txtFields.Font.Size, FontStyle.Regular, txtFields.Font.Unit)
-            txtFields.Font = _DefautFont
+            Dim oldFont As Font = _DefautFont
+            If txtFields.Font IsNot oldFont Then
+                _DefautFont = New Font(txtFields.Font.FontFamily, txtFields.Font.Size, FontStyle.Regular, txtFields.Font.Unit)
+                txtFields.Font = _DefautFont
+                If oldFont IsNot Nothing Then oldFont.Dispose()
+            End If
             txtFields.ForeColor = Color.Black
 
         Catch ex As Exception
