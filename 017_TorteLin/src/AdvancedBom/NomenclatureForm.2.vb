@@ -142,7 +142,7 @@ Partial Friend Class NomenclatureForm
 
                     If Path.GetExtension(Path.GetFileName(ovGDElement.ComponentFullPath).ToUpper).Contains("DRW") Then
                         Dim revFolder As IEdmFolder5 = Nothing
-                        Dim riedmFile As IEdmFile6 = _riedmGlobalVault.GetFileFromPath(Path.GetFileName(ovGDElement.ComponentFullPath), revFolder)
+                        Dim riedmFile As IEdmFile6 = _riedmGlobalVault.GetFileFromPath(ovGDElement.ComponentFullPath, revFolder)
 
                         oSwComponent = New ePDMSWModel(_riedmGlobalVault, riedmFile, revFolder, ssPDFName, ssPDFFolder, swfpbProgress, Options_myPDMtools.Configuration.AdvancedBOM_blRecurcive, myPDMStandard)
                         oSwComponent.Initialize(_HeadElement.ComputedNomenclatureName, ovGDElement.ConfigName, enmBOMtype, blAsBuild)
