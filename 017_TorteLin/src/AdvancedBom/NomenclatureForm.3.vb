@@ -442,7 +442,7 @@ Partial Friend Class NomenclatureForm
                     Me.swftsbAdd2DToList.Visible = False
                     Me.swfddbDocPub.Visible = False
                     Me.swftsmAddAllList.Visible = False
-                    Me.swftsmAddAllList.Visible = False
+                    Me.swftsmAddAll2DList.Visible = False
                 End If
             Else
                 ' A Nothing result hides the same entries as an empty dictionary.
@@ -450,7 +450,7 @@ Partial Friend Class NomenclatureForm
                 Me.swftsbAdd2DToList.Visible = False
                 Me.swfddbDocPub.Visible = False
                 Me.swftsmAddAllList.Visible = False
-                Me.swftsmAddAllList.Visible = False
+                Me.swftsmAddAll2DList.Visible = False
             End If
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Error in NomenclatureForm_Load", False)
