@@ -169,7 +169,10 @@ Partial Friend Class NomenclatureForm
             Me.stPathFolderAddins = _PathExe
 
         Catch ex As Exception
-
+            If _myPDMStandard IsNot Nothing Then
+                _myPDMStandard.myCAD_WriteInLog("Error in New", False, Nothing)
+                _myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+            End If
         End Try
 
     End Sub
@@ -253,6 +256,7 @@ Partial Friend Class NomenclatureForm
 
             ' This is reached only if every step above succeeded.
             blLoad = True
+            Return True
 
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Error in LoadData", False, Nothing)
@@ -293,6 +297,8 @@ Partial Friend Class NomenclatureForm
     Private Sub ExportExcel()
 
         Dim oLstRowCouple As New List(Of RowCouple)
+        Dim saveCurrentCulture As CultureInfo = Nothing
+        Dim oExcelApp As Microsoft.Office.Interop.Excel.Application = Nothing
 
         Try
 
@@ -301,7 +307,6 @@ Partial Friend Class NomenclatureForm
 
             Dim oSheet As Microsoft.Office.Interop.Excel.Worksheet
             Dim stFileName As String
-            Dim saveCurrentCulture As CultureInfo = Nothing
             Dim PathExcelFolder As String
             SaveFileDialog1.Filter = myPDMStandard.mcmyCAD.Traduction2("AdvancedBOM.msg003", "", "", "", "", "", "")
             SaveFileDialog1.FileName = System.IO.Path.GetFileNameWithoutExtension(lblFileName.Text) & ".xls"
@@ -324,10 +329,10 @@ Partial Friend Class NomenclatureForm
                 End If
                 swfpbProgress.Refresh()
 
-                Dim oExcelApp As Microsoft.Office.Interop.Excel.Application = CreateObject("Excel.Application")
+                oExcelApp = CreateObject("Excel.Application")
                 saveCurrentCulture = Thread.CurrentThread.CurrentCulture
-                ' Interop calls to Excel run under en-US. The user's culture is put back only
-                ' after the workbook is saved and closed.
+                ' Interop calls to Excel run under en-US. The user's culture is put back after
+                ' the workbook is saved and closed, or when the export fails.
                 Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
                 oExcelApp.Visible = False
                 oExcelApp.ScreenUpdating = False
@@ -354,6 +359,8 @@ Partial Friend Class NomenclatureForm
             End If
 
         Catch ex As Exception
+            If saveCurrentCulture IsNot Nothing Then Thread.CurrentThread.CurrentCulture = saveCurrentCulture
+            If oExcelApp IsNot Nothing Then KillExcel(True)
             myPDMStandard.myCAD_WriteInLog("Erreur dans ExportExcel", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
