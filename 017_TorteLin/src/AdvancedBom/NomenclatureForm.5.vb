@@ -253,7 +253,7 @@ Partial Class NomenclatureForm
                 ' cell keeps no value. Whole numbers get the format "0" and others get two
                 ' decimals.
                 If CInt(dbNumber) <> dbNumber Then
-                    objIndex.NumberFormat = Replace("0.00", ".", stSeparator)
+                    objIndex.NumberFormat = "0.00"
                 Else
                     objIndex.NumberFormat = "0"
                 End If
@@ -422,7 +422,7 @@ Partial Class NomenclatureForm
                             If oeDrawPDMFile.DrawingList IsNot Nothing Then
                                 For Each oeDrwFile As ePDMSWDrawing In oeDrawPDMFile.DrawingList
                                     If oeDrwFile.PDFFile IsNot Nothing Then
-                                        If IO.File.Exists(oeDrawPDMFile.Drawing.PDFFile.FullPath) Then
+                                        If IO.File.Exists(oeDrwFile.PDFFile.FullPath) Then
                                             tsmiOpenPDF.Enabled = True
                                             Exit For
                                         End If
@@ -430,7 +430,7 @@ Partial Class NomenclatureForm
                                 Next
                             End If
 
-                            If oeDrawPDMFile.DocumentType = ePDMSWDoc.SolidWorksDocumentType.Part Then
+                            If oeDrawPDMFile.DocumentType = ePDMSWDoc.SolidWorksDocumentType.Assembly Then
                                 If oListView.SelectedItems(0).StateImageIndex = 1 Then
                                     tsmiCollapseAll.Enabled = True
                                     tsmiExpandAll.Enabled = False
@@ -548,7 +548,7 @@ Partial Class NomenclatureForm
             If lstPDMFiles.Count <> 0 Then
                 Dim oPDMFile As ePDMSWModel
                 For i As Integer = 0 To lstPDMFiles.Count - 1
-                    Dim oPdmNomenclatureProcess As New Process
+                    Using oPdmNomenclatureProcess As New Process
                     oPDMFile = lstPDMFiles(i)
 
                     ' The "open" verb starts whatever application the shell associates with the
@@ -557,6 +557,7 @@ Partial Class NomenclatureForm
                     oPdmNomenclatureProcess.StartInfo.FileName = oPDMFile.FullPath
                     oPdmNomenclatureProcess.StartInfo.Verb = "open"
                     oPdmNomenclatureProcess.Start()
+                    End Using
                 Next
             End If
 
