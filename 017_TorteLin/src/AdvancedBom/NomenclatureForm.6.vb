@@ -47,6 +47,7 @@ Namespace AdvancedBom
                                 proc.StartInfo.FileName = lpEpdmDrw.Drawing.FullPath
                                 proc.StartInfo.Verb = "open"
                                 proc.Start()
+                                proc.Dispose()
                             Else
                                 Dim lipfOpenPdfForm As New swfSelectDraw()
                                 lipfOpenPdfForm.LoadData(myPDMStandard, lpEpdmDrw.DrawingList)
@@ -56,6 +57,7 @@ Namespace AdvancedBom
                                         proc.StartInfo.FileName = CType(vlviSelectedDraw.Tag, ePDMSWDrawing).FullPath
                                         proc.StartInfo.Verb = "open"
                                         proc.Start()
+                                        proc.Dispose()
                                     Next
                                 End If
                             End If
@@ -91,17 +93,18 @@ Namespace AdvancedBom
                                     proc.StartInfo.FileName = lpEpdmDrw.Drawing.PDFFile.FullPath
                                     proc.StartInfo.Verb = "open"
                                     proc.Start()
+                                    proc.Dispose()
                                 End If
                             Else
                                 lipfOpenPdfForm = New swfSelectDraw()
                                 ' The picker is loaded empty and then filled only with drawings
-                                ' that have a PDF. Each row's Tag holds that PDF entry.
+                                ' that have a PDF. Each row's Tag holds that drawing.
                                 lipfOpenPdfForm.LoadData(myPDMStandard, Nothing)
                                 For Each lPdfFile In lpEpdmDrw.DrawingList
                                     If lPdfFile.PDFFile IsNot Nothing Then
                                         lItem = lipfOpenPdfForm.swflvDraw.Items.Add(lPdfFile.PDFFile.Name, 0)
                                         lItem.SubItems.Add(lPdfFile.PDFFile.FullPath)
-                                        lItem.Tag = lPdfFile.PDFFile
+                                        lItem.Tag = lPdfFile
                                     End If
                                 Next
                                 ' The picker is shown only for more than one PDF. With exactly one
@@ -113,6 +116,7 @@ Namespace AdvancedBom
                                             proc.StartInfo.FileName = CType(vlviSelectedDraw.Tag, ePDMSWDrawing).PDFFile.FullPath
                                             proc.StartInfo.Verb = "open"
                                             proc.Start()
+                                            proc.Dispose()
                                         Next
                                     End If
                                 ElseIf lipfOpenPdfForm.swflvDraw.Items.Count = 1 Then
@@ -120,6 +124,7 @@ Namespace AdvancedBom
                                     proc.StartInfo.FileName = CType(lipfOpenPdfForm.swflvDraw.Items(0).Tag, ePDMSWDrawing).PDFFile.FullPath
                                     proc.StartInfo.Verb = "open"
                                     proc.Start()
+                                    proc.Dispose()
                                 End If
                             End If
                         End If
@@ -523,6 +528,7 @@ Namespace AdvancedBom
 
                 myPDMStandard.myCAD_WriteInLog("Erreur dans tsmiPrintDRW_Click", False, Nothing)
                 myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                If m_bIsProgCreated Then Release(m_bIsProgCreated)
             End Try
         End Sub
 
