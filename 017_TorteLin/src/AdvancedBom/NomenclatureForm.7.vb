@@ -179,6 +179,8 @@ Partial Friend Class NomenclatureForm
         Try
             oListModels = GetSelectedePdmFiles()
             If oListModels.Count = 0 Then
+                Me.Panel1.Enabled = True
+                Me.ToolStrip1.Enabled = True
                 Exit Sub
             End If
             Dim astrPath = Replace(Options_myPDMtools.Configuration.AdvancedBOM_ExportDefautFolderPDF, "|I#absolutedirectory|", _riedmGlobalVault.RootFolderPath)
@@ -193,11 +195,12 @@ Partial Friend Class NomenclatureForm
                         Try
                             Me.GetCopyFileFromVault(odoc.Drawing.PDFFile.FullPath)
                             ' Unlike the export-all path, an existing PDF is overwritten. Copy
-                            ' failures are ignored silently.
+                            ' failures are logged and the loop continues.
                             System.IO.File.Copy(odoc.Drawing.PDFFile.FullPath, System.IO.Path.Combine(oFolderSelect.SelectedPath, System.IO.Path.GetFileName(odoc.Drawing.PDFFile.FullPath)), True)
                             System.IO.File.SetAttributes(System.IO.Path.Combine(oFolderSelect.SelectedPath, System.IO.Path.GetFileName(odoc.Drawing.PDFFile.FullPath)), IO.FileAttributes.Normal)
                         Catch ex As Exception
-
+                            myPDMStandard.myCAD_WriteInLog("Erreur lors de la copie du fichier PDF :")
+                            myPDMStandard.myCAD_WriteErrInLog(ex, Err)
                         End Try
                     End If
                 Next
@@ -398,7 +401,7 @@ Partial Friend Class NomenclatureForm
             stType = sstr(0)
             blOrder = sstr(1)
             IntNum = Val(sstr(2))
-            IntInc = Val(sstr(3))
+            If sstr.Length >= 4 Then IntInc = Val(sstr(3))
         End If
     End Sub
 
