@@ -66,6 +66,7 @@ Partial Class NomenclatureForm
             oProc.StartInfo.Arguments = String.Format("FilePath:=""{0}"" Language:={1}", runaway2.FullPath, Options_myPDMtools.Configuration.General_Language)
 
             oProc.Start()
+            oProc.Dispose()
         Catch ex As Exception
 
             myPDMStandard.myCAD_WriteInLog("Erreur dans tsmiOpenFile_Click", False, Nothing)
