@@ -140,7 +140,7 @@ Friend Class AdvancedLinksUserControl
     ''' </summary>
     Private Sub ShowLinkForm(Optional item As AdvancedLinkModel = Nothing)
         ' OwnerView is this control, so the link form can reach this view while it is open.
-        Dim lf As New LinkForm With {.Vault = Vault, .Configuration = Configuration, .Standard = Me.Standard, .OwnerView = Me}
+        Using lf As New LinkForm With {.Vault = Vault, .Configuration = Configuration, .Standard = Me.Standard, .OwnerView = Me}
         With lf
             If item IsNot Nothing Then
                 .Id = item.Id
@@ -149,6 +149,7 @@ Friend Class AdvancedLinksUserControl
             ' Modal: this call blocks until the link form is closed.
             .ShowDialog(Me)
         End With
+        End Using
     End Sub
 
     Public Sub CloseView() Implements IAdvancedLinksView.CloseView
@@ -245,6 +246,7 @@ Friend Class AdvancedLinksUserControl
         Try
             RaiseEvent PastCopiedListViewItemFired(Me, EventArgs.Empty)
         Catch ex As Exception
+            Standard.myCAD_WriteErrInLog(ex, Err)
         End Try
     End Sub
 
