@@ -62,7 +62,11 @@ Friend Class CardActionsCommandCopyFile
       ' it closes.
       Dim mcopyFileServices As New TorteLin.CopyFile.CopyFileservices(poCmd.mpoVault, standard, action.SerializedActionSetting)
 
-      ' There is no early return for a zero file ID here, so the IDs go straight to GetObject.
+      ' A zero file ID means there is nothing to do, so the action returns early as a success.
+      If ppoData(0).mlObjectID1 = 0 Then
+        action.ActionStatus = CardActions.ActionStatus.Success
+        Return True
+      End If
       Dim currentPDMFile As IEdmFile5 = poCmd.mpoVault.GetObject(EdmObjectType.EdmObject_File, ppoData(0).mlObjectID1)
       Dim currentPDMFolder As IEdmFolder5 = poCmd.mpoVault.GetObject(EdmObjectType.EdmObject_Folder, ppoData(0).mlObjectID2)
 
