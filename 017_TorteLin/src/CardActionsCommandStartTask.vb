@@ -121,7 +121,7 @@ Friend Class CardActionsCommandStartTask
 
       Dim currTask As EdmTaskInfo
       ' Only the first task whose ID matches is run. If none matches, nothing runs, the method
-      ' returns True at the end, and ActionStatus stays at Running.
+      ' returns False at the end, and ActionStatus is set to Failed.
       For currIndex As Integer = 0 To taskList.Length - 1
 
         currTask = taskList(currIndex)
@@ -146,7 +146,8 @@ Friend Class CardActionsCommandStartTask
     Catch ex As Exception
       Throw
     End Try
-    Return True
+    action.ActionStatus = CardActions.ActionStatus.Failed
+    Return False
 
   End Function
 
