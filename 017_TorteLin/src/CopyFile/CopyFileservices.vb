@@ -329,7 +329,7 @@ Friend Class CopyFileservices
             End Try
 
         ElseIf destiFolder Is Nothing Then
-            destiFolder = edmvault.GetFolderFromPath(sFinalPath)
+            destiFolder = edmvault.GetFolderFromPath(System.IO.Path.GetDirectoryName(sFinalPath))
         End If
         Try
             ' The file is added under the target's file name, which can differ from the source
@@ -338,7 +338,7 @@ Friend Class CopyFileservices
 
             Dim fileR As EPDM.Interop.epdm.IEdmFile6 = edmvault.GetObject(EPDM.Interop.epdm.EdmObjectType.EdmObject_File, variableRef)
             ' AddFile leaves the new file checked out, so this checks it in with CheckinComment.
-            fileR.UnlockFile(0, CheckinComment, 172)
+            fileR.UnlockFile(0, If(CheckinComment, Title), 172)
             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("CopyFiles.msg006.Text"))
             Return True
         Catch ex As Exception
