@@ -116,6 +116,7 @@ Friend Class clServiceCopyLink
                         Else
                             Dim oFolder As IEdmFolder5 = oVault.GetObject(EdmObjectType.EdmObject_Folder, MyCopyLinkFile.ParentFolderID)
                             stName = System.Web.HttpUtility.HtmlEncode(oFolder.Name)
+                            strText = strText + oFolder.Name
 
                             ' The explore link needs a document id, so the first file found in the
                             ' folder stands in for it.
@@ -223,14 +224,14 @@ Friend Class clServiceCopyLink
         ' Mise à jour des index dans l'en-tête
         sBig = Replace(sBig, "aaaaaaaaaa", _
             Format$(Len(sHeader), "0000000000"))
-        ' Len(sBig) is taken while the other placeholders are still in place; this is correct only
-        ' because each replacement has the same length.
+        ' The UTF-8 byte count of sBig is taken while the other placeholders are still in place;
+        ' this is correct only because each replacement has the same length.
         sBig = Replace(sBig, "bbbbbbbbbb", _
-            Format$(Len(sBig), "0000000000"))
+            Format$(System.Text.Encoding.UTF8.GetByteCount(sBig), "0000000000"))
         sBig = Replace(sBig, "cccccccccc", _
-            Format$(Len(sHeader & sContextStart), "0000000000"))
+            Format$(System.Text.Encoding.UTF8.GetByteCount(sHeader & sContextStart), "0000000000"))
         sBig = Replace(sBig, "dddddddddd", _
-            Format$(Len(sHeader & sContextStart & _
+            Format$(System.Text.Encoding.UTF8.GetByteCount(sHeader & sContextStart & _
             sHtmlFragment), "0000000000"))
 
         Return sBig
