@@ -186,6 +186,8 @@ Namespace CopyLink
                 CopyLink_swfllExplore.Visible = False
                 swflFolder.Visible = False
             End If
+            g.Dispose()
+            font.Dispose()
         End Sub
 
         ''' <summary>
