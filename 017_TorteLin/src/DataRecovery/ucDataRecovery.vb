@@ -264,6 +264,7 @@ Partial Friend Class ucDataRecovery
         ' name, the logged-in user and the configured language.
         myProcess.StartInfo.Arguments = String.Format("View:=""{0}"" Login:=""{1}"" language:=""{2}""", edmVault.Name, user.Name, rtcmmyPDMtoolsConfigMng.Configuration.General_Language)
         myProcess.Start()
+        myProcess.Dispose()
 
         'at the end
         myPDMStandard.mcStandard.Wait(3)
@@ -328,9 +329,9 @@ Partial Friend Class ucDataRecovery
             If e.KeyCode = Keys.Delete Then
                 Dim itm As ListViewItem = swflvMenus.SelectedItems(0)
                 If itm IsNot Nothing Then
-                    ' Unlike the toolbar Delete, the Delete key removes only the list item, with
-                    ' no confirmation and no removal of the dictionary key.
-                    itm.Remove()
+                    ' Like the toolbar Delete, the Delete key asks for confirmation and removes
+                    ' the dictionary key before the list item.
+                    swftsDeleteMenu_Click(sender, EventArgs.Empty)
                 End If
             End If
         Else
