@@ -146,7 +146,7 @@ Class CoreService
     ''' Returns the first result table of the query.
     ''' </summary>
     Private Function ExecuteSQL(f_connectionString As String, f_sqlStr As String, ParamArray f_parameters As SqlClient.SqlParameter()) As DataTable
-        Dim sqlCn As New SqlClient.SqlConnection(f_connectionString)
+        Using sqlCn As New SqlClient.SqlConnection(f_connectionString)
         Dim da As New SqlClient.SqlDataAdapter
         Dim ds As New DataSet
         Dim t As DataTable
@@ -159,6 +159,7 @@ Class CoreService
         da.Fill(ds)
         t = ds.Tables(0)
         Return (t)
+        End Using
     End Function
 #End Region
 
