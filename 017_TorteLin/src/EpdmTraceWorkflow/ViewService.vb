@@ -44,6 +44,7 @@ Class ViewService
             ' The line is drawn before the arrowhead and start dot so they sit on top of it.
             Dim pen As New Pen(Color.DimGray, 2)
             DrawLineRounded(graphics, pen, listPoint)
+            pen.Dispose()
 
             'Draw the isolate point
             Dim pStart As Point = listPoint.First
@@ -80,13 +81,15 @@ Class ViewService
             End If
             ' The white outline is drawn first and the gray fill then covers its inner half,
             ' leaving a thin white rim.
-            graphics.DrawPolygon(New Pen(Brushes.White, 2), {pStop, pStop1, pStop2})
-            graphics.FillPolygon(New SolidBrush(Color.Gray), {pStop, pStop1, pStop2})
+            Using outlinePen As New Pen(Brushes.White, 2)
+                graphics.DrawPolygon(outlinePen, {pStop, pStop1, pStop2})
+            End Using
+            graphics.FillPolygon(Brushes.Gray, {pStop, pStop1, pStop2})
 
             ' A 10 px white disc under an 8 px gray disc leaves a 1 px white ring around the start
             ' point.
-            graphics.FillEllipse(New SolidBrush(Color.White), New Rectangle(pStart.X - 5, pStart.Y - 5, 10, 10))
-            graphics.FillEllipse(New SolidBrush(Color.Gray), New Rectangle(pStart.X - 4, pStart.Y - 4, 8, 8))
+            graphics.FillEllipse(Brushes.White, New Rectangle(pStart.X - 5, pStart.Y - 5, 10, 10))
+            graphics.FillEllipse(Brushes.Gray, New Rectangle(pStart.X - 4, pStart.Y - 4, 8, 8))
         Next
     End Sub
 
@@ -97,7 +100,7 @@ Class ViewService
     Public Sub DrawWorkflowStateBox(ByVal graphics As Graphics, stateId As Integer, workflowName As String, connectionString As String, traceMode As Boolean)
         Dim dtWorkflowStateChart = CoreService.Instance.GetWorkflowStateChartInfo(workflowName, connectionString)
         ' The name must match the embedded resource exactly, or loading the pin image fails.
-        Dim img As Bitmap = CType(Image.FromStream(Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("TorteLin.Pin.png")), Bitmap)
+        Using pinStream As IO.Stream = Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("TorteLin.Pin.png"), img As Bitmap = CType(Image.FromStream(pinStream), Bitmap)
 
         For stateIndex = 0 To dtWorkflowStateChart.Rows.Count - 1
             Dim xPos As Integer = CInt(dtWorkflowStateChart.Rows(stateIndex)(3))
@@ -114,10 +117,11 @@ Class ViewService
             Dim pen As New Pen(Color.Black)
 
             'Fill the box with color
-            graphics.FillPath(bgBrush, RoundedRectangle(New Rectangle(xPos, yPos, boxWidth, boxHeight), 10))
+            Dim boxPath As Drawing2D.GraphicsPath = RoundedRectangle(New Rectangle(xPos, yPos, boxWidth, boxHeight), 10)
+            graphics.FillPath(bgBrush, boxPath)
 
             'Draw box lines
-            graphics.DrawPath(New Pen(Brushes.Black), RoundedRectangle(New Rectangle(xPos, yPos, boxWidth, boxHeight), 10))
+            graphics.DrawPath(pen, boxPath)
 
             ' Both shadow offsets are 0, so the shadow is the box outline moved 1 px right and
             ' down.
@@ -129,10 +133,11 @@ Class ViewService
 
             ' The label is centred both ways inside the box bounds.
             Dim rectF As New RectangleF(xPos, yPos, boxWidth, boxHeight)
-            graphics.DrawString(label, font, fontBrush, rectF, New StringFormat With {
+            Dim labelFormat As New StringFormat With {
                 .Alignment = StringAlignment.Center,
                 .LineAlignment = StringAlignment.Center
-            })
+            }
+            graphics.DrawString(label, font, fontBrush, rectF, labelFormat)
 
             ' The pin sits at three quarters of the box width, 40 px above the top, clamped to 0.
             ' For example, xPos 100, width 120, yPos 20 gives (190,0).
@@ -141,7 +146,14 @@ Class ViewService
                 graphics.DrawImage(img, New Rectangle(CInt(xPos + boxWidth * 0.75), Math.Max(yPos - 40, 0), 60, 60))
             End If
 
+            labelFormat.Dispose()
+            fontBrush.Dispose()
+            font.Dispose()
+            boxPath.Dispose()
+            pen.Dispose()
+            bgBrush.Dispose()
         Next
+        End Using
     End Sub
 
     ''' <summary>
@@ -174,10 +186,15 @@ Class ViewService
             Dim fontBrush As New SolidBrush(Color.Black)
 
             Dim rectF As New RectangleF(xPos, yPos, boxWidth, boxHeight)
-            graphics.DrawString(label, font, fontBrush, rectF, New StringFormat With {
+            Dim labelFormat As New StringFormat With {
                 .Alignment = StringAlignment.Center,
                 .LineAlignment = StringAlignment.Center
-        })
+        }
+            graphics.DrawString(label, font, fontBrush, rectF, labelFormat)
+            labelFormat.Dispose()
+            fontBrush.Dispose()
+            font.Dispose()
+            pen.Dispose()
 
         Next
     End Sub
@@ -217,7 +234,9 @@ Class ViewService
         ' Alpha 80 of 255 makes the shadow mostly transparent gray.
         Dim shadowColor As Color = Color.FromArgb(80, Color.Gray)
 
-        g.DrawPath(New Pen(shadowColor, 2), RoundedRectangle(shadowRect, 10))
+        Using shadowPen As New Pen(shadowColor, 2), shadowPath As Drawing2D.GraphicsPath = RoundedRectangle(shadowRect, 10)
+            g.DrawPath(shadowPen, shadowPath)
+        End Using
 
     End Function
 
@@ -235,6 +254,9 @@ Class ViewService
     Protected Sub DrawLineRounded(ByVal gfx As Graphics, ByVal pen As Pen, ByVal pts() As Point)
         Dim liIndex As Integer
         Dim lpPt As Point
+
+        'two points have no interior point, so draw the single segment
+        If pts.Length = 2 Then gfx.DrawLine(pen, pts(0), pts(1))
 
         'for loop to draw lines between the points.
         For liIndex = 1 To pts.Length - 2
