@@ -31,11 +31,7 @@ Class ListViewItemComparerDown
                     ' Only when both texts parse as numbers are they compared by value, so 9
                     ' and 10 keep numeric order. A mixed pair falls back to text order.
                     If IsNumeric(ValX) AndAlso IsNumeric(ValY) Then
-                        If CDbl(ValX) > CDbl(ValY) Then
-                            Return -1
-                        Else
-                            Return 1
-                        End If
+                        Return CDbl(ValY).CompareTo(CDbl(ValX))
                     Else
                         ' The arguments are swapped so that text sorts descending.
                         Return String.Compare(ValY, ValX)
@@ -81,11 +77,7 @@ Class ListViewItemComparerUp
             'VERIFICO A CHE COLONNA DI ORDINA E IMPOSTO IL TIPO DI ORDINAMENTO
 
             If IsNumeric(ValX) AndAlso IsNumeric(ValY) Then
-                If CDbl(ValX) > CDbl(ValY) Then
-                    Return 1
-                Else
-                    Return -1
-                End If
+                Return CDbl(ValX).CompareTo(CDbl(ValY))
             Else
                 Return String.Compare(ValX, ValY)
             End If
