@@ -212,6 +212,8 @@ Class ClPDMrebuild
             End If
         Catch ex As Exception
 
+        Finally
+            If oRegKey IsNot Nothing Then oRegKey.Close()
         End Try
 
         Try
@@ -220,7 +222,10 @@ Class ClPDMrebuild
             ' renamed back after the wait. The two renames must stay paired around GetSolidWorks3.
             oRegKey = Registry.CurrentUser.OpenSubKey(lKey, False)
             If oRegKey IsNot Nothing Then
-                myPDMStandard.mcRegister.RenameSubKey(Registry.CurrentUser.OpenSubKey("Software", True), "Sysaza", "Sysaza-PDM")
+                oRegKey.Close()
+                Dim oSoftwareKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software", True)
+                myPDMStandard.mcRegister.RenameSubKey(oSoftwareKey, "Sysaza", "Sysaza-PDM")
+                oSoftwareKey.Close()
             End If
         Catch ex As Exception
 
@@ -235,7 +240,10 @@ Class ClPDMrebuild
             lKey = "Software\Sysaza-PDM"
             oRegKey = Registry.CurrentUser.OpenSubKey(lKey, False)
             If oRegKey IsNot Nothing Then
-                myPDMStandard.mcRegister.RenameSubKey(Registry.CurrentUser.OpenSubKey("Software", True), "Sysaza-PDM", "Sysaza")
+                oRegKey.Close()
+                Dim oSoftwareKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software", True)
+                myPDMStandard.mcRegister.RenameSubKey(oSoftwareKey, "Sysaza-PDM", "Sysaza")
+                oSoftwareKey.Close()
             End If
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Error in InitSW", False)
@@ -263,6 +271,8 @@ Class ClPDMrebuild
             End If
         Catch ex As Exception
 
+        Finally
+            If oRegKey IsNot Nothing Then oRegKey.Close()
         End Try
 
         ' swApp is untyped, so ExitApp is late bound. The tracked process is killed afterwards
@@ -311,6 +321,7 @@ Class ClPDMrebuild
 
 
                 Try
+                    sPathName = ""
                     sPathName = edmFile.GetLocalPath(iParentFolderID)
                     If edmFile.IsLocked = False Then
                         edmFile.GetFileCopy(0, Nothing, Nothing, 1, "")
@@ -601,8 +612,11 @@ Class ClPDMrebuild
             If oProcessSW IsNot Nothing Then
                 ' After ExitApp the process may already have exited. Kill then throws, and the
                 ' exception is swallowed here.
-                oProcessSW.Kill()
-                oProcessSW.CloseMainWindow()
+                Try
+                    oProcessSW.Kill()
+                    oProcessSW.CloseMainWindow()
+                Catch ex As Exception
+                End Try
                 oProcessSW.Close()
             End If
         Catch ex As Exception
@@ -617,11 +631,7 @@ Class ClPDMrebuild
             Dim Ax As Single = x.nbDependences
             Dim Ay As Single = y.nbDependences
             If IsNumeric(Ax) AndAlso IsNumeric(Ay) Then
-                If Ax < Ay Then
-                    Return -1
-                Else
-                    Return 1
-                End If
+                Return Ax.CompareTo(Ay)
             End If
         Catch ex As Exception
             Return 0
