@@ -44,6 +44,7 @@ Friend Class swffAddFileToRebuild
 
         Catch ex As Exception
             'juste pour "locker" le système et évité des bugs
+            blBeforeChangeCheck = False
         End Try
     End Sub
 
@@ -68,14 +69,24 @@ Friend Class swffAddFileToRebuild
                     'Si le noeud est déchecké
                     'vérifier si l'un des enfants et parents et cochés (alors continué et décocher le parent)
                     '      si aucun enfant et parent sont cochés, uncheck tous les parents (et enfants)
-                    CheckedAllParentWithAllUnchecked(onode)
                     'decocher tous les enfants
                     CheckedAllChild(onode, False)
+                    CheckedAllParentWithAllUnchecked(onode)
                 End If
                 Me.swftvListDoc.Refresh()
-                ' This undoes cascaded ticks on NoCheckedState documents. It starts from the
-                ' children of the first root node, and the root itself is not tested.
-                UncheckedState(Me.swftvListDoc.Nodes(0))
+                ' This undoes cascaded ticks on NoCheckedState documents. It tests every root
+                ' node and then all of its descendants.
+                For Each oRoot As TreeNode In Me.swftvListDoc.Nodes
+                    Try
+                        If CBool(oRoot.Tag.NoCheckedState) Then
+                            'No checked possible
+                            oRoot.Checked = False
+                        End If
+                    Catch exRoot As Exception
+                        'no checked state
+                    End Try
+                    UncheckedState(oRoot)
+                Next
                 blChangeCheck = False
                 Me.swftvListDoc.Enabled = True
             End If
