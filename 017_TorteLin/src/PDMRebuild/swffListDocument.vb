@@ -19,7 +19,7 @@ Partial Friend Class swffListDocument
                     ' from lstlistItem keeps that list in step with the view. Rows with no Tag
                     ' only leave the view.
                     lstTemp = CType(it.Tag, myPDMStandard2013.myPDMtools.TaskConfigData.EPMRebuildFileList)
-                    If lstTemp IsNot Nothing Then
+                    If lstTemp IsNot Nothing AndAlso lstlistItem IsNot Nothing Then
                         lstlistItem.Remove(lstTemp)
                     End If
                     it.Remove()
@@ -34,7 +34,8 @@ Partial Friend Class swffListDocument
             End If
 
         Catch ex As Exception
-
+            swfbDelete.Enabled = swflvList.CheckedItems.Count > 0
+            MessageBox.Show(ex.Message, "PDMRebuild", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
