@@ -322,7 +322,7 @@ Friend Class swffRename
             Return epdmDmFile.ID.Equals(other.EpdmFile.ID) AndAlso epdmDmParentFolder.ID.Equals(other.epdmDmParentFolder.ID)
         End Function
         Public Overrides Function GetHashCode() As Integer
-            Return Me.epdmDmFile.GetHashCode()
+            Return Me.epdmDmFile.ID Xor Me.epdmDmParentFolder.ID
         End Function
     End Class
 
@@ -332,6 +332,7 @@ Friend Class swffRename
     ''' shows the summary only when something failed.
     ''' </summary>
     Private Sub RenameFiles(ByVal blChildFiles As Boolean)
+        Dim cnConnexion As OleDb.OleDbConnection = Nothing
         Try
             myPDMReport = Nothing
             myPDMReport = New MyReport("VELNONOR2014", myPDMStandard.mcmyCAD.Traduction2("SerialNumber.msg017", clSerialNumber.Name))
@@ -350,7 +351,7 @@ Friend Class swffRename
             Dim myVELNONOR As New SerialService With {._myPDMStandard = myPDMStandard, ._riedmGlobalVault = edmVault, ._rcmConfigManagement = rcmConfigManagement}
             Dim objFinalList As New List(Of FileAndParent)
 
-            Dim cnConnexion As OleDb.OleDbConnection = myVELNONOR.GetSQLConnection()
+            cnConnexion = myVELNONOR.GetSQLConnection()
 
             ' With force update set, a missing database connection stops the run before any file
             ' is gathered.
@@ -405,7 +406,7 @@ Friend Class swffRename
                 ' A drawing that references several gathered files is kept once.
                 listDrw = listDrw.Distinct().ToList()
 
-                listGlobal.AddRange(listDrw)
+                listGlobal = listGlobal.Union(listDrw).ToList()
             Else
                 listGlobal = objFinalList
             End If
@@ -466,6 +467,10 @@ Friend Class swffRename
             myPDMStandard.myCAD_WriteInLog("error in RenameFiles")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
             MessageBox.Show(ex.Message)
+        Finally
+            If cnConnexion IsNot Nothing Then
+                cnConnexion.Close()
+            End If
         End Try
 
     End Sub
