@@ -148,14 +148,14 @@ Class swffSerialNumber
     End Sub
 
     ''' <summary>
-    ''' Setting Checked to False here raises swfcbSave_CheckedChanged whenever the value actually
-    ''' changes, and that handler may set it back.
+    ''' The save box follows whether the value holds a counter. Setting Checked raises
+    ''' swfcbSave_CheckedChanged whenever the value actually changes.
     ''' </summary>
     Private Sub UcConcatFileName1_ucConcatFileName_textChanged(sender As Object, e As EventArgs) Handles UcConcatFileName1.ucConcatFileName_textChanged
         If UcConcatFileName1.IsCounterInText = True Then
             swfcbSave.Enabled = True
             swfcbVarSave.Enabled = True
-            swfcbSave.Checked = False
+            swfcbSave.Checked = True
 
         Else
             swfcbSave.Enabled = False
