@@ -697,6 +697,7 @@ Friend Class clTaskActionsService
     ''' filtering. Returns False only when SQL is required but unavailable, or on an exception.
     ''' </summary>
     Private Function ProcessTaskProperties(lstePDMFile As List(Of ePDMFile), lstFolderEmpty As List(Of FolderTaskProperties), clAction As TaskActionsConfigData.clAction, Optional blFree As Boolean = False) As Boolean
+        Dim dbConnexion As OleDb.OleDbConnection = Nothing
         Try
             Dim oTaskProperties As New TorteLin.TaskProperties.TaskPropertiesService(Me.myPDMStandardPDMTaskActions, Me.riedmOnCmdVault, lstePDMFile)
             Dim otpcm As New TorteLin.TaskProperties.TaskPropertiesConfigurationManagement(Of TorteLin.TaskProperties.TaskPropertiesConfigData)
@@ -710,7 +711,6 @@ Friend Class clTaskActionsService
             Dim lstOfficanId As New List(Of Integer)
 
             'open BDD Card
-            Dim dbConnexion As OleDb.OleDbConnection = Nothing
             ' A connection failure leaves dbConnexion as Nothing. That is fatal only if some
             ' configured group needs SQL, checked below.
             If myPDMStandardPDMTaskActions.mcPdm.GetDbServerAndDbName(vaultsvrtool, vaultdbtool, riedmOnCmdVault) Then
@@ -779,6 +779,8 @@ Friend Class clTaskActionsService
             myPDMStandardPDMTaskActions.myCAD_WriteInLog("error in 'ProcessTaskProperties'")
             myPDMStandardPDMTaskActions.myCAD_WriteErrInLog(ex, Err)
             Return False
+        Finally
+            If dbConnexion IsNot Nothing Then dbConnexion.Dispose()
         End Try
     End Function
 
@@ -1002,14 +1004,19 @@ Friend Class clTaskActionsService
             Return False
         End If
 
+        Dim TempXMLFileTools As String = ""
+        Dim TempXMLFileReport As String = ""
+        Dim TempSelectFileTools As String = ""
+        Dim TempSelectFileOption As String = ""
         Try
             Dim lx As String = ""
+            Dim blToolFailed As Boolean = False
 
             'create Temp file for myCAD tools 
-            Dim TempXMLFileTools As String = My.Computer.FileSystem.GetTempFileName & ".xml" 'file created in temp folder windows
-            Dim TempXMLFileReport As String = My.Computer.FileSystem.GetTempFileName & ".xml" 'file created in temp folder windows
-            Dim TempSelectFileTools As String = My.Computer.FileSystem.GetTempFileName & ".mcfvt"
-            Dim TempSelectFileOption As String = My.Computer.FileSystem.GetTempFileName & ".xml" 'file created in temp folder windows
+            TempXMLFileTools = My.Computer.FileSystem.GetTempFileName & ".xml" 'file created in temp folder windows
+            TempXMLFileReport = My.Computer.FileSystem.GetTempFileName & ".xml" 'file created in temp folder windows
+            TempSelectFileTools = My.Computer.FileSystem.GetTempFileName & ".mcfvt"
+            TempSelectFileOption = My.Computer.FileSystem.GetTempFileName & ".xml" 'file created in temp folder windows
 
             'write temp file
             Dim writeXMLOptionsFileTools As New IO.StreamWriter(TempXMLFileTools, True, System.Text.Encoding.UTF8)
@@ -1083,14 +1090,16 @@ Friend Class clTaskActionsService
                         End If
                     End If
 
-                    ' A missing exe marks the filtered files Warning and returns early, skipping
-                    ' the option restore below.
+                    ' A missing exe marks the filtered files Warning and returns early, after
+                    ' restoring the options.
                     If Not (IO.File.Exists(MCADProcess.StartInfo.FileName)) Then
                         myPDMStandardPDMTaskActions.myCAD_WriteInLog(myPDMStandardPDMTaskActions.mcmyCAD.Traduction2("TaskProperties.msg051", tools))
                         For Each oFile As ePDMFile In lst
                             oFile.Status = myPDMStandard2013.clPDM.StatusTaskPropertiesFiles.Warning
                             oFile.Comment &= myPDMStandardPDMTaskActions.mcmyCAD.Traduction2("TaskProperties.msg051", tools)
                         Next
+                        myPDMStandardPDMTaskActions.mcTaskPlanner.RestaureOptionsTools(tools, _lEDition)
+                        myPDMStandardPDMTaskActions.mcTaskPlanner.RestaureOptionsTools("RdSelectFilesAndFolders", _lEDition)
                         Return False
                     End If
 
@@ -1140,19 +1149,27 @@ Friend Class clTaskActionsService
                     End If
                 Next
 
-            Catch
+            Catch ex As Exception
+                myPDMStandardPDMTaskActions.myCAD_WriteInLog("error in " & tools)
+                myPDMStandardPDMTaskActions.myCAD_WriteErrInLog(ex, Err)
+                blToolFailed = True
+                For Each oFile As ePDMFile In lst
+                    oFile.Status = myPDMStandard2013.clPDM.StatusTaskPropertiesFiles.Warning
+                    oFile.Comment &= "no process by " & tools
+                Next
             End Try
 
             'Restaure previous options
             myPDMStandardPDMTaskActions.mcTaskPlanner.RestaureOptionsTools(tools, _lEDition)
             myPDMStandardPDMTaskActions.mcTaskPlanner.RestaureOptionsTools("RdSelectFilesAndFolders", _lEDition)
 
-            Return True
+            Return Not blToolFailed
         Catch ex As Exception
             myPDMStandardPDMTaskActions.myCAD_WriteInLog("error in " & tools)
             myPDMStandardPDMTaskActions.myCAD_WriteErrInLog(ex, Err)
             Return False
         Finally
+            DeleteTempFiles(TempXMLFileTools, TempXMLFileReport, TempSelectFileTools, TempSelectFileOption)
             'Close Sw if was closed
             Try
                 If blFromToolbar Then
@@ -1177,6 +1194,18 @@ Friend Class clTaskActionsService
             End Try
         End Try
     End Function
+
+    Private Sub DeleteTempFiles(ParamArray paths() As String)
+        For Each sPath As String In paths
+            If String.IsNullOrEmpty(sPath) Then Continue For
+            For Each sFile As String In {sPath, sPath.Substring(0, sPath.Length - IO.Path.GetExtension(sPath).Length)}
+                Try
+                    IO.File.Delete(sFile)
+                Catch ex As Exception
+                End Try
+            Next
+        Next
+    End Sub
 #End Region
 End Class
 End Namespace
