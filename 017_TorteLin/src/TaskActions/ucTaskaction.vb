@@ -205,7 +205,7 @@ Friend Class ucTaskaction
     Private Function AddTaskProperties(ByVal blFree As Boolean) As Boolean
 
         Try
-            Dim osetting As New FormAction
+            Using osetting As New FormAction
             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
             osetting.swfcbConditionCheck.Enabled = False
@@ -245,6 +245,7 @@ Friend Class ucTaskaction
                     AddAction(clActAdd, True)
                 End If
             End If
+            End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbTaskProperties_Click'")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
@@ -260,7 +261,7 @@ Friend Class ucTaskaction
                 MessageBox.Show(myPDMStandard.mcmyCAD.Traduction2("TaskProperties.msg054"), "TaskActions", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
             End If
-            Dim osetting As New FormAction
+            Using osetting As New FormAction
             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
             osetting.swfcbConditionCheck.Enabled = False
@@ -310,6 +311,7 @@ Friend Class ucTaskaction
                     Exit Do
                 End If
             Loop
+            End Using
             Return False
 
         Catch ex As Exception
@@ -425,6 +427,7 @@ Friend Class ucTaskaction
             If lstVersion.Count = 0 Then
                 swftsbIntegration.Visible = False
             End If
+            Return True
 
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'LoadData'")
@@ -440,11 +443,12 @@ Friend Class ucTaskaction
     Private Sub modifyTask()
         If ModifyInprocess = False Then
             ModifyInprocess = True
+            Dim osetting As FormAction = Nothing
             Try
                 If swflvActions.SelectedItems.Count > 0 Then
                     Select Case DirectCast(swflvActions.SelectedItems(0).Tag, TaskActionsConfigData.clAction).Type
                         Case TaskActionsConfigData.enmTypeAction.Taskproperties, TaskActionsConfigData.enmTypeAction.TaskPropertiesFree
-                            Dim osetting As New FormAction
+                            osetting = New FormAction
                             Dim clAct As TaskActionsConfigData.clAction = swflvActions.SelectedItems(0).Tag
                             Dim blFree As Boolean = False
                             If DirectCast(swflvActions.SelectedItems(0).Tag, TaskActionsConfigData.clAction).Type = TaskActionsConfigData.enmTypeAction.TaskPropertiesFree Then blFree = True
@@ -480,7 +484,7 @@ Friend Class ucTaskaction
 
                         Case TaskActionsConfigData.enmTypeAction.Rename
                             'Renommer le variable, avec messagebox
-                            Dim ofrmRenameFiles As New frmRenameFiles(edmVault, myPDMStandard)
+                            Using ofrmRenameFiles As New frmRenameFiles(edmVault, myPDMStandard)
                             myPDMStandard.mcmyCAD.TraductionsForm(ofrmRenameFiles, ofrmRenameFiles)
                             Dim selitem As ListViewItem = swflvActions.SelectedItems(0)
                             ofrmRenameFiles.Name = "TaskAction"
@@ -514,9 +518,10 @@ Friend Class ucTaskaction
                                 selitem.Tag = clActAdd
                                 tsbRename.Enabled = False
                             End If
+                            End Using
 
                         Case TaskActionsConfigData.enmTypeAction.DocPublication
-                            Dim osetting As New FormAction
+                            osetting = New FormAction
                             Dim clAct As TaskActionsConfigData.clAction = swflvActions.SelectedItems(0).Tag
                             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
                             osetting = InitialiseForm(osetting, clAct)
@@ -541,7 +546,7 @@ Friend Class ucTaskaction
 
                         Case TaskActionsConfigData.enmTypeAction.RevisionTable
 
-                            Dim osetting As New FormAction
+                            osetting = New FormAction
                             Dim clAct As TaskActionsConfigData.clAction = swflvActions.SelectedItems(0).Tag
                             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
                             osetting = InitialiseForm(osetting, clAct)
@@ -569,7 +574,7 @@ Friend Class ucTaskaction
                             ElseIf DirectCast(swflvActions.SelectedItems(0).Tag, TaskActionsConfigData.clAction).Type = TaskActionsConfigData.enmTypeAction.DrawingTranslate Then
                                 sModifyNameAction = "DrawingTranslate"
                             End If
-                            Dim osetting As New FormAction
+                            osetting = New FormAction
                             Dim clAct As TaskActionsConfigData.clAction = swflvActions.SelectedItems(0).Tag
 
                             Dim lstVersion = myPDMStandard.mcmyCAD.GetAllsolteMexVersion
@@ -606,7 +611,7 @@ Friend Class ucTaskaction
 
                         Case TaskActionsConfigData.enmTypeAction.PDMRebuild
 
-                            Dim osetting As New FormAction
+                            osetting = New FormAction
                             Dim clAct As TaskActionsConfigData.clAction = swflvActions.SelectedItems(0).Tag
                             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
                             osetting = InitialiseForm(osetting, clAct)
@@ -637,7 +642,7 @@ Friend Class ucTaskaction
 
                         Case TaskActionsConfigData.enmTypeAction.StampPDF
 
-                            Dim osetting As New FormAction
+                            osetting = New FormAction
                             Dim clAct As TaskActionsConfigData.clAction = swflvActions.SelectedItems(0).Tag
                             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
                             osetting = InitialiseForm(osetting, clAct)
@@ -665,7 +670,7 @@ Friend Class ucTaskaction
 
                         Case TaskActionsConfigData.enmTypeAction.StartTask
 
-                            Dim osetting As New FormAction
+                            osetting = New FormAction
                             Dim clAct As TaskActionsConfigData.clAction = swflvActions.SelectedItems(0).Tag
                             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
                             osetting = InitialiseForm(osetting, clAct)
@@ -691,7 +696,7 @@ Friend Class ucTaskaction
 
                         Case TaskActionsConfigData.enmTypeAction.CopyFile
 
-                            Dim osetting As New FormAction
+                            osetting = New FormAction
                             Dim clAct As TaskActionsConfigData.clAction = swflvActions.SelectedItems(0).Tag
                             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
                             osetting = InitialiseForm(osetting, clAct)
@@ -717,7 +722,7 @@ Friend Class ucTaskaction
                             End If
 
                         Case TaskActionsConfigData.enmTypeAction.Publish
-                            Dim osetting As New FormAction
+                            osetting = New FormAction
                             Dim clAct As TaskActionsConfigData.clAction = swflvActions.SelectedItems(0).Tag
                             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
                             osetting = InitialiseForm(osetting, clAct)
@@ -747,6 +752,7 @@ Friend Class ucTaskaction
                 myPDMStandard.myCAD_WriteInLog("Erreur dans 'ModifierToolStripMenuItem_Click'")
                 myPDMStandard.myCAD_WriteErrInLog(ex, Err)
             Finally
+                If osetting IsNot Nothing Then osetting.Dispose()
                 ModifyInprocess = False
             End Try
         End If
@@ -779,7 +785,7 @@ Friend Class ucTaskaction
     End Function
     Private Sub tsbRename_Click(sender As Object, e As EventArgs) Handles tsbRename.Click
         Try
-            Dim ofrmRenameFiles As New frmRenameFiles(edmVault, myPDMStandard)
+            Using ofrmRenameFiles As New frmRenameFiles(edmVault, myPDMStandard)
             myPDMStandard.mcmyCAD.TraductionsForm(ofrmRenameFiles, ofrmRenameFiles)
 
             ofrmRenameFiles.Name = "TaskAction"
@@ -788,6 +794,7 @@ Friend Class ucTaskaction
                 AddAction(clActAdd, False)
                 tsbRename.Enabled = False
             End If
+            End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbRename_Click'")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
@@ -802,7 +809,7 @@ Friend Class ucTaskaction
                 Dim selitem As ListViewItem = swflvActions.SelectedItems(0)
                 If Not selitem Is Nothing Then
                     index = selitem.Index
-                    Dim itemPrevioustask As TaskActionsConfigData.clAction = swflvActions.Items(index - 1).Tag
+                    Dim itemPrevioustask As TaskActionsConfigData.clAction = If(index > 0, swflvActions.Items(index - 1).Tag, Nothing)
                     Select Case DirectCast(selitem.Tag, TaskActionsConfigData.clAction).Type
                         Case TaskActionsConfigData.enmTypeAction.Taskproperties, TaskActionsConfigData.enmTypeAction.RevisionTable, TaskActionsConfigData.enmTypeAction.Integration, TaskActionsConfigData.enmTypeAction.DrawingTranslate, TaskActionsConfigData.enmTypeAction.PDMRebuild
                             If index > 0 AndAlso itemPrevioustask.Type <> TaskActionsConfigData.enmTypeAction.Checkout Then
@@ -897,7 +904,7 @@ Friend Class ucTaskaction
     End Sub
 
     Private Sub tsbDocPublication_Click(sender As Object, e As EventArgs) Handles tsbDocPublication.Click
-        Dim osetting As New FormAction
+        Using osetting As New FormAction
         myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
         osetting.swfcbConditionCheck.Enabled = False
@@ -931,12 +938,13 @@ Friend Class ucTaskaction
             osetting.SaveData(clActAdd)
             AddAction(clActAdd, False)
         End If
+        End Using
     End Sub
 
     Private Sub tsbRevisionTable_Click(sender As Object, e As EventArgs) Handles tsbRevisionTable.Click
         Dim lstExistingActions As New List(Of TaskActionsConfigData.clAction)
         Try
-            Dim osetting As New FormAction
+            Using osetting As New FormAction
             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
             osetting.swfcbConditionCheck.Enabled = False
@@ -969,6 +977,7 @@ Friend Class ucTaskaction
                 AddAction(clActAdd, True)
                 tsbRevisionTable.Enabled = False
             End If
+            End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbRevisionTable_Click'")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
@@ -1014,7 +1023,7 @@ Friend Class ucTaskaction
                 If e.Control Then
                     ' If the clip bord contain an action add it
                     If ClipBoad IsNot Nothing Then
-                        AddAction(ClipBoad.Clone, False)
+                        AddNewAction(ClipBoad.Clone)
                     End If
                 End If
         End Select
@@ -1036,7 +1045,7 @@ Friend Class ucTaskaction
     Private Sub tsbPDMRebuild_Click(sender As Object, e As EventArgs) Handles tsbPDMRebuild.Click
         Dim lstExistingActions As New List(Of TaskActionsConfigData.clAction)
         Try
-            Dim osetting As New FormAction
+            Using osetting As New FormAction
             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
             osetting.swfcbConditionCheck.Enabled = False
@@ -1080,6 +1089,7 @@ Friend Class ucTaskaction
                 AddAction(clActAdd, True)
                 tsbPDMRebuild.Enabled = False
             End If
+            End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbPDMRebuild_Click'")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
@@ -1089,7 +1099,7 @@ Friend Class ucTaskaction
     Private Sub tsbStrampPDF_Click(sender As Object, e As EventArgs) Handles tsbStrampPDF.Click
         Dim lstExistingActions As New List(Of TaskActionsConfigData.clAction)
         Try
-            Dim osetting As New FormAction
+            Using osetting As New FormAction
             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
             osetting.swfcbConditionCheck.Enabled = False
@@ -1133,6 +1143,7 @@ Friend Class ucTaskaction
                     AddAction(clActAdd, True)
                 End If
             End If
+            End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbStrampPDF_Click'")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
@@ -1142,7 +1153,7 @@ Friend Class ucTaskaction
     Private Sub tsbTaskPDM_Click(sender As Object, e As EventArgs) Handles tsbTaskPDM.Click
         Dim lstExistingActions As New List(Of TaskActionsConfigData.clAction)
         Try
-            Dim osetting As New FormAction
+            Using osetting As New FormAction
             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
             osetting.swfcbConditionCheck.Enabled = False
@@ -1190,6 +1201,7 @@ Friend Class ucTaskaction
 
                 AddAction(clActAdd, False)
             End If
+            End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbTaskPDM_Click'")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
@@ -1198,7 +1210,7 @@ Friend Class ucTaskaction
 
 
     Private Sub swftsbPublish_Click(sender As Object, e As EventArgs) Handles tsbPublish.Click
-        Dim osetting As New FormAction
+        Using osetting As New FormAction
         myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
         osetting.swfcbConditionCheck.Enabled = False
@@ -1235,6 +1247,7 @@ Friend Class ucTaskaction
             osetting.SaveData(clActAdd)
             AddAction(clActAdd, False)
         End If
+        End Using
     End Sub
 
     Private Sub swflvActions_SelectedIndexChanged_1(sender As Object, e As EventArgs) Handles swflvActions.SelectedIndexChanged
@@ -1268,9 +1281,9 @@ Friend Class ucTaskaction
     Private Sub tsbTaskCopy_Click(sender As Object, e As EventArgs) Handles tsbTaskCopy.Click
         Dim lstExistingActions As New List(Of TaskActionsConfigData.clAction)
         Try
-            Dim osetting As New FormAction
+            Using osetting As New FormAction
             myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
-            osetting = InitialiseForm(osetting, Nothing)
+            InitialiseForm(osetting, Nothing)
 
             osetting.swfcbConditionCheck.Enabled = True
             osetting.upCopyFiles.vault = edmVault
@@ -1299,6 +1312,7 @@ Friend Class ucTaskaction
 
                 AddAction(clActAdd, False)
             End If
+            End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbTaskPDM_Click'")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
@@ -1335,7 +1349,9 @@ Friend Class ucTaskaction
                     If rtcmTaskConfigMng.LoadConfigurationFromConfigString(stConfigData) Then
                         ' Charge les actions d'une tache
                         For Each clActSelectedAction As TaskActionsConfigData.clAction In rtcmTaskConfigMng.Configuration.lstClActions
-                            AddNewAction(clActSelectedAction)
+                            If clActSelectedAction.Type <> TaskActionsConfigData.enmTypeAction.CheckIn And clActSelectedAction.Type <> TaskActionsConfigData.enmTypeAction.Checkout Then
+                                AddNewAction(clActSelectedAction)
+                            End If
                         Next
                     Else
                         ' Si pas reussi, verifie sur un des outils
