@@ -182,7 +182,7 @@ Namespace TaskProperties
         ''' <remarks></remarks>
         Public Function NeedSQLConnection(ByVal c As TaskPropertiesConfigData.clTaskPropertiesGroup) As Boolean
 
-            If c.lstProperties.FindAll(Function(d As TaskPropertiesConfigData.clProperties) d.Type = TaskPropertiesConfigData.enmTypeProperty.UpdateVarWithFolder) Is Nothing Then
+            If c.lstProperties.Exists(Function(d As TaskPropertiesConfigData.clProperties) d.Type = TaskPropertiesConfigData.enmTypeProperty.UpdateVarWithFolder) Then
                 Return True
             Else
                 Return False
@@ -344,9 +344,13 @@ Namespace TaskProperties
                     Case TaskPropertiesConfigData.enmTypeProperty.Counter
                         'on commence par incrémenter le compteur
                         If clVar.Counter.NumberForEachConfig = True Then
-                            CreateCounterForAllConfig(oFileConverter, clVar, oldEnumVar, eFileToProcess, sComment, blFree)
+                            If CreateCounterForAllConfig(oFileConverter, clVar, oldEnumVar, eFileToProcess, sComment, blFree) = False Then
+                                Return False
+                            End If
                         Else
-                            CreateSameCounterForAllConfig(oFileConverter, clVar, oldEnumVar, eFileToProcess, sComment, blFree)
+                            If CreateSameCounterForAllConfig(oFileConverter, clVar, oldEnumVar, eFileToProcess, sComment, blFree) = False Then
+                                Return False
+                            End If
 
                         End If
                     Case TaskPropertiesConfigData.enmTypeProperty.CustomField
@@ -390,7 +394,7 @@ Namespace TaskProperties
                             End If
                         End If
 
-                        oldEnumVar.CloseFile(False)
+                        If Not keepEnum Then oldEnumVar.CloseFile(False)
                         If BatchCommit(pEdmBatchUpdate, sComment) = False Then
                             pEdmBatchUpdate = Nothing
                             Return False
