@@ -78,7 +78,7 @@ Namespace TaskProperties
 
         Private Sub swftreeListItem_MouseMove(sender As Object, e As MouseEventArgs) Handles swftreeListItem.MouseMove
             Try
-                Dim g As Graphics = swftreeListItem.CreateGraphics
+                Using g As Graphics = swftreeListItem.CreateGraphics
                 Dim nInfos As TreeViewSelect = swftreeListItem.Tag
                 If nInfos IsNot Nothing Then
                     Dim startLocation As Point = nInfos.Location
@@ -103,14 +103,16 @@ Namespace TaskProperties
                         ' refresh.
                         swftreeListItem.Refresh()
 
-                        Dim myPen As New Pen(Drawing.Color.Black, 1)
-                        myPen.DashStyle = DashStyle.Dot
-                        g.DrawRectangle(myPen, X, Y, W, H)
+                        Using myPen As New Pen(Drawing.Color.Black, 1)
+                            myPen.DashStyle = DashStyle.Dot
+                            g.DrawRectangle(myPen, X, Y, W, H)
+                        End Using
 
                         nInfos.BoxSelect = New Rectangle(New Point(X, Y), New Size(W, H))
                         swftreeListItem.Tag = nInfos
                     End If
                 End If
+                End Using
             Catch ex As Exception
                 myPDMStandard.myCAD_WriteInLog("error in 'swftreeListItem_MouseMove'", False, Nothing)
                 myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
@@ -159,6 +161,7 @@ Namespace TaskProperties
                         If IsInBound(oBoxRectangle, oTreeNode.Bounds, True) Then
                             If oTreeNode.Parent Is Nothing Then
                                 oTreeNode.BackColor = swftreeListItem.BackColor
+                                oTreeNode.ForeColor = Color.Black
                             Else
                                 ' Only nodes whose parent shows image 7 can be box-selected. Roots
                                 ' and the children of other parents are painted back to normal.
@@ -168,6 +171,7 @@ Namespace TaskProperties
                                     oTreeNode.ForeColor = Color.White
                                 Else
                                     oTreeNode.BackColor = swftreeListItem.BackColor
+                                    oTreeNode.ForeColor = Color.Black
                                 End If
                             End If
                         Else
