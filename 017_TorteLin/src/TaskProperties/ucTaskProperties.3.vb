@@ -533,9 +533,9 @@ Partial Friend Class ucTaskProperties
                 Panel2.Enabled = False
             Else
                 ' Removing index 1 of 5 nodes gives iSelectedItem 2. If the list then holds 4
-                ' nodes, 1 is not above 4, and index 1 is selected, which is the node that
+                ' nodes, 1 is below 4, and index 1 is selected, which is the node that
                 ' followed the removed one.
-                If iSelectedItem - 1 > olistOfTreeviewItem.Count Then
+                If iSelectedItem - 1 >= olistOfTreeviewItem.Count Then
                     If iSelectedItemPrevious = 0 Then
                         Panel2.Enabled = False
                     Else
