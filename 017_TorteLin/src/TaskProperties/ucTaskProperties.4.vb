@@ -207,13 +207,14 @@ Partial Class ucTaskProperties
                                 swfnudNumberProperties.Value = 1
                                 swfnudNumberProperties.Refresh()
                             Else
-                                swfnudNumberProperties.Value = l_UpdateChilds.dcVariablesAndValue.Count + 1
+                                Dim l_Max As Decimal = swfnudNumberProperties.Maximum
+                                swfnudNumberProperties.Value = If(l_UpdateChilds.dcVariablesAndValue.Count >= l_Max, l_Max - 1, CDec(l_UpdateChilds.dcVariablesAndValue.Count + 1))
                                 swfnudNumberProperties.Refresh()
                                 ' Setting Count + 1 and then Count makes the value really change,
                                 ' so the up-down's change handling runs and rebuilds the rows even
                                 ' when it already held Count. For example, 3 entries set 4 and
                                 ' then 3.
-                                swfnudNumberProperties.Value = l_UpdateChilds.dcVariablesAndValue.Count
+                                swfnudNumberProperties.Value = Math.Min(CDec(l_UpdateChilds.dcVariablesAndValue.Count), l_Max)
                             End If
                             swfcbCustomizeValues.Checked = l_UpdateChilds.blCustomizeValues
                             Dim l_AllControls As List(Of Control) = GetControls({SplitContainer1.Panel1, SplitContainer1.Panel2})
@@ -251,6 +252,7 @@ Partial Class ucTaskProperties
                     swUpReplace.Visible = False
                     swUpSQL.Visible = False
                     swUpChilds.Visible = False
+                    upConfigOptions.Visible = False
                 Else
                     ' The config options panel is shown for every property type; only
                     ' FolderCustomField hides it again below.
@@ -434,11 +436,13 @@ Partial Class ucTaskProperties
 
     Private Sub CopySelectionInTreeView()
         Dim treeTaskProperties As TreeView = swftreeListItem
+        If treeTaskProperties.Nodes.Count = 0 Then Exit Sub
         Dim l_RootNode As TreeNode = treeTaskProperties.Nodes(0)
         Dim listNodes As New List(Of TreeNode)
         Dim l_SelectedNode As TreeNode = treeTaskProperties.SelectedNode
         Dim l_StartingCopy As Integer = -1
         Dim l_ListParentNode As New List(Of TreeNode)
+        Dim l_CopiedNodes As New List(Of TreeNode)
         Try
             GetAllNodes(treeTaskProperties, listNodes, -1)
 
@@ -447,11 +451,12 @@ Partial Class ucTaskProperties
                 ' A node is copied when it is highlighted or is the selected node, in the order
                 ' GetAllNodes returns them.
                 If l_Node.BackColor = SystemColors.Highlight Or l_Node Is l_SelectedNode Then
-                    If l_ListParentNode.Find(Function(p) p Is l_Node) Is Nothing Then
+                    If Not l_CopiedNodes.Contains(l_Node) AndAlso (l_Node.Parent Is Nothing OrElse Not l_CopiedNodes.Contains(l_Node.Parent)) Then
                         ' TreeNode.Clone copies the node with its child nodes, so copying a group
                         ' carries its properties with it.
                         l_ListParentNode.Add(CType(listNodes(i).Clone, TreeNode))
                     End If
+                    l_CopiedNodes.Add(l_Node)
                     If l_StartingCopy = -1 Then l_StartingCopy = i - 1
                 End If
             Next
