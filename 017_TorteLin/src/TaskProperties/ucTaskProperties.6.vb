@@ -458,6 +458,7 @@ Partial Friend Class ucTaskProperties
             End Using
             Return obj
         Catch e As Exception
+            If myPDMStandard IsNot Nothing Then myPDMStandard.myCAD_WriteErrInLog(e, Err, Nothing)
             Return Nothing
         Finally
             If oDll IsNot Nothing Then
