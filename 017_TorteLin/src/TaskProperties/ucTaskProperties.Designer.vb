@@ -853,7 +853,7 @@ Partial Class ucTaskProperties
         Me.TableLayoutPanel8.ColumnCount = 2
         Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.TableLayoutPanel8.Controls.Add(Me.swfcbListVarSQL, 0, 0)
+        Me.TableLayoutPanel8.Controls.Add(Me.swfcbListVarSQL, 1, 0)
         Me.TableLayoutPanel8.Controls.Add(Me.Label12, 0, 0)
         Me.TableLayoutPanel8.Location = New System.Drawing.Point(26, 32)
         Me.TableLayoutPanel8.Name = "TableLayoutPanel8"
