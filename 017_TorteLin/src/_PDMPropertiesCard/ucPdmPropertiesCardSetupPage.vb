@@ -113,7 +113,7 @@ Public Class UcPdmPropertiesCardSetupPage
                                 While mySqlReader.Read()
                                     If mySqlReader.GetInt32(1) = 0 Then
                                         ' A repeated CardID makes Add throw. The inner Catch then
-                                        ' drops the rest, and both combos stay unbound.
+                                        ' binds both combos to the saved cards only.
                                         mydictionaryFile.Add(mySqlReader.GetInt32(0), mySqlReader.GetString(2))
                                     Else
                                         mydictionaryFolder.Add(mySqlReader.GetInt32(0), mySqlReader.GetString(2))
@@ -136,7 +136,21 @@ Public Class UcPdmPropertiesCardSetupPage
                     End If
 
                 Catch ex As Exception
+                    _myPdmStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                    mydictionaryFile.Clear()
+                    mydictionaryFolder.Clear()
+                    mydictionaryFile.Add(_rtcmTaskConfigMng.Configuration.PDMPropertiesCard_FileCard, _rtcmTaskConfigMng.Configuration.PDMPropertiesCard_FileCardName)
+                    mydictionaryFolder.Add(_rtcmTaskConfigMng.Configuration.PDMPropertiesCard_FolderCard, _rtcmTaskConfigMng.Configuration.PDMPropertiesCard_FolderCardName)
 
+                    ComboBox_DataCard_FileCard.DataSource = New BindingSource(mydictionaryFile, Nothing)
+                    ComboBox_DataCard_FileCard.DisplayMember = "Value"
+                    ComboBox_DataCard_FileCard.ValueMember = "Key"
+
+                    ComboBox_DataCard_FolderCard.DataSource = New BindingSource(mydictionaryFolder, Nothing)
+                    ComboBox_DataCard_FolderCard.DisplayMember = "Value"
+                    ComboBox_DataCard_FolderCard.ValueMember = "Key"
+                Finally
+                    cn.Dispose()
                 End Try
 
             Else
