@@ -156,7 +156,9 @@ Friend Class frmUpdateAlert
                 ' blOnExit lets the timer resume, and dbSpan drops to 1 so the next close starts
                 ' one second after the mouse leaves.
                 If blMouseEnter Then
+                    Dim imgSnapshot As Image = Me.BackgroundImage
                     Me.BackgroundImage = Nothing
+                    If imgSnapshot IsNot Nothing Then imgSnapshot.Dispose()
                     For Each ctr As Control In Me.Controls
                         ctr.Visible = True
                     Next
@@ -188,7 +190,7 @@ Friend Class frmUpdateAlert
         Dim rScreenSize As Rectangle = Screen.PrimaryScreen.WorkingArea
         ' Pins the right edge to the working area and stacks by pPosition. With Bottom 1000 and
         ' Height 200, pPosition 0 puts the top at 800 and pPosition 1 at 600.
-        Me.Location = New Point(rScreenSize.Width - Me.Width, rScreenSize.Bottom - (Me.Height * (pPosition + 1)))
+        Me.Location = New Point(rScreenSize.Right - Me.Width, rScreenSize.Bottom - (Me.Height * (pPosition + 1)))
 
 
         Try
@@ -263,7 +265,7 @@ Friend Class frmUpdateAlert
 
     Private Sub frmUpdateAlert_MouseEnter(sender As Object, e As EventArgs) Handles MyBase.MouseEnter
         Dim rScreenSize As Rectangle = Screen.PrimaryScreen.WorkingArea
-        Me.Location = New Point(rScreenSize.Width - Me.Width, rScreenSize.Bottom - (Me.Height * (pPosition + 1)))
+        Me.Location = New Point(rScreenSize.Right - Me.Width, rScreenSize.Bottom - (Me.Height * (pPosition + 1)))
         blMouseEnter = True
     End Sub
 
