@@ -279,6 +279,7 @@ Class DocBundleEventHandler
 
         Catch hj As Exception
             _Standard.myCAD_WriteInLog(_Standard.mcmyCAD.Traduction2("DocBundle.msg144", FolderMDP.LocalPath) & vbCrLf & hj.Message, False)
+            If FileMPDID = 0 Then Throw
         End Try
 
         'Lancement du service DocBundle
@@ -317,11 +318,10 @@ Class DocBundleEventHandler
         Try
             _Shared.Standard = _Standard
             BundleService = LaunchBundleService(mpoVault, IDFoldermpd, IDFilempd, ignoreNotFoundFiles, ignoreNotPossibleConversion, ignoreDeletedDocuments, edmTaskInstance, report, GeneralOptions)
-            If Not BundleService.DocBundleGenerateError Then
-                SendSuccesNotification(mpoVault, IDFilempd, IDFoldermpd, _Standard.mcmyCAD.Traduction2("DocBundle.msg048"), "", UserToLaunchTaskID)
-            Else
+            If BundleService.DocBundleGenerateError Then
                 edmTaskInstance.SetStatus(EdmTaskStatus.EdmTaskStat_DoneFailed, -1, _Standard.mcmyCAD.Traduction2("DocBundle.msg047"), Nothing, _Standard.GetLogString.Replace(vbCrLf, "<BR>"))
                 SendFailNotification(mpoVault, IDFilempd, IDFoldermpd, _Standard.mcmyCAD.Traduction2("DocBundle.msg047"), _Standard.mcmyCAD.Traduction2("DocBundle.msg047"), UserToLaunchTaskID)
+                Exit Sub
             End If
         Catch ex As DocBundle.Core.DocBundleException When ex.Code = DocBundleErrorCode.NotPresent
             Dim pDocumentPaths As List(Of String) = CType(ex.Args, List(Of String))
@@ -512,7 +512,7 @@ Class DocBundleEventHandler
                     ' The configuration dialog is shown only when a file has more than one
                     ' configuration. A single configuration is recorded without asking.
                     For Each tmp_emFile As ePDMFile In lstFile
-                        Dim Config As New swffDocBundleSelectConfig
+                        Using Config As New swffDocBundleSelectConfig
                         Config.LoadData(_Standard, poCmd.mpoVault, tmp_emFile)
                         If Config.swfcbxConfig.Items.Count > 1 Then
                             If Config.ShowDialog = DialogResult.OK Then
@@ -527,7 +527,7 @@ Class DocBundleEventHandler
                         Else
                             lstConfigUser.Add(New Tuple(Of Integer, String)(tmp_emFile.File.ID, Config.SelectConfig))
                         End If
-                        Config.Dispose()
+                        End Using
                     Next
 
 
@@ -559,7 +559,7 @@ Class DocBundleEventHandler
         If _Generate.CheckRegistration(edmVault, True, _Standard) Then
             _Standard.mcmyCAD.SendStat(edmVault, "DocBundle", "myPDMtools")
 
-            Dim myProcesss As New System.Diagnostics.Process
+            Using myProcesss As New System.Diagnostics.Process
             Dim InstallPath As String = stInstallFile
             myProcesss.StartInfo.FileName = Path.Combine(InstallPath, "DocBundle.exe")
 
@@ -576,6 +576,7 @@ Class DocBundleEventHandler
             myProcesss.StartInfo.Arguments = arguments
 
             Return myProcesss.Start
+            End Using
         End If
         Return False
     End Function
