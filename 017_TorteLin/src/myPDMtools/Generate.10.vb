@@ -222,7 +222,7 @@ Partial Public Class Generate
                 SQLUser = _rcmConfigManagement.Configuration.General_UserSQL
                 SQLPassWord = _rcmConfigManagement.Configuration.General_SQLPassWord
 
-                Dim Search As myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchFavorite = _rcmConfigManagement.Configuration.PDMSearch_lstFavorite.Find(Function(SearchID1) SearchID1.SearchID = SearchID)
+                Dim Search As myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchFavorite = If(_rcmConfigManagement.Configuration.PDMSearch_lstFavorite Is Nothing, Nothing, _rcmConfigManagement.Configuration.PDMSearch_lstFavorite.Find(Function(SearchID1) SearchID1.SearchID = SearchID))
                 Dim fkSearchType As String = ""
                 If Search Is Nothing Then
                     fkSearchType = "Public"
@@ -262,7 +262,7 @@ Partial Public Class Generate
                 Else
                     If ListOfGroups IsNot Nothing Then
                         For Each vUserGroup In ListOfGroups
-                            Dim GroupsRights As myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchGroupRights = GroupRights.Find(Function(ID) ID.ID = vUserGroup.ID)
+                            Dim GroupsRights As myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchGroupRights = If(GroupRights Is Nothing, Nothing, GroupRights.Find(Function(ID) ID.ID = vUserGroup.ID))
                             If GroupsRights IsNot Nothing Then
                                 If GroupsRights.SeePDMSearch = True Then
                                     If vPpoData.Length <> 0 Then
@@ -294,7 +294,6 @@ Partial Public Class Generate
                     _myPDMStandard.myCAD_WriteInLog(_myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg040", "", "", "", "", ""))
                     Return
                 End If
-                _myPDMStandard.mcmyCAD.SendStat(_riedmGlobalVault, "PDMSearch", "myPDMtools")
                 Dim ShowSearchForm As New PDMSearch_2014.swffPDMSearch(vVault, Activate, DisplayValues, RespectCase, GroupRights, Preview, SQLPassWord, SQLUser, _myPDMStandard, _rcmConfigManagement, SearchID, fkSearchType, vUser.ID, FolderID, FileID, stPathInstallPDM)
                 _myPDMStandard.mcmyCAD.TraductionsForm(ShowSearchForm, ShowSearchForm)
                 ShowSearchForm.Show()
