@@ -296,8 +296,7 @@ Partial Public Class Generate
             ' path is handed to the child process, which reads one item path per line.
             Dim tempFile As String = IO.Path.GetTempFileName()
 
-            Dim sw As System.IO.StreamWriter
-            sw = New System.IO.StreamWriter(tempFile)
+            Using sw As New System.IO.StreamWriter(tempFile)
 
             For Each oData As EdmCmdData In vPpoData
                 Dim iFile As IEdmFile5 = Nothing
@@ -316,6 +315,7 @@ Partial Public Class Generate
             Next
 
             sw.Close()
+            End Using
             Return tempFile
 
         Catch
