@@ -46,10 +46,10 @@ Partial Public Class Generate
                         ' check access options
                         If Group_UserList.Count > 0 Then
                             For Each IDgroups As String In Group_UserList
-                                ' Access is a substring test of each group ID against the stored
+                                ' Access is a whole-number test of each group ID against the stored
                                 ' AccessOptions text, not a match against parsed entries. A single
                                 ' hit grants access.
-                                If AccessOptions.Contains(IDgroups) Then
+                                If System.Text.RegularExpressions.Regex.IsMatch(AccessOptions, "(?<!\d)" & System.Text.RegularExpressions.Regex.Escape(IDgroups) & "(?!\d)") Then
                                     bl_Access = True
                                 End If
                             Next
@@ -106,9 +106,13 @@ Partial Public Class Generate
 
             Dim frmCreateRange As torneLix.RD.Tools.SmartCounter.frmRangeCounter
             If _rcmConfigManagement.Configuration.RangeCounter_ForceCounter Then
-                ' If no counter has the forced name, Find returns Nothing and counter.Name throws.
-                ' The outer Catch logs it and no form is shown.
+                ' If no counter has the forced name, Find returns Nothing. The user is told and
+                ' no form is shown.
                 Dim counter As torneLix.RD.Tools.SmartCounter.clTypeCounter = counters.Find(Function(t) t.Name = _rcmConfigManagement.Configuration.RangeCounter_ForceCounterName)
+                If counter Is Nothing Then
+                    MessageBox.Show(_myPDMStandard.mcmyCAD.Traduction2("myPDMtools.msg049") & vbCrLf & vbCrLf & _rcmConfigManagement.Configuration.RangeCounter_ForceCounterName, "SmartCounter", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Return
+                End If
                 frmCreateRange = New torneLix.RD.Tools.SmartCounter.frmRangeCounter(traduction, counters, _riedmGlobalVault, counter.Name, counterAll)
                 frmCreateRange.SelectCounter = True
             Else
@@ -554,7 +558,7 @@ Partial Public Class Generate
                         If System.IO.Directory.Exists(stParent & Ni) = True Then
                             If System.IO.File.Exists(stParent & Ni & "\myPDMtools_ref.zip") = True Then
                                 System.IO.File.Copy(stParent & Ni & "\myPDMtools_ref.zip", stPathInstall & "\myPDMtools_ref.zip")
-                                System.IO.File.Copy(stParent & Ni & "\Interop.EModelView.dll", stPathInstall & "\Interop.EModelView.dll")
+                                System.IO.File.Copy(stParent & Ni & "\Interop.EModelView.dll", stPathInstall & "\Interop.EModelView.dll", True)
                                 ExtractmyPDMtoolsZip(stPathInstall, stVersione)
                                 Exit For
                             End If
@@ -591,11 +595,13 @@ Partial Public Class Generate
 
         Try
             ' ExtractToDirectory throws if a target file already exists, which is why Refs is
-            ' emptied beforehand. Any failure here is swallowed, and the copy loop then finds
-            ' nothing or a partial set.
+            ' emptied beforehand. Any failure here ends the refresh without writing the marker,
+            ' so the next check runs it again.
             System.IO.Compression.ZipFile.ExtractToDirectory(stPathInstallPDM & "\myPDMtools_ref.zip", stPathInstallPDM & "\Refs")
         Catch ex As Exception
+            Return
         End Try
+        Dim blCopyFailed As Boolean = False
         Try
             Dim fiRef() As String = System.IO.Directory.GetFiles(stPathInstallPDM & "\Refs")
             For Each fi As String In fiRef
@@ -605,6 +611,7 @@ Partial Public Class Generate
                     System.IO.File.Copy(fi, stPathInstallPDM & "\" & System.IO.Path.GetFileName(fi), True)
                     System.IO.File.Delete(fi)
                 Catch ex As Exception
+                    blCopyFailed = True
                 End Try
             Next
         Catch ex As Exception
@@ -619,6 +626,7 @@ Partial Public Class Generate
         Catch ex As Exception
         End Try
 
+        If blCopyFailed Then Return
         Dim fi3 As System.IO.StreamWriter
         ' The marker is written last, and CreateText replaces any old one, so the next check
         ' compares against this version. Exceptions from this write are not caught here.
