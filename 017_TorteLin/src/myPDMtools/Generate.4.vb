@@ -330,6 +330,8 @@ Namespace myPDMtools
                                     frm.r_rtcmTaskGeneral = _rcmConfigManagement
                                     frm.AllowDeletebyOption = True
                                     frm.ShowDialog()
+                                    frm.Dispose()
+                                    _myPDMStandard.Close()
                                 End If
                         End Select
                         ' Only branches that report a change set isSaveconfig. The whole
@@ -490,9 +492,8 @@ Namespace myPDMtools
                     End If
                     Dim _pdmReportConfigMng As New PDMReportConfigurationManagement(Of PDMReportConfigData)
                     _pdmReportConfigMng.LoadConfigurationFromConfigString(tmp.Configuration.PDMReport_Options)
-                    ' This throws when the report list is Nothing. The empty Catch then leaves
-                    ' this value and every later one at False or 0.
-                    nbRapport = _pdmReportConfigMng.Configuration.PDMReport_lstRapports.Count
+                    ' A missing report list counts as 0 entries.
+                    nbRapport = If(_pdmReportConfigMng.Configuration.PDMReport_lstRapports IsNot Nothing, _pdmReportConfigMng.Configuration.PDMReport_lstRapports.Count, 0)
 
 
 
@@ -500,7 +501,7 @@ Namespace myPDMtools
 
                     AddInActive = tmp.Configuration.Viewer_Activate
 
-                    ' A missing AdvancedLinks list counts as 0 here, unlike the report list above.
+                    ' A missing AdvancedLinks list counts as 0 here, like the report list above.
                     nbAdvancedLinks = If(tmp.Configuration.AdvancedLinks IsNot Nothing, tmp.Configuration.AdvancedLinks.Count, 0)
 
                 Catch
