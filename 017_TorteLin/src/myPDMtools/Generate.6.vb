@@ -220,15 +220,21 @@ Partial Public Class Generate
                     End If
 
                 End If
+                For Each oAttach As System.Net.Mail.Attachment In attachmentList
+                    oAttach.Dispose()
+                Next
             Catch ex As Exception
                 swStandard.myCAD_WriteInLog("Erreur dans processTaskPDMReport", False, Nothing)
-                ' An error here is only logged. The task status is not changed, and the log is
-                ' still stored on the task below.
+                ' An error here is logged and the task is marked failed. The log is still
+                ' stored on the task below.
                 swStandard.myCAD_WriteErrInLog(ex, Err)
+                lResult = False
+                riedmtiTaskInstance.SetStatus(EdmTaskStatus.EdmTaskStat_Failed, -1, swStandard.mcmyCAD.Traduction2("myPDMtools.msg006"), Nothing, swStandard.mcmyCAD.Traduction2("myPDMtools.msg006"))
             End Try
 
             ' Stores the whole log text on the task under this key.
             riedmtiTaskInstance.SetValEx("myPDMtools-myLog", swStandard.GetLogString)
+            Return lResult
 
         Catch ex As Exception
             swStandard.myCAD_WriteInLog("Erreur dans processTaskPDMReport", False, Nothing)
