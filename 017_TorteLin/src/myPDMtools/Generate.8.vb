@@ -110,7 +110,7 @@ Namespace myPDMtools
 
                 ' A missing or empty stored list yields an empty result, as does any failure
                 ' outside the per-entry catch.
-                If _SLODP.Configuration.DocPublication_ListFile Is Nothing Or _SLODP.Configuration.DocPublication_ListFile.Count = 0 Then
+                If _SLODP.Configuration.DocPublication_ListFile Is Nothing OrElse _SLODP.Configuration.DocPublication_ListFile.Count = 0 Then
                     Return _gliedmFilesAndParents
                 Else
                     _gliedmFilesAndParents = New List(Of ePDMFile)
@@ -152,6 +152,8 @@ Namespace myPDMtools
                 End If
             Catch ex As Exception
                 ' Returns whatever was collected before the failure, possibly an empty list.
+                myPDMStandardDocPublication.myCAD_WriteInLog("Error on GetFilesAndParentsList, load " & stlist, False)
+                myPDMStandardDocPublication.myCAD_WriteErrInLog(ex, Err)
                 Return _gliedmFilesAndParents
             End Try
         End Function
@@ -211,6 +213,7 @@ Namespace myPDMtools
                                 Dim lFolderID As Long
                                 lFileID = oData.mlObjectID1
                                 lFolderID = oData.mlObjectID2
+                                Try
 
                                 If lFileID <> 0 Then
                                     ff = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_File, lFileID)
@@ -247,6 +250,11 @@ Namespace myPDMtools
                                     End If
 
                                 End If
+                                Catch ex As Exception
+                                    ' One bad entry is logged and the loop carries on with the rest.
+                                    myPDMStandardDocPublication.myCAD_WriteInLog(myPDMStandardDocPublication.mcmyCAD.Traduction2("myPDMtools.msg001-3", lFileID, lFolderID), False)
+                                    myPDMStandardDocPublication.myCAD_WriteErrInLog(ex, Err)
+                                End Try
                             Next
                         Catch ex As Exception
                             myPDMStandardDocPublication.myCAD_WriteInLog("Error on processTaskDocPublication, Add _gliedmFilesAndParents", False)
@@ -319,7 +327,14 @@ Namespace myPDMtools
                     Return False
                 End If
             Catch ex As Exception
-                ' No task status or log value is written on this path.
+                ' The error is logged and the task is marked as failed.
+                myPDMStandardDocPublication.myCAD_WriteErrInLog(ex, Err)
+                Try
+                    riedmtiTaskInstance.SetValEx("myPDMtools-myLog", myPDMStandardDocPublication.GetLogString)
+                    riedmtiTaskInstance.SetStatus(EdmTaskStatus.EdmTaskStat_DoneFailed, -1, myPDMStandardDocPublication.mcmyCAD.Traduction2("myPDMtools.msg010-1"), Nothing, myPDMStandardDocPublication.GetLogString.Replace(vbCrLf, "<BR>"))
+                Catch ex2 As Exception
+                    myPDMStandardDocPublication.myCAD_WriteErrInLog(ex2, Err)
+                End Try
                 Return False
             Finally
                 ' Runs on every return path, so the log must be read with GetLogString before this
