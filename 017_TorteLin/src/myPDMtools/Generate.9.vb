@@ -191,7 +191,10 @@ Namespace myPDMtools
                 Return True
 
             Catch ex As Exception
-
+                myCadStandardTasksProperties.myCAD_WriteInLog("Error on processTaskAddFileInTaskList")
+                myCadStandardTasksProperties.myCAD_WriteErrInLog(ex, Err())
+                riedmtiTaskInstance.SetValEx("myPDMtools-myLog", myCadStandardTasksProperties.GetLogString())
+                riedmtiTaskInstance.SetStatus(EdmTaskStatus.EdmTaskStat_DoneFailed, 0)
             Finally
                 ' This runs on every exit path, including the early returns, so the log file is
                 ' always closed.
@@ -290,6 +293,7 @@ Namespace myPDMtools
                         myPDMStandardTaskProperties.myCAD_WriteInLog(myPDMStandardTaskProperties.mcmyCAD.Traduction2("DocPublication.msg068", _gstrListFile, "", "", "", "", ""), False)
                         riedmtiTaskInstance.SetValEx("myPDMtools-myLog", myPDMStandardTaskProperties.GetLogString())
                         riedmtiTaskInstance.SetStatus(EdmTaskStatus.EdmTaskStat_DoneOK, -1, myPDMStandardTaskProperties.mcmyCAD.Traduction2("myPDMtools.msg032", "", "", "", "", "", ""), myPDMStandardTaskProperties.GetLogString().Replace(vbNewLine, "<BR>"), Nothing)
+                        Return True
                     End If
 
                 End If
@@ -356,6 +360,8 @@ Namespace myPDMtools
             Catch ex As Exception
                 myPDMStandardTaskProperties.myCAD_WriteInLog("Erreur dans 'processPDMTaskActions'")
                 myPDMStandardTaskProperties.myCAD_WriteErrInLog(ex, Err())
+                riedmtiTaskInstance.SetValEx("myPDMtools-myLog", myPDMStandardTaskProperties.GetLogString())
+                riedmtiTaskInstance.SetStatus(EdmTaskStatus.EdmTaskStat_DoneFailed, 0)
             Finally
                 If Not myPDMStandardTaskProperties Is Nothing Then
                     myPDMStandardTaskProperties.Close()
