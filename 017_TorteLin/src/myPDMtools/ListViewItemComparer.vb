@@ -19,7 +19,7 @@ Namespace myPDMtools
                 ' Two empty cells count as equal.
                 If oItemX & oItemY = "" Then Return 0
                 If IsNumeric(oItemX) AndAlso IsNumeric(oItemY) Then
-                    Return If(CDbl(oItemX) > CDbl(oItemY), -1, 1)
+                    Return CDbl(oItemY).CompareTo(CDbl(oItemX))
                 End If
                 Return [String].Compare(oItemY, oItemX)
             Catch ex As Exception
@@ -49,7 +49,7 @@ Namespace myPDMtools
                 Dim oItemX As String = CType(x, ListViewItem).SubItems(inCol).Text
                 Dim oItemY As String = CType(y, ListViewItem).SubItems(inCol).Text
                 If IsNumeric(oItemX) AndAlso IsNumeric(oItemY) Then
-                    Return If(CDbl(oItemX) > CDbl(oItemY), 1, -1)
+                    Return CDbl(oItemX).CompareTo(CDbl(oItemY))
                 End If
                 Return [String].Compare(oItemX, oItemY)
             Catch ex As Exception
