@@ -81,7 +81,7 @@ Public Class UcTaskDetail
             ofiletest.StartInfo.FileName = stReportPath
             ofiletest.Start()
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -100,20 +100,24 @@ Public Class UcTaskDetail
         Dim myStream As System.IO.Stream = thisAsm.GetManifestResourceStream("myPDMStandard2013.MyCAD 16.png")
 
         Try
-            Dim Bit16 As Drawing.Bitmap = New Drawing.Bitmap(myStream)
-            Bit16.Save(IO.Path.Combine(stImagePath, "MyCAD 16.png"))
+            Using Bit16 As Drawing.Bitmap = New Drawing.Bitmap(myStream)
+                Bit16.Save(IO.Path.Combine(stImagePath, "MyCAD 16.png"))
+            End Using
         Catch ex As Exception
 
         End Try
 
 
+        If myStream IsNot Nothing Then myStream.Dispose()
         myStream = thisAsm.GetManifestResourceStream("myPDMStandard2013.MyCAD 64.png")
         Try
-            Dim Bit16 As Drawing.Bitmap = New Drawing.Bitmap(myStream)
-            Bit16.Save(IO.Path.Combine(stImagePath, "MyCAD 64.png"))
+            Using Bit16 As Drawing.Bitmap = New Drawing.Bitmap(myStream)
+                Bit16.Save(IO.Path.Combine(stImagePath, "MyCAD 64.png"))
+            End Using
         Catch ex As Exception
 
         End Try
+        If myStream IsNot Nothing Then myStream.Dispose()
 
 
     End Sub
