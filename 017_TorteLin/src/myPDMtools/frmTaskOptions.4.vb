@@ -262,7 +262,7 @@ Partial Friend Class frmTaskOptions
         swfcbExtractDependencies.Checked = rtcmTaskConfigMng.Configuration.PDMRebuild_ExtractDependencies
         swfcbAddAuto.Checked = rtcmTaskConfigMng.Configuration.PDMRebuild_CheckAuto
         upPDMRebuildAuto.Expand = swfcbAddAuto.Checked
-        upPDMRebuildStat.Expand = swfcbCheckState.Checked
+        upPDMRebuildStat.Expand = rtcmTaskConfigMng.Configuration.PDMRebuild_IgnoredState
         upPDMRebuildStat.AllControlLocalize(True)
         swfcuPDMRebuild.AllControlLocalize(False)
         If rtcmTaskConfigMng.Configuration.PDMRebuild_CheckSelectFolder Then
@@ -538,9 +538,9 @@ Partial Friend Class frmTaskOptions
 
           If Not strOptionAccess Is Nothing Then
 
-            ' A group is checked when its ID text occurs in the saved access string. With no saved
+            ' A group is checked when its whole ID occurs in the saved access string. With no saved
             ' string, every group is unchecked.
-            If strOptionAccess.Contains(istritem.Tag.ToString) Then
+            If System.Text.RegularExpressions.Regex.IsMatch(strOptionAccess, "(^|\D)" & istritem.Tag.ToString & "(\D|$)") Then
               istritem.Checked = True
             Else
               istritem.Checked = False
