@@ -12,7 +12,7 @@ Partial Friend Class frmTaskOptions
 
             myPDMStandard.mcPdm.GetDbServerAndDbName(strDBServer, strDBName, oVault)
             Dim ConnStr As String = myPDMStandard.mcPdm.FormatConnexionString(strDBServer, strDBName, swftbUserSQL.Text, swftbPassWord_sa.Text)
-            Dim DBconnection As New OleDb.OleDbConnection(ConnStr)
+            Using DBconnection As New OleDb.OleDbConnection(ConnStr)
             myPDMStandard.myCAD_WriteInLog("DataBase " & strDBName, False, Nothing)
             myPDMStandard.myCAD_WriteInLog("DBServer " & strDBServer, False, Nothing)
             Dim MaskedConnStr As String = ConnStr
@@ -25,6 +25,7 @@ Partial Friend Class frmTaskOptions
             ' and then ends with the connection state.
             DBconnection.Open()
             MessageBox.Show(myPDMStandard.mcmyCAD.Traduction2("ucTaskGeneral.msg009", "", "", "", "", "", "") & DBconnection.State.ToString, "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End Using
         Catch ex As Exception
             ' Uses the same message key as on success, followed by the error text instead of the
             ' state.
