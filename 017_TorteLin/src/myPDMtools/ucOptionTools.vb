@@ -399,6 +399,7 @@ Partial Class ucOptionTools
         rswfShowList.ListName = swfbList.Text
         rswfShowList.r_rtcmTaskGeneral = GeneralOptions
         rswfShowList.ShowDialog()
+        rswfShowList.Dispose()
     End Sub
 End Class
 End Namespace
