@@ -134,6 +134,7 @@ Friend Class ucTaskOption
             End If
             Dim lsFLowsName As String()
             lsFLowsName = mypdmStandard.mcPdm.FillWorkFlows(_riedmVault)
+            swfcbxWorkFlowsSucces.Items.Clear()
             swfcbxWorkFlowsSucces.Items.AddRange(lsFLowsName)
             ' The False argument turns the stored flow value into its display text. Assigning Text
             ' on a DropDownList combo selects the matching item and raises SelectedIndexChanged.
@@ -152,6 +153,7 @@ Friend Class ucTaskOption
                 End Try
             End If
             swftxtTransitionCommentSucces.Text = rtcmTaskConfigMng.Configuration.Task_WorkFlowsTransitionCommentSucces
+            swfcbxWorkFlowsEchec.Items.Clear()
             swfcbxWorkFlowsEchec.Items.AddRange(lsFLowsName)
             swfcbxWorkFlowsEchec.Text = mypdmStandard.mcPdm.getInfoFlowByText(_riedmVault, False, rtcmTaskConfigMng.Configuration.Task_WorkFlowsEchec)
             If swfcbxWorkFlowsEchec.Text <> "" Then
@@ -182,7 +184,7 @@ Friend Class ucTaskOption
     ''' <param name="r_edmCmd">Message provenant du gestionnaire de tâche</param>
     ''' <returns>Valeur de retour, True pour la réussite sinon False</returns>
     ''' <remarks></remarks>
-    Public Function StoreData(r_edmCmd As EdmCmd) As Boolean
+    Public Function StoreData(ByRef r_edmCmd As EdmCmd) As Boolean
         Dim configString As String = ""
         Try
             ' Every sub-panel's options are stored whatever tool is selected, so switching tool
@@ -735,6 +737,7 @@ Friend Class ucTaskOption
         swfFileList.ListName = swfbList.Text
         swfFileList.r_rtcmTaskGeneral = generalOptions
         swfFileList.ShowDialog()
+        swfFileList.Dispose()
     End Sub
 End Class
 End Namespace
