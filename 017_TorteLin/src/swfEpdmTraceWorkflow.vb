@@ -1,4 +1,5 @@
 Imports System.Drawing.Drawing2D
+Imports System.Drawing.Imaging
 Imports Microsoft.Win32
 Imports myPDMStandard2013
 Imports myPDMStandard2013.myPDMtools
@@ -414,18 +415,18 @@ Friend Class swfEpdmTraceWorkflow
     End Sub
 
     Private Sub ShowWorkFlow(pos As Integer)
-        ' Item pos in ListView1 and entry pos in EdmFileInfos must refer to the same file, because
-        ' the state id below is read by the same index.
+        ' The state id below is read from the entry held in the item's own EdmFileInfo.
         Dim fileInfo As EdmFileInfo = ListView1.Items(pos).Tag
         Me.Text = UserControlTitle1.mcTitle & " " & System.IO.Path.GetFileName(fileInfo.Path)
 
         Dim stateID As Integer = 0
         Try
-            stateID = CoreService.Instance.GetStateId(EdmFileInfos(pos).EdmFile)
+            stateID = CoreService.Instance.GetStateId(fileInfo.EdmFileObject.EdmFile)
 
             ' The cached bitmap is reused only while the file's state is unchanged. A state change
             ' since the last drawing forces a redraw.
             If fileInfo.Bitmap IsNot Nothing AndAlso fileInfo.WorkflowNameStateID = stateID Then
+                PictureBox1.Tag = fileInfo
                 ShowWorkFlow(fileInfo)
                 Exit Sub
             Else
@@ -446,7 +447,10 @@ Friend Class swfEpdmTraceWorkflow
                 g.SmoothingMode = SmoothingMode.AntiAlias
                 g.InterpolationMode = InterpolationMode.HighQualityBicubic
                 g.PixelOffsetMode = PixelOffsetMode.HighQuality
-                g.DrawString(Standard.mcmyCAD.Traduction2("swfEpdmTraceWorkflow.msg002", "", "", "", "", "", ""), New Drawing.Font("Arial", 50, System.Drawing.FontStyle.Regular), System.Drawing.Brushes.Black, r)
+                Using placeholderFont As New Drawing.Font("Arial", 50, System.Drawing.FontStyle.Regular)
+                    g.DrawString(Standard.mcmyCAD.Traduction2("swfEpdmTraceWorkflow.msg002", "", "", "", "", "", ""), placeholderFont, System.Drawing.Brushes.Black, r)
+                End Using
+                g.Dispose()
 
                 PictureBox1.Image = bmpNoWorkFlow
                 fileInfo.Bitmap = bmpNoWorkFlow
@@ -495,6 +499,7 @@ Friend Class swfEpdmTraceWorkflow
         ViewService.Instance.DrawWorkflowTransitionArrowNode(g1, workflowTransitionChartInfo, workflowTransitionArrowNodeChartInfo)
         ViewService.Instance.DrawWorkflowStateBox(g1, stateID, workFlowName, _ConnectionString, True)
         ViewService.Instance.DrawWorkflowTransitionBox(g1, workFlowName, _ConnectionString)
+        g1.Dispose()
 
         PictureBox1.Image = bmp
 
@@ -502,7 +507,7 @@ Friend Class swfEpdmTraceWorkflow
         fileInfo.Width = PictureBox1.Width
         fileInfo.Height = PictureBox1.Height
         fileInfo.WorkflowName = workFlowName
-        ' Tag is set only after a full drawing. Saving uses it both as the enable check and for
+        ' Tag is set after a full drawing or when a cached drawing is shown again. Saving uses it both as the enable check and for
         ' the default folder and name.
         PictureBox1.Tag = fileInfo
 
@@ -582,7 +587,16 @@ Friend Class swfEpdmTraceWorkflow
             System.IO.File.Delete(imagePath)
         End If
 
-        PictureBox1.Image.Save(imagePath)
+        Dim format As ImageFormat = ImageFormat.Png
+        Select Case IO.Path.GetExtension(imagePath).ToUpper
+            Case ".JPG"
+                format = ImageFormat.Jpeg
+            Case ".BMP"
+                format = ImageFormat.Bmp
+            Case ".TIFF"
+                format = ImageFormat.Tiff
+        End Select
+        PictureBox1.Image.Save(imagePath, format)
         EdmVault.RootFolder.AddFile(Me.Handle.ToInt32(), imagePath, "", 0)
     End Sub
 
@@ -700,7 +714,10 @@ Friend Class swfEpdmTraceWorkflow
 
         If needFitImage Then
             ' Shows the most recently added file.
-            ShowWorkFlow(ListView1.Items.Count - 1)
+            _LastSelectedFileIndex = ListView1.Items.Count - 1
+            ListView1.SelectedItems.Clear()
+            ListView1.Items(_LastSelectedFileIndex).Selected = True
+            ShowWorkFlow(_LastSelectedFileIndex)
         End If
     End Sub
 
@@ -803,6 +820,7 @@ Friend Class swfEpdmTraceWorkflow
     Private Sub ToolStripButton5_Click(sender As System.Object, e As System.EventArgs) Handles swfbUpdate.Click
         ' Redraws only if the file's state has changed since the last drawing. Otherwise the
         ' cached bitmap is reused.
+        If _LastSelectedFileIndex < 0 Then Exit Sub
         Me.ShowWorkFlow(_LastSelectedFileIndex)
         _JustSelectedItemInListView = True
         FitImage()
