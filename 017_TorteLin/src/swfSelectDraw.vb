@@ -40,8 +40,8 @@ Class swfSelectDraw
         Me.swflvDraw.Columns(0).AutoResize(ColumnHeaderAutoResizeStyle.ColumnContent)
         Me.swflvDraw.Columns(1).AutoResize(ColumnHeaderAutoResizeStyle.ColumnContent)
 
-        ' Row 0 is always selected, so this needs at least one drawing in the list.
-        Me.swflvDraw.Items(0).Selected = True
+        ' Row 0 is selected when the list holds at least one drawing.
+        If Me.swflvDraw.Items.Count > 0 Then Me.swflvDraw.Items(0).Selected = True
 
     End Sub
 
