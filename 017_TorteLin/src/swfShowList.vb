@@ -145,7 +145,8 @@ Public Class swfShowList
             ' error, so one bad entry leaves the others listed.
             oListMgrDocPublication.Configuration.DocPublication_ListFile.ForEach(Function(oFile) AddFileInList(oFile, swflvList))
         Catch ex As Exception
-
+            myPDMstandard.myCAD_WriteInLog("Error in AddFileInListView")
+            myPDMstandard.myCAD_WriteErrInLog(ex, Err)
         End Try
     End Sub
 
