@@ -101,7 +101,7 @@ Public Class swfShowListOptions
     End Sub
 
     Private Sub swftsbAdd_Click(sender As Object, e As EventArgs) Handles swftsbAdd.Click
-        Dim lm_uf As New ufAddVarAndname
+        Using lm_uf As New ufAddVarAndname
 
         _myStandard.mcmyCAD.TraductionsForm(lm_uf, lm_uf, Nothing)
         ' A new column starts with a size of 100.
@@ -115,6 +115,7 @@ Public Class swfShowListOptions
                 .Tag = ""
             End With
         End If
+        End Using
 
     End Sub
 
@@ -165,7 +166,7 @@ Public Class swfShowListOptions
     End Sub
     Private Sub swflvColunmList_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles swflvColunmList.MouseDoubleClick
         If swflvColunmList.SelectedItems.Count = 1 Then
-            Dim lm_uf As New ufAddVarAndname
+            Using lm_uf As New ufAddVarAndname
             _myStandard.mcmyCAD.TraductionsForm(lm_uf, lm_uf, Nothing)
             lm_uf.ucfVarInfo.loadData(_Vault, _myStandard.iLanguage)
 
@@ -184,6 +185,7 @@ Public Class swfShowListOptions
                 swflvColunmList.SelectedItems(0).SubItems(1).Text = lm_uf.ucfVarInfo.TextValue
                 swflvColunmList.SelectedItems(0).SubItems(2).Text = lm_uf.swfnuSize.Value
             End If
+            End Using
         End If
     End Sub
 
