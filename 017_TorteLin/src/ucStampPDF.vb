@@ -233,16 +233,16 @@ Public Class ucStampPDF
                     Dim mbFolder As EPDM.Interop.epdm.IEdmFolder5 = Nothing
                     Dim mbVaultFile As EPDM.Interop.epdm.IEdmFile5 = vault.GetFileFromPath(mbsFileName, mbFolder)
                     If Not mbVaultFile Is Nothing Then
-                        rtcmTaskConfigMng.Configuration.PictureFileID = mbVaultFile.ID
                         ' mbFolder is filled by GetFileFromPath.
                         rtcmTaskConfigMng.Configuration.PictureFolderID = mbFolder.ID
+                        rtcmTaskConfigMng.Configuration.PictureFileID = mbVaultFile.ID
                         rtcmTaskConfigMng.Configuration.PictureCalculateName = mbsFileName
                         UcimageWaterMarkPath.TextValue = mbsFileName
                     End If
                 End While
             End If
         Catch ex As Exception
-
+            Windows.Forms.MessageBox.Show(Me, ex.Message, "", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
         End Try
 
     End Sub
