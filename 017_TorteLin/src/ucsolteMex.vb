@@ -75,10 +75,11 @@ Friend Class ucsolteMex
     End Function
 
     Private Function SetIntegrationOptions() As System.Threading.Tasks.Task(Of Boolean)
+        Dim sVersionUI As String = swfcbVersion.Text
         Dim t As New System.Threading.Tasks.Task(Of Boolean)(Function() As Boolean
                                                                  Try
 
-                                                                     Dim sVersion As String = swfcbVersion.Text
+                                                                     Dim sVersion As String = sVersionUI
                                                                      Dim stExe As String
                                                                      If sVersion = ">2020" Or vsup2020 Then
                                                                          sVersion = myPDMStandard.mcRegister.GetValue(clRegister.e_RootRegistry.HKEY_LOCAL_MACHINE, ("SOFTWARE\Sysaza\solteMex"), "Version")
@@ -106,10 +107,10 @@ Friend Class ucsolteMex
                                                                          myPDMStandard.mcTaskPlanner.SaveXMLFile(StPathTask, "TaskPlanner", "ProductName", _Product) 'Integration
                                                                          myPDMStandard.mcTaskPlanner.SaveXMLFile(StPathTask, "TaskPlanner", "Product", _Product) 'Integration
                                                                      End If
-                                                                     myPDMStandard.mcTaskPlanner.SaveXMLFile(StPathTask, "TaskPlanner", "Version", swfcbVersion.Text)
+                                                                     myPDMStandard.mcTaskPlanner.SaveXMLFile(StPathTask, "TaskPlanner", "Version", sVersionUI)
 
                                                                      Try
-                                                                         Dim TaskIE As New Process
+                                                                         Using TaskIE As New Process
                                                                          With TaskIE.StartInfo
                                                                              .LoadUserProfile = True
                                                                              .UseShellExecute = True
@@ -119,6 +120,7 @@ Friend Class ucsolteMex
                                                                          TaskIE.StartInfo.Arguments = "settingmode:=True PathToolFile:=" & stIEPath & ""
                                                                          TaskIE.Start()
                                                                          TaskIE.WaitForExit()
+                                                                         End Using
                                                                      Catch ex As Exception
 
                                                                      End Try
