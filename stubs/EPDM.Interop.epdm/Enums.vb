@@ -154,6 +154,7 @@ Namespace EPDM.Interop.epdm
     Public Enum EdmGetCmdFlags
         Egcf_Nothing = 0
         Egcf_SkipUnlockedActiveVersion = 1
+        Egcf_Lock = 2
     End Enum
 
     Public Enum EdmFileType

@@ -9,6 +9,7 @@ Namespace EPDM.Interop.epdm
         Private ReadOnly _vault As EdmVault5
         Private ReadOnly _files As New List(Of Integer)
         Private ReadOnly _folders As New List(Of Integer)
+        Private _lock As Boolean
 
         Public Sub New(vault As EdmVault5)
             _vault = vault
@@ -25,9 +26,10 @@ Namespace EPDM.Interop.epdm
             _files.Add(lFileID)
         End Sub
 
-        ''' <summary>Expands the selected folders into their files, sub folders included.</summary>
+        ''' <summary>Expands the selected folders into their files, sub folders included; Egcf_Lock checks them out too.</summary>
         Public Sub CreateTree(lParentWnd As Integer, lEdmGetCmdFlags As Integer) Implements IEdmBatchGet.CreateTree
             _vault.CheckLoggedIn()
+            _lock = (lEdmGetCmdFlags And CInt(EdmGetCmdFlags.Egcf_Lock)) <> 0
             For Each folderId As Integer In _folders
                 Dim rel As String = CStr(_vault.Store.FolderEl(folderId).Attribute("path"))
                 For Each f As XElement In _vault.Store.Section("folders").Elements("folder").Where(Function(x) CInt(x.Attribute("id")) = folderId OrElse rel = "" OrElse CStr(x.Attribute("path")).StartsWith(rel & "\", StringComparison.OrdinalIgnoreCase))
@@ -39,7 +41,9 @@ Namespace EPDM.Interop.epdm
 
         Public Sub GetFiles(lParentWnd As Integer, Optional poCallback As Object = Nothing) Implements IEdmBatchGet.GetFiles
             For Each id As Integer In _files.Distinct()
-                Call New EdmFile(_vault, id).GetFileCopy(lParentWnd)
+                Dim f As New EdmFile(_vault, id)
+                f.GetFileCopy(lParentWnd)
+                If _lock Then f.LockFile(0, lParentWnd)
             Next
         End Sub
     End Class
