@@ -34,7 +34,11 @@ Partial Public Class swffMain
         Dim lrListView As ListView, oItem As ListViewItem, stCopy As String
         Dim myStream As System.IO.StreamWriter
         Try
-            lrListView = CType(CType(CType(sender, ToolStripMenuItem).GetCurrentParent, ContextMenuStrip).SourceControl, ListView)
+            If TypeOf sender Is ListView Then
+                lrListView = CType(sender, ListView)
+            Else
+                lrListView = CType(CType(CType(sender, ToolStripMenuItem).GetCurrentParent, ContextMenuStrip).SourceControl, ListView)
+            End If
             If lrListView.SelectedItems.Count = 0 Then
                 Exit Sub
             End If
@@ -75,7 +79,7 @@ Partial Public Class swffMain
 
                 If e.Control Then
 
-                    Call miPropertiesCopy_Click(Nothing, Nothing)
+                    Call miPropertiesCopy_Click(swflvProperties, Nothing)
 
                 End If
             Case Keys.A
@@ -526,7 +530,9 @@ Partial Public Class swffMain
                                     ' "|Number|".
                                     stInfo = Regex.Replace(stAttributLine, "[|]{1}([^|]*)[|]{1}", AddressOf FE.matchEvaluatorFunction)
                                     'Mesurer la largeur de la mesure
-                                    sizeInfo = oFormInfo.TextBox1.CreateGraphics.MeasureString(stInfo, oFormInfo.TextBox1.Font)
+                                    Using gInfo As System.Drawing.Graphics = oFormInfo.TextBox1.CreateGraphics
+                                        sizeInfo = gInfo.MeasureString(stInfo, oFormInfo.TextBox1.Font)
+                                    End Using
 
                                     ' The width follows the widest line plus a 10 px margin and
                                     ' never drops below 150.
@@ -569,7 +575,9 @@ Partial Public Class swffMain
                             oFormInfo.Height = 72
 
                             ' The message sets the form width to its measured text plus 10 px.
-                            sizeInfo = oFormInfo.TextBox1.CreateGraphics.MeasureString(myPDMStandard.mcmyCAD.Traduction2("msg51", "", "", "", "", "", ""), oFormInfo.TextBox1.Font)
+                            Using gMsg As System.Drawing.Graphics = oFormInfo.TextBox1.CreateGraphics
+                                sizeInfo = gMsg.MeasureString(myPDMStandard.mcmyCAD.Traduction2("msg51", "", "", "", "", "", ""), oFormInfo.TextBox1.Font)
+                            End Using
                             oFormInfo.Width = sizeInfo.Width + 10
 
                             oFormInfo.TextBox1.Text = myPDMStandard.mcmyCAD.Traduction2("msg51", "", "", "", "", "", "") 'No part, no assembly or no drawing associate 
