@@ -147,7 +147,7 @@ Namespace Tools
                     Do
                         ' Pumps messages so the window stays responsive during the wait.
                         Application.DoEvents()
-                    Loop Until Math.Abs(seconds + 3.0) < DateAndTime.Timer
+                    Loop Until ((DateAndTime.Timer - seconds + 86400) Mod 86400) > 3.0
 
                     deleteError = False
                     DeleteFolder(folder, deleteError)

@@ -118,7 +118,7 @@ Public Class SolidWorksResponding
         tbDebut = DateAndTime.Timer
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until Math.Abs(tbDebut + dbDelais) < DateAndTime.Timer
+        Loop Until ((DateAndTime.Timer - tbDebut + 86400) Mod 86400) > dbDelais
     End Sub
     ''' <summary>
     ''' Kills error-reporting processes whose window title mentions solidworks, and every sldexitapp
