@@ -278,13 +278,14 @@ Namespace Tools.Pdf
         ''' <param name="blFolder">Result file pdf = in fold else result file pdf in Temps folder</param>
         Public Function AddWaterMark(ByVal path As String, ByVal waterMarkTextOrImagePath As String, ByVal waterMarkSkipDocCount As Integer, blFolder As BundleCreationType) As String
             Dim result As String
+            Dim doc As PdfLoadedDocument = Nothing
             Try
                 ' With no watermark, the input path is returned and no file is written.
                 If String.IsNullOrEmpty(waterMarkTextOrImagePath) Then
                     Return path
                 End If
 
-                Dim doc As New PdfLoadedDocument(path)
+                doc = New PdfLoadedDocument(path)
 
                 Dim pageCount = doc.Pages.Count
                 Dim waterMarkSize As SizeF
@@ -311,7 +312,7 @@ Namespace Tools.Pdf
                         If image Is Nothing Then
                             image = New PdfBitmap(waterMarkTextOrImagePath)
                         End If
-                        graphics.DrawImage(image, New PointF(CSng((-(image.Width) / 2)), CSng((-(image.Height) / 2))))
+                        graphics.DrawImage(image, New PointF(CSng((-(image.PhysicalDimension.Width) / 2)), CSng((-(image.PhysicalDimension.Height) / 2))))
                     Else
                         If waterMarkSize = Nothing Then
                             waterMarkSize = _Shared.PdfSettings.WaterMarkTextFont.MeasureString(waterMarkTextOrImagePath)
@@ -340,6 +341,7 @@ Namespace Tools.Pdf
             Catch ex As Exception
                 _Shared.Standard.myCAD_WriteInLog("AddWaterMark : " & ex.Message, False, Nothing)
                 _Shared.Standard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                If doc IsNot Nothing Then doc.Close(True)
                 DocBundleGenerateError = True
                 If Not MessageReport.Contains(_Shared.Standard.mcmyCAD.Traduction("DocBundle.msg166", "", "", "", "", "")) Then
                     MessageReport &= "<BR>" & _Shared.Standard.mcmyCAD.Traduction("DocBundle.msg166", "", "", "", "", "")
