@@ -78,6 +78,8 @@ Public Class SelectPdmRecipientsForm
     Public Sub LoadPresenter() Implements IView.LoadPresenter
         ' The presenter fills the lists when users and groups are read; the form keeps no reference to it.
         Dim loading As Task = SelectPdmRecipientsPresenter.CreateAsync(Me)
+        ' A failed load is shown, not left as an empty list.
+        loading.ContinueWith(Sub(t) BeginInvoke(New Action(Of String, MessageType)(AddressOf ShowMessage), t.Exception.GetBaseException().Message, MessageType.Err), TaskContinuationOptions.OnlyOnFaulted)
     End Sub
 
     Public Sub LoadSubPresenters() Implements IView.LoadSubPresenters
