@@ -402,9 +402,9 @@ Partial Public Class Generate
                         Next
                         If PDMgroup.Count > 0 Then
                             For Each st As String In PDMgroup
-                                ' Each group ID is tested as a substring of the stored access
-                                ' string. Example: ID 12 matches "3;12;40".
-                                If stgroup.Contains(st) Then
+                                ' Each group ID is tested as a whole number in the stored access
+                                ' string. Example: ID 12 matches "3;12;40", ID 1 does not.
+                                If System.Text.RegularExpressions.Regex.IsMatch(stgroup, "(?<!\d)" & System.Text.RegularExpressions.Regex.Escape(st) & "(?!\d)") Then
                                     AccessOK = True
                                 End If
                             Next
