@@ -12,9 +12,11 @@ Partial Friend Class frmTaskOptions
     Private Sub LoadDocBundleAdvAddFavorites()
 
         Dim serviceDocBundleAdvAdd As New DocBundle.Services.AdvancedAddService
-        ' The names list is "|"-separated, as written by SaveDocBundleAdvAddFavorites. An empty
-        ' setting yields a single empty name.
-        Dim items As String() = myPDMStandard.mcmyCAD.GetXMLSetting("myPDMtools", serviceDocBundleAdvAdd.StartFavoriteName & "ListFavorite", "", OpenFileDialog1.FileName).Split(New [Char]() {"|"c})
+        ' The names list is "|"-separated, as written by SaveDocBundleAdvAddFavorites. Without
+        ' one, the vault's favorites are kept.
+        Dim sListFavorite As String = myPDMStandard.mcmyCAD.GetXMLSetting("myPDMtools", serviceDocBundleAdvAdd.StartFavoriteName & "ListFavorite", "", OpenFileDialog1.FileName)
+        If String.IsNullOrEmpty(sListFavorite) Then Exit Sub
+        Dim items As String() = sListFavorite.Split(New [Char]() {"|"c})
         ' Existing favorites are cleared first, so an import replaces the vault's favorites rather
         ' than merging with them.
         serviceDocBundleAdvAdd.ClearFavorite(oVault)
