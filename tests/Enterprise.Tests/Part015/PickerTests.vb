@@ -39,6 +39,31 @@ Namespace Part015
             Assert.False(File.Exists(localPath))
         End Sub
 
+        <Fact>
+        Public Sub AMovedFileIsDeletedFromItsNewFolder()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim f = Part016.Vault016.AddFile(vault, "nut.txt")
+            vault.RootFolder.AddFolder(0, "sub")
+            Dim moved = Path.Combine(vault.RootFolderPath, "sub", "nut.txt")
+            Dim file1 As New telnoLia.ePDMFile(f.File.GetLocalPath(f.ParentFolder.ID), vault)
+            file1.Move(moved)
+            file1.Delete(True)
+            Assert.Null(vault.GetFileFromPath(moved))
+            Assert.False(File.Exists(moved))
+        End Sub
+
+        <Fact>
+        Public Sub EqualDatesSizesAndVersionsSortAsEqualBothWays()
+            Dim x As New ListViewItem({"a.sldprt", "Part", "C:\v\a.sldprt", "2024-02-01", "12 KB", "3"})
+            Dim y As New ListViewItem({"b.sldprt", "Part", "C:\v\b.sldprt", "2024-02-01", "12 KB", "3"})
+            For col As Integer = 3 To 5
+                For Each c As IComparer In {New telnoLia.SelectFilesAndFolders.ListViewItemComparerUp(col), New telnoLia.SelectFilesAndFolders.ListViewItemComparerDown(col)}
+                    Assert.Equal(0, c.Compare(x, y))
+                    Assert.Equal(0, c.Compare(y, x))
+                Next
+            Next
+        End Sub
+
     End Class
 
 End Namespace
