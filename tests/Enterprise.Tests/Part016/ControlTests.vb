@@ -152,6 +152,23 @@ Namespace Part016
         End Sub
 
         <Fact>
+        Public Sub AnAddressThatBeginsALongerStoredOneIsStillRemembered()
+            EditorCommon.Standard = Std016.Create()
+            Dim address = "example.test/" & Guid.NewGuid().ToString("N")
+            For Each url In {address & "/docs", address}
+                Using link As New LinkDialog
+                    link.Show()
+                    link.Scheme = "https://"
+                    link.URL = url
+                    Member(Of Button)(link, "OkBtn").PerformClick()
+                End Using
+            Next
+            Using again As New LinkDialog
+                Assert.Contains(address, Member(Of ComboBox)(again, "UrlComboBox").Items.Cast(Of String)())
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub TheMessageTaskPageListsTheVaultsModelsAndChoosesOne()
             Dim vault = Vault016.NewVault()
             Dim released As New MsgModel With {.Id = Guid.NewGuid(), .Name = "Released"}
@@ -193,6 +210,21 @@ Namespace Part016
         End Sub
 
         <Fact>
+        Public Sub ALoadOfTheRecipientsThatFailsEndsInError()
+            PDMMessageCommon.Standard = Std016.Create()
+            ' A vault that nobody logged in to: its users cannot be read.
+            Using picker As New SelectPdmRecipientsForm With {.OwnerView = New SelectUsersAndGroups, .Vault = New EPDM.Interop.epdm.EdmVault5}
+                Dim loading = PDMMessage.Presenters.SelectPdmRecipientsPresenter.CreateAsync(picker)
+                Dim until = Now.AddSeconds(20)
+                While Not loading.IsCompleted AndAlso Now < until
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(20)
+                End While
+                Assert.True(loading.IsFaulted)
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub TheTreeListFoldsAndUnfoldsItsNodes()
             Dim tree As New TreeListView
             Using Host(tree)
@@ -210,6 +242,58 @@ Namespace Part016
                 Assert.Equal({"ASM-1", "ASM-2"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
                 tree.ExpandNode(asm)
                 Assert.Equal({"ASM-1", "PART-1", "PART-2", "ASM-2"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub AFoldedNodeKeepsItsChildrenInTheFlatList()
+            Dim tree As New TreeListView
+            Using Host(tree)
+                Dim lv = tree.mcListTreeView
+                lv.Columns.Add("Name")
+                For Each item In {("ASM-1", 0), ("PART-1", 1), ("PART-2", 1), ("ASM-2", 0)}
+                    lv.Items.Add(New ListViewItem(item.Item1) With {.IndentCount = item.Item2})
+                Next
+                tree.mcListType = TreeListView.e_ListType.List
+                tree.mcListType = TreeListView.e_ListType.Tree
+                Dim asm = lv.Items(0)
+                tree.CollapseNode(asm)
+                tree.mcListType = TreeListView.e_ListType.List
+                Assert.Equal({"ASM-1", "PART-1", "PART-2", "ASM-2"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub APatternWithACounterNotInTheListReadsBackWhole()
+            ' The counters' list is one per process; the one this vault opens is put back after.
+            Dim counters = GetType(torneLix.RD.Tools.SmartCounter.ClCounters).GetField("instance", BindingFlags.NonPublic Or BindingFlags.Static)
+            Dim before = counters.GetValue(Nothing)
+            Dim uc As New ucConcatFileName
+            Try
+                Using Host(uc)
+                    Dim s = Std016.Create()
+                    Dim vault = Vault016.NewVault()
+                    SetField(GetType(ucConcatFileName), uc, "myPDMStandard", s)
+                    SetField(GetType(ucConcatFileName), uc, "edmVault", vault)
+                    Invoke(Member(Of UCConcatButton)(uc, "UcConcatValue"), "loadData", s, vault, uc)
+                    ' The pattern as the tools save it, counters by their ID.
+                    uc.TextValueWithIDCounter = "PRJ-|Counter#7|-A"
+                    Assert.Equal("PRJ-|Counter#7|-A", uc.TextValueWithIDCounter)
+                End Using
+            Finally
+                counters.SetValue(Nothing, before)
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub BadStatusPairsWhoseChildWorkflowIsGoneAreDropped()
+            Using uc As New ucBadStatus
+                uc.LoadData(Std016.Create(), Vault016.NewVault(), New List(Of PDMCheckBomBadStatus) From {
+                    New PDMCheckBomBadStatus("Default Workflow;Approved", "Removed;Old"),
+                    New PDMCheckBomBadStatus("Default Workflow;Work in progress", "Default Workflow;Approved")}, True)
+                Dim kept = uc.StoreData()
+                Assert.Equal({"Default Workflow;Work in progress"}, kept.Select(Function(p) p.sParent).ToArray())
+                Assert.Equal({"Default Workflow;Approved"}, kept.Select(Function(p) p.sChild).ToArray())
             End Using
         End Sub
 

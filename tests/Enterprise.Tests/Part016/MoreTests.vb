@@ -67,6 +67,13 @@ Namespace Part016
         End Sub
 
         <Fact>
+        Public Sub AFileThatIsNoCadDocumentHasNoDocumentType()
+            Dim vault = Vault016.NewVault()
+            Dim f = Vault016.AddFile(vault, "Notes.txt")
+            Assert.Equal(ePDMSWDoc.SolidWorksDocumentType.unknow, New ePDMSWDoc(vault, f.File, f.ParentFolder).DocumentType)
+        End Sub
+
+        <Fact>
         Public Sub ToolSettingsAreCopiedIntoATaskFile()
             Dim s = Std016.Create()
             Dim folder = Std016.NewFolder()
@@ -106,6 +113,18 @@ Namespace Part016
             Assert.Equal(0, s.mcmyCAD.CompareVersion("2025.1.0", "2025.1"))
             Assert.Equal(-1, s.mcmyCAD.CompareVersion("2025.1.3", "2025.1"))
             Assert.Equal(0, s.mcmyCAD.CompareVersion("2025 SP1", "2025 SP1"))
+        End Sub
+
+        <Fact>
+        Public Sub ALibraryAskedForByItsPlainNameIsLoadedFromTheToolsFolder()
+            Dim folder = Std016.NewFolder()
+            File.Copy(GetType(FactAttribute).Assembly.Location, Path.Combine(folder, "xunit.core.dll"))
+            RDAssemblyResolve.AddHandlerToAssemblyResolve(folder, True)
+            Try
+                Assert.Equal("xunit.core", RDAssemblyResolve.ResolveEventHandler(Nothing, New ResolveEventArgs("xunit.core")).GetName().Name)
+            Finally
+                RDAssemblyResolve.RemoveHandlerFromAssemblyResolve()
+            End Try
         End Sub
 
     End Class

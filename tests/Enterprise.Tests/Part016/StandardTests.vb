@@ -148,6 +148,30 @@ Namespace Part016
             Assert.True(s.mcRegister.KeyExist(clRegister.e_RootRegistry.CurrentUser, key))
         End Sub
 
+        <Fact>
+        Public Sub WildcardsWithSeveralStarsMatchEachPart()
+            Dim s = Std016.Create()
+            Assert.True(s.mcStrings.CheckEgalityWithJoker("ASM-PRJ1-PART-001", "*PRJ1*PART*"))
+            Assert.True(s.mcStrings.CheckEgalityWithJoker("PART-001-A.SLDPRT", "PART-*-*.SLDPRT"))
+            Assert.False(s.mcStrings.CheckEgalityWithJoker("REV", "REV*REV"))
+        End Sub
+
+        <Fact>
+        Public Sub ARenamedRegistryKeyKeepsItsValuesAsStored()
+            Dim s = Std016.Create()
+            Environment.SetEnvironmentVariable("E016_TOOLS", Std016.NewFolder())
+            Using parent = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\EnterpriseTests\" & Guid.NewGuid().ToString("N"))
+                Using k = parent.CreateSubKey("Sysaza")
+                    k.SetValue("AddInPath", "%E016_TOOLS%\AddIn.dll", Microsoft.Win32.RegistryValueKind.ExpandString)
+                End Using
+                Assert.True(s.mcRegister.RenameSubKey(parent, "Sysaza", "Sysaza-PDM"))
+                Assert.Null(parent.OpenSubKey("Sysaza"))
+                Using k = parent.OpenSubKey("Sysaza-PDM")
+                    Assert.Equal("%E016_TOOLS%\AddIn.dll", k.GetValue("AddInPath", Nothing, Microsoft.Win32.RegistryValueOptions.DoNotExpandEnvironmentNames))
+                End Using
+            End Using
+        End Sub
+
     End Class
 
 End Namespace

@@ -55,6 +55,13 @@ Namespace Part016
         End Sub
 
         <Fact>
+        Public Sub FetchingTheInstallationFolderByItsPathReportsSuccess()
+            Dim vault = Vault016.NewVault()
+            Dim f = Vault016.AddFile(vault, "Setup.txt")
+            Assert.True(OptionsmPDMtools.GetLocalInstallation(vault, f.ParentFolder.LocalPath))
+        End Sub
+
+        <Fact>
         Public Sub ToolsStopWithoutALicence()
             Dim s = Std016.Create()
             Dim vault = Vault016.NewVault()
