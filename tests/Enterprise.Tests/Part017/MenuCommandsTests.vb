@@ -40,6 +40,35 @@ Namespace Part017
             ' (Its drawing, ViewService, reports failures through a WPF message box, which Mono can't load.)
         End Sub
 
+        <Fact>
+        Public Sub CopyLinkHtmlClipboardOffsetsCountTheBytesOfAccentedNames()
+            Dim service As New TorteLin.CopyLink.clServiceCopyLink(_std, Part016.Vault016.NewVault(), New List(Of TorteLin.CopyLink.clServiceCopyLink.CopyLinkFile), New myPDMtools_SaveLoadOptions(Of TaskConfigData))
+            Dim html As String = service.PutHTMLClipboard("<table>Équerre pliée</table>")
+            ' The clipboard holds the HTML format as UTF-8, and its header's offsets count those bytes.
+            Dim bytes = System.Text.Encoding.UTF8.GetBytes(html)
+            Dim offset = Function(key As String) CInt(html.Split({vbNewLine}, StringSplitOptions.None).First(Function(l) l.StartsWith(key)).Substring(key.Length))
+            Assert.Equal("<table>Équerre pliée</table>", System.Text.Encoding.UTF8.GetString(bytes, offset("StartFragment:"), offset("EndFragment:") - offset("StartFragment:")))
+            Assert.Equal(bytes.Length, offset("EndHTML:"))
+        End Sub
+
+        <Fact>
+        Public Sub TraceWorkflowDrawsTheLineOfATransitionWithTwoNodes()
+            Dim nodes As New DataTable
+            For i As Integer = 0 To 5
+                nodes.Columns.Add("c" & i, GetType(Integer))
+            Next
+            ' XPos and YPos are columns 4 and 5: a straight transition from (10,50) to (190,50).
+            nodes.Rows.Add(0, 0, 0, 0, 10, 50)
+            nodes.Rows.Add(0, 0, 0, 1, 190, 50)
+            Dim transitions As New DataTable
+            transitions.Rows.Add()
+            Using picture As New Drawing.Bitmap(200, 100), g = Drawing.Graphics.FromImage(picture)
+                g.Clear(Drawing.Color.White)
+                TorteLin.EpdmTraceWorkflow.ViewService.Instance.DrawWorkflowTransitionArrowNode(g, transitions, {nodes})
+                Assert.NotEqual(Drawing.Color.White.ToArgb(), picture.GetPixel(100, 50).ToArgb())
+            End Using
+        End Sub
+
     End Class
 
 End Namespace

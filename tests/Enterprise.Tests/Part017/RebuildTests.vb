@@ -82,6 +82,49 @@ Namespace Part017
             Assert.Equal(2, file.CurrentVersion)
         End Sub
 
+        <Fact>
+        Public Sub TaskListsAQueuedFileWithNoLocalPathAsFailed()
+            Cad("bracket.sldprt")
+            Dim asm = Cad("frame.sldasm", "<Reference path=""bracket.sldprt"" configuration=""Default""/>")
+            Dim gone = Cad("stand.sldasm", "<Reference path=""bracket.sldprt"" configuration=""Default""/>")
+            Dim r = Rebuild()
+            Part013.Cad013.Dir()
+            Dim sw = CType(FormatterServices.GetUninitializedObject(GetType(myPDMSWManager.myPDMSolidWorks.SolidWorks)), myPDMSWManager.myPDMSolidWorks.SolidWorks)
+            sw.mcSolidWorks = New myPDMSWManager.myPDMSolidWorks.Application
+            sw.mcModeldoc = New myPDMSWManager.myPDMSolidWorks.Modeldoc(sw.mcSolidWorks)
+            Dim report = Part016.Report016.Create(Part016.Std016.NewFolder(), "PDMRebuild")
+            For Each f In {New With {.n = "myPDMSW", .v = CObj(sw)}, New With {.n = "GroupReportOk", .v = CObj(report.AddGroup("OK"))}, New With {.n = "GroupReportError", .v = CObj(report.AddGroup("KO"))}}
+                GetType(ClPDMrebuild).GetField(f.n, Flags).SetValue(r, f.v)
+            Next
+            r.G_swapp = New SolidWorks.Interop.sldworks.SldWorks
+            ' The second entry names a folder the vault doesn't hold, so its local path can't be had.
+            Dim queued = {New TaskConfigData.EPMRebuildFileList("frame.sldasm", asm.File.ID, _vault.RootFolder.ID, "Admin", asm.FullPath),
+                          New TaskConfigData.EPMRebuildFileList("stand.sldasm", gone.File.ID, 999999, "Admin", gone.FullPath) With {.LibFile = gone}}
+            Dim failed As New List(Of TaskConfigData.EPMRebuildFileList)
+
+            r.SortAndUpdate(queued.ToList(), failed, "rebuilt")
+
+            Assert.Same(queued(1), Assert.Single(failed))
+        End Sub
+
+        <Fact>
+        Public Sub UntickingANodeAlsoUnticksTheNodesAboveItThatKeepNothingTicked()
+            Using dialog As New swffAddFileToRebuild()
+                ' A part's where-used tree: frame uses it, line uses frame, plant uses line.
+                Dim frame = dialog.swftvListDoc.Nodes.Add("bracket.sldprt").Nodes.Add("frame.sldasm")
+                Dim line = frame.Nodes.Add("line.sldasm")
+                Dim plant = line.Nodes.Add("plant.sldasm")
+                plant.Checked = True
+                Assert.True(frame.Checked)
+
+                line.Checked = False
+
+                Assert.False(plant.Checked)
+                Assert.False(frame.Checked)
+                Assert.False(frame.Parent.Checked)
+            End Using
+        End Sub
+
     End Class
 
 End Namespace

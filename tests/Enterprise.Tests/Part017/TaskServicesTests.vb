@@ -78,6 +78,24 @@ Namespace Part017
             Assert.StartsWith("Part bracket", CStr(value))
         End Sub
 
+        <Fact>
+        Public Sub TaskPropertiesFailTheFileWhoseCounterVariableIsMissing()
+            Dim s = Part016.Std016.Create()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim part = Part016.Vault016.AddFile(vault, "bracket.sldprt")
+            Dim prop As New TorteLin.TaskProperties.TaskPropertiesConfigData.clProperties With {
+                .Type = TorteLin.TaskProperties.TaskPropertiesConfigData.enmTypeProperty.Counter,
+                .Counter = New TorteLin.TaskProperties.TaskPropertiesConfigData.clCounter("Serial", "1", False)}
+            Dim groups As New List(Of TorteLin.TaskProperties.TaskPropertiesConfigData.clTaskPropertiesGroup) From {
+                New TorteLin.TaskProperties.TaskPropertiesConfigData.clTaskPropertiesGroup("all", TorteLin.TaskProperties.TaskPropertiesConfigData.enmGroupCondition.Always, "", TorteLin.TaskProperties.TaskPropertiesConfigData.enmTypeEgality.Equale, "", New List(Of TorteLin.TaskProperties.TaskPropertiesConfigData.clProperties) From {prop})}
+            Dim service As New TorteLin.TaskProperties.TaskPropertiesService(s, vault, New List(Of ePDMFile) From {part})
+            Dim comment As String = ""
+
+            ' The vault has no variable Serial, so the file gets no number and is not passed.
+            Assert.False(service.ProcessTaskPropertiesFile(part, Nothing, groups, service, comment, Nothing, Nothing, False))
+            Assert.Equal(clPDM.StatusTaskPropertiesFiles.KO, part.Status)
+        End Sub
+
         ''' <summary>A card's CopyFile action on the card's file, to the folder given; the card's Project is set when one is given.</summary>
         Private Shared Function CopyCardFile(ByVal vault As EdmVault5, ByVal folder As String, Optional ByVal name As String = "A100.txt", Optional ByVal project As String = Nothing) As Boolean
             Dim part = Part016.Vault016.AddFile(vault, name)
@@ -118,6 +136,21 @@ Namespace Part017
             Assert.True(CopyCardFile(vault, target, "A200.txt", "Beta"))
             Assert.NotNull(vault.GetFileFromPath(Path.Combine(vault.RootFolderPath, "Archive", "Alpha", "A100.txt")))
             Assert.NotNull(vault.GetFileFromPath(Path.Combine(vault.RootFolderPath, "Archive", "Beta", "A200.txt")))
+        End Sub
+
+        <Fact>
+        Public Sub CopyFileOnAFolderCardHasNothingToCopyAndSucceeds()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim folder = vault.RootFolder.AddFolder(0, "Orders")
+            Dim options As New TorteLin.CopyFile.CopyFileConfigurationManagement(Of TorteLin.CopyFile.CopyFileConfigData)
+            options.Configuration.NewPath = Path.Combine(Part016.Std016.NewFolder(), "Copies")
+            Dim setting As String = ""
+            options.SaveConfigurationToConfigString(setting)
+            Dim action As New CardActions.CardAction With {.SerializedActionSetting = setting}
+            Dim data = {New EdmCmdData With {.mlObjectID1 = 0, .mlObjectID2 = folder.ID}}
+
+            Assert.True(New TorteLin.CardActionsCommandCopyFile().Run(action, Part016.Std016.Create(), New EdmCmd With {.mpoVault = vault}, data, Nothing, Nothing))
+            Assert.Equal(CardActions.ActionStatus.Success, action.ActionStatus)
         End Sub
 
         <Fact>

@@ -153,6 +153,39 @@ Namespace Part017
             Assert.Equal("Released", Assert.Single(kept.Configuration.lstConditions).NameCondition)
         End Sub
 
+        <Fact>
+        Public Sub TaskActionsPagePastesACopiedActionInsideItsCheckOutAndCheckIn()
+            Dim actions As New TaskActionsConfigurationManagement(Of TaskActionsConfigData), setting = ""
+            actions.Configuration.lstClActions.AddRange({New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Checkout},
+                                                          New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Taskproperties, .Name = "Card"},
+                                                          New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.CheckIn}})
+            actions.SaveConfigurationToConfigString(setting)
+            Using page As New ucTaskaction()
+                page.LoadData(setting, _vault, _std, "Release", New myPDMtools_SaveLoadOptions(Of TaskConfigData))
+                page.CreateControl()
+                page.swflvActions.SelectedItems.Clear()
+                page.swflvActions.Items(1).Selected = True
+                ' Ctrl+C then Ctrl+V on the action list.
+                Dim keyDown = GetType(ucTaskaction).GetMethod("swflvActions_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+                keyDown.Invoke(page, {page.swflvActions, New KeyEventArgs(Keys.Control Or Keys.C)})
+                keyDown.Invoke(page, {page.swflvActions, New KeyEventArgs(Keys.Control Or Keys.V)})
+                setting = page.StoreData()
+            End Using
+            Dim kept As New TaskActionsConfigurationManagement(Of TaskActionsConfigData)
+            Assert.True(kept.LoadConfigurationFromConfigString(setting))
+            Assert.Equal({TaskActionsConfigData.enmTypeAction.Checkout, TaskActionsConfigData.enmTypeAction.Taskproperties, TaskActionsConfigData.enmTypeAction.Taskproperties, TaskActionsConfigData.enmTypeAction.CheckIn},
+                         kept.Configuration.lstClActions.Select(Function(a) a.Type).ToArray())
+        End Sub
+
+        <Fact>
+        Public Sub DrawingPickerLoadsWithNoDrawingsForItsCallerToFill()
+            ' The BOM's open-PDF command loads it with none, then adds the drawings that have a PDF.
+            Using picker As New TorteLin.swfSelectDraw()
+                picker.LoadData(_std, Nothing)
+                Assert.Empty(picker.swflvDraw.Items)
+            End Using
+        End Sub
+
     End Class
 
 End Namespace

@@ -171,5 +171,22 @@ Namespace PartCardActions
             Assert.Empty(data.Single(Function(t) CStr(t.Attribute("name")) = "Print").Elements("run"))
             Assert.Equal(_data(0).mlObjectID1, CInt(data.Single(Function(t) CStr(t.Attribute("name")) = "Publish").Element("run").Element("item").Attribute("id")))
         End Sub
+
+        <Fact>
+        Public Sub StartTaskActionWhoseTaskIsGoneFailsTheButton()
+            Dim other As New EdmTaskInstance(_vault, "Print", False)
+            Dim setting As New TorteLin.StartTask.StartTaskConfigurationManagement(Of TorteLin.StartTask.StartTaskConfigData)
+            setting.Configuration.IdTask = CType(_vault.CreateUtility(EdmUtility.EdmUtil_TaskMgr), IEdmTaskMgr).GetTasks().Single().mlTaskID + 1
+            Dim text As String = ""
+            setting.SaveConfigurationToConfigString(text)
+            Dim model As New CardActionsModel(_vault, Part016.Std016.Create(), Options(New CardAction With {.Command = ECardActionsCommands.Start_Task, .SerializedActionSetting = text}),
+                                              New List(Of ICardActionsCommand) From {New TorteLin.CardActionsCommandStartTask}, 0)
+            Dim cmd As EdmCmd = _cmd
+
+            Assert.Throws(Of Exceptions.CardActionsCommandException)(Function() model.RunCommands(cmd, _data, cmd.mpoExtra))
+
+            Assert.Equal(ActionStatus.Failed, model.CardButtons("Release").Single().ActionStatus)
+            Assert.Empty(XDocument.Load(Path.Combine(_root, "vault.pdm.xml")).Descendants("task").Single().Elements("run"))
+        End Sub
     End Class
 End Namespace
