@@ -141,14 +141,14 @@ Friend Class AdvancedLinksUserControl
     Private Sub ShowLinkForm(Optional item As AdvancedLinkModel = Nothing)
         ' OwnerView is this control, so the link form can reach this view while it is open.
         Using lf As New LinkForm With {.Vault = Vault, .Configuration = Configuration, .Standard = Me.Standard, .OwnerView = Me}
-        With lf
-            If item IsNot Nothing Then
-                .Id = item.Id
-                .CommandId = item.CommandId
-            End If
-            ' Modal: this call blocks until the link form is closed.
-            .ShowDialog(Me)
-        End With
+            With lf
+                If item IsNot Nothing Then
+                    .Id = item.Id
+                    .CommandId = item.CommandId
+                End If
+                ' Modal: this call blocks until the link form is closed.
+                .ShowDialog(Me)
+            End With
         End Using
     End Sub
 

@@ -103,18 +103,18 @@ Public Class swfShowListOptions
     Private Sub swftsbAdd_Click(sender As Object, e As EventArgs) Handles swftsbAdd.Click
         Using lm_uf As New ufAddVarAndname
 
-        _myStandard.mcmyCAD.TraductionsForm(lm_uf, lm_uf, Nothing)
-        ' A new column starts with a size of 100.
-        lm_uf.swfnuSize.Value = 100
-        lm_uf.ucfVarInfo.loadData(_Vault, _myStandard.iLanguage)
+            _myStandard.mcmyCAD.TraductionsForm(lm_uf, lm_uf, Nothing)
+            ' A new column starts with a size of 100.
+            lm_uf.swfnuSize.Value = 100
+            lm_uf.ucfVarInfo.loadData(_Vault, _myStandard.iLanguage)
 
-        If lm_uf.ShowDialog = DialogResult.OK Then
-            With swflvColunmList.Items.Add(lm_uf.swftName.Text, 1)
-                .SubItems.Add(lm_uf.ucfVarInfo.TextValue)
-                .SubItems.Add(lm_uf.swfnuSize.Value)
-                .Tag = ""
-            End With
-        End If
+            If lm_uf.ShowDialog = DialogResult.OK Then
+                With swflvColunmList.Items.Add(lm_uf.swftName.Text, 1)
+                    .SubItems.Add(lm_uf.ucfVarInfo.TextValue)
+                    .SubItems.Add(lm_uf.swfnuSize.Value)
+                    .Tag = ""
+                End With
+            End If
         End Using
 
     End Sub
@@ -167,24 +167,24 @@ Public Class swfShowListOptions
     Private Sub swflvColunmList_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles swflvColunmList.MouseDoubleClick
         If swflvColunmList.SelectedItems.Count = 1 Then
             Using lm_uf As New ufAddVarAndname
-            _myStandard.mcmyCAD.TraductionsForm(lm_uf, lm_uf, Nothing)
-            lm_uf.ucfVarInfo.loadData(_Vault, _myStandard.iLanguage)
+                _myStandard.mcmyCAD.TraductionsForm(lm_uf, lm_uf, Nothing)
+                lm_uf.ucfVarInfo.loadData(_Vault, _myStandard.iLanguage)
 
-            ' For a built-in column, only the size can be changed.
-            If Not String.IsNullOrEmpty(swflvColunmList.SelectedItems(0).Tag) Then
-                lm_uf.swftName.Enabled = False
-                lm_uf.ucfVarInfo.Enabled = False
-            End If
-            lm_uf.swftName.Text = swflvColunmList.SelectedItems(0).Text
-            lm_uf.ucfVarInfo.TextValue = swflvColunmList.SelectedItems(0).SubItems(1).Text
+                ' For a built-in column, only the size can be changed.
+                If Not String.IsNullOrEmpty(swflvColunmList.SelectedItems(0).Tag) Then
+                    lm_uf.swftName.Enabled = False
+                    lm_uf.ucfVarInfo.Enabled = False
+                End If
+                lm_uf.swftName.Text = swflvColunmList.SelectedItems(0).Text
+                lm_uf.ucfVarInfo.TextValue = swflvColunmList.SelectedItems(0).SubItems(1).Text
 
-            lm_uf.swfnuSize.Value = swflvColunmList.SelectedItems(0).SubItems(2).Text
+                lm_uf.swfnuSize.Value = swflvColunmList.SelectedItems(0).SubItems(2).Text
 
-            If lm_uf.ShowDialog = DialogResult.OK Then
-                swflvColunmList.SelectedItems(0).Text = lm_uf.swftName.Text
-                swflvColunmList.SelectedItems(0).SubItems(1).Text = lm_uf.ucfVarInfo.TextValue
-                swflvColunmList.SelectedItems(0).SubItems(2).Text = lm_uf.swfnuSize.Value
-            End If
+                If lm_uf.ShowDialog = DialogResult.OK Then
+                    swflvColunmList.SelectedItems(0).Text = lm_uf.swftName.Text
+                    swflvColunmList.SelectedItems(0).SubItems(1).Text = lm_uf.ucfVarInfo.TextValue
+                    swflvColunmList.SelectedItems(0).SubItems(2).Text = lm_uf.swfnuSize.Value
+                End If
             End Using
         End If
     End Sub

@@ -111,15 +111,15 @@ Friend Class ucsolteMex
 
                                                                      Try
                                                                          Using TaskIE As New Process
-                                                                         With TaskIE.StartInfo
-                                                                             .LoadUserProfile = True
-                                                                             .UseShellExecute = True
-                                                                             .CreateNoWindow = True
-                                                                             .FileName = stIE
-                                                                         End With
-                                                                         TaskIE.StartInfo.Arguments = "settingmode:=True PathToolFile:=" & stIEPath & ""
-                                                                         TaskIE.Start()
-                                                                         TaskIE.WaitForExit()
+                                                                             With TaskIE.StartInfo
+                                                                                 .LoadUserProfile = True
+                                                                                 .UseShellExecute = True
+                                                                                 .CreateNoWindow = True
+                                                                                 .FileName = stIE
+                                                                             End With
+                                                                             TaskIE.StartInfo.Arguments = "settingmode:=True PathToolFile:=" & stIEPath & ""
+                                                                             TaskIE.Start()
+                                                                             TaskIE.WaitForExit()
                                                                          End Using
                                                                      Catch ex As Exception
 

@@ -149,28 +149,28 @@ Public Class swffAllValues
 
             Dim CurrentNode As TreeNode
             Using FileReader As New StreamReader(fl)
-            Do
-                Dim stRead As String = FileReader.ReadLine
-                ' An optional leading "No classification" line becomes its own root and is then
-                ' skipped.
-                If stRead.ToLower.StartsWith("no classification") Then
-                    CurrentNode = swftvAllValues.Nodes.Add("No classification")
-                    stRead = FileReader.ReadLine
-                End If
-                Dim stSplit() As String = stRead.Split(vbTab)
-                If stSplit.Count >= 3 Then
-                    Dim stText As String = Service.FormatText(stSplit(0), stSplit(1))
-                    Dim IFCLevel As Integer = CInt(stSplit(2))
+                Do
+                    Dim stRead As String = FileReader.ReadLine
+                    ' An optional leading "No classification" line becomes its own root and is then
+                    ' skipped.
+                    If stRead.ToLower.StartsWith("no classification") Then
+                        CurrentNode = swftvAllValues.Nodes.Add("No classification")
+                        stRead = FileReader.ReadLine
+                    End If
+                    Dim stSplit() As String = stRead.Split(vbTab)
+                    If stSplit.Count >= 3 Then
+                        Dim stText As String = Service.FormatText(stSplit(0), stSplit(1))
+                        Dim IFCLevel As Integer = CInt(stSplit(2))
 
-                    CurrentNode = swftvAllValues.Nodes.Add(stText)
+                        CurrentNode = swftvAllValues.Nodes.Add(stText)
 
-                    ' AddSubNodes consumes lines up to the next blank line, so each top-level
-                    ' entry must follow a blank line.
-                    Service.AddSubNodes(swftvAllValues, CurrentNode, FileReader)
-                End If
+                        ' AddSubNodes consumes lines up to the next blank line, so each top-level
+                        ' entry must follow a blank line.
+                        Service.AddSubNodes(swftvAllValues, CurrentNode, FileReader)
+                    End If
 
 
-            Loop While FileReader.EndOfStream = False
+                Loop While FileReader.EndOfStream = False
             End Using
 		Catch err As System.Exception
             MessageBox.Show(err.ToString, "RdTreeListIFC", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -549,14 +549,14 @@ Partial Class NomenclatureForm
                 Dim oPDMFile As ePDMSWModel
                 For i As Integer = 0 To lstPDMFiles.Count - 1
                     Using oPdmNomenclatureProcess As New Process
-                    oPDMFile = lstPDMFiles(i)
+                        oPDMFile = lstPDMFiles(i)
 
-                    ' The "open" verb starts whatever application the shell associates with the
-                    ' file type. A Nothing entry or a failed start ends the loop, and files after
-                    ' it are not opened.
-                    oPdmNomenclatureProcess.StartInfo.FileName = oPDMFile.FullPath
-                    oPdmNomenclatureProcess.StartInfo.Verb = "open"
-                    oPdmNomenclatureProcess.Start()
+                        ' The "open" verb starts whatever application the shell associates with the
+                        ' file type. A Nothing entry or a failed start ends the loop, and files after
+                        ' it are not opened.
+                        oPdmNomenclatureProcess.StartInfo.FileName = oPDMFile.FullPath
+                        oPdmNomenclatureProcess.StartInfo.Verb = "open"
+                        oPdmNomenclatureProcess.Start()
                     End Using
                 Next
             End If

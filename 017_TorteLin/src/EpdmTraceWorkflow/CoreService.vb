@@ -147,18 +147,18 @@ Class CoreService
     ''' </summary>
     Private Function ExecuteSQL(f_connectionString As String, f_sqlStr As String, ParamArray f_parameters As SqlClient.SqlParameter()) As DataTable
         Using sqlCn As New SqlClient.SqlConnection(f_connectionString)
-        Dim da As New SqlClient.SqlDataAdapter
-        Dim ds As New DataSet
-        Dim t As DataTable
-        sqlCn.Open()
-        da.SelectCommand = New SqlClient.SqlCommand(f_sqlStr, sqlCn) With {
-            .CommandType = CommandType.Text
-        }
-        ' With no parameters given, the ParamArray is an empty array and nothing is added.
-        da.SelectCommand.Parameters.AddRange(f_parameters)
-        da.Fill(ds)
-        t = ds.Tables(0)
-        Return (t)
+            Dim da As New SqlClient.SqlDataAdapter
+            Dim ds As New DataSet
+            Dim t As DataTable
+            sqlCn.Open()
+            da.SelectCommand = New SqlClient.SqlCommand(f_sqlStr, sqlCn) With {
+                .CommandType = CommandType.Text
+            }
+            ' With no parameters given, the ParamArray is an empty array and nothing is added.
+            da.SelectCommand.Parameters.AddRange(f_parameters)
+            da.Fill(ds)
+            t = ds.Tables(0)
+            Return (t)
         End Using
     End Function
 #End Region

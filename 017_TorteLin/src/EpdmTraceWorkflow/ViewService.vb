@@ -102,57 +102,57 @@ Class ViewService
         ' The name must match the embedded resource exactly, or loading the pin image fails.
         Using pinStream As IO.Stream = Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("TorteLin.Pin.png"), img As Bitmap = CType(Image.FromStream(pinStream), Bitmap)
 
-        For stateIndex = 0 To dtWorkflowStateChart.Rows.Count - 1
-            Dim xPos As Integer = CInt(dtWorkflowStateChart.Rows(stateIndex)(3))
-            Dim yPos As Integer = CInt(dtWorkflowStateChart.Rows(stateIndex)(4))
-            Dim boxWidth As Integer = CInt(dtWorkflowStateChart.Rows(stateIndex)(5))
-            Dim boxHeight As Integer = CInt(dtWorkflowStateChart.Rows(stateIndex)(6))
-            Dim label As String = CStr(dtWorkflowStateChart.Rows(stateIndex)(2))
-            Dim bgBrush As New SolidBrush(Color.DarkKhaki)
-            ' A state is highlighted only when traceMode is on and the row's state ID equals
-            ' stateId.
-            Dim isOtherState As Boolean = Not CBool(traceMode And dtWorkflowStateChart.Rows(stateIndex)(1) = stateId)
+            For stateIndex = 0 To dtWorkflowStateChart.Rows.Count - 1
+                Dim xPos As Integer = CInt(dtWorkflowStateChart.Rows(stateIndex)(3))
+                Dim yPos As Integer = CInt(dtWorkflowStateChart.Rows(stateIndex)(4))
+                Dim boxWidth As Integer = CInt(dtWorkflowStateChart.Rows(stateIndex)(5))
+                Dim boxHeight As Integer = CInt(dtWorkflowStateChart.Rows(stateIndex)(6))
+                Dim label As String = CStr(dtWorkflowStateChart.Rows(stateIndex)(2))
+                Dim bgBrush As New SolidBrush(Color.DarkKhaki)
+                ' A state is highlighted only when traceMode is on and the row's state ID equals
+                ' stateId.
+                Dim isOtherState As Boolean = Not CBool(traceMode And dtWorkflowStateChart.Rows(stateIndex)(1) = stateId)
 
-            bgBrush.Color = If(isOtherState, SystemColors.ActiveCaption, Color.DarkKhaki)
-            Dim pen As New Pen(Color.Black)
+                bgBrush.Color = If(isOtherState, SystemColors.ActiveCaption, Color.DarkKhaki)
+                Dim pen As New Pen(Color.Black)
 
-            'Fill the box with color
-            Dim boxPath As Drawing2D.GraphicsPath = RoundedRectangle(New Rectangle(xPos, yPos, boxWidth, boxHeight), 10)
-            graphics.FillPath(bgBrush, boxPath)
+                'Fill the box with color
+                Dim boxPath As Drawing2D.GraphicsPath = RoundedRectangle(New Rectangle(xPos, yPos, boxWidth, boxHeight), 10)
+                graphics.FillPath(bgBrush, boxPath)
 
-            'Draw box lines
-            graphics.DrawPath(pen, boxPath)
+                'Draw box lines
+                graphics.DrawPath(pen, boxPath)
 
-            ' Both shadow offsets are 0, so the shadow is the box outline moved 1 px right and
-            ' down.
-            ShadowOnRoundedRectangle(graphics, New Rectangle(xPos, yPos, boxWidth, boxHeight), 10)
+                ' Both shadow offsets are 0, so the shadow is the box outline moved 1 px right and
+                ' down.
+                ShadowOnRoundedRectangle(graphics, New Rectangle(xPos, yPos, boxWidth, boxHeight), 10)
 
-            'Write text
-            Dim font As New Font("Arial", 14 * graphics.PageScale, FontStyle.Regular)
-            Dim fontBrush As New SolidBrush(Color.Black)
+                'Write text
+                Dim font As New Font("Arial", 14 * graphics.PageScale, FontStyle.Regular)
+                Dim fontBrush As New SolidBrush(Color.Black)
 
-            ' The label is centred both ways inside the box bounds.
-            Dim rectF As New RectangleF(xPos, yPos, boxWidth, boxHeight)
-            Dim labelFormat As New StringFormat With {
-                .Alignment = StringAlignment.Center,
-                .LineAlignment = StringAlignment.Center
-            }
-            graphics.DrawString(label, font, fontBrush, rectF, labelFormat)
+                ' The label is centred both ways inside the box bounds.
+                Dim rectF As New RectangleF(xPos, yPos, boxWidth, boxHeight)
+                Dim labelFormat As New StringFormat With {
+                    .Alignment = StringAlignment.Center,
+                    .LineAlignment = StringAlignment.Center
+                }
+                graphics.DrawString(label, font, fontBrush, rectF, labelFormat)
 
-            ' The pin sits at three quarters of the box width, 40 px above the top, clamped to 0.
-            ' For example, xPos 100, width 120, yPos 20 gives (190,0).
-            If Not isOtherState Then
-                'Put the pin on the upper right corner of the box
-                graphics.DrawImage(img, New Rectangle(CInt(xPos + boxWidth * 0.75), Math.Max(yPos - 40, 0), 60, 60))
-            End If
+                ' The pin sits at three quarters of the box width, 40 px above the top, clamped to 0.
+                ' For example, xPos 100, width 120, yPos 20 gives (190,0).
+                If Not isOtherState Then
+                    'Put the pin on the upper right corner of the box
+                    graphics.DrawImage(img, New Rectangle(CInt(xPos + boxWidth * 0.75), Math.Max(yPos - 40, 0), 60, 60))
+                End If
 
-            labelFormat.Dispose()
-            fontBrush.Dispose()
-            font.Dispose()
-            boxPath.Dispose()
-            pen.Dispose()
-            bgBrush.Dispose()
-        Next
+                labelFormat.Dispose()
+                fontBrush.Dispose()
+                font.Dispose()
+                boxPath.Dispose()
+                pen.Dispose()
+                bgBrush.Dispose()
+            Next
         End Using
     End Sub
 

@@ -206,45 +206,45 @@ Friend Class ucTaskaction
 
         Try
             Using osetting As New FormAction
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
-            osetting.swfcbConditionCheck.Enabled = False
-            osetting.loadData(myPDMStandard, edmVault, Nothing)
-
-
-            osetting.UcTaskProperties1.swftsmCopy.Text = myPDMStandard.mcmyCAD.Traduction2("UcTaskProperties1.ContextMenuStrip1.swftsmCopy.Text")
-            osetting.UcTaskProperties1.swftsmPaste.Text = myPDMStandard.mcmyCAD.Traduction2("UcTaskProperties1.ContextMenuStrip1.swftsmPaste.Text")
-            osetting.UcTaskProperties1.tsmDelete.Text = myPDMStandard.mcmyCAD.Traduction2("UcTaskProperties1.ContextMenuStrip1.tsmDelete.Text")
+                osetting.swfcbConditionCheck.Enabled = False
+                osetting.loadData(myPDMStandard, edmVault, Nothing)
 
 
-            osetting.upStamp.Visible = False
-            osetting.UcTaskProperties1.FreeVariableOnly = blFree
-            osetting.ucDocPublicationOptions.Visible = False
-            osetting.ucOptionRevisionTable.Visible = False
+                osetting.UcTaskProperties1.swftsmCopy.Text = myPDMStandard.mcmyCAD.Traduction2("UcTaskProperties1.ContextMenuStrip1.swftsmCopy.Text")
+                osetting.UcTaskProperties1.swftsmPaste.Text = myPDMStandard.mcmyCAD.Traduction2("UcTaskProperties1.ContextMenuStrip1.swftsmPaste.Text")
+                osetting.UcTaskProperties1.tsmDelete.Text = myPDMStandard.mcmyCAD.Traduction2("UcTaskProperties1.ContextMenuStrip1.tsmDelete.Text")
 
-            osetting.ActIntegration.Visible = False
-            osetting.UcTaskProperties1.Visible = True
-            osetting.UcStartTask.Visible = False
-            osetting.upCopyFiles.Visible = False
 
-            osetting.UcTaskProperties1.Tag = ""
-            osetting.UcTaskProperties1.LoadData(edmVault, Nothing, myPDMStandard)
+                osetting.upStamp.Visible = False
+                osetting.UcTaskProperties1.FreeVariableOnly = blFree
+                osetting.ucDocPublicationOptions.Visible = False
+                osetting.ucOptionRevisionTable.Visible = False
 
-            osetting.UserControlTitle1.mcTitle = "TaskProperties"
-            osetting.UserControlTitle1.blShowVersion = False
-            osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
-            osetting.swftbName.Text = "TaskProperties"
-            If osetting.ShowDialog = DialogResult.OK Then
-                If blFree Then
-                    Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.TaskPropertiesFree, .SerializedSetting = osetting.UcTaskProperties1.StoreData(), .Name = osetting.swftbName.Text}
-                    osetting.SaveData(clActAdd)
-                    AddAction(clActAdd, False)
-                Else
-                    Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Taskproperties, .SerializedSetting = osetting.UcTaskProperties1.StoreData(), .Name = osetting.swftbName.Text}
-                    osetting.SaveData(clActAdd)
-                    AddAction(clActAdd, True)
+                osetting.ActIntegration.Visible = False
+                osetting.UcTaskProperties1.Visible = True
+                osetting.UcStartTask.Visible = False
+                osetting.upCopyFiles.Visible = False
+
+                osetting.UcTaskProperties1.Tag = ""
+                osetting.UcTaskProperties1.LoadData(edmVault, Nothing, myPDMStandard)
+
+                osetting.UserControlTitle1.mcTitle = "TaskProperties"
+                osetting.UserControlTitle1.blShowVersion = False
+                osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
+                osetting.swftbName.Text = "TaskProperties"
+                If osetting.ShowDialog = DialogResult.OK Then
+                    If blFree Then
+                        Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.TaskPropertiesFree, .SerializedSetting = osetting.UcTaskProperties1.StoreData(), .Name = osetting.swftbName.Text}
+                        osetting.SaveData(clActAdd)
+                        AddAction(clActAdd, False)
+                    Else
+                        Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Taskproperties, .SerializedSetting = osetting.UcTaskProperties1.StoreData(), .Name = osetting.swftbName.Text}
+                        osetting.SaveData(clActAdd)
+                        AddAction(clActAdd, True)
+                    End If
                 End If
-            End If
             End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbTaskProperties_Click'")
@@ -262,55 +262,55 @@ Friend Class ucTaskaction
                 Return False
             End If
             Using osetting As New FormAction
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
-            osetting.swfcbConditionCheck.Enabled = False
-            osetting.loadData(myPDMStandard, edmVault, Nothing)
+                osetting.swfcbConditionCheck.Enabled = False
+                osetting.loadData(myPDMStandard, edmVault, Nothing)
 
-            osetting.ActIntegration.LoadData(sNameTools, lstVersion, edmVault.Name, myPDMStandard)
+                osetting.ActIntegration.LoadData(sNameTools, lstVersion, edmVault.Name, myPDMStandard)
 
-            osetting.upStamp.Visible = False
-            osetting.ucDocPublicationOptions.Visible = False
-            osetting.ucOptionRevisionTable.Visible = False
-            osetting.UcTaskProperties1.Visible = False
-            osetting.UcStartTask.Visible = False
-            osetting.upCopyFiles.Visible = False
-            osetting.ActIntegration.Visible = True
-            osetting.ActIntegration.MCTOptions = ""
-            osetting.ucDocPublicationOptions.Tag = ""
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting.ActIntegration, osetting.ActIntegration)
+                osetting.upStamp.Visible = False
+                osetting.ucDocPublicationOptions.Visible = False
+                osetting.ucOptionRevisionTable.Visible = False
+                osetting.UcTaskProperties1.Visible = False
+                osetting.UcStartTask.Visible = False
+                osetting.upCopyFiles.Visible = False
+                osetting.ActIntegration.Visible = True
+                osetting.ActIntegration.MCTOptions = ""
+                osetting.ucDocPublicationOptions.Tag = ""
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting.ActIntegration, osetting.ActIntegration)
 
 
-            osetting.swftbName.Text = sNameTools
-            osetting.UserControlTitle1.mcTitle = sNameTools
-            osetting.UserControlTitle1.blShowVersion = False
-            osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
-            osetting.UserControlTitle1.blShowHelp = True
-            osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
+                osetting.swftbName.Text = sNameTools
+                osetting.UserControlTitle1.mcTitle = sNameTools
+                osetting.UserControlTitle1.blShowVersion = False
+                osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
+                osetting.UserControlTitle1.blShowHelp = True
+                osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
 
-            osetting.MinimumSize = New Point(600, 400)
-            osetting.MaximumSize = New Point(600, 400)
-            osetting.Height = 400
-            osetting.Width = 400
+                osetting.MinimumSize = New Point(600, 400)
+                osetting.MaximumSize = New Point(600, 400)
+                osetting.Height = 400
+                osetting.Width = 400
 
-            Do While osetting.ShowDialog() = DialogResult.OK
-                If osetting.ActIntegration.StoreData Then
-                    Select Case sNameTools
-                        Case "Integration"
-                            Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Integration, .SerializedSetting = osetting.ActIntegration.MCTOptions, .Name = osetting.swftbName.Text}
-                            osetting.SaveData(clActAdd)
-                            AddAction(clActAdd, True)
-                            Exit Do
-                        Case "DrawingTranslate"
-                            Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.DrawingTranslate, .SerializedSetting = osetting.ActIntegration.MCTOptions, .Name = osetting.swftbName.Text}
-                            osetting.SaveData(clActAdd)
-                            AddAction(clActAdd, True)
-                            Exit Do
+                Do While osetting.ShowDialog() = DialogResult.OK
+                    If osetting.ActIntegration.StoreData Then
+                        Select Case sNameTools
+                            Case "Integration"
+                                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Integration, .SerializedSetting = osetting.ActIntegration.MCTOptions, .Name = osetting.swftbName.Text}
+                                osetting.SaveData(clActAdd)
+                                AddAction(clActAdd, True)
+                                Exit Do
+                            Case "DrawingTranslate"
+                                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.DrawingTranslate, .SerializedSetting = osetting.ActIntegration.MCTOptions, .Name = osetting.swftbName.Text}
+                                osetting.SaveData(clActAdd)
+                                AddAction(clActAdd, True)
+                                Exit Do
 
-                    End Select
-                    Exit Do
-                End If
-            Loop
+                        End Select
+                        Exit Do
+                    End If
+                Loop
             End Using
             Return False
 
@@ -485,39 +485,39 @@ Friend Class ucTaskaction
                         Case TaskActionsConfigData.enmTypeAction.Rename
                             'Renommer le variable, avec messagebox
                             Using ofrmRenameFiles As New frmRenameFiles(edmVault, myPDMStandard)
-                            myPDMStandard.mcmyCAD.TraductionsForm(ofrmRenameFiles, ofrmRenameFiles)
-                            Dim selitem As ListViewItem = swflvActions.SelectedItems(0)
-                            ofrmRenameFiles.Name = "TaskAction"
-                            Dim clActSelAction As TaskActionsConfigData.clAction = selitem.Tag
-                            If clActSelAction.VarToRename <> String.Empty Then
-                                Dim oRenameCondition As New TaskActionsConfigData.clRenameConditions With {
-                                    .NameCondition = "Defaut",
-                                    .GroupCondition = TaskActionsConfigData.enmGroupCondition.Always,
-                                    .PropertyName = "*",
-                                    .Condition = TaskActionsConfigData.enmTypeEgality.Equale,
-                                    .Value = "*",
-                                .VarToRename = clActSelAction.VarToRename}
+                                myPDMStandard.mcmyCAD.TraductionsForm(ofrmRenameFiles, ofrmRenameFiles)
+                                Dim selitem As ListViewItem = swflvActions.SelectedItems(0)
+                                ofrmRenameFiles.Name = "TaskAction"
+                                Dim clActSelAction As TaskActionsConfigData.clAction = selitem.Tag
+                                If clActSelAction.VarToRename <> String.Empty Then
+                                    Dim oRenameCondition As New TaskActionsConfigData.clRenameConditions With {
+                                        .NameCondition = "Defaut",
+                                        .GroupCondition = TaskActionsConfigData.enmGroupCondition.Always,
+                                        .PropertyName = "*",
+                                        .Condition = TaskActionsConfigData.enmTypeEgality.Equale,
+                                        .Value = "*",
+                                    .VarToRename = clActSelAction.VarToRename}
 
-                                Dim Item = ofrmRenameFiles.swflvConditions.Items.Add(oRenameCondition.NameCondition)
-                                Item.SubItems.Add("*")
-                                Item.SubItems.Add(myPDMStandard.mcmyCAD.Traduction2("TaskProperties.msg034"))
-                                Item.SubItems.Add("*")
-                                Item.SubItems.Add(oRenameCondition.VarToRename)
-                                Item.Tag = oRenameCondition
+                                    Dim Item = ofrmRenameFiles.swflvConditions.Items.Add(oRenameCondition.NameCondition)
+                                    Item.SubItems.Add("*")
+                                    Item.SubItems.Add(myPDMStandard.mcmyCAD.Traduction2("TaskProperties.msg034"))
+                                    Item.SubItems.Add("*")
+                                    Item.SubItems.Add(oRenameCondition.VarToRename)
+                                    Item.Tag = oRenameCondition
 
-                            Else
-                                Dim stData As String = clActSelAction.SerializedSetting
-                                ofrmRenameFiles.LoadData(stData)
-                            End If
-                            If ofrmRenameFiles.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Rename, .SerializedSetting = ofrmRenameFiles.StoreData(), .NbrOfRenameConditions = ofrmRenameFiles.swflvConditions.Items.Count}
+                                Else
+                                    Dim stData As String = clActSelAction.SerializedSetting
+                                    ofrmRenameFiles.LoadData(stData)
+                                End If
+                                If ofrmRenameFiles.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                                    Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Rename, .SerializedSetting = ofrmRenameFiles.StoreData(), .NbrOfRenameConditions = ofrmRenameFiles.swflvConditions.Items.Count}
 
-                                selitem.Text = myPDMStandard.mcmyCAD.Traduction2("TaskProperties.msg016")
-                                selitem.ImageIndex = 3
-                                selitem.SubItems.Item(1).Text = clActAdd.NbrOfRenameConditions & " " & myPDMStandard.mcmyCAD.Traduction2("TaskProperties.msg048")
-                                selitem.Tag = clActAdd
-                                tsbRename.Enabled = False
-                            End If
+                                    selitem.Text = myPDMStandard.mcmyCAD.Traduction2("TaskProperties.msg016")
+                                    selitem.ImageIndex = 3
+                                    selitem.SubItems.Item(1).Text = clActAdd.NbrOfRenameConditions & " " & myPDMStandard.mcmyCAD.Traduction2("TaskProperties.msg048")
+                                    selitem.Tag = clActAdd
+                                    tsbRename.Enabled = False
+                                End If
                             End Using
 
                         Case TaskActionsConfigData.enmTypeAction.DocPublication
@@ -786,14 +786,14 @@ Friend Class ucTaskaction
     Private Sub tsbRename_Click(sender As Object, e As EventArgs) Handles tsbRename.Click
         Try
             Using ofrmRenameFiles As New frmRenameFiles(edmVault, myPDMStandard)
-            myPDMStandard.mcmyCAD.TraductionsForm(ofrmRenameFiles, ofrmRenameFiles)
+                myPDMStandard.mcmyCAD.TraductionsForm(ofrmRenameFiles, ofrmRenameFiles)
 
-            ofrmRenameFiles.Name = "TaskAction"
-            If ofrmRenameFiles.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Rename, .SerializedSetting = ofrmRenameFiles.StoreData(), .NbrOfRenameConditions = ofrmRenameFiles.swflvConditions.Items.Count}
-                AddAction(clActAdd, False)
-                tsbRename.Enabled = False
-            End If
+                ofrmRenameFiles.Name = "TaskAction"
+                If ofrmRenameFiles.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Rename, .SerializedSetting = ofrmRenameFiles.StoreData(), .NbrOfRenameConditions = ofrmRenameFiles.swflvConditions.Items.Count}
+                    AddAction(clActAdd, False)
+                    tsbRename.Enabled = False
+                End If
             End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbRename_Click'")
@@ -905,39 +905,39 @@ Friend Class ucTaskaction
 
     Private Sub tsbDocPublication_Click(sender As Object, e As EventArgs) Handles tsbDocPublication.Click
         Using osetting As New FormAction
-        myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
+            myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
-        osetting.swfcbConditionCheck.Enabled = False
-        osetting.loadData(myPDMStandard, edmVault, Nothing)
+            osetting.swfcbConditionCheck.Enabled = False
+            osetting.loadData(myPDMStandard, edmVault, Nothing)
 
-        osetting.ucDocPublicationOptions.LoadData("", edmVault, myPDMStandard, "DocPublication", generalOptions.Configuration.General_VersionSWUsed)
+            osetting.ucDocPublicationOptions.LoadData("", edmVault, myPDMStandard, "DocPublication", generalOptions.Configuration.General_VersionSWUsed)
 
-        osetting.upStamp.Visible = False
-        osetting.ucDocPublicationOptions.Visible = True
-        osetting.ucOptionRevisionTable.Visible = False
-        osetting.ActIntegration.Visible = False
-        osetting.UcTaskProperties1.Visible = False
-        osetting.UcStartTask.Visible = False
-        osetting.upCopyFiles.Visible = False
+            osetting.upStamp.Visible = False
+            osetting.ucDocPublicationOptions.Visible = True
+            osetting.ucOptionRevisionTable.Visible = False
+            osetting.ActIntegration.Visible = False
+            osetting.UcTaskProperties1.Visible = False
+            osetting.UcStartTask.Visible = False
+            osetting.upCopyFiles.Visible = False
 
-        osetting.ucDocPublicationOptions.TaskAction = True
+            osetting.ucDocPublicationOptions.TaskAction = True
 
-        osetting.ucDocPublicationOptions.Tag = ""
-        myPDMStandard.mcmyCAD.TraductionsForm(osetting.ucDocPublicationOptions, osetting.ucDocPublicationOptions)
+            osetting.ucDocPublicationOptions.Tag = ""
+            myPDMStandard.mcmyCAD.TraductionsForm(osetting.ucDocPublicationOptions, osetting.ucDocPublicationOptions)
 
-        osetting.swftbName.Text = "DocPublication"
+            osetting.swftbName.Text = "DocPublication"
 
-        osetting.UserControlTitle1.mcTitle = "DocPublication"
-        osetting.UserControlTitle1.blShowVersion = False
-        osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
-        osetting.UserControlTitle1.blShowHelp = True
-        osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
-        If osetting.ShowDialog = DialogResult.OK Then
-            Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.DocPublication, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.ucDocPublicationOptions.StoreData()}
+            osetting.UserControlTitle1.mcTitle = "DocPublication"
+            osetting.UserControlTitle1.blShowVersion = False
+            osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
+            osetting.UserControlTitle1.blShowHelp = True
+            osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
+            If osetting.ShowDialog = DialogResult.OK Then
+                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.DocPublication, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.ucDocPublicationOptions.StoreData()}
 
-            osetting.SaveData(clActAdd)
-            AddAction(clActAdd, False)
-        End If
+                osetting.SaveData(clActAdd)
+                AddAction(clActAdd, False)
+            End If
         End Using
     End Sub
 
@@ -945,38 +945,38 @@ Friend Class ucTaskaction
         Dim lstExistingActions As New List(Of TaskActionsConfigData.clAction)
         Try
             Using osetting As New FormAction
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
-            osetting.swfcbConditionCheck.Enabled = False
-            osetting.ucOptionRevisionTable.LoadData("", edmVault, myPDMStandard, "RevisionTable", generalOptions.Configuration.General_VersionSWUsed)
+                osetting.swfcbConditionCheck.Enabled = False
+                osetting.ucOptionRevisionTable.LoadData("", edmVault, myPDMStandard, "RevisionTable", generalOptions.Configuration.General_VersionSWUsed)
 
-            osetting.loadData(myPDMStandard, edmVault, Nothing)
-            osetting.ucOptionRevisionTable.Visible = True
-            osetting.ucOptionRevisionTable.TaskAction = True
-            osetting.upStamp.Visible = False
-            osetting.ucDocPublicationOptions.Visible = False
-            osetting.UcTaskProperties1.Visible = False
-            osetting.UcStartTask.Visible = False
-            osetting.upCopyFiles.Visible = False
-            osetting.ActIntegration.Visible = False
+                osetting.loadData(myPDMStandard, edmVault, Nothing)
+                osetting.ucOptionRevisionTable.Visible = True
+                osetting.ucOptionRevisionTable.TaskAction = True
+                osetting.upStamp.Visible = False
+                osetting.ucDocPublicationOptions.Visible = False
+                osetting.UcTaskProperties1.Visible = False
+                osetting.UcStartTask.Visible = False
+                osetting.upCopyFiles.Visible = False
+                osetting.ActIntegration.Visible = False
 
-            osetting.ucOptionRevisionTable.Tag = ""
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting.ucOptionRevisionTable, osetting.ucOptionRevisionTable)
+                osetting.ucOptionRevisionTable.Tag = ""
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting.ucOptionRevisionTable, osetting.ucOptionRevisionTable)
 
-            osetting.swftbName.Text = "RevisionTable"
-            osetting.UserControlTitle1.mcTitle = "RevisionTable"
-            osetting.UserControlTitle1.blShowVersion = False
-            osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
-            osetting.UserControlTitle1.blShowHelp = True
-            osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
+                osetting.swftbName.Text = "RevisionTable"
+                osetting.UserControlTitle1.mcTitle = "RevisionTable"
+                osetting.UserControlTitle1.blShowVersion = False
+                osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
+                osetting.UserControlTitle1.blShowHelp = True
+                osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
 
-            If osetting.ShowDialog = DialogResult.OK Then
-                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.RevisionTable, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.ucOptionRevisionTable.StoreData()}
+                If osetting.ShowDialog = DialogResult.OK Then
+                    Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.RevisionTable, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.ucOptionRevisionTable.StoreData()}
 
-                osetting.SaveData(clActAdd)
-                AddAction(clActAdd, True)
-                tsbRevisionTable.Enabled = False
-            End If
+                    osetting.SaveData(clActAdd)
+                    AddAction(clActAdd, True)
+                    tsbRevisionTable.Enabled = False
+                End If
             End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbRevisionTable_Click'")
@@ -1046,49 +1046,49 @@ Friend Class ucTaskaction
         Dim lstExistingActions As New List(Of TaskActionsConfigData.clAction)
         Try
             Using osetting As New FormAction
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
-            osetting.swfcbConditionCheck.Enabled = False
+                osetting.swfcbConditionCheck.Enabled = False
 
-            osetting.loadData(myPDMStandard, edmVault, Nothing)
+                osetting.loadData(myPDMStandard, edmVault, Nothing)
 
-            osetting.ucPDMRebuild.swfcbRebuild.Items.Clear()
-            osetting.ucPDMRebuild.swfcbRebuild.Items.Add(myPDMStandard.mcmyCAD.Traduction2("ucPDMRebuild.swfcbRebuild.1"))
-            osetting.ucPDMRebuild.swfcbRebuild.Items.Add(myPDMStandard.mcmyCAD.Traduction2("ucPDMRebuild.swfcbRebuild.2"))
-            osetting.ucPDMRebuild.swfcbRebuild.Items.Add(myPDMStandard.mcmyCAD.Traduction2("ucPDMRebuild.swfcbRebuild.3"))
+                osetting.ucPDMRebuild.swfcbRebuild.Items.Clear()
+                osetting.ucPDMRebuild.swfcbRebuild.Items.Add(myPDMStandard.mcmyCAD.Traduction2("ucPDMRebuild.swfcbRebuild.1"))
+                osetting.ucPDMRebuild.swfcbRebuild.Items.Add(myPDMStandard.mcmyCAD.Traduction2("ucPDMRebuild.swfcbRebuild.2"))
+                osetting.ucPDMRebuild.swfcbRebuild.Items.Add(myPDMStandard.mcmyCAD.Traduction2("ucPDMRebuild.swfcbRebuild.3"))
 
-            osetting.ucPDMRebuild.LoadData("", myPDMStandard)
-            osetting.ucPDMRebuild.Visible = True
-            osetting.ucOptionRevisionTable.Visible = False
-            osetting.ucOptionRevisionTable.TaskAction = False
-            osetting.upStamp.Visible = False
-            osetting.ucDocPublicationOptions.Visible = False
-            osetting.UcTaskProperties1.Visible = False
-            osetting.UcStartTask.Visible = False
-            osetting.upCopyFiles.Visible = False
-            osetting.ActIntegration.Visible = False
-            osetting.ucOptionRevisionTable.Tag = ""
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting.ucPDMRebuild, osetting.ucPDMRebuild)
+                osetting.ucPDMRebuild.LoadData("", myPDMStandard)
+                osetting.ucPDMRebuild.Visible = True
+                osetting.ucOptionRevisionTable.Visible = False
+                osetting.ucOptionRevisionTable.TaskAction = False
+                osetting.upStamp.Visible = False
+                osetting.ucDocPublicationOptions.Visible = False
+                osetting.UcTaskProperties1.Visible = False
+                osetting.UcStartTask.Visible = False
+                osetting.upCopyFiles.Visible = False
+                osetting.ActIntegration.Visible = False
+                osetting.ucOptionRevisionTable.Tag = ""
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting.ucPDMRebuild, osetting.ucPDMRebuild)
 
-            osetting.swftbName.Text = "PDMRebuild"
-            osetting.UserControlTitle1.mcTitle = "PDMRebuild"
-            osetting.UserControlTitle1.blShowVersion = False
-            osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
-            osetting.UserControlTitle1.blShowHelp = True
-            osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
+                osetting.swftbName.Text = "PDMRebuild"
+                osetting.UserControlTitle1.mcTitle = "PDMRebuild"
+                osetting.UserControlTitle1.blShowVersion = False
+                osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
+                osetting.UserControlTitle1.blShowHelp = True
+                osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
 
-            osetting.MinimumSize = New Point(600, 520)
-            osetting.MaximumSize = New Point(600, 520)
-            osetting.Height = 500
-            osetting.Width = 520
+                osetting.MinimumSize = New Point(600, 520)
+                osetting.MaximumSize = New Point(600, 520)
+                osetting.Height = 500
+                osetting.Width = 520
 
-            If osetting.ShowDialog = DialogResult.OK Then
-                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.PDMRebuild, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.ucPDMRebuild.StoreData()}
+                If osetting.ShowDialog = DialogResult.OK Then
+                    Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.PDMRebuild, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.ucPDMRebuild.StoreData()}
 
-                osetting.SaveData(clActAdd)
-                AddAction(clActAdd, True)
-                tsbPDMRebuild.Enabled = False
-            End If
+                    osetting.SaveData(clActAdd)
+                    AddAction(clActAdd, True)
+                    tsbPDMRebuild.Enabled = False
+                End If
             End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbPDMRebuild_Click'")
@@ -1100,49 +1100,49 @@ Friend Class ucTaskaction
         Dim lstExistingActions As New List(Of TaskActionsConfigData.clAction)
         Try
             Using osetting As New FormAction
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
-            osetting.swfcbConditionCheck.Enabled = False
+                osetting.swfcbConditionCheck.Enabled = False
 
-            osetting.loadData(myPDMStandard, edmVault, Nothing)
+                osetting.loadData(myPDMStandard, edmVault, Nothing)
 
-            osetting.upStamp.vault = edmVault
+                osetting.upStamp.vault = edmVault
 
-            osetting.upStamp.LoadData("", myPDMStandard)
-            osetting.upStamp.Visible = True
+                osetting.upStamp.LoadData("", myPDMStandard)
+                osetting.upStamp.Visible = True
 
-            osetting.ucPDMRebuild.Visible = False
-            osetting.ucOptionRevisionTable.Visible = False
-            osetting.ucOptionRevisionTable.TaskAction = False
-            osetting.ucDocPublicationOptions.Visible = False
-            osetting.UcTaskProperties1.Visible = False
-            osetting.UcStartTask.Visible = False
-            osetting.upCopyFiles.Visible = False
-            osetting.ActIntegration.Visible = False
-            osetting.ucOptionRevisionTable.Tag = ""
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting.ucPDMRebuild, osetting.ucPDMRebuild)
+                osetting.ucPDMRebuild.Visible = False
+                osetting.ucOptionRevisionTable.Visible = False
+                osetting.ucOptionRevisionTable.TaskAction = False
+                osetting.ucDocPublicationOptions.Visible = False
+                osetting.UcTaskProperties1.Visible = False
+                osetting.UcStartTask.Visible = False
+                osetting.upCopyFiles.Visible = False
+                osetting.ActIntegration.Visible = False
+                osetting.ucOptionRevisionTable.Tag = ""
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting.ucPDMRebuild, osetting.ucPDMRebuild)
 
-            osetting.swftbName.Text = myPDMStandard.mcmyCAD.Traduction2("upStamp.msg005")
-            osetting.UserControlTitle1.mcTitle = "StampPDF"
-            osetting.UserControlTitle1.blShowVersion = False
-            osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
-            osetting.UserControlTitle1.blShowHelp = True
-            osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
-            osetting.MinimumSize = New Point(700, 820)
-            osetting.MaximumSize = New Point(700, 820)
-            osetting.Height = 700
-            osetting.Width = 820
+                osetting.swftbName.Text = myPDMStandard.mcmyCAD.Traduction2("upStamp.msg005")
+                osetting.UserControlTitle1.mcTitle = "StampPDF"
+                osetting.UserControlTitle1.blShowVersion = False
+                osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
+                osetting.UserControlTitle1.blShowHelp = True
+                osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
+                osetting.MinimumSize = New Point(700, 820)
+                osetting.MaximumSize = New Point(700, 820)
+                osetting.Height = 700
+                osetting.Width = 820
 
-            If osetting.ShowDialog = DialogResult.OK Then
-                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.StampPDF, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.upStamp.StoreData()}
+                If osetting.ShowDialog = DialogResult.OK Then
+                    Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.StampPDF, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.upStamp.StoreData()}
 
-                osetting.SaveData(clActAdd)
-                If osetting.upStamp.FindPDF Then
-                    AddAction(clActAdd, False)
-                Else
-                    AddAction(clActAdd, True)
+                    osetting.SaveData(clActAdd)
+                    If osetting.upStamp.FindPDF Then
+                        AddAction(clActAdd, False)
+                    Else
+                        AddAction(clActAdd, True)
+                    End If
                 End If
-            End If
             End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbStrampPDF_Click'")
@@ -1154,53 +1154,53 @@ Friend Class ucTaskaction
         Dim lstExistingActions As New List(Of TaskActionsConfigData.clAction)
         Try
             Using osetting As New FormAction
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
-            osetting.swfcbConditionCheck.Enabled = False
+                osetting.swfcbConditionCheck.Enabled = False
 
-            osetting.loadData(myPDMStandard, edmVault, Nothing)
+                osetting.loadData(myPDMStandard, edmVault, Nothing)
 
-            osetting.UcStartTask.vault = edmVault
+                osetting.UcStartTask.vault = edmVault
 
-            osetting.UcStartTask.LoadData("", myPDMStandard)
-            osetting.UcStartTask.Visible = True
+                osetting.UcStartTask.LoadData("", myPDMStandard)
+                osetting.UcStartTask.Visible = True
 
-            osetting.upCopyFiles.Visible = False
-            osetting.upStamp.Visible = False
-            osetting.ucPDMRebuild.Visible = False
-            osetting.ucOptionRevisionTable.Visible = False
-            osetting.ucOptionRevisionTable.TaskAction = False
-            osetting.ucDocPublicationOptions.Visible = False
-            osetting.UcTaskProperties1.Visible = False
+                osetting.upCopyFiles.Visible = False
+                osetting.upStamp.Visible = False
+                osetting.ucPDMRebuild.Visible = False
+                osetting.ucOptionRevisionTable.Visible = False
+                osetting.ucOptionRevisionTable.TaskAction = False
+                osetting.ucDocPublicationOptions.Visible = False
+                osetting.UcTaskProperties1.Visible = False
 
-            osetting.ActIntegration.Visible = False
-            osetting.ucOptionRevisionTable.Tag = ""
+                osetting.ActIntegration.Visible = False
+                osetting.ucOptionRevisionTable.Tag = ""
 
-            osetting.swftbName.Text = myPDMStandard.mcmyCAD.Traduction2("ucStartTask.msg001")
-            osetting.UserControlTitle1.mcTitle = "TaskPDM"
-            osetting.UserControlTitle1.blShowVersion = False
-            osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
-            osetting.UserControlTitle1.blShowHelp = False
-            osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
-            osetting.MinimumSize = New Point(600, 350)
-            osetting.MaximumSize = New Point(600, 350)
-            osetting.Height = 600
-            osetting.Width = 350
+                osetting.swftbName.Text = myPDMStandard.mcmyCAD.Traduction2("ucStartTask.msg001")
+                osetting.UserControlTitle1.mcTitle = "TaskPDM"
+                osetting.UserControlTitle1.blShowVersion = False
+                osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
+                osetting.UserControlTitle1.blShowHelp = False
+                osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
+                osetting.MinimumSize = New Point(600, 350)
+                osetting.MaximumSize = New Point(600, 350)
+                osetting.Height = 600
+                osetting.Width = 350
 
-            If osetting.ShowDialog = DialogResult.OK Then
-                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.StartTask, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.UcStartTask.StoreData()}
+                If osetting.ShowDialog = DialogResult.OK Then
+                    Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.StartTask, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.UcStartTask.StoreData()}
 
-                osetting.SaveData(clActAdd)
+                    osetting.SaveData(clActAdd)
 
-                For Each SelectedItem As ListViewItem In swflvActions.Items
-                    If SelectedItem.Tag IsNot Nothing Then
-                        lstExistingActions.Add(SelectedItem.Tag)
-                    End If
-                Next
-                Dim idxAddRemove As Integer = lstExistingActions.FindIndex(Function(m) m.Type = TaskActionsConfigData.enmTypeAction.CheckIn)
+                    For Each SelectedItem As ListViewItem In swflvActions.Items
+                        If SelectedItem.Tag IsNot Nothing Then
+                            lstExistingActions.Add(SelectedItem.Tag)
+                        End If
+                    Next
+                    Dim idxAddRemove As Integer = lstExistingActions.FindIndex(Function(m) m.Type = TaskActionsConfigData.enmTypeAction.CheckIn)
 
-                AddAction(clActAdd, False)
-            End If
+                    AddAction(clActAdd, False)
+                End If
             End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbTaskPDM_Click'")
@@ -1211,42 +1211,42 @@ Friend Class ucTaskaction
 
     Private Sub swftsbPublish_Click(sender As Object, e As EventArgs) Handles tsbPublish.Click
         Using osetting As New FormAction
-        myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
+            myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
 
-        osetting.swfcbConditionCheck.Enabled = False
-        osetting.UcPublishOptions.Parent = osetting
+            osetting.swfcbConditionCheck.Enabled = False
+            osetting.UcPublishOptions.Parent = osetting
 
-        osetting.loadData(myPDMStandard, edmVault, Nothing)
+            osetting.loadData(myPDMStandard, edmVault, Nothing)
 
-        osetting.UcPublishOptions.Visible = True
-        osetting.upStamp.Visible = False
-        osetting.ucOptionRevisionTable.Visible = False
-        osetting.ActIntegration.Visible = False
-        osetting.UcTaskProperties1.Visible = False
-        osetting.UcStartTask.Visible = False
-        osetting.upCopyFiles.Visible = False
+            osetting.UcPublishOptions.Visible = True
+            osetting.upStamp.Visible = False
+            osetting.ucOptionRevisionTable.Visible = False
+            osetting.ActIntegration.Visible = False
+            osetting.UcTaskProperties1.Visible = False
+            osetting.UcStartTask.Visible = False
+            osetting.upCopyFiles.Visible = False
 
-        osetting.ucDocPublicationOptions.Visible = False
+            osetting.ucDocPublicationOptions.Visible = False
 
 
-        osetting.MaximumSize = New Point(700, 925)
-        osetting.Height = 925
-        osetting.Width = 700
-        osetting.UcPublishOptions.Tag = ""
+            osetting.MaximumSize = New Point(700, 925)
+            osetting.Height = 925
+            osetting.Width = 700
+            osetting.UcPublishOptions.Tag = ""
 
-        osetting.swftbName.Text = myPDMStandard.mcmyCAD.Traduction2("Publish.InfoMsg")
-        osetting.UserControlTitle1.mcTitle = "Publish"
-        osetting.UserControlTitle1.blShowVersion = False
-        osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
-        osetting.UserControlTitle1.blShowHelp = True
-        osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
-        osetting.UcPublishOptions.LoadData("", edmVault, myPDMStandard, "Publish", generalOptions.Configuration.General_VersionSWUsed, osetting.OK_Button)
+            osetting.swftbName.Text = myPDMStandard.mcmyCAD.Traduction2("Publish.InfoMsg")
+            osetting.UserControlTitle1.mcTitle = "Publish"
+            osetting.UserControlTitle1.blShowVersion = False
+            osetting.UserControlTitle1.mcVersion = "2025 SP1.1"
+            osetting.UserControlTitle1.blShowHelp = True
+            osetting.UserControlTitle1.mcLanguage = myPDMStandard.iLanguage
+            osetting.UcPublishOptions.LoadData("", edmVault, myPDMStandard, "Publish", generalOptions.Configuration.General_VersionSWUsed, osetting.OK_Button)
 
-        If osetting.ShowDialog = DialogResult.OK Then
-            Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Publish, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.UcPublishOptions.StoreData()}
-            osetting.SaveData(clActAdd)
-            AddAction(clActAdd, False)
-        End If
+            If osetting.ShowDialog = DialogResult.OK Then
+                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.Publish, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.UcPublishOptions.StoreData()}
+                osetting.SaveData(clActAdd)
+                AddAction(clActAdd, False)
+            End If
         End Using
     End Sub
 
@@ -1282,36 +1282,36 @@ Friend Class ucTaskaction
         Dim lstExistingActions As New List(Of TaskActionsConfigData.clAction)
         Try
             Using osetting As New FormAction
-            myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
-            InitialiseForm(osetting, Nothing)
+                myPDMStandard.mcmyCAD.TraductionsForm(osetting, osetting)
+                InitialiseForm(osetting, Nothing)
 
-            osetting.swfcbConditionCheck.Enabled = True
-            osetting.upCopyFiles.vault = edmVault
-            osetting.upCopyFiles.LoadData("", myPDMStandard)
-            osetting.upCopyFiles.Visible = True
+                osetting.swfcbConditionCheck.Enabled = True
+                osetting.upCopyFiles.vault = edmVault
+                osetting.upCopyFiles.LoadData("", myPDMStandard)
+                osetting.upCopyFiles.Visible = True
 
-            osetting.swftbName.Text = myPDMStandard.mcmyCAD.Traduction2("CopyFiles.msg008.Text")
-            osetting.UserControlTitle1.mcTitle = "CopyFile"
+                osetting.swftbName.Text = myPDMStandard.mcmyCAD.Traduction2("CopyFiles.msg008.Text")
+                osetting.UserControlTitle1.mcTitle = "CopyFile"
 
 
-            osetting.MinimumSize = New Point(600, 520)
-            osetting.MaximumSize = New Point(600, 520)
-            osetting.Height = 500
-            osetting.Width = 520
+                osetting.MinimumSize = New Point(600, 520)
+                osetting.MaximumSize = New Point(600, 520)
+                osetting.Height = 500
+                osetting.Width = 520
 
-            If osetting.ShowDialog = DialogResult.OK Then
-                Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.CopyFile, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.upCopyFiles.StoreData()}
+                If osetting.ShowDialog = DialogResult.OK Then
+                    Dim clActAdd As New TaskActionsConfigData.clAction With {.Type = TaskActionsConfigData.enmTypeAction.CopyFile, .Name = osetting.swftbName.Text, .SerializedSetting = osetting.upCopyFiles.StoreData()}
 
-                osetting.SaveData(clActAdd)
-                For Each SelectedItem As ListViewItem In swflvActions.Items
-                    If SelectedItem.Tag IsNot Nothing Then
-                        lstExistingActions.Add(SelectedItem.Tag)
-                    End If
-                Next
-                Dim idxAddRemove As Integer = lstExistingActions.FindIndex(Function(m) m.Type = TaskActionsConfigData.enmTypeAction.CheckIn)
+                    osetting.SaveData(clActAdd)
+                    For Each SelectedItem As ListViewItem In swflvActions.Items
+                        If SelectedItem.Tag IsNot Nothing Then
+                            lstExistingActions.Add(SelectedItem.Tag)
+                        End If
+                    Next
+                    Dim idxAddRemove As Integer = lstExistingActions.FindIndex(Function(m) m.Type = TaskActionsConfigData.enmTypeAction.CheckIn)
 
-                AddAction(clActAdd, False)
-            End If
+                    AddAction(clActAdd, False)
+                End If
             End Using
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans 'tsbTaskPDM_Click'")

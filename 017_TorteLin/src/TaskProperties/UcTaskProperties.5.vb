@@ -79,39 +79,39 @@ Namespace TaskProperties
         Private Sub swftreeListItem_MouseMove(sender As Object, e As MouseEventArgs) Handles swftreeListItem.MouseMove
             Try
                 Using g As Graphics = swftreeListItem.CreateGraphics
-                Dim nInfos As TreeViewSelect = swftreeListItem.Tag
-                If nInfos IsNot Nothing Then
-                    Dim startLocation As Point = nInfos.Location
-                    nInfos.MouseLocation = e.Location
-                    swftreeListItem.Tag = nInfos
-
-                    If e.Button = Windows.Forms.MouseButtons.Left Then
-
-
-                        Dim X, Y, W, H As Integer
-
-                        ' Min and Abs normalise a drag in any direction. For example, a start of
-                        ' (50,80) and a mouse at (20,100) give X=20, Y=80, W=30, H=20.
-                        X = Math.Min(startLocation.X, e.X)
-                        Y = Math.Min(startLocation.Y, e.Y)
-
-                        W = Math.Abs(e.X - startLocation.X)
-                        H = Math.Abs(e.Y - startLocation.Y)
-
-                        ' Refresh erases the rectangle drawn on the previous move. CreateGraphics
-                        ' drawing is not persistent, so the box must be redrawn after every
-                        ' refresh.
-                        swftreeListItem.Refresh()
-
-                        Using myPen As New Pen(Drawing.Color.Black, 1)
-                            myPen.DashStyle = DashStyle.Dot
-                            g.DrawRectangle(myPen, X, Y, W, H)
-                        End Using
-
-                        nInfos.BoxSelect = New Rectangle(New Point(X, Y), New Size(W, H))
+                    Dim nInfos As TreeViewSelect = swftreeListItem.Tag
+                    If nInfos IsNot Nothing Then
+                        Dim startLocation As Point = nInfos.Location
+                        nInfos.MouseLocation = e.Location
                         swftreeListItem.Tag = nInfos
+
+                        If e.Button = Windows.Forms.MouseButtons.Left Then
+
+
+                            Dim X, Y, W, H As Integer
+
+                            ' Min and Abs normalise a drag in any direction. For example, a start of
+                            ' (50,80) and a mouse at (20,100) give X=20, Y=80, W=30, H=20.
+                            X = Math.Min(startLocation.X, e.X)
+                            Y = Math.Min(startLocation.Y, e.Y)
+
+                            W = Math.Abs(e.X - startLocation.X)
+                            H = Math.Abs(e.Y - startLocation.Y)
+
+                            ' Refresh erases the rectangle drawn on the previous move. CreateGraphics
+                            ' drawing is not persistent, so the box must be redrawn after every
+                            ' refresh.
+                            swftreeListItem.Refresh()
+
+                            Using myPen As New Pen(Drawing.Color.Black, 1)
+                                myPen.DashStyle = DashStyle.Dot
+                                g.DrawRectangle(myPen, X, Y, W, H)
+                            End Using
+
+                            nInfos.BoxSelect = New Rectangle(New Point(X, Y), New Size(W, H))
+                            swftreeListItem.Tag = nInfos
+                        End If
                     End If
-                End If
                 End Using
             Catch ex As Exception
                 myPDMStandard.myCAD_WriteInLog("error in 'swftreeListItem_MouseMove'", False, Nothing)

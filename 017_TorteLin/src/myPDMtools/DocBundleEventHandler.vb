@@ -513,20 +513,20 @@ Class DocBundleEventHandler
                     ' configuration. A single configuration is recorded without asking.
                     For Each tmp_emFile As ePDMFile In lstFile
                         Using Config As New swffDocBundleSelectConfig
-                        Config.LoadData(_Standard, poCmd.mpoVault, tmp_emFile)
-                        If Config.swfcbxConfig.Items.Count > 1 Then
-                            If Config.ShowDialog = DialogResult.OK Then
-                                lstConfigUser.Add(New Tuple(Of Integer, String)(tmp_emFile.File.ID, Config.SelectConfig))
+                            Config.LoadData(_Standard, poCmd.mpoVault, tmp_emFile)
+                            If Config.swfcbxConfig.Items.Count > 1 Then
+                                If Config.ShowDialog = DialogResult.OK Then
+                                    lstConfigUser.Add(New Tuple(Of Integer, String)(tmp_emFile.File.ID, Config.SelectConfig))
 
+                                Else
+                                    ' Cancelling the dialog for any file cancels the whole task
+                                    ' launch.
+                                    poCmd.mbCancel = True
+                                    Exit Sub
+                                End If
                             Else
-                                ' Cancelling the dialog for any file cancels the whole task
-                                ' launch.
-                                poCmd.mbCancel = True
-                                Exit Sub
+                                lstConfigUser.Add(New Tuple(Of Integer, String)(tmp_emFile.File.ID, Config.SelectConfig))
                             End If
-                        Else
-                            lstConfigUser.Add(New Tuple(Of Integer, String)(tmp_emFile.File.ID, Config.SelectConfig))
-                        End If
                         End Using
                     Next
 
@@ -560,22 +560,22 @@ Class DocBundleEventHandler
             _Standard.mcmyCAD.SendStat(edmVault, "DocBundle", "myPDMtools")
 
             Using myProcesss As New System.Diagnostics.Process
-            Dim InstallPath As String = stInstallFile
-            myProcesss.StartInfo.FileName = Path.Combine(InstallPath, "DocBundle.exe")
+                Dim InstallPath As String = stInstallFile
+                myProcesss.StartInfo.FileName = Path.Combine(InstallPath, "DocBundle.exe")
 
-            Dim VaultName As String = edmVault.Name
-            Dim UserID As Integer = userMgr.GetLoggedInUser.ID
-            ' The translation resource is written to a new temporary file, and its path is passed
-            ' to the external tool.
-            Dim nameNLSFile As String = IO.Path.GetTempFileName
-            ExtractResourceFile("TorteLin.NLSmyPDMtools.xml", nameNLSFile)
+                Dim VaultName As String = edmVault.Name
+                Dim UserID As Integer = userMgr.GetLoggedInUser.ID
+                ' The translation resource is written to a new temporary file, and its path is passed
+                ' to the external tool.
+                Dim nameNLSFile As String = IO.Path.GetTempFileName
+                ExtractResourceFile("TorteLin.NLSmyPDMtools.xml", nameNLSFile)
 
-            ' Nine quoted positional arguments are passed. Their order must match what
-            ' DocBundle.exe expects.
-            Dim arguments As String = String.Format("""{0}"" ""{1}"" ""{2}"" ""{3}"" ""{4}"" ""{5}"" ""{6}"" ""{7}"" ""{8}""", VaultName, UserID, folderId, fileId, _rcmConfigManagement.Configuration.General_Language, _rcmConfigManagement.Configuration.General_Pathlog, _rcmConfigManagement.Configuration.General_DayLogKeep, nameNLSFile, _rcmConfigManagement.Configuration.DocBundle_DefaultFavorite)
-            myProcesss.StartInfo.Arguments = arguments
+                ' Nine quoted positional arguments are passed. Their order must match what
+                ' DocBundle.exe expects.
+                Dim arguments As String = String.Format("""{0}"" ""{1}"" ""{2}"" ""{3}"" ""{4}"" ""{5}"" ""{6}"" ""{7}"" ""{8}""", VaultName, UserID, folderId, fileId, _rcmConfigManagement.Configuration.General_Language, _rcmConfigManagement.Configuration.General_Pathlog, _rcmConfigManagement.Configuration.General_DayLogKeep, nameNLSFile, _rcmConfigManagement.Configuration.DocBundle_DefaultFavorite)
+                myProcesss.StartInfo.Arguments = arguments
 
-            Return myProcesss.Start
+                Return myProcesss.Start
             End Using
         End If
         Return False

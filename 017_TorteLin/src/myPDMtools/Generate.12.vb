@@ -298,23 +298,23 @@ Partial Public Class Generate
 
             Using sw As New System.IO.StreamWriter(tempFile)
 
-            For Each oData As EdmCmdData In vPpoData
-                Dim iFile As IEdmFile5 = Nothing
-                Dim iFolder As IEdmFolder5 = Nothing
-                ' ID3 is the parent folder for both file and folder entries. The written path is
-                ' built from that folder's local path plus the item's name.
-                Dim iFileParentfolder As IEdmFolder5 = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_Folder, oData.mlObjectID3)
-                If Not oData.mlObjectID1 = 0 Then
-                    iFile = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_File, oData.mlObjectID1)
-                    sw.WriteLine(iFileParentfolder.LocalPath & "\" & iFile.Name)
-                Else
-                    ' For a folder entry ID1 is 0 and ID2 holds the folder itself.
-                    iFolder = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_Folder, oData.mlObjectID2)
-                    sw.WriteLine(iFileParentfolder.LocalPath & "\" & iFolder.Name)
-                End If
-            Next
+                For Each oData As EdmCmdData In vPpoData
+                    Dim iFile As IEdmFile5 = Nothing
+                    Dim iFolder As IEdmFolder5 = Nothing
+                    ' ID3 is the parent folder for both file and folder entries. The written path is
+                    ' built from that folder's local path plus the item's name.
+                    Dim iFileParentfolder As IEdmFolder5 = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_Folder, oData.mlObjectID3)
+                    If Not oData.mlObjectID1 = 0 Then
+                        iFile = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_File, oData.mlObjectID1)
+                        sw.WriteLine(iFileParentfolder.LocalPath & "\" & iFile.Name)
+                    Else
+                        ' For a folder entry ID1 is 0 and ID2 holds the folder itself.
+                        iFolder = _riedmGlobalVault.GetObject(EdmObjectType.EdmObject_Folder, oData.mlObjectID2)
+                        sw.WriteLine(iFileParentfolder.LocalPath & "\" & iFolder.Name)
+                    End If
+                Next
 
-            sw.Close()
+                sw.Close()
             End Using
             Return tempFile
 

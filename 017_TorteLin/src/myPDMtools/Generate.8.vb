@@ -215,41 +215,41 @@ Namespace myPDMtools
                                 lFolderID = oData.mlObjectID2
                                 Try
 
-                                If lFileID <> 0 Then
-                                    ff = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_File, lFileID)
-                                Else
-                                    ff = Nothing
-                                End If
-
-                                If lFolderID <> 0 Then
-                                    fdr = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_Folder, lFolderID)
-                                Else
-                                    fdr = Nothing
-                                End If
-
-                                If Not ff Is Nothing AndAlso Not fdr Is Nothing Then
-                                    Dim rff As FileAndParentID = _gliedmAdditionnalFilesAndParents.Find(Function(n As FileAndParentID)
-                                                                                                            Return (n.IDFolder = lFolderID And n.IDFile = lFileID)
-                                                                                                        End Function)
-                                    Dim ver As Integer
-                                    If rff IsNot Nothing Then
-                                        ver = rff.Version
+                                    If lFileID <> 0 Then
+                                        ff = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_File, lFileID)
                                     Else
-                                        ' -1 marks a file that has no stored version for this file
-                                        ' and folder pair.
-                                        ver = -1
+                                        ff = Nothing
                                     End If
 
-                                    If ff IsNot Nothing Then
-                                        ' Only the first entry for a given name in a given folder
-                                        ' is kept. A later duplicate is dropped even if its stored
-                                        ' version differs.
-                                        If Not lstFiles.Exists(Function(z As ePDMFile) z.Name = ff.Name And z.ParentFolder.ID = lFolderID) Then
-                                            lstFiles.Add(New ePDMFile(_riedmOnCmdVault, ff, fdr) With {.Version = ver})
+                                    If lFolderID <> 0 Then
+                                        fdr = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_Folder, lFolderID)
+                                    Else
+                                        fdr = Nothing
+                                    End If
+
+                                    If Not ff Is Nothing AndAlso Not fdr Is Nothing Then
+                                        Dim rff As FileAndParentID = _gliedmAdditionnalFilesAndParents.Find(Function(n As FileAndParentID)
+                                                                                                                Return (n.IDFolder = lFolderID And n.IDFile = lFileID)
+                                                                                                            End Function)
+                                        Dim ver As Integer
+                                        If rff IsNot Nothing Then
+                                            ver = rff.Version
+                                        Else
+                                            ' -1 marks a file that has no stored version for this file
+                                            ' and folder pair.
+                                            ver = -1
                                         End If
-                                    End If
 
-                                End If
+                                        If ff IsNot Nothing Then
+                                            ' Only the first entry for a given name in a given folder
+                                            ' is kept. A later duplicate is dropped even if its stored
+                                            ' version differs.
+                                            If Not lstFiles.Exists(Function(z As ePDMFile) z.Name = ff.Name And z.ParentFolder.ID = lFolderID) Then
+                                                lstFiles.Add(New ePDMFile(_riedmOnCmdVault, ff, fdr) With {.Version = ver})
+                                            End If
+                                        End If
+
+                                    End If
                                 Catch ex As Exception
                                     ' One bad entry is logged and the loop carries on with the rest.
                                     myPDMStandardDocPublication.myCAD_WriteInLog(myPDMStandardDocPublication.mcmyCAD.Traduction2("myPDMtools.msg001-3", lFileID, lFolderID), False)

@@ -13,18 +13,18 @@ Partial Friend Class frmTaskOptions
             myPDMStandard.mcPdm.GetDbServerAndDbName(strDBServer, strDBName, oVault)
             Dim ConnStr As String = myPDMStandard.mcPdm.FormatConnexionString(strDBServer, strDBName, swftbUserSQL.Text, swftbPassWord_sa.Text)
             Using DBconnection As New OleDb.OleDbConnection(ConnStr)
-            myPDMStandard.myCAD_WriteInLog("DataBase " & strDBName, False, Nothing)
-            myPDMStandard.myCAD_WriteInLog("DBServer " & strDBServer, False, Nothing)
-            Dim MaskedConnStr As String = ConnStr
-            ' String.Replace throws on an empty search string, so without a password the string is
-            ' logged unmasked. Every occurrence of the password text in the string is masked.
-            If swftbPassWord_sa.Text <> "" Then MaskedConnStr = ConnStr.Replace(swftbPassWord_sa.Text, "*******")
-            myPDMStandard.myCAD_WriteInLog("Connection string " & MaskedConnStr, False, Nothing)
+                myPDMStandard.myCAD_WriteInLog("DataBase " & strDBName, False, Nothing)
+                myPDMStandard.myCAD_WriteInLog("DBServer " & strDBServer, False, Nothing)
+                Dim MaskedConnStr As String = ConnStr
+                ' String.Replace throws on an empty search string, so without a password the string is
+                ' logged unmasked. Every occurrence of the password text in the string is masked.
+                If swftbPassWord_sa.Text <> "" Then MaskedConnStr = ConnStr.Replace(swftbPassWord_sa.Text, "*******")
+                myPDMStandard.myCAD_WriteInLog("Connection string " & MaskedConnStr, False, Nothing)
 
-            ' Open throws on any failure, so the message below shows only after a successful open
-            ' and then ends with the connection state.
-            DBconnection.Open()
-            MessageBox.Show(myPDMStandard.mcmyCAD.Traduction2("ucTaskGeneral.msg009", "", "", "", "", "", "") & DBconnection.State.ToString, "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                ' Open throws on any failure, so the message below shows only after a successful open
+                ' and then ends with the connection state.
+                DBconnection.Open()
+                MessageBox.Show(myPDMStandard.mcmyCAD.Traduction2("ucTaskGeneral.msg009", "", "", "", "", "", "") & DBconnection.State.ToString, "myPDMtools", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Using
         Catch ex As Exception
             ' Uses the same message key as on success, followed by the error text instead of the
