@@ -76,17 +76,7 @@ Friend Class swffAddFileToRebuild
                 Me.swftvListDoc.Refresh()
                 ' This undoes cascaded ticks on NoCheckedState documents. It tests every root
                 ' node and then all of its descendants.
-                For Each oRoot As TreeNode In Me.swftvListDoc.Nodes
-                    Try
-                        If CBool(oRoot.Tag.NoCheckedState) Then
-                            'No checked possible
-                            oRoot.Checked = False
-                        End If
-                    Catch exRoot As Exception
-                        'no checked state
-                    End Try
-                    UncheckedState(oRoot)
-                Next
+                UncheckedState(Me.swftvListDoc.Nodes)
                 blChangeCheck = False
                 Me.swftvListDoc.Enabled = True
             End If
@@ -94,8 +84,8 @@ Friend Class swffAddFileToRebuild
         End Try
     End Sub
 
-    Private Function UncheckedState(ByVal onodeParent As TreeNode)
-        For Each onode As TreeNode In onodeParent.Nodes
+    Private Function UncheckedState(ByVal onodes As TreeNodeCollection)
+        For Each onode As TreeNode In onodes
             Try
                 If CBool(onode.Tag.NoCheckedState) Then
                     'No checked possible
@@ -105,7 +95,7 @@ Friend Class swffAddFileToRebuild
                 'Error control not display if missing
                 'no checked state
             End Try
-            UncheckedState(onode)
+            UncheckedState(onode.Nodes)
         Next
     End Function
 
