@@ -404,7 +404,7 @@ Partial Public Class Generate
                             For Each st As String In PDMgroup
                                 ' Each group ID is tested as a whole number in the stored access
                                 ' string. Example: ID 12 matches "3;12;40", ID 1 does not.
-                                If System.Text.RegularExpressions.Regex.IsMatch(stgroup, "(?<!\d)" & System.Text.RegularExpressions.Regex.Escape(st) & "(?!\d)") Then
+                                If AccessListsGroup(stgroup, st) Then
                                     AccessOK = True
                                 End If
                             Next

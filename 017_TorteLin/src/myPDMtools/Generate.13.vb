@@ -49,7 +49,7 @@ Partial Public Class Generate
                                 ' Access is a whole-number test of each group ID against the stored
                                 ' AccessOptions text, not a match against parsed entries. A single
                                 ' hit grants access.
-                                If System.Text.RegularExpressions.Regex.IsMatch(AccessOptions, "(?<!\d)" & System.Text.RegularExpressions.Regex.Escape(IDgroups) & "(?!\d)") Then
+                                If AccessListsGroup(AccessOptions, IDgroups) Then
                                     bl_Access = True
                                 End If
                             Next
@@ -92,6 +92,11 @@ Partial Public Class Generate
         End Try
 
     End Sub
+
+    ''' <summary>True when the stored access text lists the group ID as a whole number: ID 1 is not in "|10".</summary>
+    Friend Shared Function AccessListsGroup(ByVal stAccess As String, ByVal stGroupID As String) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(stAccess, "(?<!\d)" & System.Text.RegularExpressions.Regex.Escape(stGroupID) & "(?!\d)")
+    End Function
 
     Private Sub CreateRange(ByVal _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData), ByVal _myPDMStandard As myPDMStandard2013.Standard)
         Try

@@ -540,7 +540,7 @@ Partial Friend Class frmTaskOptions
 
             ' A group is checked when its whole ID occurs in the saved access string. With no saved
             ' string, every group is unchecked.
-            If System.Text.RegularExpressions.Regex.IsMatch(strOptionAccess, "(^|\D)" & istritem.Tag.ToString & "(\D|$)") Then
+            If Generate.AccessListsGroup(strOptionAccess, istritem.Tag.ToString) Then
               istritem.Checked = True
             Else
               istritem.Checked = False
