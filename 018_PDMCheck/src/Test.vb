@@ -50,9 +50,12 @@ Public Class Test
         Dim OfficialKey As String = "SOFTWARE\SolidWorks\Applications\PDMWorks Enterprise\Databases"
         ' If the vault has no key under this machine-wide path, OpenSubKey returns Nothing and the
         ' next call throws.
-        Dim regkeyvault As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(OfficialKey, False).OpenSubKey(oVault.Name)
+        Dim regkeybase As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(OfficialKey, False)
+        Dim regkeyvault As Microsoft.Win32.RegistryKey = regkeybase.OpenSubKey(oVault.Name)
         Dim Dbserver As String = regkeyvault.GetValue("DbServer")
         Dim DbName As String = regkeyvault.GetValue("DbName")
+        regkeyvault.Close()
+        regkeybase.Close()
         Dim stConnexionSQL As String
         stConnexionSQL = "Provider=MSOLEDBSQL;Server=" + Dbserver + ";Database=" + DbName + ";UID=sa;PWD=YOUR_PASSWORD"
         Return stConnexionSQL
@@ -88,7 +91,7 @@ Public Class Test
             iedmFile7 = oVault.GetFileFromPath(oSearchResult.Path)
             cResult.FileAssembly = iedmFile7.Name
 
-            iversion = iedmFile7.GetLocalVersionNo(iedmFolder.ID)
+            iversion = iedmFile7.GetLocalVersionNo(oSearchResult.ParentFolderID)
 
             Dim oBomView As EdmBomView = iedmFile7.GetComputedBOM("PDMCheck", iversion, "", 3)
 
@@ -139,7 +142,9 @@ Public Class Test
             ' The resource name must match the embedded file exactly; if it is not found the
             ' stream is Nothing and the StreamReader constructor throws.
             Dim stStream As Stream = System.Reflection.Assembly.GetCallingAssembly().GetManifestResourceStream("PDMCheck.PDMCheck_Search_Files.sql")
-            stSQLString = New StreamReader(stStream).ReadToEnd()
+            Using srSearchFiles As New StreamReader(stStream)
+                stSQLString = srSearchFiles.ReadToEnd()
+            End Using
             ' The path is relative to the vault root with "\%" added, e.g. root C:\Vault and
             ' folder C:\Vault\Proj give "\Proj\%". Quotes are doubled because the value is pasted
             ' into a SQL literal.
@@ -173,7 +178,9 @@ Public Class Test
                 oResult.FileAssembly = stFileName
 
                 stStream = System.Reflection.Assembly.GetCallingAssembly().GetManifestResourceStream("PDMCheck.Contains_PDMCheck.sql")
-                stSQLString = New StreamReader(stStream).ReadToEnd()
+                Using srContains As New StreamReader(stStream)
+                    stSQLString = srContains.ReadToEnd()
+                End Using
 
                 stSQLString = stSQLString.Replace("PDMCheck_Path", stPath.Replace("'", "''"))
                 stSQLString = stSQLString.Replace("PDMCheck_FileName", stFileName.Replace("'", "''"))
