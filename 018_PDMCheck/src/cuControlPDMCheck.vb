@@ -166,7 +166,9 @@ Partial Public Class cuControlPDMCheck
 
             While Not epos.IsNull
                 var = mgr.GetNextVariable(epos)
-                swfcbVar.Items.Add(var.Name)
+                If Not swfcbVar.Items.Contains(var.Name) Then
+                    swfcbVar.Items.Add(var.Name)
+                End If
             End While
 
             swfcbVar.Visible = True
