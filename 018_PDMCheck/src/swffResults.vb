@@ -262,8 +262,10 @@ Public Class swffResults
                                 myPDMStandard.mcPdm.GetCopyFileFromVault(edmVault, sPartPath, 0)
                             End If
 
-                            EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
-                            ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            If IO.File.Exists(sPartPath) = True Then
+                                EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
+                                ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            End If
                         End If
                         lvhItem.ImageKey = IO.Path.GetExtension(lvhItem.Text).ToLower
                         SpeLv.Items.Add(lvhItem)
@@ -323,14 +325,19 @@ Public Class swffResults
                                 myPDMStandard.mcPdm.GetCopyFileFromVault(edmVault, sPartPath, 0)
                             End If
 
-                            EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
-                            ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            If IO.File.Exists(sPartPath) = True Then
+                                EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
+                                ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            End If
                         End If
                         lvhItem.ImageKey = IO.Path.GetExtension(lvhItem.Text).ToLower
                         SpeLv.Items.Add(lvhItem)
                         lvhItem.Group = SpeLv.Groups.Item(1)
                         lvhItem.Tag = sPartPath
                         lstProgress.RemoveRange(0, 2)
+                        For Each strProgress In lstProgress
+                            lvhItem.SubItems.Add(strProgress)
+                        Next
 
                         Dim tmpList2 As New List(Of String)(ResBomDelete.lstFile)
                         tmpList2.RemoveAt(0)
@@ -375,8 +382,10 @@ Public Class swffResults
                                 myPDMStandard.mcPdm.GetCopyFileFromVault(edmVault, sPartPath, 0)
                             End If
 
-                            EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
-                            ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            If IO.File.Exists(sPartPath) = True Then
+                                EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
+                                ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            End If
                         End If
                         lvhItem.ImageKey = IO.Path.GetExtension(lvhItem.Text).ToLower
                         SpeLv.Items.Add(lvhItem)
@@ -429,8 +438,10 @@ Public Class swffResults
                                         myPDMStandard.mcPdm.GetCopyFileFromVault(edmVault, sPartPath, 0)
                                     End If
 
-                                    EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
-                                    ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                                    If IO.File.Exists(sPartPath) = True Then
+                                        EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
+                                        ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                                    End If
                                 End If
                                 lvhItem.ImageKey = IO.Path.GetExtension(lvhItem.Text).ToLower
                                 SpeLv.Items.Add(lvhItem)
@@ -478,8 +489,10 @@ Public Class swffResults
                                 myPDMStandard.mcPdm.GetCopyFileFromVault(edmVault, sPartPath, 0)
                             End If
 
-                            EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
-                            ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            If IO.File.Exists(sPartPath) = True Then
+                                EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
+                                ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            End If
                         End If
                         lvhItem.ImageKey = IO.Path.GetExtension(lvhItem.Text).ToLower
                         SpeLv.Items.Add(lvhItem)
@@ -528,8 +541,10 @@ Public Class swffResults
                                 myPDMStandard.mcPdm.GetCopyFileFromVault(edmVault, sPartPath, 0)
                             End If
 
-                            EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
-                            ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            If IO.File.Exists(sPartPath) = True Then
+                                EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
+                                ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            End If
                         End If
                         lvhItem.ImageKey = IO.Path.GetExtension(lvhItem.Text).ToLower
                         SpeLv.Items.Add(lvhItem)
@@ -632,8 +647,10 @@ Public Class swffResults
                                 myPDMStandard.mcPdm.GetCopyFileFromVault(edmVault, sPartPath, 0)
                             End If
 
-                            EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
-                            ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            If IO.File.Exists(sPartPath) = True Then
+                                EntityIcon = Icon.ExtractAssociatedIcon(sPartPath)
+                                ImageList2.Images.Add(IO.Path.GetExtension(lvhItem.Text).ToLower, EntityIcon)
+                            End If
                         End If
                         lvhItem.ImageKey = IO.Path.GetExtension(lvhItem.Text).ToLower
                         SpeLv.Items.Add(lvhItem)
@@ -781,6 +798,7 @@ Public Class swffResults
             Dim sWorkFolder As String
             For i As Integer = 0 To lstSelectedFile.Count - 1
                 getFolder = Nothing
+                bIsFolder = False
                 '----------------------
                 '---> Check if it's a file or a folder
 
@@ -1085,10 +1103,10 @@ Public Class swffResults
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles swfbRetour.Click
-        ' Set before the question so that the Close below skips the FormClosing prompt. The window
+        ' Set once the user answers Yes so that the Close below skips the FormClosing prompt. The window
         ' closes with Cancel and shows the caller again.
-        blQuit = True
         If MessageBox.Show(myPDMStandard.mcmyCAD.Traduction2("PDMCheck.msg036"), "PDMCheck", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            blQuit = True
             DialogResult = Windows.Forms.DialogResult.Cancel
             myCaller.Visible = True
             Close()
@@ -1313,6 +1331,8 @@ Public Class swffResults
 
         Catch ex As Exception
             MsgBox(Err.Description)
+            TreeListView1.Enabled = True
+            swfcbCriteres.Enabled = True
             myPDMStandard.myCAD_WriteInLog("Error in ExportCSV")
 
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
@@ -2232,7 +2252,6 @@ Public Class swffResults
     ''' </summary>
     Public Sub TableXLS(ByRef exSheet As Microsoft.Office.Interop.Excel.Worksheet, lgStartLigne As Integer,
                         lgStartColunm As Integer, lgEndLigne As Integer, lgEndColunm As Integer)
-        Dim intBeginLigne As Integer
         Try
             Dim xlRange As Microsoft.Office.Interop.Excel.Range
             xlRange = exSheet.Range(exSheet.Cells(lgStartLigne, lgStartColunm), exSheet.Cells(lgEndLigne, lgEndColunm))
@@ -2323,7 +2342,7 @@ Public Class swffResults
                 .ColorIndex = Microsoft.Office.Interop.Excel.Constants.xlAutomatic
             End With
 
-            For i As Integer = intBeginLigne To lgEndColunm
+            For i As Integer = lgStartColunm To lgEndColunm
 
                 Dim xlColume As Microsoft.Office.Interop.Excel.Range
                 xlColume = CType(exSheet.Columns(i), Microsoft.Office.Interop.Excel.Range)
@@ -2441,6 +2460,7 @@ Public Class swffResults
                         Dim edmfold As IEdmFolder5 = Nothing
                         edmfile = Nothing
                         edmfile = edmVault.GetFileFromPath(lstSelectedFile.Item(i), edmfold)
+                        If edmfile Is Nothing Then Continue For
 
                         ' The list is created on first use when the configuration holds none.
                         If oListFile Is Nothing Then
