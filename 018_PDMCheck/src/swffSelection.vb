@@ -361,6 +361,7 @@ Public Class swffSelection
         ' and no results window opens.
         If e.Cancelled = True Then
             swflInfo.Text = myPDMStandard.mcmyCAD.Traduction2("PDMCheck.msg003", "", "", "", "", "", "")
+            swflInfo.Visible = True
         ElseIf e.Result IsNot Nothing Then
             Display_End()
             ' The form is hidden rather than closed, so it stays reachable from the results window
@@ -535,6 +536,7 @@ Public Class swffSelection
                         AddVarInQuery(lstVars_Display, sVar, myPDMStandard, False)
                         sSQL = sSQL & sVar
                         sSQL = sSQL & " from Ax_DocumentsProjects where FullName like '" & sEmplacement.Replace("*", "%").Replace("'", "''") & "'"
+                        lstResults.Clear()
                         ExecuteQuery(oConnection, stConnectionSQL, myPDMStandard, sSQL, lstResults)
                         For Each line In lstResults
                             lstFilesToProcess.Add(New PDMCheckFilesToProcess With {
@@ -554,6 +556,7 @@ Public Class swffSelection
                 AddVarInQuery(lstVars_Display, sVar2, myPDMStandard, False)
                 sSQL2 = sSQL2 & sVar2
                 sSQL2 = sSQL2 & " from Ax_DocumentsProjects where FullName like '" & sEmplacement.Replace("*", "%").Replace("'", "''") & "'"
+                lstResults.Clear()
                 ExecuteQuery(oConnection, stConnectionSQL, myPDMStandard, sSQL2, lstResults)
                 For Each line In lstResults
                     lstFilesToProcess.Add(New PDMCheckFilesToProcess With {
@@ -613,7 +616,7 @@ Public Class swffSelection
             Next
 
         Catch ex As Exception
-            MessageBox.Show(Me, ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myPDMStandard.myCAD_WriteInLog("PDMCheck: error in 'AnalyseNamesFiles'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
@@ -750,7 +753,7 @@ Public Class swffSelection
                 End If
             Next
         Catch ex As Exception
-            MessageBox.Show(Me, ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myPDMStandard.myCAD_WriteInLog("PDMCheck: error in 'AnalyseBadStatus'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
@@ -843,7 +846,7 @@ Public Class swffSelection
                 End If
             Next
         Catch ex As Exception
-            MessageBox.Show(Me, ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myPDMStandard.myCAD_WriteInLog("PDMCheck: error in 'AnalyseDrw3D'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
@@ -932,7 +935,7 @@ Public Class swffSelection
                 End If
             Next
         Catch ex As Exception
-            MessageBox.Show(Me, ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myPDMStandard.myCAD_WriteInLog("PDMCheck: error in 'AnalyseAsm3D'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
@@ -1035,7 +1038,7 @@ Public Class swffSelection
                 reader.Close()
             End Using
         Catch ex As Exception
-            MessageBox.Show(Me, ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myPDMStandard.myCAD_WriteInLog("PDMCheck: error in 'AnalyseBadChars'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
@@ -1108,7 +1111,7 @@ Public Class swffSelection
                 End If
             Next
         Catch ex As Exception
-            MessageBox.Show(Me, ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myPDMStandard.myCAD_WriteInLog("PDMCheck: error in 'AnalyseBomDelete'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
@@ -1185,7 +1188,7 @@ Public Class swffSelection
                 End If
             Next
         Catch ex As Exception
-            MessageBox.Show(Me, ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myPDMStandard.myCAD_WriteInLog("PDMCheck: error in 'AnalyseBomLatest'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
@@ -1310,7 +1313,7 @@ Public Class swffSelection
                 reader.Close()
             End Using
         Catch ex As Exception
-            MessageBox.Show(Me, ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myPDMStandard.myCAD_WriteInLog("PDMCheck: error in 'AnalyseEmptyFolders'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
