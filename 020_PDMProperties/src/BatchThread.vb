@@ -436,7 +436,7 @@ Public Class BatchThread
                        stValuesConfigs.Exists(Function(m As String) m.ToLower = clOptions.blrbFromConfigName.ToLower) = False Then
                         oFileAttInfo.Sucess = False
                         oFileAttInfo.Comment += (vbTab + vbTab + myPDMstandard.mcmyCAD.Traduction2("msg064-1", clOptions.blrbFromConfigName) + "<BR>")
-                        myPDMstandard.myCAD_WriteInLog(edmFile.Name + ", " + myPDMstandard.mcmyCAD.Traduction2("msg064-1", clOptions.stbConfig))
+                        myPDMstandard.myCAD_WriteInLog(edmFile.Name + ", " + myPDMstandard.mcmyCAD.Traduction2("msg064-1", clOptions.blrbFromConfigName))
                         Exit For
                     End If
                     Dim stNewValue As String = String.Empty
@@ -646,7 +646,7 @@ Public Class BatchThread
                            stValuesConfigs.Exists(Function(m As String) m.ToLower = clOptions.blrbFromConfigName.ToLower) = False Then
                             blFileOk1 = False
                             stRefProcess += (vbTab + vbTab + myPDMstandard.mcmyCAD.Traduction2("msg064-1", clOptions.blrbFromConfigName) + "<BR>")
-                            myPDMstandard.myCAD_WriteInLog(CurrentFile.Name + ", " + myPDMstandard.mcmyCAD.Traduction2("msg064-1", clOptions.stbConfig))
+                            myPDMstandard.myCAD_WriteInLog(CurrentFile.Name + ", " + myPDMstandard.mcmyCAD.Traduction2("msg064-1", clOptions.blrbFromConfigName))
                             Exit For
                         End If
 
@@ -692,7 +692,7 @@ Public Class BatchThread
                                     End If
                                 Case clOptions.blrbAllConfig
                                     If clOptions.blrbFromAllConfigs = False Then
-                                        oInfoFile.Comment += vbTab + vbTab + myPDMstandard.mcmyCAD.Traduction2("msg053-2", _edmVariable5.Name, stNewValue) + "<BR>"
+                                        stRefProcess += vbTab + vbTab + myPDMstandard.mcmyCAD.Traduction2("msg053-2", _edmVariable5.Name, stNewValue) + "<BR>"
 
                                         ' Each listed configuration is written one by one. A file
                                         ' with no configurations gets no value.
@@ -704,7 +704,7 @@ Public Class BatchThread
 
                                             stNewValue = CalculateValue(CurrentFile, edmFolder5, stValue, stValueConfig)
 
-                                            oInfoFile.Comment += vbTab + vbTab + myPDMstandard.mcmyCAD.Traduction2("msg053-1", _edmVariable5.Name, stNewValue, stValueConfig) + "<BR>"
+                                            stRefProcess += vbTab + vbTab + myPDMstandard.mcmyCAD.Traduction2("msg053-1", _edmVariable5.Name, stNewValue, stValueConfig) + "<BR>"
                                             lePDMFile.SetVariableValueWithConfig(dbConnexion, SLVariable, lePDMFile.File.CurrentVersion, stNewValue, stValueConfig)
                                         Next
 
@@ -712,6 +712,7 @@ Public Class BatchThread
                             End Select
                         Else
                             'Ajouter erreur de configuration
+                            blFileOk1 = False
                             stRefProcess += vbTab + vbTab + myPDMstandard.mcmyCAD.Traduction2("msg062", stName) + "<BR>"
                             myPDMstandard.myCAD_WriteInLog(CurrentFile.Name + ", " + myPDMstandard.mcmyCAD.Traduction2("msg062", stName))
                         End If
@@ -738,6 +739,7 @@ Public Class BatchThread
         Catch ex As Exception
             MsgBox(ex.Message)
             myPDMstandard.myCAD_WriteInLog("error in UpdateVariablesSQL")
+            dbConnexion.Close()
             myPDMstandard.myCAD_WriteErrInLog(ex, Err)
         End Try
 
@@ -852,6 +854,7 @@ Public Class BatchThread
             Dim j As Integer
             For j = i To N
                 oInfo(j).meType = EdmObjectType.EdmObject_File
+                oInfo(j).moObjectID = Errors(j).mlFileID
             Next
 
             TypeEdmObject.GetObjects(oInfo)
@@ -874,6 +877,7 @@ Public Class BatchThread
         Catch ex As Exception
             myPDMstandard.myCAD_WriteInLog("error in GetErrorsBatchUpdate")
             myPDMstandard.myCAD_WriteErrInLog(ex, Err)
+            Return result
         End Try
     End Function
 
