@@ -172,7 +172,7 @@ Public Class frmOptions
         Else
             swfrbFirstConfiguration.Enabled = True
             swfrbConfiguration.Enabled = True
-            swftbConfiguration.Enabled = True
+            swftbConfiguration.Enabled = swfrbConfiguration.Checked
             label1.Enabled = True
         End If
     End Sub
