@@ -221,15 +221,6 @@ Public Class swffMain
 
         Try
 
-            'Check if already exist.
-            If System.IO.File.Exists(stPathName) Then
-                System.IO.File.Delete(stPathName)
-                If System.IO.File.Exists(stPathName) Then
-                    MsgBox(myCADStandard.mcmyCAD.Traduction2("msg009", "", "", "", "", "", ""), MsgBoxStyle.Exclamation)
-                    Exit Function
-                End If
-            End If
-
             myNode = MyDocument.CreateNode(Xml.XmlNodeType.Element, "Quantity", "")
             myNode.InnerText = inNumber.ToString
             myRootNode.AppendChild(myNode)
@@ -262,9 +253,18 @@ Public Class swffMain
             Next
 
             If stbAll Then
+                'Check if already exist.
+                If System.IO.File.Exists(stPathName) Then
+                    System.IO.File.Delete(stPathName)
+                    If System.IO.File.Exists(stPathName) Then
+                        MsgBox(myCADStandard.mcmyCAD.Traduction2("msg009", "", "", "", "", "", ""), MsgBoxStyle.Exclamation)
+                        Exit Function
+                    End If
+                End If
                 MyDocument.Save(stPathName)
             Else
                 myCADStandard.mcControl.ShowMessage(myCADStandard.mcmyCAD.Traduction2("msg049", "", "", "", "", "", ""), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, oForm, "")
+                Return False
             End If
 
         Catch ex As Exception
@@ -334,6 +334,8 @@ Public Class swffMain
 
         Catch ex As Exception
             myCADStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+            oForm.swfpGroupe.Visible = True
+            oForm.swfpbJauge.Visible = False
             Return False
         End Try
 
@@ -706,13 +708,13 @@ Public Class swffMain
                         If stName = "" Then Exit While
 
                         inLine += 1
+                        If inLine > swfnudNumberProperties.Maximum Then Exit While
                         swfnudNumberProperties.Value = inLine
 
                         Dim oCollectionControl As List(Of Control) = GetControls(New Control() {SplitContainer1.Panel1, SplitContainer1.Panel2})
                         DirectCast(GetControlByName("swftbPropertyName" & Format(inLine, "00#"), oCollectionControl), ComboBox).Text = stName
                         DirectCast(GetControlByName("UcConcatFileName" & Format(inLine, "00#"), oCollectionControl), ucConcatFileName).TextValue = stValue
 
-                        If inLine > swfnudNumberProperties.Maximum Then Exit While
                     End While
 
                     wkbook = Nothing
@@ -866,6 +868,7 @@ Public Class swffMain
                     swftbPath = stringList.GetNext(oPos)
                 Else
                     MyFileCADFolder = edmVault.BrowseForFolder(Me.Handle.ToInt32, "")
+                    If MyFileCADFolder Is Nothing Then Exit Sub
                     swftbPath = MyFileCADFolder.LocalPath
                 End If
 
@@ -992,7 +995,7 @@ Public Class swffMain
 
                 swfpbJauge.Visible = True
                 swfpbJauge.Maximum = ListResult.Count
-                swfnudNumberProperties.Value = ListResult.Count
+                swfnudNumberProperties.Value = Math.Min(CDec(ListResult.Count), swfnudNumberProperties.Maximum)
                 Dim oControl As List(Of Control) = GetControls(New Control() {SplitContainer1.Panel1, SplitContainer1.Panel2})
 
                 For Each obj As ReadProperty In ListResult
@@ -1295,6 +1298,7 @@ Public Class swffMain
             End Using
             Return oObject
         Catch ex As System.Exception
+            myCADStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
             Return Nothing
 
         Finally
@@ -1464,10 +1468,10 @@ Public Class swffMain
 
                     If CInt(swfnudNumberProperties.Value) = 1 AndAlso swftbPropertyName001.Text = "" Then
                         InIndex = 0
-                        swfnudNumberProperties.Value = CInt(oNameValues.Count)
+                        swfnudNumberProperties.Value = Math.Min(CDec(oNameValues.Count), swfnudNumberProperties.Maximum)
                     Else
                         InIndex = CInt(swfnudNumberProperties.Value)
-                        swfnudNumberProperties.Value += CInt(oNameValues.Count)
+                        swfnudNumberProperties.Value = Math.Min(swfnudNumberProperties.Value + CDec(oNameValues.Count), swfnudNumberProperties.Maximum)
                     End If
 
                     swfpbJauge.Visible = True
