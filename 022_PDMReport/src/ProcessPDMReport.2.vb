@@ -85,6 +85,7 @@ Partial Public Class ProcessPDMReport
                         ' The * becomes the SQL LIKE wildcard %. Single quotes are doubled so the
                         ' path stays inside the string literal.
                         sSqlReq_CheckNames_Mating &= stLastCreateON & " from Ax_DocumentsProjects where FullName like '" & stEmplacement.Replace("*", "%").Replace("'", "''") & "'"
+                        lstResult_Files.Clear()
                         Service.ExecuteQuery(oConnection, stConnectionSQL, myPDMStandard, sSqlReq_CheckNames_Mating, lstResult_Files)
 
                         For Each tmpfile As String In lstResult_Files
@@ -100,6 +101,7 @@ Partial Public Class ProcessPDMReport
                     Service.AddVarInQuery(lstVariables, stLastCreateON, myPDMStandard, False)
                     ' Same query as in the loop above, for the single location built earlier.
                     sSqlReq_CheckNames_Mating &= stLastCreateON & " from Ax_DocumentsProjects where FullName like '" & stEmplacement.Replace("*", "%").Replace("'", "''") & "'"
+                    lstResult_Files.Clear()
                     Service.ExecuteQuery(oConnection, stConnectionSQL, myPDMStandard, sSqlReq_CheckNames_Mating, lstResult_Files)
 
                     For Each tmpfile As String In lstResult_Files
