@@ -91,6 +91,10 @@ Partial Public Class ProcessPDMReport
                     VarValueID = VarTested & ";" & tmpvar.ID
                 Else
                     VarValueID = "NOT FOUND" & ";" & "NOT FOUND"
+                    myPDMStandard.myCAD_WriteInLog("PDMReport: variable '" & VarTested & "' introuvable dans 'BuildAndExecuteVariableValueQuery'")
+                    If (_PDMReportResults.lstResult_VariableValue Is Nothing) Then _PDMReportResults.lstResult_VariableValue = New List(Of List(Of String))
+                    _PDMReportResults.lstResult_VariableValue.Add(lstKeyRes)
+                    Exit Sub
                 End If
             Else
                 VarValueID = VarTested & ";" & ""
@@ -420,7 +424,7 @@ Partial Public Class ProcessPDMReport
                     ' State_Name is a prefix of State_Name_Source and State_Name_Dest, so only one
                     ' branch may run. Replacing State_Name in the with-source file would corrupt
                     ' both longer markers.
-                    If Not WithSource Then
+                    If Not WithSource OrElse MoreRecentOnly Then
                         stQuery = stQuery.Replace("State_Name", Query.lstParam(2).Replace("'", "''"))
                     Else
                         stQuery = stQuery.Replace("State_Name_Source", Query.lstParam(1).Replace("'", "''"))
@@ -454,7 +458,7 @@ Partial Public Class ProcessPDMReport
                     stQuery = stQuery.Replace("Enter_the_date_Begin", dtBegin.ToString("dd/MM/yyyy"))
                     stQuery = stQuery.Replace("Enter_the_date_End", dtEnd.ToString("dd/MM/yyyy"))
 
-                    If Not WithSource Then
+                    If Not WithSource OrElse MoreRecentOnly Then
                         stQuery = stQuery.Replace("State_Name", Query.lstParam(2).Replace("'", "''"))
                     Else
                         stQuery = stQuery.Replace("State_Name_Source", Query.lstParam(1).Replace("'", "''"))
