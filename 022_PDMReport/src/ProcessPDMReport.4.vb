@@ -347,70 +347,71 @@ Partial Public Class ProcessPDMReport
 
             sQuery = Service.AnalyseEmptyFolders(EdmFolder.LocalPath.Replace(cVault.RootFolderPath, "") & "\%", True)
 
-            Dim Command As OleDbCommand = New OleDbCommand()
-            Dim rSet As OleDbDataReader = Nothing
+            Using Command As OleDbCommand = New OleDbCommand()
+                Dim rSet As OleDbDataReader = Nothing
 
-            ' Using disposes the shared oConnection when this block ends.
-            Using oConnection
-                oConnection.ConnectionString = stConnectionSQL
-                Command.Connection = oConnection
-                oConnection.Open()
-                Command.CommandText = sQuery
+                ' Using disposes the shared oConnection when this block ends.
+                Using oConnection
+                    oConnection.ConnectionString = stConnectionSQL
+                    Command.Connection = oConnection
+                    oConnection.Open()
+                    Command.CommandText = sQuery
 
-                rSet = Command.ExecuteReader()
-                While (rSet.Read())
+                    rSet = Command.ExecuteReader()
+                    While (rSet.Read())
 
-                    ' GetValues fills valueArray and returns how many fields it copied.
-                    Dim valueArray As Object() = New Object(rSet.FieldCount - 1) {}
-                    Dim fieldCount As Integer = rSet.GetValues(valueArray)
+                        ' GetValues fills valueArray and returns how many fields it copied.
+                        Dim valueArray As Object() = New Object(rSet.FieldCount - 1) {}
+                        Dim fieldCount As Integer = rSet.GetValues(valueArray)
 
-                    Dim sValue As String = String.Empty
+                        Dim sValue As String = String.Empty
 
-                    For i = 0 To fieldCount - 1
-                        ' Fields are joined by "§". Field 2 is the folder path used to read the
-                        ' card variables.
-                        sValue += valueArray(i).ToString & "§"
-                        'Chemin du dossier
-                        If i = 2 Then
-                            FolderPath = valueArray(i).ToString
-                        End If
-                    Next
+                        For i = 0 To fieldCount - 1
+                            ' Fields are joined by "§". Field 2 is the folder path used to read the
+                            ' card variables.
+                            sValue += valueArray(i).ToString & "§"
+                            'Chemin du dossier
+                            If i = 2 Then
+                                FolderPath = valueArray(i).ToString
+                            End If
+                        Next
 
-                    'Recuperation des variables
-                    Dim cvrV As IEdmEnumeratorVariable5 = CType(cVault.GetFolderFromPath(cVault.RootFolderPath & FolderPath), IEdmEnumeratorVariable5)
-                    Dim oVarVal As Object = Nothing
+                        'Recuperation des variables
+                        Dim cvrV As IEdmEnumeratorVariable5 = CType(cVault.GetFolderFromPath(cVault.RootFolderPath & FolderPath), IEdmEnumeratorVariable5)
+                        Dim oVarVal As Object = Nothing
 
-                    ' Each entry is "name;status". An empty status gives "-", and "NOT FOUND"
-                    ' gives the translated msg049. Otherwise the value is read from the folder
-                    ' card.
-                    For Each sVar In lstVar
-                        Dim s() As String = sVar.Split(";"c)
+                        ' Each entry is "name;status". An empty status gives "-", and "NOT FOUND"
+                        ' gives the translated msg049. Otherwise the value is read from the folder
+                        ' card.
+                        For Each sVar In lstVar
+                            Dim s() As String = sVar.Split(";"c)
 
-                        Select Case s(1)
-                            Case String.Empty
-                                sValue += "-;"
-                            Case "NOT FOUND"
-                                sValue += myPDMStandard.mcmyCAD.Traduction2("PDMCheck.msg049") & ";"
-                            Case Else
-                                If cvrV.GetVar(s(0), "", oVarVal) Then
-                                    sValue += oVarVal & ";"
-                                Else
-                                    ' A missing value still adds its separator, so every row has
-                                    ' the same number of columns.
-                                    sValue += ";"
-                                End If
-                        End Select
-                        ' Reset so a failed GetVar does not reuse the previous variable's value.
-                        oVarVal = Nothing
-                    Next
-                    ' Example: fields "1", "X", "\P\F", one var with an empty status and one read
-                    ' as "V" give "1§X§\P\F§-;V". With no vars, the last "§" is removed instead.
-                    sValue = sValue.Remove(sValue.Length - 1, 1)
+                            Select Case s(1)
+                                Case String.Empty
+                                    sValue += "-;"
+                                Case "NOT FOUND"
+                                    sValue += myPDMStandard.mcmyCAD.Traduction2("PDMCheck.msg049") & ";"
+                                Case Else
+                                    If cvrV.GetVar(s(0), "", oVarVal) Then
+                                        sValue += oVarVal & ";"
+                                    Else
+                                        ' A missing value still adds its separator, so every row has
+                                        ' the same number of columns.
+                                        sValue += ";"
+                                    End If
+                            End Select
+                            ' Reset so a failed GetVar does not reuse the previous variable's value.
+                            oVarVal = Nothing
+                        Next
+                        ' Example: fields "1", "X", "\P\F", one var with an empty status and one read
+                        ' as "V" give "1§X§\P\F§-;V". With no vars, the last "§" is removed instead.
+                        sValue = sValue.Remove(sValue.Length - 1, 1)
 
-                    If _PDMReportResults.lstResult_EmptyFolders Is Nothing Then _PDMReportResults.lstResult_EmptyFolders = New List(Of String)
-                    _PDMReportResults.lstResult_EmptyFolders.Add(sValue)
-                End While
-                rSet.Close()
+                        If _PDMReportResults.lstResult_EmptyFolders Is Nothing Then _PDMReportResults.lstResult_EmptyFolders = New List(Of String)
+                        _PDMReportResults.lstResult_EmptyFolders.Add(sValue)
+                    End While
+                    rSet.Close()
+                End Using
             End Using
 
             If Not worker Is Nothing Then
@@ -548,10 +549,11 @@ Partial Public Class ProcessPDMReport
             ' The resource name is "PDMReport." plus the file name. A missing resource yields no
             ' stream, so the StreamReader throws and the error is caught below.
             Dim stream As Stream = Assembly.GetCallingAssembly.GetManifestResourceStream("PDMReport." & FileNameQuery)
-            Dim reader As StreamReader = New StreamReader(stream)
+            Using reader As StreamReader = New StreamReader(stream)
 
-            Dim query As String = reader.ReadToEnd
-            Return query
+                Dim query As String = reader.ReadToEnd
+                Return query
+            End Using
 
         Catch ex As Exception
             ' On failure the user sees a message box and callers receive an empty query, which
