@@ -240,9 +240,14 @@ Partial Public Class ProcessPDMReport
                     myPDMStandard.myCAD_WriteErrInLog(ex, Err)
                     Continue For
                 End Try
+                If swFileDoc Is Nothing Then
+                    myPDMStandard.myCAD_WriteInLog("myCADSWdocMgr.mcDocument.GetDocument(" & Ref & ")")
+                    Continue For
+                End If
                 Dim optionX As SwDMSearchOption
                 optionX = mySolidWorksDocManager.GetDataManager.GetSearchOptionObject
                 Dim externalRef() As String = swFileDoc.GetAllExternalReferences(optionX)
+                swFileDoc.CloseDoc()
                 If externalRef IsNot Nothing Then
                     For Each refX As String In externalRef
                         ' With the reference extension filter off, every external reference is
@@ -261,8 +266,8 @@ Partial Public Class ProcessPDMReport
                             Next
                         End If
                         ' A reference counts as outside the vault when its path does not begin
-                        ' with the vault root path. The test is a case-sensitive prefix match.
-                        If checked AndAlso refX.StartsWith(cVault.RootFolderPath) = False Then
+                        ' with the vault root path. The test is a case-insensitive prefix match.
+                        If checked AndAlso refX.StartsWith(cVault.RootFolderPath, StringComparison.OrdinalIgnoreCase) = False Then
                             ' Appended in the same §-separated layout as the query rows, with the
                             ' file name in field 1 and the folder in field 2, so both display
                             ' alike.
