@@ -287,6 +287,8 @@ Partial Public Class clResult
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         If e.Cancelled Then
+        ElseIf e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
         ElseIf Not (e.Result Is Nothing) Then
             Dim _PDMReportResults As ProcessPDMReport.PDMReportResults
             ' This assignment from Object needs Option Strict Off. Analyse must return a
