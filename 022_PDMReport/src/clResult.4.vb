@@ -10,7 +10,7 @@ Partial Public Class clResult
   '------------------------------------------------------------------------------------------------------------------------------------
   Private Sub DisplayResults(ByVal PDMReportResults As ProcessPDMReport.PDMReportResults)
     ' Any exception in this method goes to the Catch at the end. The remaining queries are then
-    ' skipped, the Close button stays disabled and the tab control stays hidden.
+    ' skipped, and the Catch enables the Close button, shows the tab control and reports the error.
     Try
       ' These counters count how many times each query name has appeared in clRapport.lstQuery.
       ' The nth occurrence reads the nth entry of its result list. Each counter advances even when
@@ -31,7 +31,8 @@ Partial Public Class clResult
       swfpbProgress.MarqueeAnimationSpeed = 1
       swfpbProgress.Refresh()
       ' Close stays disabled while DoEvents pumps messages, so the form cannot be closed halfway
-      ' through filling the lists. It is enabled again only after the loop finishes without error.
+      ' through filling the lists. It is enabled again after the loop finishes, or in the Catch
+      ' after an error.
       swfbClose.Enabled = False
 
       ' One query name can appear several times. Repeated queries get one group per occurrence,
@@ -323,7 +324,8 @@ Partial Public Class clResult
 
       Next
       ' Stopping the marquee and switching back to blocks shows that loading is finished. The tabs
-      ' become visible only at this point, once every query has been displayed.
+      ' become visible at this point, once every query has been displayed, or in the Catch after
+      ' an error.
       swfpbProgress.MarqueeAnimationSpeed = 0
       swfpbProgress.Style = ProgressBarStyle.Blocks
       swfbClose.Enabled = True
@@ -331,10 +333,15 @@ Partial Public Class clResult
 
 
     Catch ex As Exception
-      ' Errors are only logged and no message is shown to the user. The form is left with Close
-      ' disabled.
+      ' Errors are logged and shown to the user. The form is left usable, with Close
+      ' enabled.
       myPDMStandard.myCAD_WriteInLog("PDMReport: erreur dans 'DisplayResults'", False, Nothing)
       myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+      swfpbProgress.MarqueeAnimationSpeed = 0
+      swfpbProgress.Style = ProgressBarStyle.Blocks
+      swfbClose.Enabled = True
+      TabControl1.Visible = True
+      MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Try
   End Sub
 
