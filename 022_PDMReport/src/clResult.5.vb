@@ -91,6 +91,7 @@ Partial Public Class clResult
                 ' three fields throws, and the rest of the list is not shown.
                 sItem = sItem.Replace(";", "§")
                 lstItems = sItem.Split("§"c).ToList
+                blErr = False
                 For Each Err As Char In Path.GetInvalidPathChars()
                     If lstItems(1).Contains(Err) Then
                         myPDMStandard.myCAD_WriteInLog("PDMReport: erreur dans 'DisplayForFiles'", False, Nothing)
@@ -168,6 +169,7 @@ Partial Public Class clResult
             swflv.AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent)
             swflv.EndUpdate()
         Catch ex As Exception
+            swflv.EndUpdate()
             MsgBox(ex.Message)
             myPDMStandard.myCAD_WriteInLog("PDMReport: erreur dans 'DisplayForFiles'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
@@ -181,6 +183,7 @@ Partial Public Class clResult
             For Each sItem As String In lstFiles
                 Dim lstItems As New List(Of String)
                 lstItems = sItem.Replace(";", "§").Split("§"c).ToList
+                blErr = False
                 For Each Err As Char In Path.GetInvalidPathChars()
                     If (lstItems(1).Contains(Err)) Then
                         myPDMStandard.myCAD_WriteInLog("PDMReport: erreur dans 'DisplayForDrw3D'", False, Nothing)
@@ -212,6 +215,7 @@ Partial Public Class clResult
             swflv.AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent)
             swflv.EndUpdate()
         Catch ex As Exception
+            swflv.EndUpdate()
             MsgBox(ex.Message)
             myPDMStandard.myCAD_WriteInLog("PDMReport: erreur dans 'DisplayForDrw3D'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
@@ -275,6 +279,7 @@ Partial Public Class clResult
             End If
             swflv.EndUpdate()
         Catch ex As Exception
+            swflv.EndUpdate()
             MsgBox(ex.Message)
             myPDMStandard.myCAD_WriteInLog("PDMReport: erreur dans 'DisplayOther'", False, Nothing)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
