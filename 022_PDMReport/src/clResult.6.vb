@@ -23,8 +23,9 @@ Partial Public Class clResult
                 ' The model is looked up by the name stored in the current report, sModele.
                 pdmModel = PDMReport_rtcmTaskConfigMng.Configuration.PDMReport_lstModel.Find(Function(m1) m1.ModelName = clRapport.sModele)
                 ' ModelOneFilePerQuery selects the export mode. It writes either one file per
-                ' query into a chosen folder or a single workbook through the save dialog.
-                If pdmModel.ModelOneFilePerQuery = True Then
+                ' query into a chosen folder or a single workbook through the save dialog. A
+                ' model name missing from the list gives a single workbook without a model.
+                If pdmModel IsNot Nothing AndAlso pdmModel.ModelOneFilePerQuery = True Then
                     ProcessWork.ExportExcelfromClassResult_PerFiles(clRapport, pdmModel, FolderBrowserDialog1, swfpbProgress, swflComment, TabControl1)
                 Else
                     ProcessWork.ExportExcelfromClassResult(clRapport, pdmModel, SaveFileDialog1, swfpbProgress, swflComment, TabControl1)
