@@ -212,7 +212,7 @@ Partial Public Class clResult
                 If files(i).mhResult = 0 Then
                     strLine = strLine & "Status: OK" & vbCrLf
                 Else
-                    strLine = strLine & " status: Failed=HRESULT = 0x" & CStr(errors(i).mlErrorCode)
+                    strLine = strLine & " status: Failed=HRESULT = 0x" & files(i).mhResult.ToString("X")
                 End If
                 strPrintout = strPrintout & strLine & vbCrLf
             Next i
