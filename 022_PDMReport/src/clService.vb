@@ -103,8 +103,11 @@ Public NotInheritable Class clService
       objEdmHistory.GetHistory(EdmHistoryList)
 
       ' This reads the second-to-last history entry, so the history needs at least two entries;
-      ' with fewer, the index is out of range, the Catch runs and the result is empty. Line feeds
+      ' with fewer, the result is empty without going through the Catch. Line feeds
       ' become periods, so "A" + vbLf + "B" gives "A.B".
+      If EdmHistoryList.Length < 2 Then
+        Return strState
+      End If
       strState = Replace(EdmHistoryList(EdmHistoryList.Length - 2).moData.mbsStrData2, vbLf, ".")
       Return strState
     Catch ex As Exception
