@@ -345,6 +345,11 @@ Partial Public Class ucAddQuery2
                         MessageBox.Show(msg, "PDMReport", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Return False
                     End If
+                    If swfrbTaskDatesManual.Checked = False AndAlso swfcbAutoTasks.Text = String.Empty Then
+                        Dim msg As String = mcmyCAD.Traduction2("PDMReport.msg083", "", "", "", "", "", "")
+                        MessageBox.Show(msg, "PDMReport", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        Return False
+                    End If
                     If swfcbTaskNames.Text = String.Empty Then
                         Dim msg As String = mcmyCAD.Traduction2("PDMReport.msg083", "", "", "", "", "", "")
                         MessageBox.Show(msg, "PDMReport", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -858,6 +863,8 @@ Partial Public Class ucAddQuery2
             PDMReport_swfp3Din3D.Visible = False
             PDMReport_swfpBomBadStatus.Visible = False
             PDMReport_swfpVerifyName.Visible = False
+            PDMReport_swfpGoToState.Visible = False
+            PDMReport_swfpVariable.Visible = False
             PDMReport_swfpOutVault.Visible = False
             PDMReport_swfpCustomQuery.Visible = False
 
