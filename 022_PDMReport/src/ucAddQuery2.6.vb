@@ -211,7 +211,7 @@ Partial Public Class ucAddQuery2
                     End If
 
                     If myTag.lstParam(5) = 0 Then
-                        If myTag.lstParam.Count < 8 Then
+                        If myTag.lstParam.Count < 9 Then
                             myTag.lstParam.Add("0")
                         ElseIf myTag.lstParam(8) = "False" Then
                             myTag.lstParam(8) = "0"
