@@ -154,10 +154,11 @@ Public Class ucPDMReport
                                     NewNode.ImageIndex = 1
                                     NewNode.Tag = oRapport
                                     For Each oQuery As PDMReportConfigData.clQuery In oRapport.lstQuery
-                                        ' If the indexer throws for an unknown query name, the
-                                        ' Catch below ends the load, and the remaining reports are
-                                        ' not listed.
-                                        Dim NodeQuery As TreeNode = NewNode.Nodes.Add(SharedData.DcQuery(oQuery.Name))
+                                        ' An unknown query name does not throw here; the node is
+                                        ' added with whatever TryGetValue returns.
+                                        Dim sQueryName As String = String.Empty
+                                        SharedData.DcQuery.TryGetValue(oQuery.Name, sQueryName)
+                                        Dim NodeQuery As TreeNode = NewNode.Nodes.Add(sQueryName)
                                         NodeQuery.SelectedImageIndex = 0
                                         NodeQuery.ImageIndex = 0
                                         NodeQuery.Tag = oQuery
@@ -306,6 +307,8 @@ Public Class ucPDMReport
             myPDMStandard.myCAD_WriteInLog("PDMReport: error in 'swftsOptions_Click'", False)
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
 
+        Finally
+            oOptions.Dispose()
         End Try
 
     End Sub
@@ -360,6 +363,7 @@ Public Class ucPDMReport
             swftvRapports.SelectedNode = NewNode
 
         End If
+        oRapport.Dispose()
 
     End Sub
 
@@ -553,6 +557,7 @@ Public Class ucPDMReport
 
                 myPDMStandard.mcmyCAD.TraductionsForm(oClRes, oClRes)
                 oClRes.ShowDialog()
+                oClRes.Dispose()
 
             End If
 
@@ -666,6 +671,7 @@ Public Class ucPDMReport
                 swftvRapports.ExpandAll()
 
             End If
+            oRapport.Dispose()
 
         End If
 
