@@ -251,10 +251,13 @@ Public Class ucTaskPDMReport
                 PDMReport_rtcmTaskConfigMng.Configuration.PDMReport_SeparatorCSV = FormPDMReport_Options.TextBox1.Text
                 PDMReport_rtcmTaskConfigMng.Configuration.PDMReport_ExportColCSV = FormPDMReport_Options.swfcbExportColCSV.Checked
 
-                If PDMReport_rtcmTaskConfigMng.Configuration.PDMReport_lstModel IsNot Nothing Then
-                    For Each clModel As PDMReportConfigData.clPDMReportModels In PDMReport_rtcmTaskConfigMng.Configuration.PDMReport_lstModel
+                If PDMReport_General_rtcmTaskConfigMng.Configuration.PDMReport_lstModel IsNot Nothing Then
+                    Dim stCurrentModel As String = swfcbModeleExcelTask.Text
+                    swfcbModeleExcelTask.Items.Clear()
+                    For Each clModel As PDMReportConfigData.clPDMReportModels In PDMReport_General_rtcmTaskConfigMng.Configuration.PDMReport_lstModel
                         swfcbModeleExcelTask.Items.Add(clModel.ModelName)
                     Next
+                    swfcbModeleExcelTask.Text = stCurrentModel
                 End If
 
             End If
@@ -263,6 +266,8 @@ Public Class ucTaskPDMReport
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             myPDMStandard.myCAD_WriteInLog("PDMReport: error in 'PDMReport_swftsOptions_Task_Click'")
             myPDMStandard.myCAD_WriteErrInLog(ex, Err)
+        Finally
+            FormPDMReport_Options.Dispose()
         End Try
 
 
