@@ -175,7 +175,7 @@ Public Class cuControlPDMSearch
             Select Case True
                 Case Else
                     Dim edmVariable As IEdmVariable5 = edmVariableMgr.GetNextVariable(nPos5)
-                    swfcbVar.Items.Add(edmVariable.Name)
+                    If Not swfcbVar.Items.Contains(edmVariable.Name) Then swfcbVar.Items.Add(edmVariable.Name)
             End Select
         End While
         swfcbVar.Visible = True
