@@ -128,14 +128,14 @@ Public Class swffCriteres
                 oVar = nVar.GetVariable(val.First)
                 stTempQuery = ""
 
-                ' Only float, int and text variables produce a filter. Any other type adds an
-                ' empty fragment, so its criterion is ignored.
+                ' Float and int variables use the numeric operators. Every other type, as in
+                ' Diplay_Operators, uses the text operators.
                 Select Case oVar.VariableType
                     Case EPDM.Interop.epdm.EdmVariableType.EdmVarType_Float, EPDM.Interop.epdm.EdmVariableType.EdmVarType_Int
                         ' The value is converted to Decimal at the call. A non-numeric value
                         ' throws here, and the whole level then returns an empty string.
                         stTempQuery = BuildSQL_Operator_Number(val(1), val(3), oVar, val(2))
-                    Case EPDM.Interop.epdm.EdmVariableType.EdmVarType_Text
+                    Case Else
                         stTempQuery = BuildSQL_Operator(val(1), val(3), oVar, val(2))
 
                 End Select
@@ -150,18 +150,21 @@ Public Class swffCriteres
             ' Each parent level adds an "in (" that is not closed here. i counts the levels that
             ' were appended.
             If Node.Parent IsNot Nothing Then
+                ' Recursion climbs to the root. A level with an empty path ends the chain and adds
+                ' nothing.
+                Dim iLevels As Integer = i
+                Dim stParentQuery As String = BuildMore(Node.Parent, i)
+
                 ' With "-" in the parent text, the level keeps the DocumentID side of links whose
                 ' xrefDocument is in the parent's set. Otherwise it keeps the xrefDocument side of
                 ' links whose DocumentID is in that set.
-                If Node.Parent.Text.Contains("-") Then
-                    Query += "intersect select Documentid from XRefs where xrefDocument in ("
+                If stParentQuery = "" Then
+                    i = iLevels
+                ElseIf Node.Parent.Text.Contains("-") Then
+                    Query += "intersect select Documentid from XRefs where xrefDocument in (" & stParentQuery
                 Else
-                    Query += "intersect select xrefDocument from XRefs where Documentid in ("
+                    Query += "intersect select xrefDocument from XRefs where Documentid in (" & stParentQuery
                 End If
-
-                ' Recursion climbs to the root. A level with an empty path ends the chain and adds
-                ' nothing.
-                Query += BuildMore(Node.Parent, i)
             End If
 
             Return Query
@@ -211,7 +214,7 @@ Public Class swffCriteres
                 Select Case oVar.VariableType
                     Case EPDM.Interop.epdm.EdmVariableType.EdmVarType_Float, EPDM.Interop.epdm.EdmVariableType.EdmVarType_Int
                         stTempQuery = BuildSQL_Operator_Number(val(1), val(3), oVar, val(2))
-                    Case EPDM.Interop.epdm.EdmVariableType.EdmVarType_Text
+                    Case Else
                         stTempQuery = BuildSQL_Operator(val(1), val(3), oVar, val(2))
 
                 End Select
@@ -225,15 +228,18 @@ Public Class swffCriteres
             ' Only the first child is followed at each level, so sibling nodes never reach the
             ' query.
             If Node.FirstNode IsNot Nothing Then
+                Dim iLevels As Integer = i
+                Dim stChildQuery As String = BuildLess(Node.FirstNode, i)
+
                 ' The direction is chosen from the child's text with "+", the opposite test from
                 ' BuildMore.
-                If Node.FirstNode.Text.Contains("+") Then
-                    Query += "intersect select xrefDocument from XRefs where Documentid in ("
+                If stChildQuery = "" Then
+                    i = iLevels
+                ElseIf Node.FirstNode.Text.Contains("+") Then
+                    Query += "intersect select xrefDocument from XRefs where Documentid in (" & stChildQuery
                 Else
-                    Query += "intersect select Documentid from XRefs where xrefDocument in ("
+                    Query += "intersect select Documentid from XRefs where xrefDocument in (" & stChildQuery
                 End If
-
-                Query += BuildLess(Node.FirstNode, i)
             End If
 
             Return Query
@@ -415,24 +421,24 @@ Public Class swffCriteres
             Select Case sOperator
 
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg021") 'Est égale à
-                    ' Convert.ToInt32 rounds half to even, so 2.5 compares as 2 and 3.5 as 4. A
-                    ' value outside the Int32 range throws, and an empty string comes back.
-                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat = " & System.Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    ' The value is written with a point as decimal separator, whatever the
+                    ' current culture.
+                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat = " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
 
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg022") 'N'est pas égale à 
-                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat != " & System.Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat != " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
 
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg023") 'Est inférieur à
-                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat < " & System.Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat < " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
 
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg024") 'Est inférieur ou égale à
-                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat <= " & System.Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat <= " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
 
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg025") 'Est supérieur à
-                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat > " & System.Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat > " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
 
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg026") 'Est supérieur ou égale à
-                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat >= " & System.Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    stQueryEnd = "intersect select DocumentID from AX_VariableValue where ValueFloat >= " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
 
             End Select
 
