@@ -107,7 +107,7 @@ Partial Public Class swffPDMSearch
                         Case ""
                             stLine = GetspecialValue(res(0))
                         Case "NOT FOUND"
-                            stLine = ", '" & myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg066") & "', "
+                            stLine = "'" & myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg066") & "', "
                         Case Else
                             stLine = "dbo.AX_GetVarValue( " & res(1) & " ,  DocumentID) as '" & res(0) & "', "
                     End Select
@@ -128,9 +128,8 @@ Partial Public Class swffPDMSearch
                                 Select Case var.VariableType
                                     Case EdmVariableType.EdmVarType_Int, EdmVariableType.EdmVarType_Float
                                         stNewRequest = BuildSQL_Operator_Number(cr.Item(0), cr.Item(2), cr.Item(4), var, CDec(cr.Item(3)))
-                                    Case EdmVariableType.EdmVarType_Text
-                                        stNewRequest = BuildSQL_Operator(cr.Item(0), cr.Item(2), cr.Item(4), var, cr.Item(3))
                                     Case Else
+                                        stNewRequest = BuildSQL_Operator(cr.Item(0), cr.Item(2), cr.Item(4), var, cr.Item(3))
                                 End Select
                             Else
                                 Select Case cr.Item(1)
@@ -141,13 +140,15 @@ Partial Public Class swffPDMSearch
                                 End Select
                             End If
 
-                            stNewRequest = stNewRequest & " and DocumentID = " & clR.ID
+                            If stNewRequest <> "" Then
+                                stNewRequest = stNewRequest & " and DocumentID = " & clR.ID
 
-                            If i = 0 Then
-                                stNewRequest = stNewRequest.Replace("intersect ", "")
+                                If i = 0 Then
+                                    stNewRequest = stNewRequest.Replace("intersect ", "")
+                                End If
+                                stRequest = stRequest & stNewRequest
+                                i = i + 1
                             End If
-                            stRequest = stRequest & stNewRequest
-                            i = i + 1
                         End With
                     Next
 
@@ -178,7 +179,8 @@ Partial Public Class swffPDMSearch
                 Me.swfpbProgress.Refresh()
                 For Each res As List(Of String) In lstQuery
                     Dim stID As String = res.Item(2).Split(CChar(";"))(1)
-                    If vault.GetFolderFromPath(vault.RootFolderPath + stID).HasRightsEx(1, 0) Then
+                    Dim oFolder As IEdmFolder5 = vault.GetFolderFromPath(vault.RootFolderPath + stID)
+                    If oFolder IsNot Nothing AndAlso oFolder.HasRightsEx(1, 0) Then
                         Call DisplayResultTreeListView2(res, Nothing)
                         i = i + 1
                     End If
@@ -338,6 +340,9 @@ Partial Public Class swffPDMSearch
                         Dim rect = New Rectangle(mcCurrentLoc.X + 220, mcCurrentLoc.Y - 125, 125, 125)
                         g.DrawRectangle(pen, rect)
                     End If
+                    pen.Dispose()
+                    g.Dispose()
+                    preview.Dispose()
 
                 End If
             End If
@@ -388,7 +393,7 @@ Partial Public Class swffPDMSearch
         Try
 
             'Si c'est au début
-            Dim bIsFirst As Boolean = False
+            Dim bIsFirst As Boolean = (FilePath <> "")
             If Reference Is Nothing Then
                 bIsFirst = True
                 Dim curFile As EPDM.Interop.epdm.IEdmFile5
@@ -398,7 +403,7 @@ Partial Public Class swffPDMSearch
                 curFile = Vault.GetFileFromPath(FilePath, CurFolder)
                 Reference = CType(curFile.GetReferenceTree(CurFolder.ID, 0), EPDM.Interop.epdm.IEdmReference9)
 
-                GetReferencedFiles(Reference, "", Level + 1, lstclRefs, Vault, ProjectName)
+                GetReferencedFiles(Reference, FilePath, Level + 1, lstclRefs, Vault, ProjectName)
 
             Else
                 'Maintenant que l'on a notre référence on boucle sur les enfants:
