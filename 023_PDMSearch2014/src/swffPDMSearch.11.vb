@@ -219,7 +219,7 @@ Partial Public Class swffPDMSearch
             Next
         End If
 
-        CopyToClipBoard(lstToCopy2)
+        If lstToCopy2.Count <> 0 Then CopyToClipBoard(lstToCopy2)
     End Sub
 
     Private Sub CopyToClipBoard(lstToCopy As Collections.Specialized.StringCollection)
