@@ -100,29 +100,30 @@ Partial Public Class swffPDMSearch
             Dim oCMD As OleDbCommand = New System.Data.OleDb.OleDbCommand(QuerySQL)
             ' OLE DB needs this shared connection to be open before the reader runs.
             oCMD.Connection = oConnection
-            Dim oDR As System.Data.OleDb.OleDbDataReader = Await oCMD.ExecuteReaderAsync
-            'Lecture des données
-            While oDR.Read()
-                ' Cancellation is checked once per row, so a cancelled search still returns the
-                ' pairs already collected instead of Nothing.
-                If cts.IsCancellationRequested Then
-                    Return sResults
-                End If
+            Using oDR As System.Data.OleDb.OleDbDataReader = Await oCMD.ExecuteReaderAsync
+                'Lecture des données
+                While oDR.Read()
+                    ' Cancellation is checked once per row, so a cancelled search still returns the
+                    ' pairs already collected instead of Nothing.
+                    If cts.IsCancellationRequested Then
+                        Return sResults
+                    End If
 
-                Dim values(oDR.FieldCount - 1) As Object
-                ' GetValues returns how many columns it copied, so with 3 columns the array holds
-                ' indexes 0 to 2 and i is 2.
-                Dim i As Integer = oDR.GetValues(values) - 1
+                    Dim values(oDR.FieldCount - 1) As Object
+                    ' GetValues returns how many columns it copied, so with 3 columns the array holds
+                    ' indexes 0 to 2 and i is 2.
+                    Dim i As Integer = oDR.GetValues(values) - 1
 
-                For index = 0 To i
-                    Dim s As String = ""
-                    ' A DBNull column gives the column name and the separator with nothing after
-                    ' it.
-                    s = oDR.GetName(index) + ";" + values(index).ToString
-                    sResults.Add(s)
-                Next
-            End While
-            oDR.Close()
+                    For index = 0 To i
+                        Dim s As String = ""
+                        ' A DBNull column gives the column name and the separator with nothing after
+                        ' it.
+                        s = oDR.GetName(index) + ";" + values(index).ToString
+                        sResults.Add(s)
+                    Next
+                End While
+                oDR.Close()
+            End Using
             Return sResults
 
         Catch ex As Exception
