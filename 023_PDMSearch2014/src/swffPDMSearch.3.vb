@@ -85,11 +85,16 @@ Partial Public Class swffPDMSearch
                         Select Case var.VariableType
                             Case EdmVariableType.EdmVar_Float, EdmVariableType.EdmVar_Int
                                 stSqlProp = BuildSQL_Operator_Number(item(0), item(2), item(4), var, item(3))
-                            Case EdmVariableType.EdmVar_Text
+                            Case Else
                                 stSqlProp = BuildSQL_Operator(item(0), item(2), item(4), var, item(3))
                         End Select
                     Else
-                        stSqlProp = BuildSQL_Operator_system_State(item(0), item(2), item(3))
+                        Select Case item(1)
+                            Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg064", "", "", "", "", "", "") '"Etat"
+                                stSqlProp = BuildSQL_Operator_system_State(item(0), item(2), item(3))
+                            Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg065", "", "", "", "", "", "") '"Nom de fichier"
+                                stSqlProp = BuildSQL_Operator_system_NameOfFile(item(0), item(2), item(3))
+                        End Select
                     End If
                     sQuery += stSqlProp
                 Next
@@ -160,7 +165,7 @@ Partial Public Class swffPDMSearch
                     Select Case var.VariableType
                         Case EdmVariableType.EdmVar_Float, EdmVariableType.EdmVar_Int
                             SQLProp = BuildSQL_Operator_Number(item(0), item(2), item(4), var, item(3))
-                        Case EdmVariableType.EdmVar_Text
+                        Case Else
                             SQLProp = BuildSQL_Operator(item(0), item(2), item(4), var, item(3))
                     End Select
                 Else
@@ -210,7 +215,7 @@ Partial Public Class swffPDMSearch
                     Select Case var.VariableType
                         Case EdmVariableType.EdmVar_Float, EdmVariableType.EdmVar_Int
                             SQLProp = BuildSQL_Operator_Number(item(0), item(2), item(4), var, item(3))
-                        Case EdmVariableType.EdmVar_Text
+                        Case Else
                             SQLProp = BuildSQL_Operator(item(0), item(2), item(4), var, item(3))
                     End Select
                 Else
@@ -368,8 +373,8 @@ Partial Public Class swffPDMSearch
                         lstResult = SearchRefSQL(lstTemp)
                     End If
 
-                    If fold.HasRightsEx(1, 0) = True Then
-                        DisplayResultTreeListView2(lstTemp, lstResult)
+                    If fold IsNot Nothing AndAlso fold.HasRightsEx(1, 0) = True Then
+                        Me.Invoke(New Action(Of List(Of String), List(Of clRefs))(AddressOf DisplayResultTreeListView2), lstTemp, lstResult)
                         worker.ReportProgress(1)
                     End If
                 End While
@@ -478,17 +483,14 @@ Partial Public Class swffPDMSearch
             Dim oCommand As New OleDb.OleDbCommand(sQuery)
             oCommand.Connection = oConnection
             oCommand.Parameters.AddWithValue("@DocumentID", sId)
-            Dim drSearch As OleDb.OleDbDataReader
-            drSearch = oCommand.ExecuteReader()
-
-            While drSearch.Read()
-                Dim values(drSearch.FieldCount - 1) As Object
-                For i = 0 To drSearch.GetValues(values) - 1
-                    lstResult.Add(values(i).ToString)
-                Next
-            End While
-
-            drSearch.Close()
+            Using drSearch As OleDb.OleDbDataReader = oCommand.ExecuteReader()
+                While drSearch.Read()
+                    Dim values(drSearch.FieldCount - 1) As Object
+                    For i = 0 To drSearch.GetValues(values) - 1
+                        lstResult.Add(values(i).ToString)
+                    Next
+                End While
+            End Using
 
             Return lstResult
         Catch ex As Exception
