@@ -266,14 +266,14 @@ Partial Public Class swffPDMSearch
             Dim ORequest As New OleDbCommand(QuerySQL)
             ORequest.Connection = oConnection
 
-            Dim OReader As OleDbDataReader = ORequest.ExecuteReader()
-            While OReader.Read()
-                Dim obj(OReader.FieldCount - 1) As Object
-                OReader.GetValues(obj)
-                Dim objRefs As clRefs = New clRefs() With {.ID = obj(0).ToString, .sPath = obj(1).ToString, .sLevel = obj(2).ToString}
-                lstclRefs.Add(objRefs)
-            End While
-            OReader.Close()
+            Using OReader As OleDbDataReader = ORequest.ExecuteReader()
+                While OReader.Read()
+                    Dim obj(OReader.FieldCount - 1) As Object
+                    OReader.GetValues(obj)
+                    Dim objRefs As clRefs = New clRefs() With {.ID = obj(0).ToString, .sPath = obj(1).ToString, .sLevel = obj(2).ToString}
+                    lstclRefs.Add(objRefs)
+                End While
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message, "PDMSearch", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -365,10 +365,10 @@ Partial Public Class swffPDMSearch
                     End If
                 End If
 
-                ' The favourite is looked up by the form caption, which Save_NewSearch sets to the
-                ' name typed in the dialog. If nothing matches, nothing is saved and no message is
+                ' The favourite is looked up by the name shown in the favourites box, which holds
+                ' the stored name. If nothing matches, nothing is saved and no message is
                 ' shown.
-                Dim revConfig As TaskConfigData.PDMSearchFavorite = rcmConfigManagement.Configuration.PDMSearch_lstFavorite.Find(Function(m1 As TaskConfigData.PDMSearchFavorite) m1.NameSearch = Me.Text)
+                Dim revConfig As TaskConfigData.PDMSearchFavorite = rcmConfigManagement.Configuration.PDMSearch_lstFavorite.Find(Function(m1 As TaskConfigData.PDMSearchFavorite) m1.NameSearch = swftsbFavorites.Text)
                 If revConfig IsNot Nothing Then
 
                     revConfig.blPreviewCrit = tsbFilterWithPreviewCrit.Checked
@@ -498,7 +498,7 @@ Partial Public Class swffPDMSearch
                 Me.swftsbFavorites.SelectedItem = revPDMSearchFavorite.NameSearch
 
                 ' The caption holds the base name without the user suffix. Save_Favorites later
-                ' looks favourites up by this caption.
+                ' looks favourites up by the selected entry in the favourites box.
                 Me.Text = oUserData.cl.ci.swftbSearchName.Text
                 Me.Refresh()
 
