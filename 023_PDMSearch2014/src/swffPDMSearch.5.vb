@@ -408,10 +408,15 @@ Partial Public Class swffPDMSearch
             Else
                 tsmiOpenPDMViewer.Enabled = True
             End If
-            Dim swffile As EPDM.Interop.epdm.IEdmFile5 = cVault.GetFileFromPath(TreeListView1.mcListTreeView.SelectedItems.Item(0).Tag)
-            ' The folder path is the item path with the file name removed. For example,
-            ' "C:\Vault\A\part.sldprt" gives "C:\Vault\A\".
-            Dim swffolder As EPDM.Interop.epdm.IEdmFolder5 = cVault.GetFolderFromPath(TreeListView1.mcListTreeView.SelectedItems.Item(0).Tag.ToString.Replace(swffile.Name, ""))
+            Dim swffolder As EPDM.Interop.epdm.IEdmFolder5 = Nothing
+            ' The containing folder is returned together with the file. A row that is not a
+            ' vault file, such as a folder row, leaves check-out and check-in disabled.
+            Dim swffile As EPDM.Interop.epdm.IEdmFile5 = cVault.GetFileFromPath(TreeListView1.mcListTreeView.SelectedItems.Item(0).Tag, swffolder)
+            If swffile Is Nothing OrElse swffolder Is Nothing Then
+                ExtraireToolStripMenuItem.Enabled = False
+                ArchiverToolStripMenuItem.Enabled = False
+                Exit Sub
+            End If
             If swffile.IsLocked Then
                 ExtraireToolStripMenuItem.Enabled = False
                 ArchiverToolStripMenuItem.Enabled = True
