@@ -294,7 +294,7 @@ Partial Public Class swffPDMSearch
                         Select Case oVariable2.VariableType
                             Case EdmVariableType.EdmVarType_Int, EdmVariableType.EdmVarType_Float
                                 stCrit = BuildSQL_Operator_Number(lstCR(0), lstCR(2), lstCR(4), oVariable2, lstCR(3))
-                            Case EdmVariableType.EdmVarType_Text
+                            Case Else
                                 stCrit = BuildSQL_Operator(lstCR(0), lstCR(2), lstCR(4), oVariable2, lstCR(3))
                         End Select
                     Else
@@ -386,7 +386,9 @@ Partial Public Class swffPDMSearch
                     humm = Assembly.GetCallingAssembly.GetManifestResourceStream("PDMSearch_2014.SearchPossibleValuesInStructure.sql")
             End Select
 
-            sQuery = New System.IO.StreamReader(humm).ReadToEnd
+            Using oReader As New System.IO.StreamReader(humm)
+                sQuery = oReader.ReadToEnd
+            End Using
             sQuery = sQuery.Replace("'MesRefs'", sRefs)
 
             Dim oVar = DirectCast(Me.cVault, IEdmVariableMgr5).GetVariable(DataGridView1.Rows(RowIndex).Cells(1).Value)
@@ -401,7 +403,7 @@ Partial Public Class swffPDMSearch
             'Recuperer les infos de la DatagridView(Precedente qu'on utilise comme CRITERE et qu'on a pas choisi Systematiquement en COMME)
             If DataGridView1.Rows.Count > 0 AndAlso RowIndex <> 0 Then
                 For Each dataGridViewRow As DataGridViewRow In DataGridView1.Rows
-                    If dataGridViewRow.Index <> RowIndex Then
+                    If dataGridViewRow.Index < RowIndex Then
 
                         Dim lstlstCrit As New List(Of String)
                         For Each r2 As DataGridViewCell In dataGridViewRow.Cells
@@ -427,7 +429,7 @@ Partial Public Class swffPDMSearch
                         Select Case oVariable2.VariableType
                             Case EdmVariableType.EdmVarType_Int, EdmVariableType.EdmVarType_Float
                                 stMesCrit &= BuildSQL_Operator_Number(lstCR(0), lstCR(2), lstCR(4), oVariable2, lstCR(3))
-                            Case EdmVariableType.EdmVarType_Text
+                            Case Else
                                 stMesCrit &= BuildSQL_Operator(lstCR(0), lstCR(2), lstCR(4), oVariable2, lstCR(3))
                         End Select
                     Else
