@@ -43,14 +43,14 @@ Partial Public Class swffPDMSearch
                     Select Case myVariable.VariableType
                         Case EdmVariableType.EdmVarType_Int, EdmVariableType.EdmVarType_Float
                             stSqlQueryAdd = BuildSQL_Operator_Number(lstCritere(0), lstCritere(2), lstCritere(4), myVariable, lstCritere(3))
-                        Case EdmVariableType.EdmVarType_Text
+                        Case Else
                             stSqlQueryAdd = BuildSQL_Operator(lstCritere(0), lstCritere(2), lstCritere(4), myVariable, lstCritere(3))
                     End Select
                 Else
-                    Select Case eSys
-                        Case eSysCrit.Etat
+                    Select Case lstCritere(1)
+                        Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg064")
                             stSqlQueryAdd = BuildSQL_Operator_system_State(lstCritere(0), lstCritere(2), lstCritere(3))
-                        Case eSysCrit.Nom_du_fichier
+                        Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg065")
                             stSqlQueryAdd = BuildSQL_Operator_system_NameOfFile(lstCritere(0), lstCritere(2), lstCritere(3))
                     End Select
                 End If
@@ -63,15 +63,17 @@ Partial Public Class swffPDMSearch
 
 
             If Not Node.Parent Is Nothing Then
+                Dim iLevels As Integer = i
+                Dim stParentSQL As String = BuildMore(Node.Parent, i, eSys)
 
                 'Node.Parent.Text.Contains("-") signifie moins 
-                If Node.Parent.Text.Contains("-") Then
-                    buildSQL = buildSQL & "intersect select Documentid from XRefs where xrefDocument in ("
+                If stParentSQL = "" Then
+                    i = iLevels
+                ElseIf Node.Parent.Text.Contains("-") Then
+                    buildSQL = buildSQL & "intersect select Documentid from XRefs where xrefDocument in (" & stParentSQL
                 Else
-                    buildSQL = buildSQL & "intersect select xrefDocument from XRefs where Documentid in ("
+                    buildSQL = buildSQL & "intersect select xrefDocument from XRefs where Documentid in (" & stParentSQL
                 End If
-
-                buildSQL = buildSQL & BuildMore(Node.Parent, i, eSys)
             End If
 
             Return buildSQL
@@ -105,7 +107,9 @@ Partial Public Class swffPDMSearch
                     Try
                         Me.DataGridView1(3, e.RowIndex) = newCombo
                     Catch ex As Exception
-
+                        myPDMStandard.myCAD_WriteInLog("Erreur dans DataGridView1.CellValidating")
+                        myPDMStandard.myCAD_WriteErrInLog(ex, Err)
+                        Exit Sub
                     End Try
                 End If
 
@@ -410,7 +414,7 @@ Partial Public Class swffPDMSearch
                         Select Case myVariable.VariableType
                             Case EdmVariableType.EdmVarType_Int, EdmVariableType.EdmVarType_Float
                                 stSQLQuery = BuildSQL_Operator_Number(lstCritere(0), lstCritere(2), lstCritere(4), myVariable, lstCritere(3))
-                            Case EdmVariableType.EdmVarType_Text
+                            Case Else
                                 stSQLQuery = BuildSQL_Operator(lstCritere(0), lstCritere(2), lstCritere(4), myVariable, lstCritere(3))
                         End Select
                     Else
