@@ -134,16 +134,16 @@ Partial Public Class swffPDMSearch
     Dim swDoc As myPDMSWManager.SWDocumentManager = New myPDMSWManager.SWDocumentManager("VELNONOR2014", Nothing, "")
 
     Private Sub swfbPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swfbPath.Click
-        ' The vault may not be logged in yet, for example when the parameterless constructor was
-        ' used, so a login is done before browsing. The form handle is passed as the parent
-        ' window.
-        If cVault.IsLoggedIn = False Then
-            cVault.LoginAuto(cVault.Name, Me.Handle.ToInt32)
-        End If
-
         Dim cVaultFolder As EPDM.Interop.epdm.IEdmFolder5
 
         Try
+            ' The vault may not be logged in yet, for example when the parameterless constructor was
+            ' used, so a login is done before browsing. The form handle is passed as the parent
+            ' window.
+            If cVault.IsLoggedIn = False Then
+                cVault.LoginAuto(cVault.Name, Me.Handle.ToInt32)
+            End If
+
             cVaultFolder = cVault.BrowseForFolder(Me.Handle.ToInt32, "")
 
             ' When no folder comes back, the current path text is left unchanged.
