@@ -59,7 +59,7 @@ Partial Public Class swffPDMSearch
                         lstRef = SearchRefSQL(l_resultats)
                     End If
 
-                    If oFolder.HasRightsEx(1, 0) Then
+                    If oFolder IsNot Nothing AndAlso oFolder.HasRightsEx(1, 0) Then
                         DisplayResultTreeListView2(l_resultats, lstRef)
 
                     End If
