@@ -81,7 +81,11 @@ Namespace ApplicationHost
                     ' Records the type before its constructor runs, so a constructor that asks for
                     ' the same window again throws rather than recursing without end.
                     _creatingTypes.Add(GetType(TWindow), Nothing)
-                    result = New TWindow()
+                    Try
+                        result = New TWindow()
+                    Finally
+                        _creatingTypes.Remove(GetType(TWindow))
+                    End Try
                 Else
                     result = instance
                 End If
