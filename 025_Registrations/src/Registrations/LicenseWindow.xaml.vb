@@ -211,32 +211,33 @@ Public Class LicenseWindow
 
         Dim _Command As New InfoExecutable
         Try
-            Dim _App As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey((String.Format("SOFTWARE\\{0}\\Tools\\{1}", _Editor, "3.0")), False)
-            If _App Is Nothing Then Return _lpCommand
-            ' The tool list is separated by "¤" and compared in upper case, so matching ignores
-            ' case.
-            Dim _value() As String = _Tools.ToUpper.Split("¤"c)
-            For Each _element As String In _App.GetValueNames()
-                ' Names ending in "_New_Version2" are never listed.
-                If _element.EndsWith("_New_Version2") Then Continue For
-                Dim _Path As String = IO.Path.Combine(CStr(_App.GetValue(_element)), _element)
-                If _value.Contains(Library.Translate("TKOa9jPD0fcgY4pZU34ZKg==", Nothing).ToUpper()) Or _value.Contains(_element.ToUpper()) Then
-                    ' The combined path must contain the editor name and the file must exist.
-                    ' Otherwise the entry is skipped.
-                    If _Path.ToUpper.Contains(_Editor.ToUpper()) Then
-                        _Command.Name = IO.Path.GetFileNameWithoutExtension(_element)
-                        _Command.Path = _Path
-                        If IO.File.Exists(_Path) Then
-                            Dim _versionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(_Path)
-                            _Command.Description = _versionInfo.FileDescription
-                            _Command.Version = _versionInfo.FileVersion
-                            ' InfoExecutable is a structure, so Add stores a copy. Reusing
-                            ' _Command for the next match leaves earlier entries unchanged.
-                            _lpCommand.Add(_Command)
+            Using _App As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey((String.Format("SOFTWARE\\{0}\\Tools\\{1}", _Editor, "3.0")), False)
+                If _App Is Nothing Then Return _lpCommand
+                ' The tool list is separated by "¤" and compared in upper case, so matching ignores
+                ' case.
+                Dim _value() As String = _Tools.ToUpper.Split("¤"c)
+                For Each _element As String In _App.GetValueNames()
+                    ' Names ending in "_New_Version2" are never listed.
+                    If _element.EndsWith("_New_Version2") Then Continue For
+                    Dim _Path As String = IO.Path.Combine(CStr(_App.GetValue(_element)), _element)
+                    If _value.Contains(Library.Translate("TKOa9jPD0fcgY4pZU34ZKg==", Nothing).ToUpper()) Or _value.Contains(_element.ToUpper()) Then
+                        ' The combined path must contain the editor name and the file must exist.
+                        ' Otherwise the entry is skipped.
+                        If _Path.ToUpper.Contains(_Editor.ToUpper()) Then
+                            _Command.Name = IO.Path.GetFileNameWithoutExtension(_element)
+                            _Command.Path = _Path
+                            If IO.File.Exists(_Path) Then
+                                Dim _versionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(_Path)
+                                _Command.Description = _versionInfo.FileDescription
+                                _Command.Version = _versionInfo.FileVersion
+                                ' InfoExecutable is a structure, so Add stores a copy. Reusing
+                                ' _Command for the next match leaves earlier entries unchanged.
+                                _lpCommand.Add(_Command)
+                            End If
                         End If
                     End If
-                End If
-            Next
+                Next
+            End Using
         Catch ex As Exception
             Library.WriteLog(ex.ToString(), LogLevel.Info)
         End Try
