@@ -173,9 +173,11 @@ LoopNumber:     If IsNumeric(stNumber) Then Return CInt(stNumber) Else Return -1
                 request.Timeout = 3000
                 Dim response As HttpWebResponse = request.GetResponse()
                 If response.StatusCode <> HttpStatusCode.OK Then
+                    response.Close()
                     request.Abort()
                     Return False
                 End If
+                response.Close()
             Catch
                 request.Abort()
                 Return False
@@ -861,6 +863,7 @@ LoopNumber:     If IsNumeric(stNumber) Then Return CInt(stNumber) Else Return -1
             inIncrement += 1
             stLogFileName = String.Format(StringTable.LoadString351(), _Name, DateAndTime.Now.ToShortDateString.Replace(StringTable.LoadString349(), StringTable.LoadString34()), DateAndTime.Now.ToLongTimeString.Replace(StringTable.LoadString350(), StringTable.LoadString242()), inIncrement)
         End While
+        If oLogWriter IsNot Nothing Then oLogWriter.Close()
         oLogWriter = New StreamWriter(Path.Combine(stLogFolder, stLogFileName))
         oLogWriter.WriteLine(String.Format(StringTable.LoadString352(), _Name))
         oLogWriter.WriteLine(String.Empty)
@@ -872,6 +875,7 @@ LoopNumber:     If IsNumeric(stNumber) Then Return CInt(stNumber) Else Return -1
         oLogWriter.Flush()
         oLogWriter.Close()
         oLogWriter.Dispose()
+        oLogWriter = Nothing
     End Sub
     Public Sub WriteLog(_Text As String, Optional Level As LogLevel = LogLevel.Info)
         ' Without a log file, logging does nothing.
