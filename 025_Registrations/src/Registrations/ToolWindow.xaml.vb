@@ -9,6 +9,7 @@ Public Class ToolWindow
     Dim PathToTools As String
     Public Sub New(_Path As String)
         MyBase.New()
+        Dim clientChecked As Boolean = False
         Try
 
             ' This call is required by the designer.
@@ -19,6 +20,14 @@ Public Class ToolWindow
             ' Stored before the existence check so the uninstall lookup still has a path for a
             ' missing file.
             PathToTools = _Path
+            ' This runs even when the file no longer exists, so the uninstall controls depend on
+            ' the registration, not on the file. If it or an earlier step throws, both controls
+            ' are hidden.
+            If RG_GLOBAL.Functions.GetClient(PathToTools).Count = 0 Then
+                UninstallButton.Visibility = Visibility.Hidden
+                Image2.Visibility = Visibility.Hidden
+            End If
+            clientChecked = True
             If File.Exists(_Path) Then
                 ' ExtractAssociatedIcon and the version lookup need an existing file. For a
                 ' missing file the icon, title and property list stay empty.
@@ -29,14 +38,12 @@ Public Class ToolWindow
                 FillFeilds(_Path)
 
             End If
-            ' This runs even when the file no longer exists, so the uninstall controls depend on
-            ' the registration, not on the file. If an earlier step throws, this check is skipped
-            ' and both controls stay visible.
-            If RG_GLOBAL.Functions.GetClient(PathToTools).Count = 0 Then
+        Catch ex As Exception
+            RG_GLOBAL.Library.WriteLog(ex.ToString, LightLibrary.LogLevel.Info)
+            If Not clientChecked AndAlso UninstallButton IsNot Nothing AndAlso Image2 IsNot Nothing Then
                 UninstallButton.Visibility = Visibility.Hidden
                 Image2.Visibility = Visibility.Hidden
             End If
-        Catch ex As Exception
         End Try
     End Sub
     Private Sub ToolWindow_Loaded(sender As Object, e As RoutedEventArgs) Handles Me.Loaded
@@ -92,7 +99,7 @@ Public Class ToolWindow
 
             Me.PropertiesList.Items.Add(ty)
 
-            ty = New ListViewItem With {.Content = New PropertiesValues(RG_GLOBAL.Library.Translate(Strings.Modified, Nothing), String.Format(Strings.DateFormat, DL.LastAccessTime.ToLongDateString, DL.LastAccessTime.ToLongTimeString))}
+            ty = New ListViewItem With {.Content = New PropertiesValues(RG_GLOBAL.Library.Translate(Strings.Modified, Nothing), String.Format(Strings.DateFormat, DL.LastWriteTime.ToLongDateString, DL.LastWriteTime.ToLongTimeString))}
 
             Me.PropertiesList.Items.Add(ty)
 
@@ -120,7 +127,7 @@ Public Class ToolWindow
 
             Me.PropertiesList.Items.Add(ty)
             ' Built from major, minor and build only; the revision part is left out.
-            ty = New ListViewItem With {.Content = New PropertiesValues(RG_GLOBAL.Library.Translate(Strings.ProductVersion, Nothing), fi.FileMajorPart & Strings.NumericDot & fi.FileMinorPart & Strings.NumericDot & fi.FileBuildPart)}
+            ty = New ListViewItem With {.Content = New PropertiesValues(RG_GLOBAL.Library.Translate(Strings.ProductVersion, Nothing), fi.ProductMajorPart & Strings.NumericDot & fi.ProductMinorPart & Strings.NumericDot & fi.ProductBuildPart)}
             Me.PropertiesList.Items.Add(ty)
             ty = New ListViewItem With {.Content = New PropertiesValues(RG_GLOBAL.Library.Translate(Strings.FileVersion, Nothing), fi.FileVersion)}
 
