@@ -33,8 +33,6 @@ Public Class welvaVanForm
         Me.serial = serialNumber
         productNameSerial = productName
 
-        Me.emailTxtBox.Text = email
-
         ' This must run before the saved country is restored, because the items and the two stored
         ' words must exist before the text is set and SelectionChanged fires.
         Me.ComboBoxSpecialField()
@@ -47,6 +45,8 @@ Public Class welvaVanForm
         Me.phoneTxtBox.Text = Library.GetSetting("Registrations", "ValidationForm", "phone", "no value", False)
         Me.companyTxtBox.Text = Library.GetSetting("Registrations", "ValidationForm", "company", "no value", False)
         Me.zipCodeTxtBox.Text = Library.GetSetting("Registrations", "ValidationForm", "zipCode", "no value", False)
+
+        If Not String.IsNullOrWhiteSpace(email) Then Me.emailTxtBox.Text = email
 
         Dim selecetdItem = Library.GetSetting("Registrations", "ValidationForm", "country", "no value", False)
 
@@ -95,8 +95,9 @@ Public Class welvaVanForm
                 .company = Me.companyTxtBox.Text,
                 .country = selectedCountry,
                 .serial = Me.serial,
-                .zipCode = If(Me.countryComboBox.SelectedItem.ToString.Equals(translatedCanadaWord) Or
-                              Me.countryComboBox.SelectedItem.ToString.Equals(translatedUsaWord),
+                .zipCode = If(Me.countryComboBox.SelectedItem IsNot Nothing AndAlso
+                              (Me.countryComboBox.SelectedItem.ToString.Equals(translatedCanadaWord) Or
+                               Me.countryComboBox.SelectedItem.ToString.Equals(translatedUsaWord)),
                               Me.zipCodeTxtBox.Text, "no value"),
                 .productName = productNameSerial
             }
@@ -166,7 +167,7 @@ Public Class welvaVanForm
         ' fields get their normal colours back, which clears marks from an earlier attempt.
         Dim isValid = True
         'firstname
-        If Me.firstnameTxtBox.Text.Equals("no value") Then
+        If Me.firstnameTxtBox.Text.Equals("no value") OrElse String.IsNullOrWhiteSpace(Me.firstnameTxtBox.Text) Then
             isValid = False
             Me.firstname.Foreground = New SolidColorBrush(Colors.Red)
             Me.firstnameTxtBox.Background = New SolidColorBrush(errorBackgroundColor)
@@ -176,7 +177,7 @@ Public Class welvaVanForm
         End If
 
         'lastname
-        If Me.lastnameTxtBox.Text.Equals("no value") Then
+        If Me.lastnameTxtBox.Text.Equals("no value") OrElse String.IsNullOrWhiteSpace(Me.lastnameTxtBox.Text) Then
             isValid = False
             Me.lastname.Foreground = New SolidColorBrush(Colors.Red)
             Me.lastnameTxtBox.Background = New SolidColorBrush(errorBackgroundColor)
@@ -214,7 +215,7 @@ Public Class welvaVanForm
         End If
 
         'company
-        If Me.companyTxtBox.Text.Equals("no value") Then
+        If Me.companyTxtBox.Text.Equals("no value") OrElse String.IsNullOrWhiteSpace(Me.companyTxtBox.Text) Then
             isValid = False
             Me.company.Foreground = New SolidColorBrush(Colors.Red)
             Me.companyTxtBox.Background = New SolidColorBrush(errorBackgroundColor)
@@ -236,10 +237,10 @@ Public Class welvaVanForm
 
 
         'zipCode
-        If (Not Me.countryComboBox.Text.Equals("no value")) AndAlso
+        If (Not Me.countryComboBox.Text.Equals("no value")) AndAlso Me.countryComboBox.SelectedItem IsNot Nothing AndAlso
             (Me.countryComboBox.SelectedItem.ToString.Equals(translatedCanadaWord) Or
              Me.countryComboBox.SelectedItem.ToString.Equals(translatedUsaWord)) Then
-            If Me.zipCodeTxtBox.Text.Equals("no value") Then
+            If Me.zipCodeTxtBox.Text.Equals("no value") OrElse String.IsNullOrWhiteSpace(Me.zipCodeTxtBox.Text) Then
                 isValid = False
                 Me.zipCode.Foreground = New SolidColorBrush(Colors.Red)
                 Me.zipCodeTxtBox.Background = New SolidColorBrush(errorBackgroundColor)
@@ -260,18 +261,18 @@ Public Class welvaVanForm
 
         Dim translatedAusWord As String = tempArray(0).Trim
         Dim translatedBelgiumWord As String = tempArray(1).Trim
-        Dim translatedGermanyWord = tempArray(2).Trim
+        Dim translatedGermanyWord = tempArray(4).Trim
         Dim translatedDenmarkWord As String = tempArray(3).Trim
         ' The two words kept in fields are read before Array.Sort, so they come from fixed
         ' positions of the translated list, not from the displayed order. okBtn_Click,
         ' validateFormat and countryComboBox_SelectionChanged use them to decide whether a zip
         ' code applies.
-        translatedCanadaWord = tempArray(4).Trim
+        translatedCanadaWord = tempArray(2).Trim
         Dim translatedSpainWord As String = tempArray(5).Trim
         Dim translatedFranceWord As String = tempArray(6).Trim
-        translatedUsaWord = tempArray(7).Trim
-        Dim translatedItalyWord As String = tempArray(8).Trim
-        Dim translatedNLWord As String = tempArray(9).Trim
+        translatedUsaWord = tempArray(9).Trim
+        Dim translatedItalyWord As String = tempArray(7).Trim
+        Dim translatedNLWord As String = tempArray(8).Trim
 
 
         ' The default string sort orders the entries for display. The "not done" entry is added
@@ -331,7 +332,8 @@ Public Class welvaVanForm
     End Sub
 
     Private Sub countryComboBox_SelectionChanged(sender As Object, e As SelectionChangedEventArgs) Handles countryComboBox.SelectionChanged
-        If (Not Me.countryComboBox.SelectedItem.ToString.Equals("no value")) AndAlso
+        If Me.countryComboBox.SelectedItem IsNot Nothing AndAlso
+           (Not Me.countryComboBox.SelectedItem.ToString.Equals("no value")) AndAlso
            (Me.countryComboBox.SelectedItem.ToString.Equals(translatedCanadaWord) Or
             Me.countryComboBox.SelectedItem.ToString.Equals(translatedUsaWord)) Then
             Me.zipCode.Visibility = Visibility.Visible
