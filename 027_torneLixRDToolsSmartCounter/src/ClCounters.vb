@@ -913,6 +913,8 @@ Partial Public Class ClCounters
                             _sPathLogsSQL = stValue
                         Case "DatabaseNameSQLite"
                             _sDatabaseNameSQLite = stValue
+                        Case "DatabasePathSQLite"
+                            _sDatabasePathSQLite = stValue
                         Case "WarningMessage"
                             _WarningMessage = Convert.ToBoolean(stValue)
                         Case "NbrWarning"
@@ -1087,6 +1089,7 @@ Partial Public Class ClCounters
         Catch ex As Exception
             clLibStandard.WriteInLog("Error in 'CreateRangeCounterFile'", False)
             clLibStandard.WriteErrInLog(ex, Err)
+            Throw
         End Try
 
     End Sub
@@ -1209,7 +1212,7 @@ Partial Public Class ClCounters
             ' Saving stores the advanced value and the new entry in _lstRangeCounter together.
             ' The XML branch looks the counter up by its id attribute, which only new-format
             ' files have.
-            If _clCounter._enFormatSmartCounter = enmFormatOptions.SQL Then
+            If _clCounter._enFormatSmartCounter = enmFormatOptions.SQL Or _clCounter._enFormatSmartCounter = enmFormatOptions.SQLITE Then
                 EF_ServicesNew.Instance.SaveCounterSQL(SelectCounter)
             ElseIf _clCounter._enFormatSmartCounter = enmFormatOptions.XML Then
                 Dim myxml As XmlDocument = New Xml.XmlDocument
