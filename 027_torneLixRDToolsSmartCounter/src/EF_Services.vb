@@ -104,8 +104,11 @@ Public Class EF_Services
     Private Sub RefreshAll()
         Try
             If EF_Services.Preview Then Return
-            For Each item In db.ChangeTracker.Entries
-                item.Reload()
+            For Each item In db.ChangeTracker.Entries.ToList
+                Try
+                    item.Reload()
+                Catch ex As Exception
+                End Try
             Next
         Catch ex As Exception
         End Try
@@ -151,9 +154,7 @@ Public Class EF_Services
     ''' </summary>
     Public Function Getmy_CounterbyIdSQL(stCounterId As String) As my_Counter
         Try
-            Dim _Counter As my_Counter = db.my_Counter.Include(Function(m) m.lstHigthCounter).Include(Function(m) _
-                                         m.lstAutoCounter).Include(Function(m) m.lstRangeCounter).Where(
-            Function(m) m.sID = stCounterId).First
+            Dim _Counter As my_Counter = Querymy_CounterbyId(stCounterId)
 
             If _Counter IsNot Nothing Then
                 Return _Counter
@@ -166,6 +167,12 @@ Public Class EF_Services
             clLibStandard.WriteErrInLog(ex, Err)
             Return Nothing
         End Try
+    End Function
+
+    Private Function Querymy_CounterbyId(stCounterId As String) As my_Counter
+        Return db.my_Counter.Include(Function(m) m.lstHigthCounter).Include(Function(m) _
+                             m.lstAutoCounter).Include(Function(m) m.lstRangeCounter).Where(
+            Function(m) m.sID = stCounterId).FirstOrDefault
     End Function
 
     ''' <summary>
@@ -246,12 +253,15 @@ Public Class EF_Services
                         Next
                     Next
                 Catch ex3 As System.Data.Entity.Core.OptimisticConcurrencyException
-                    ' On a concurrency clash the counter is reloaded and the save is retried once.
+                    ' On a concurrency clash the counter is reloaded, marked for removal again and
+                    ' the save is retried once.
                     ' A second failure reaches the outer Catch and is only logged.
                     db.Entry(_Counter).Reload()
+                    db.my_Counter.Remove(_Counter)
                     db.SaveChanges()
                 Catch ex3 As System.Data.Entity.Infrastructure.DbUpdateConcurrencyException
                     db.Entry(_Counter).Reload()
+                    db.my_Counter.Remove(_Counter)
                     db.SaveChanges()
                 End Try
             End If
@@ -265,7 +275,7 @@ Public Class EF_Services
     Public Function SaveCounterSQL(_clTypeCounter As clTypeCounter) As Boolean
         Try
             ' Nothing here means no stored counter has this ID, so a new one is added.
-            Dim my_Counter As my_Counter = Getmy_CounterbyIdSQL(_clTypeCounter.ID)
+            Dim my_Counter As my_Counter = Querymy_CounterbyId(_clTypeCounter.ID)
 
             If my_Counter Is Nothing Then
                 Dim _my_Counter As New my_Counter
@@ -334,12 +344,16 @@ Public Class EF_Services
                 For Each HigthCounter In my_Counter.lstHigthCounter
                     _lstHigthCounter.Add(HigthCounter)
                 Next
+                Dim blPreview As Boolean = EF_Services.Preview
+                EF_Services.Preview = True
                 For Each _HightCounter In _lstHigthCounter
-                    ' Each delete reloads the tracked entries (unless Preview is set) and calls
+                    ' Preview is set during these deletes so that no reload overwrites the values
+                    ' just copied onto the counter. Each delete calls
                     ' SaveChanges on its own. The old sub-counters are therefore gone before the
                     ' new ones are saved.
                     Call DeleteCounterbyIdSQL(_HightCounter.Id)
                 Next
+                EF_Services.Preview = blPreview
                 my_Counter.lstHigthCounter.Clear()
 
                 ' One Random is shared for all new IDs. Random instances created in quick
