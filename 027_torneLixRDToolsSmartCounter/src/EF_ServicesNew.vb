@@ -251,9 +251,11 @@ Private Property DataBaseName As String
                 Using _ctx As New SmartCounterDbContext(_sConnexionString)
                     'On attache le compteur a ctx
                     'Doc for futur intervention in DB
-                    _ctx.Entry(my_counter).Reload()
-                    _ctx.Entry(my_counter).State = EntityState.Deleted
-                    _ctx.SaveChanges()
+                    Dim _myCounterToDelete As my_Counter = _ctx.my_Counter.SingleOrDefault(Function(m1) m1.sID = stCounterId)
+                    If _myCounterToDelete IsNot Nothing Then
+                        _ctx.Entry(_myCounterToDelete).State = EntityState.Deleted
+                        _ctx.SaveChanges()
+                    End If
                 End Using
 
 
@@ -335,7 +337,7 @@ Private Property DataBaseName As String
 
 
             ' True is returned only when AddValues completes. Every Catch branch falls through to
-            ' Return False.
+            ' Return False unless the values are applied again after a concurrency error.
             Return True
 
         Catch valEx As DbEntityValidationException
@@ -351,22 +353,19 @@ Private Property DataBaseName As String
 
         Catch ex As Core.OptimisticConcurrencyException
             'doc fpr futur interventionS
-            Using _ctx = New SmartCounterDbContext(_sConnexionString)
-
-                _ctx.Entry(_my_Counter).Reload()
-                _ctx.SaveChanges()
-
-
-            End Using
+            _my_Counter = Getmy_CounterbyIdSQL(_clTypeCounter.ID)
+            If _my_Counter IsNot Nothing Then
+                AddValues(_my_Counter, _clTypeCounter, False)
+                Return True
+            End If
 
         Catch ex As Entity.Infrastructure.DbUpdateConcurrencyException
 
-            Using _ctx = New SmartCounterDbContext(_sConnexionString)
-
-                _ctx.Entry(_my_Counter).Reload()
-                _ctx.SaveChanges()
-
-            End Using
+            _my_Counter = Getmy_CounterbyIdSQL(_clTypeCounter.ID)
+            If _my_Counter IsNot Nothing Then
+                AddValues(_my_Counter, _clTypeCounter, False)
+                Return True
+            End If
 
         Catch ex As Exception
             clLibStandard.WriteInLog("Error in 'SaveCounterSQL'", False)
@@ -639,7 +638,7 @@ Private Property DataBaseName As String
                             Dim myAutoCounterhc As my_CounterAutoValue
 
                             Using ctx1 As New SmartCounterDbContext(_sConnexionString)
-                                myAutoCounterhc = ctx1.my_CounterAutoValue.ToList.Find(Function(m1) m1.my_CounterRefId = hcounter.ID And m1.Name = auto2.Name)
+                                myAutoCounterhc = ctx1.my_CounterAutoValue.ToList.Find(Function(m1) m1.my_CounterRefId = my_HightCounter.sID And m1.Name = auto2.Name)
 
                                 If myAutoCounterhc IsNot Nothing Then
                                     myAutoCounterhc.Value = CStr(auto2.Value)
@@ -650,7 +649,7 @@ Private Property DataBaseName As String
                                     Dim my_AutoCounter As New my_CounterAutoValue With {
                                         .Name = auto2.Name,
                                         .Value = CStr(auto2.Value),
-                                        .my_CounterRefId = my_Counter.sID
+                                        .my_CounterRefId = my_HightCounter.sID
                                        }
 
                                     ctx1.Entry(my_AutoCounter).State = EntityState.Added
