@@ -740,6 +740,7 @@ modifycountername:
         Catch ex As Exception
             _LightLibrary.WriteInLog("Error in SaveModifyCounterXML", False)
             _LightLibrary.WriteErrInLog(ex, Err)
+            Throw
         End Try
     End Sub
     Private Sub swfcbCounter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles swfcbCounter.SelectedIndexChanged
@@ -1544,7 +1545,13 @@ modifycountername:
 
                                 ' The CSV is looked for next to the .scxml file, named after the
                                 ' reservation, for example "R1" gives "R1.csv".
-                                Process.Start(strPath + "\" & frm.swftbReserveName.Text & ".csv")
+                                Try
+                                    Process.Start(strPath + "\" & frm.swftbReserveName.Text & ".csv")
+                                Catch ex As Exception
+                                    _LightLibrary.WriteInLog("Error in swfbRangeCounter_Click", False)
+                                    _LightLibrary.WriteErrInLog(ex, Err)
+                                    MessageBox.Show(Me, ex.Message, "SmartCounter", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                End Try
                             End If
 
                         End If
@@ -1587,7 +1594,7 @@ modifycountername:
         Dim frmWatchReserv As New frmWatchReservations(_ActiveCounter, _LightLibrary, _clCounter)
         _LightLibrary.TraductionsForm(frmWatchReserv, frmWatchReserv, Nothing)
         frmWatchReserv.ShowDialog(Me)
-
+        frmWatchReserv.Dispose()
 
     End Sub
 
