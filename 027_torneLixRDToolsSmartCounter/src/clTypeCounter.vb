@@ -46,6 +46,7 @@ Public Class clTypeCounter
     Private stRangeComment As String
     Private dtRangeDate As Date
     Private Version As String
+    Private Shared ReadOnly GrainDAleaCommun As New Random()
     ''' <summary>
     ''' Which of the two is set depends on the constructor. SaveCounterSQL and DeleteCounterSQL
     ''' use only _EFServicesNew.
@@ -474,7 +475,7 @@ Public Class clTypeCounter
 
         _library = olibrary
         ' Initialisation du tirage aléatoire
-        Dim GrainDAlea As New Random()
+        Dim GrainDAlea As Random = GrainDAleaCommun
 
         intAleatoire1 = GrainDAlea.Next(100000, 999999)
         intAleatoire2 = GrainDAlea.Next(100000, 999999)
@@ -502,7 +503,7 @@ Public Class clTypeCounter
 
         _library = olibrary
         ' Initialisation du tirage aléatoire
-        Dim GrainDAlea As New Random()
+        Dim GrainDAlea As Random = GrainDAleaCommun
 
         intAleatoire1 = GrainDAlea.Next(100000, 999999)
         intAleatoire2 = GrainDAlea.Next(100000, 999999)
@@ -541,7 +542,7 @@ Public Class clTypeCounter
 
         Version = "1"
         ' Initialisation du tirage aléatoire
-        Dim GrainDAlea As New Random()
+        Dim GrainDAlea As Random = GrainDAleaCommun
 
         intAleatoire1 = GrainDAlea.Next(100000, 999999)
         intAleatoire2 = GrainDAlea.Next(100000, 999999)
@@ -578,7 +579,7 @@ Public Class clTypeCounter
 
         Version = "1"
         ' Initialisation du tirage aléatoire
-        Dim GrainDAlea As New Random()
+        Dim GrainDAlea As Random = GrainDAleaCommun
 
         intAleatoire1 = GrainDAlea.Next(100000, 999999)
         intAleatoire2 = GrainDAlea.Next(100000, 999999)
@@ -1189,7 +1190,7 @@ Public Class clTypeCounter
                         oxmlNoeudCounter.AppendChild(oxmlNodeMe)
                     End If
                     XmlDoc.Save(clCounter._PathXmlCounter)
-                Case ClCounters.enmFormatOptions.SQL
+                Case ClCounters.enmFormatOptions.SQL, ClCounters.enmFormatOptions.SQLITE
                     EF_ServicesNew.Instance.SaveCounterSQL(Me)
             End Select
         Catch ex As Exception
@@ -1224,7 +1225,7 @@ Public Class clTypeCounter
                         oxmlNoeudCounter.ReplaceChild(oxmlNodeMe, oxmlNodeOld)
                     End If
                     XmlDoc.Save(clCounter._PathXmlCounter)
-                Case ClCounters.enmFormatOptions.SQL
+                Case ClCounters.enmFormatOptions.SQL, ClCounters.enmFormatOptions.SQLITE
                     EF_ServicesNew.Instance.SaveCounterSQL(Me)
             End Select
         Catch ex As Exception
@@ -1278,7 +1279,7 @@ Public Class clTypeCounter
 
             xmlDocCounter.AppendChild(oxmlFile)
 
-            If lstAutoCounter IsNot Nothing Then
+            If oCounter Is Me AndAlso lstAutoCounter IsNot Nothing Then
                 For Each oAutoCounter As clAutoCounter In lstAutoCounter
                     xmlDocCounter.AppendChild(oAutoCounter.Save(XmlDoc))
                 Next
@@ -1291,11 +1292,11 @@ Public Class clTypeCounter
             oxmlAttribute = Nothing
 
             oxmlAttribute = XmlDoc.CreateAttribute("SeparatorList")
-            oxmlAttribute.Value = stSeparatorList
+            oxmlAttribute.Value = oCounter.SeparatorList
             oxmlFile.Attributes.Append(oxmlAttribute)
 
             oxmlAttribute = XmlDoc.CreateAttribute("LinkFileList")
-            oxmlAttribute.Value = blLinkFileList
+            oxmlAttribute.Value = oCounter.LinkFileList
             oxmlFile.Attributes.Append(oxmlAttribute)
 
             xmlDocCounter.AppendChild(oxmlFile)
@@ -1446,7 +1447,10 @@ Public Class clTypeCounter
                                         stNumber = stLocValue & stNumber
                                     End If
                                 Else
-                                    If ocounter.ValueCounter(stNameAutoCalculed) <> "" Then
+                                    If stValuePrevious <> "" Then
+                                        stListValue(idx) = stValuePrevious
+                                        stNumber = stValuePrevious & stNumber
+                                    ElseIf ocounter.ValueCounter(stNameAutoCalculed) <> "" Then
                                         If ocounter.Type = enmTypeCounter._Number Then
                                             Dim stLocValue = Strings.Format(CInt(ocounter.ValueCounter(stNameAutoCalculed)), ocounter.Format)
                                             stListValue(idx) = stLocValue
@@ -1557,13 +1561,13 @@ Public Class clTypeCounter
                                             ' value now, so the next call continues from it. A
                                             ' preview leaves it empty.
                                             If blPreview = False Then
-                                                ocounter.ValueCounter(stNameAutoCalculed) = CInt(ocounter.StartCounter)
+                                                ocounter.ValueCounter(If(ocounter.Auto = enmAuto._True, stNameAutoCalculed, "")) = CInt(ocounter.StartCounter)
                                             End If
 
                                             stNumber = Strings.Format(CInt(ocounter.StartCounter), ocounter.Format) & stNumber
                                         Else
                                             If blPreview = False Then
-                                                ocounter.ValueCounter(stNameAutoCalculed) = ocounter.StartCounter
+                                                ocounter.ValueCounter(If(ocounter.Auto = enmAuto._True, stNameAutoCalculed, "")) = ocounter.StartCounter
                                             End If
 
                                             stNumber = ocounter.StartCounter & stNumber
@@ -1707,7 +1711,7 @@ Public Class clTypeCounter
 
                         End If
 
-                        stValueState = oCounter.ValueCounterVirtual(stAutoName)
+                        If stValueState = "" Then stValueState = oCounter.ValueCounterVirtual(stAutoName)
 
                         If BlCheckEndValue = True AndAlso stValueState = oCounter.EndCounter Then
                             blIsToEnd = True
