@@ -93,7 +93,7 @@ Friend Class frmProperty
             If (System.IO.File.Exists(_sPath)) Then
                 Dim _oStreamReader As New System.IO.StreamReader(_sPath)
                 Dim _sLine As String = _oStreamReader.ReadToEnd()
-                swfcbProperty.Items.AddRange(_sLine.Split(ControlChars.Lf))
+                swfcbProperty.Items.AddRange(_sLine.Replace(ControlChars.CrLf, ControlChars.Lf).Split(ControlChars.Lf))
                 _oStreamReader.Close()
             End If
         Catch _Exc As Xml.XmlException
@@ -104,13 +104,15 @@ Friend Class frmProperty
         Try
             Dim _sPath As String
             Try
-                ' A missing key gives Nothing, which makes Path.Combine throw; the outer Catch
-                ' then returns an empty string.
+                ' A missing key gives Nothing, which goes on to the previous version below. If
+                ' that key is missing too, Path.Combine throws and the outer Catch returns an
+                ' empty string.
                 _sPath = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\SolidWorks\SolidWorks " & Version & "\ExtReferences", "Custom Property Folders", ""))
+                If _sPath Is Nothing Then Throw New InvalidOperationException()
             Catch
-                ' Only reached if the first read throws. For example, Version "2021" retries with
-                ' key "SolidWorks 2020". A non-numeric Version throws here and ends in the outer
-                ' Catch.
+                ' Reached if the first read throws or finds no key. For example, Version "2021"
+                ' retries with key "SolidWorks 2020". A non-numeric Version throws here and ends in
+                ' the outer Catch.
                 _sPath = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\SolidWorks\SolidWorks " & (Int(Me.Version) - 1).ToString & "\ExtReferences", "Custom Property Folders", ""))
             End Try
 
