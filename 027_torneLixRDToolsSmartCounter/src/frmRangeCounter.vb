@@ -55,6 +55,8 @@ Public Class frmRangeCounter
 
             swfcbCSV.Checked = LightLibrary.GetXMLSetting("Variables", "CreateCSV", "False", "2025", "SmartCounter", "")
 
+            swfcbConcat.Checked = LightLibrary.GetXMLSetting("Variables", "Concat", swfcbConcat.Checked.ToString(), "2025", "SmartCounter", "")
+
             swfcbOpenCSV.Checked = LightLibrary.GetXMLSetting("Variables", "OpenCSV", "False", "2025", "SmartCounter", "")
             ' Opening the CSV only makes sense when one is created. This is the same rule
             ' swfcbCSV_CheckedChanged applies later.
@@ -209,6 +211,7 @@ Public Class frmRangeCounter
             If ActiveCounter.Auto Then
 
                 Panel1.Enabled = True
+                swfcbCounterAutoName.Items.Clear()
                 If ActiveCounter.Type = clTypeCounter.enmTypeCounter._ListOfCounter Then
                     For Each counterRoot As clTypeCounter In ActiveCounter.HightCounter
                         If Not counterRoot._lstCounterAuto Is Nothing AndAlso counterRoot._lstCounterAuto.Count > 0 Then
@@ -260,6 +263,7 @@ Public Class frmRangeCounter
 
         LightLibrary.TraductionsForm(form, form, Nothing)
         form.ShowDialog(Me)
+        form.Dispose()
     End Sub
 
     Private Sub swfcbCSV_CheckedChanged(sender As Object, e As EventArgs) Handles swfcbCSV.CheckedChanged
