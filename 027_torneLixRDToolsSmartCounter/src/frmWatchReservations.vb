@@ -73,6 +73,7 @@ Public Class frmWatchReservations
             Next
             swflvReserv.EndUpdate()
         Catch ex As Exception
+            swflvReserv.EndUpdate()
             LightLibrary.WriteInLog("Error in 'frmWatchReservations_Load'", False)
             LightLibrary.WriteErrInLog(ex, Err)
             MessageBox.Show(ex.Message, "SmartCounter", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -154,10 +155,10 @@ Public Class frmWatchReservations
                     f_swWriter.Flush()
                     f_swWriter.Close()
                     f_swWriter = Nothing
+                    MessageBox.Show(LightLibrary.Traduction2("msg072", "", "", "", "", "", ""), "SmartCounter", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "SmartCounter", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
-                MessageBox.Show(LightLibrary.Traduction2("msg072", "", "", "", "", "", ""), "SmartCounter", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Catch ex As Exception
             LightLibrary.WriteInLog("Error in 'swfsbExportCSV_Click'", False)
