@@ -68,7 +68,6 @@ End Class
 <Serializable()>
 Public Class my_HigthCounter
     Inherits my_Counter
-    <Key()>
     Public Property Id As String
     Public Property Level As Integer
 
