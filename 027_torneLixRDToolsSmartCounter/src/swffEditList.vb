@@ -35,7 +35,7 @@ Friend Class swffEditList
             ' restored after the prompt.
             Dim TopMost As Boolean = Me.ParentForm IsNot Nothing AndAlso Me.ParentForm.TopMost
             If Me.ParentForm IsNot Nothing Then Me.ParentForm.SendToBack()
-            Dim inputValue As String = oLib.InputBox(oLib.Traduction("msg001", "", "", "", "", ""), oLib.Traduction("msg001", "", "", "", "", ""), SeparatorList, Me)
+            Dim inputValue As String = oLib.InputBox(oLib.Traduction("msg002", "", "", "", "", ""), oLib.Traduction("msg002", "", "", "", "", ""), SeparatorList, Me)
             ' A blank answer keeps the current separator, so the separator is never replaced by an
             ' empty string.
             If inputValue <> "" Then SeparatorList = inputValue
