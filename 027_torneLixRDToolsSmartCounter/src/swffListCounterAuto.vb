@@ -81,7 +81,7 @@ Friend Class swffListCounterAuto
             If _Name <> String.Empty Then
                 ' The name is refused if the list already has a matching item, before anything is
                 ' added.
-                If swflvListAuto.FindItemWithText(_Name) IsNot Nothing Then
+                If swflvListAuto.Items.Count > 0 AndAlso swflvListAuto.FindItemWithText(_Name, False, 0, False) IsNot Nothing Then
                     MessageBox.Show(Me, LightLibrary.Traduction2("msg091", "", "", "", "", "", ""), "SmartCounter", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return
                 End If
@@ -105,7 +105,7 @@ Friend Class swffListCounterAuto
 
     Private Sub ModifyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ModifyToolStripMenuItem.Click, swftsModify.Click
         Try
-            Dim selitem = swflvListAuto.SelectedItems(0)
+            Dim selitem = If(swflvListAuto.SelectedItems.Count > 0, swflvListAuto.SelectedItems(0), Nothing)
             Dim _Name As String = String.Empty
             Dim _Value As String = String.Empty
             If selitem IsNot Nothing Then
