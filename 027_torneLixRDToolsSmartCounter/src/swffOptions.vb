@@ -70,8 +70,7 @@ Friend Class swffOptions
             'Check si le fichier existe ou non
             If Not IO.File.Exists(swftxtPathCounters.Text) Then
                 Try
-                    ' When CreateFolder returns False, msg005 is shown but the method goes on and
-                    ' closes the dialog with OK.
+                    ' When CreateFolder returns False, msg005 is shown and the dialog stays open.
                     If lightLibrary.CreateFolder(IO.Path.GetDirectoryName(swftxtPathCounters.Text)) Then
                         Dim xmlDoc As XmlDocument
 
@@ -83,6 +82,7 @@ Friend Class swffOptions
                         xmlDoc.Save(swftxtPathCounters.Text)
                     Else
                         MessageBox.Show(Me, lightLibrary.Traduction("msg005", "", "", "", "", ""), "SmartCounter", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        Exit Sub
 
                     End If
 
@@ -149,7 +149,7 @@ Friend Class swffOptions
 
                 ' The SQL service instance is removed first so that Instance receives the values
                 ' now typed in the dialog. If the second attempt also returns Nothing, msg041 is
-                ' shown but the method does not exit, so the dialog still closes with OK.
+                ' shown and the dialog stays open.
                 Try
                     EF_ServicesNew.RemoveInstanceSQL()
                     ' The SQLite path is folder plus name plus ".sqlite". For example, "C:\Data"
@@ -161,6 +161,7 @@ Friend Class swffOptions
 
                     If vrService Is Nothing Then
                         MessageBox.Show(Me, lightLibrary.Traduction("msg041", "", "", "", "", ""), "SmartCounter", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
                     End If
 
                 Catch ex As Exception
@@ -731,7 +732,8 @@ Friend Class swffOptions
             ' placeholder.
             swflCompanyName.Text = String.Format(lightLibrary.Traduction("SmartCounterWeb.CompanyLabel", "", "", "", "", ""), smartCounterWebController.LoggedCompany.Name)
             Return True
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(Me, lightLibrary.Traduction("SmartCounterWeb.ErrorConnectionMsg", "", "", "", "", "") & " : " & ex.Message, "SmartCounter", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
 
