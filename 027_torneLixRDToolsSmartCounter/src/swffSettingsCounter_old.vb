@@ -31,6 +31,8 @@ Friend Class swffSettingsCounter_old
             UcSmartCounter.LoadData(clLibStandard, edmvault, clCounter)
         Catch ex As Exception
             clCounter = Nothing
+            clLibStandard?.WriteErrInLog(ex, Err)
+            Return False
         End Try
 
         If TypeCounter IsNot Nothing Then
@@ -42,6 +44,7 @@ Friend Class swffSettingsCounter_old
         AddHandler ucMain.swfbSettingButton.Click, AddressOf swfbSettingButton_Click
         AddHandler UcSmartCounter.swfbOptions.Click, AddressOf swfbSettingButton_Click
 
+        Return True
     End Function
 
     Private Sub swfbSettingButton_Click(sender As Object, e As EventArgs)
@@ -158,158 +161,160 @@ Friend Class swffSettingsCounter_old
     Public Sub Process_swfbOptions(_LightLibrary As ClLightLibrary, ByRef _clCounter As ClCounters)
         Try
 
-            Dim clFormOptions As New swffOptions(_LightLibrary, _clCounter)
+            Using clFormOptions As New swffOptions(_LightLibrary, _clCounter)
 
-            ' Only non-web formats ask UcSmartCounter whether the options may be opened. A refusal
-            ' exits without showing the dialog.
-            If _clCounter._enFormatSmartCounter <> ClCounters.enmFormatOptions.WEB Then
-                UcSmartCounter.OldOptions = _clCounter._enFormatSmartCounter
-                If UcSmartCounter.IsOptionCanBeShowned() = False Then Exit Sub
-            End If
+                ' Only non-web formats ask UcSmartCounter whether the options may be opened. A refusal
+                ' exits without showing the dialog.
+                If _clCounter._enFormatSmartCounter <> ClCounters.enmFormatOptions.WEB Then
+                    UcSmartCounter.OldOptions = _clCounter._enFormatSmartCounter
+                    If UcSmartCounter.IsOptionCanBeShowned() = False Then Exit Sub
+                End If
 
-            '------------------------------------------------------------------------------------------
-            ' XML
-            '------------------------------------------------------------------------------------------
-            clFormOptions.swftxtPathCounters.Text = _clCounter._PathXmlCounter
+                '------------------------------------------------------------------------------------------
+                ' XML
+                '------------------------------------------------------------------------------------------
+                clFormOptions.swftxtPathCounters.Text = _clCounter._PathXmlCounter
 
-            '------------------------------------------------------------------------------------------
-            ' Gettings MESSAGE
-            '------------------------------------------------------------------------------------------
-            clFormOptions.swfcbCreateReport.Checked = _clCounter._CreateReport
+                '------------------------------------------------------------------------------------------
+                ' Gettings MESSAGE
+                '------------------------------------------------------------------------------------------
+                clFormOptions.swfcbCreateReport.Checked = _clCounter._CreateReport
 
-            '------------------------------------------------------------------------------------------
-            ' Getting SQLITE Database
-            clFormOptions.swftbPathSQLite.Text = _clCounter._sDatabasePathSQLite
-            clFormOptions.swftbNameSQLite.Text = _clCounter._sDatabaseNameSQLite
+                '------------------------------------------------------------------------------------------
+                ' Getting SQLITE Database
+                clFormOptions.swftbPathSQLite.Text = _clCounter._sDatabasePathSQLite
+                clFormOptions.swftbNameSQLite.Text = _clCounter._sDatabaseNameSQLite
 
-            '------------------------------------------------------------------------------------------
+                '------------------------------------------------------------------------------------------
 
-            clFormOptions.swfcbWarning.Checked = _clCounter._WarningMessage
-            ' NumericUpDown.Value throws if _NbrWarning is outside the control's range. The Catch
-            ' below then logs the error and the dialog is not shown.
-            clFormOptions.swfnudWarning.Value = _clCounter._NbrWarning
-            clFormOptions.swfnudWarning.Text = _clCounter._NbrWarning.ToString
-            If _clCounter._WarningMessage = True Then
-                clFormOptions.swfnudWarning.Enabled = True
-            Else
-                clFormOptions.swfnudWarning.Enabled = False
-            End If
+                clFormOptions.swfcbWarning.Checked = _clCounter._WarningMessage
+                ' NumericUpDown.Value throws if _NbrWarning is outside the control's range. The Catch
+                ' below then logs the error and the dialog is not shown.
+                clFormOptions.swfnudWarning.Value = _clCounter._NbrWarning
+                clFormOptions.swfnudWarning.Text = _clCounter._NbrWarning.ToString
+                If _clCounter._WarningMessage = True Then
+                    clFormOptions.swfnudWarning.Enabled = True
+                Else
+                    clFormOptions.swfnudWarning.Enabled = False
+                End If
 
-            Select Case _clCounter._enFormatSmartCounter
-                Case ClCounters.enmFormatOptions.SQL
-                    clFormOptions.swfrbXML.Checked = False
-                    clFormOptions.swfrbSQL.Checked = True
-                    clFormOptions.swfrbWeb.Checked = False
-                    clFormOptions.swfrbSQLite.Checked = False
+                Select Case _clCounter._enFormatSmartCounter
+                    Case ClCounters.enmFormatOptions.SQL
+                        clFormOptions.swfrbXML.Checked = False
+                        clFormOptions.swfrbSQL.Checked = True
+                        clFormOptions.swfrbWeb.Checked = False
+                        clFormOptions.swfrbSQLite.Checked = False
 
-                    clFormOptions.upSQL.Expand = True
-                    clFormOptions.upSQLite.Expand = False
-                    clFormOptions.upXML.Expand = False
-                    clFormOptions.upSmartCounterWeb.Expand = False
+                        clFormOptions.upSQL.Expand = True
+                        clFormOptions.upSQLite.Expand = False
+                        clFormOptions.upXML.Expand = False
+                        clFormOptions.upSmartCounterWeb.Expand = False
 
-                Case ClCounters.enmFormatOptions.SQLITE
-                    clFormOptions.swfrbXML.Checked = False
-                    clFormOptions.swfrbSQL.Checked = False
-                    clFormOptions.swfrbWeb.Checked = False
-                    clFormOptions.swfrbSQLite.Checked = True
+                    Case ClCounters.enmFormatOptions.SQLITE
+                        clFormOptions.swfrbXML.Checked = False
+                        clFormOptions.swfrbSQL.Checked = False
+                        clFormOptions.swfrbWeb.Checked = False
+                        clFormOptions.swfrbSQLite.Checked = True
 
-                    clFormOptions.upSQL.Expand = False
-                    clFormOptions.upSQLite.Expand = True
-                    clFormOptions.upXML.Expand = False
-                    clFormOptions.upSmartCounterWeb.Expand = False
+                        clFormOptions.upSQL.Expand = False
+                        clFormOptions.upSQLite.Expand = True
+                        clFormOptions.upXML.Expand = False
+                        clFormOptions.upSmartCounterWeb.Expand = False
 
-                Case ClCounters.enmFormatOptions.WEB
-                    clFormOptions.swfrbXML.Checked = False
-                    clFormOptions.swfrbSQL.Checked = False
-                    clFormOptions.swfrbWeb.Checked = True
-                    clFormOptions.swfrbSQLite.Checked = False
+                    Case ClCounters.enmFormatOptions.WEB
+                        clFormOptions.swfrbXML.Checked = False
+                        clFormOptions.swfrbSQL.Checked = False
+                        clFormOptions.swfrbWeb.Checked = True
+                        clFormOptions.swfrbSQLite.Checked = False
 
-                    clFormOptions.upSQL.Expand = False
-                    clFormOptions.upSQLite.Expand = False
-                    clFormOptions.upXML.Expand = False
-                    clFormOptions.upSmartCounterWeb.Expand = True
+                        clFormOptions.upSQL.Expand = False
+                        clFormOptions.upSQLite.Expand = False
+                        clFormOptions.upXML.Expand = False
+                        clFormOptions.upSmartCounterWeb.Expand = True
 
-                Case Else
-                    clFormOptions.swfrbXML.Checked = True
-                    clFormOptions.swfrbSQL.Checked = False
-                    clFormOptions.swfrbWeb.Checked = False
-                    clFormOptions.swfrbSQLite.Checked = False
+                    Case Else
+                        clFormOptions.swfrbXML.Checked = True
+                        clFormOptions.swfrbSQL.Checked = False
+                        clFormOptions.swfrbWeb.Checked = False
+                        clFormOptions.swfrbSQLite.Checked = False
 
-                    clFormOptions.upSQL.Expand = False
-                    clFormOptions.upSQLite.Expand = False
-                    clFormOptions.upXML.Expand = True
-                    clFormOptions.upSmartCounterWeb.Expand = False
+                        clFormOptions.upSQL.Expand = False
+                        clFormOptions.upSQLite.Expand = False
+                        clFormOptions.upXML.Expand = True
+                        clFormOptions.upSmartCounterWeb.Expand = False
 
-            End Select
-
-            clFormOptions.swftxtServerName.Text = _clCounter._sServerNameSQL
-            ' The database name box always starts as "SmartCounter", and on OK its text is what
-            ' gets saved.
-            clFormOptions.swftxtDatabaseName.Text = "SmartCounter"
-            clFormOptions.swftxtUserSQL.Text = _clCounter._sUserSQL
-            clFormOptions.swftxtPassWordSQL.Text = _clCounter._sPassWordSQL
-            clFormOptions.swftbPathLogsSQL.Text = _clCounter._sPathLogsSQL
-
-            clFormOptions.LoadData()
-
-            If clFormOptions.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
-
-                _clCounter._WarningMessage = clFormOptions.swfcbWarning.Checked
-                ' CInt rounds the decimal value to the nearest integer, with ties going to the
-                ' even number (2.5 becomes 2).
-                _clCounter._NbrWarning = CInt(clFormOptions.swfnudWarning.Value)
-
-                _clCounter._CreateReport = clFormOptions.swfcbCreateReport.Checked
-
-                _clCounter._sServerNameSQL = clFormOptions.swftxtServerName.Text
-                _clCounter._sDatabaseNameSQL = clFormOptions.swftxtDatabaseName.Text
-                _clCounter._sUserSQL = clFormOptions.swftxtUserSQL.Text
-                _clCounter._sPassWordSQL = clFormOptions.swftxtPassWordSQL.Text
-                _clCounter._sPathLogsSQL = clFormOptions.swftbPathLogsSQL.Text
-
-                _clCounter._sDatabaseNameSQLite = clFormOptions.swftbNameSQLite.Text
-                _clCounter._sDatabasePathSQLite = clFormOptions.swftbPathSQLite.Text
-
-                ' The first checked radio button wins. If none is checked, the format stays
-                ' unchanged.
-                Select Case True
-                    Case clFormOptions.swfrbXML.Checked
-                        _clCounter._PathXmlCounter = clFormOptions.swftxtPathCounters.Text
-                        _clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.XML
-
-                    Case clFormOptions.swfrbSQL.Checked
-                        _clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQL
-                        ' The existing SQL instance is removed before Instance is called with the
-                        ' new settings.
-                        EF_ServicesNew.RemoveInstanceSQL()
-                        ' The SQLite path is folder + name + ".sqlite", for example C:\Data and
-                        ' Counters give C:\Data\Counters.sqlite.
-                        Dim efService = EF_ServicesNew.Instance(_clCounter._sServerNameSQL, _clCounter._sDatabaseNameSQL, _clCounter._sUserSQL, _clCounter._sPassWordSQL, _clCounter._sPathLogsSQL, _LightLibrary,
-                                                _clCounter._enFormatSmartCounter, IO.Path.Combine(_clCounter._sDatabasePathSQLite, _clCounter._sDatabaseNameSQLite & ".sqlite"))
-
-                    Case clFormOptions.swfrbSQLite.Checked
-                        _clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQLITE
-                        EF_ServicesNew.RemoveInstanceSQL()
-                        Dim efService = EF_ServicesNew.Instance(_clCounter._sServerNameSQL, _clCounter._sDatabaseNameSQL, _clCounter._sUserSQL, _clCounter._sPassWordSQL, _clCounter._sPathLogsSQL, _LightLibrary,
-                                                _clCounter._enFormatSmartCounter, IO.Path.Combine(_clCounter._sDatabasePathSQLite, _clCounter._sDatabaseNameSQLite & ".sqlite"))
-
-                    Case clFormOptions.swfrbWeb.Checked
-                        _clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.WEB
                 End Select
 
-                _clCounter.SaveOptionsSmartCounter()
+                clFormOptions.swftxtServerName.Text = _clCounter._sServerNameSQL
+                ' The database name box always starts as "SmartCounter", and on OK its text is what
+                ' gets saved.
+                clFormOptions.swftxtDatabaseName.Text = "SmartCounter"
+                clFormOptions.swftxtUserSQL.Text = _clCounter._sUserSQL
+                clFormOptions.swftxtPassWordSQL.Text = _clCounter._sPassWordSQL
+                clFormOptions.swftbPathLogsSQL.Text = _clCounter._sPathLogsSQL
 
-                ' The web editor does not use UcSmartCounter, so the counters are reloaded only
-                ' for the local formats.
-                If _clCounter._enFormatSmartCounter <> ClCounters.enmFormatOptions.WEB Then
+                clFormOptions.LoadData()
 
-                    Me.UcSmartCounter.ReloadCountersAfterOptionChanged(_clCounter)
+                If clFormOptions.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+
+                    _clCounter._WarningMessage = clFormOptions.swfcbWarning.Checked
+                    ' CInt rounds the decimal value to the nearest integer, with ties going to the
+                    ' even number (2.5 becomes 2).
+                    _clCounter._NbrWarning = CInt(clFormOptions.swfnudWarning.Value)
+
+                    _clCounter._CreateReport = clFormOptions.swfcbCreateReport.Checked
+
+                    _clCounter._sServerNameSQL = clFormOptions.swftxtServerName.Text
+                    _clCounter._sDatabaseNameSQL = clFormOptions.swftxtDatabaseName.Text
+                    _clCounter._sUserSQL = clFormOptions.swftxtUserSQL.Text
+                    _clCounter._sPassWordSQL = clFormOptions.swftxtPassWordSQL.Text
+                    _clCounter._sPathLogsSQL = clFormOptions.swftbPathLogsSQL.Text
+
+                    _clCounter._sDatabaseNameSQLite = clFormOptions.swftbNameSQLite.Text
+                    _clCounter._sDatabasePathSQLite = clFormOptions.swftbPathSQLite.Text
+
+                    ' The first checked radio button wins. If none is checked, the format stays
+                    ' unchanged.
+                    Select Case True
+                        Case clFormOptions.swfrbXML.Checked
+                            _clCounter._PathXmlCounter = clFormOptions.swftxtPathCounters.Text
+                            _clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.XML
+
+                        Case clFormOptions.swfrbSQL.Checked
+                            _clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQL
+                            ' The existing SQL instance is removed before Instance is called with the
+                            ' new settings.
+                            EF_ServicesNew.RemoveInstanceSQL()
+                            ' The SQLite path is folder + name + ".sqlite", for example C:\Data and
+                            ' Counters give C:\Data\Counters.sqlite.
+                            Dim efService = EF_ServicesNew.Instance(_clCounter._sServerNameSQL, _clCounter._sDatabaseNameSQL, _clCounter._sUserSQL, _clCounter._sPassWordSQL, _clCounter._sPathLogsSQL, _LightLibrary,
+                                                    _clCounter._enFormatSmartCounter, IO.Path.Combine(_clCounter._sDatabasePathSQLite, _clCounter._sDatabaseNameSQLite & ".sqlite"))
+
+                        Case clFormOptions.swfrbSQLite.Checked
+                            _clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQLITE
+                            EF_ServicesNew.RemoveInstanceSQL()
+                            Dim efService = EF_ServicesNew.Instance(_clCounter._sServerNameSQL, _clCounter._sDatabaseNameSQL, _clCounter._sUserSQL, _clCounter._sPassWordSQL, _clCounter._sPathLogsSQL, _LightLibrary,
+                                                    _clCounter._enFormatSmartCounter, IO.Path.Combine(_clCounter._sDatabasePathSQLite, _clCounter._sDatabaseNameSQLite & ".sqlite"))
+
+                        Case clFormOptions.swfrbWeb.Checked
+                            _clCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.WEB
+                    End Select
+
+                    _clCounter.SaveOptionsSmartCounter()
+
+                    ' The web editor does not use UcSmartCounter, so the counters are reloaded only
+                    ' for the local formats.
+                    If _clCounter._enFormatSmartCounter <> ClCounters.enmFormatOptions.WEB Then
+
+                        Me.UcSmartCounter.ReloadCountersAfterOptionChanged(_clCounter)
+
+                    End If
 
                 End If
 
-            End If
+                If _clCounter._enFormatSmartCounter <> ClCounters.enmFormatOptions.WEB Then UcSmartCounter.SetupUIAfterOptionShowned()
 
-            If _clCounter._enFormatSmartCounter <> ClCounters.enmFormatOptions.WEB Then UcSmartCounter.SetupUIAfterOptionShowned()
+            End Using
 
         Catch ex As Exception
             _LightLibrary.WriteInLog("Error in 'Test'", False)
