@@ -117,6 +117,7 @@ Public Class ucListCounter
         Try
             ' Any failure is logged and returns an empty string, including no selection (index
             ' -1).
+            If swfcbCounterSelect.Text = _lightLib.Traduction("msg043", "", "", "", "", "") Then Return ""
             Return _listCounter(swfcbCounterSelect.SelectedIndex).GetNextValue(True, "", Nothing)
         Catch ex As Exception
             _lightLib.WriteInLog("Error in PreviewNewValue", False)
@@ -158,7 +159,7 @@ Public Class ucListCounter
             swFormSetting.CounterSelect = stSel
             swFormSetting.LoadData(_lightLib, _edmvaut, Nothing, "", "")
             If swFormSetting.ShowDialog(ParentForm) = System.Windows.Forms.DialogResult.OK Then
-                ' The True argument fetches SQL counters on this thread, so the new list exists
+                ' The True argument fetches SQL and web counters on this thread, so the new list exists
                 ' before the selection is restored.
                 LoadData(_edmvaut, True)
                 If swFormSetting.CounterSelect = "" Then
@@ -167,6 +168,7 @@ Public Class ucListCounter
                     swfcbCounterSelect.Text = swFormSetting.CounterSelect
                 End If
             End If
+            swFormSetting.Dispose()
         Catch ex As Exception
             _lightLib.WriteInLog("Error in swfbSettings_Click", False)
             _lightLib.WriteErrInLog(ex, Err)
@@ -206,7 +208,7 @@ Public Class ucListCounter
                 Else
                     swfcbCounterSelect.Enabled = False
                 End If
-            ElseIf _ClCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQL OrElse _ClCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQLITE Then
+            ElseIf _ClCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQL OrElse _ClCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.SQLITE OrElse (blSyc AndAlso _ClCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.WEB) Then
                 swfcbCounterSelect.Enabled = False
                 swfbSettings.Enabled = False
                 swfcbCounterSelect.Items.Add(_lightLib.Traduction("msg043", "", "", "", "", ""))
