@@ -222,8 +222,8 @@ Friend Class ucTypeCounter
                 ' path stays in Tag for GetTempTypeCounter. If reading fails, the path and the
                 ' disabled state are still kept and the error is shown.
                 If bllinkFile = True Then
-                    Dim sreader As New StreamReader(oCouter.List)
                     Try
+                        Dim sreader As New StreamReader(oCouter.List)
                         swftbList.Text = sreader.ReadToEnd
                         sreader.Close()
                         sreader = Nothing
@@ -458,7 +458,6 @@ Friend Class ucTypeCounter
                     Exit Sub
                 End If
             End If
-            Me.bllinkFile = False
             Dim oform As New swffEditList(Me.SeparatorList, _library)
             _library.TraductionsForm(oform, oform, Nothing)
             oform.swftbList.Text = swftbList.Text
@@ -473,6 +472,7 @@ Friend Class ucTypeCounter
                 RaiseEvent mcTypeCounter_ValueChanged()
                 swftbNextValue.Text = GetTempTypeCounter.GetNextValue(True, "", Nothing)
             End If
+            oform.Dispose()
             Me.ParentForm.TopMost = btopmost
 
         Catch ex As Exception
@@ -493,37 +493,42 @@ Friend Class ucTypeCounter
     End Sub
 
     Private Sub swftdbLinkFile_Click(sender As Object, e As EventArgs) Handles swftdbLinkFile.Click
-        OpenFileDialog.Multiselect = False
-        OpenFileDialog.FileName = ""
+        Try
+            OpenFileDialog.Multiselect = False
+            OpenFileDialog.FileName = ""
 
-        OpenFileDialog.Filter = _library.Traduction("msg001", "", "", "", "", "")
-        If OpenFileDialog.ShowDialog <> Windows.Forms.DialogResult.OK Then
-            Exit Sub
-        End If
-        Dim NewSeparator As String
-        Dim btopmost As Boolean = Me.ParentForm.TopMost
-        Me.ParentForm.SendToBack()
-        NewSeparator = _library.InputBox(_library.Traduction("msg002", "", "", "", "", ""), _library.Traduction("msg002", "", "", "", "", ""), Me.SeparatorList, Me)
-        If NewSeparator <> "" Then
-            Me.SeparatorList = NewSeparator
-        End If
-        Me.ParentForm.TopMost = btopmost
-        Dim sreader As New StreamReader(OpenFileDialog.FileName)
-        swftbList.Text = sreader.ReadToEnd
-        sreader.Close()
-        sreader = Nothing
+            OpenFileDialog.Filter = _library.Traduction("msg001", "", "", "", "", "")
+            If OpenFileDialog.ShowDialog <> Windows.Forms.DialogResult.OK Then
+                Exit Sub
+            End If
+            Dim NewSeparator As String
+            Dim btopmost As Boolean = Me.ParentForm.TopMost
+            Me.ParentForm.SendToBack()
+            NewSeparator = _library.InputBox(_library.Traduction("msg002", "", "", "", "", ""), _library.Traduction("msg002", "", "", "", "", ""), Me.SeparatorList, Me)
+            If NewSeparator <> "" Then
+                Me.SeparatorList = NewSeparator
+            End If
+            Me.ParentForm.TopMost = btopmost
+            Using sreader As New StreamReader(OpenFileDialog.FileName)
+                swftbList.Text = sreader.ReadToEnd
+                sreader.Close()
+            End Using
 
-        If swftbList.Text.Contains(Me.SeparatorList) = False Then
-            MessageBox.Show(Me, _library.Traduction2("msg007", Me.SeparatorList, "", "", "", "", ""), "SmartCounter", MessageBoxButtons.OK)
-            swftdbSeparator_Click(Nothing, Nothing)
-        End If
+            If swftbList.Text.Contains(Me.SeparatorList) = False Then
+                MessageBox.Show(Me, _library.Traduction2("msg007", Me.SeparatorList, "", "", "", "", ""), "SmartCounter", MessageBoxButtons.OK)
+                swftdbSeparator_Click(Nothing, Nothing)
+            End If
 
-        ' Unlike import, the path is kept in Tag and the box is disabled, so the counter follows
-        ' the file rather than this snapshot.
-        swftbList.Tag = OpenFileDialog.FileName
-        Me.bllinkFile = True
-        swftbList.Enabled = False
-        RaiseEvent mcTypeCounter_ValueChanged()
-        swftbNextValue.Text = GetTempTypeCounter.GetNextValue(True, "", Nothing)
+            ' Unlike import, the path is kept in Tag and the box is disabled, so the counter
+            ' follows the file rather than this snapshot.
+            swftbList.Tag = OpenFileDialog.FileName
+            Me.bllinkFile = True
+            swftbList.Enabled = False
+            RaiseEvent mcTypeCounter_ValueChanged()
+            swftbNextValue.Text = GetTempTypeCounter.GetNextValue(True, "", Nothing)
+        Catch ex As Exception
+            _library.WriteInLog("Error in swftdbLinkFile_Click", False)
+            _library.WriteErrInLog(ex, Err)
+        End Try
     End Sub
 End Class
