@@ -288,8 +288,9 @@ Public Class UserPanel
 
     Private Sub swfpAll_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         Try
-            ' A hidden panel returns here, before mcAfterExpandChange is raised.
-            If Not Me.Visible Then Return
+            ' A click on a hidden panel returns here, before mcAfterExpandChange is raised;
+            ' setting Expand while hidden still applies the height and the children's state.
+            If Not Me.Visible AndAlso Not (e Is Nothing) Then Return
             If Not (e Is Nothing) Then
                 ' Only BorderDefault and BorderNone toggle on a click; AsTitle, BorderNoneTitle
                 ' and SingleBorder keep their current height.
@@ -688,8 +689,13 @@ Public Class UserPanel
                 Case inBorderSyle.BorderDefault, inBorderSyle.AsTitle
                     Dim oBackGrandientTitleUp As New LinearGradientBrush(oRectangleTitleUP, Me.mBackColorTitle1, oLineColor, LinearGradientMode.Vertical)
                     Dim oBackGrandientTitleDown As New LinearGradientBrush(oRectangleTitleDOWN, oLineColor, Me.mBackColorTitle2, LinearGradientMode.Vertical)
-                    Using oLineBrush As New SolidBrush(oLineColor), oBorderPen As New Pen(mBorderColor), oInnerPen As New Pen(Me.BackColor)
-                        oGraphics.FillRoundedRectangle(oLineBrush, oRectangleTitle, iRound)
+                    Using oBorderPen As New Pen(mBorderColor), oInnerPen As New Pen(Me.BackColor)
+                        ' Each half is filled with its own gradient, clipped to that half.
+                        oGraphics.SetClip(oRectangleTitleUP)
+                        oGraphics.FillRoundedRectangle(oBackGrandientTitleUp, oRectangleTitle, iRound)
+                        oGraphics.SetClip(oRectangleTitleDOWN)
+                        oGraphics.FillRoundedRectangle(oBackGrandientTitleDown, oRectangleTitle, iRound)
+                        oGraphics.ResetClip()
                         oGraphics.DrawRoundedRectangle(oBorderPen, oRectangleTitle, iRound)
                         ' An inner outline in BackColor, one pixel in, separates the fill from the
                         ' border.

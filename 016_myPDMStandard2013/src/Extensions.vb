@@ -25,7 +25,7 @@ Friend Module Extensions
     ''' swallowed with a beep, leaving the shape partly filled.
     ''' </summary>
     <Runtime.CompilerServices.Extension()>
-    Public Sub FillRoundedRectangle(_Graphics As Drawing.Graphics, _Brush As SolidBrush, _Rectangle As Rectangle, _Round As Integer)
+    Public Sub FillRoundedRectangle(_Graphics As Drawing.Graphics, _Brush As Brush, _Rectangle As Rectangle, _Round As Integer)
         Try
             _Graphics.FillRectangle(_Brush, New Rectangle(_Rectangle.X + _Round, _Rectangle.Y, _Rectangle.Width - _Round * 2, _Rectangle.Height))
             _Graphics.FillRectangle(_Brush, New Rectangle(_Rectangle.X, _Rectangle.Y + _Round, _Rectangle.Width, _Rectangle.Height - _Round * 2))

@@ -41,7 +41,7 @@ Module Extensions
     ''' <param name="_Rectangle">The Rectangle to transform</param>
     ''' <param name="_Round">The roundness of the corners</param>
     <Runtime.CompilerServices.Extension()>
-    Public Sub FillRoundedRectangle(ByVal _Graphics As Graphics, ByVal _Brush As SolidBrush, ByVal _Rectangle As Rectangle, ByVal _Round As Int32)
+    Public Sub FillRoundedRectangle(ByVal _Graphics As Graphics, ByVal _Brush As Brush, ByVal _Rectangle As Rectangle, ByVal _Round As Int32)
 
         ' A cross of two overlapping rectangles plus four full circles, one per corner, fills
         ' Width by Height, one pixel less each way than the outline drawn by DrawRoundedRectangle.

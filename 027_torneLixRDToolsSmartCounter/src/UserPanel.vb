@@ -276,8 +276,8 @@ Partial Public Class UserPanel
     ''' </summary>
     Event mcExpandChange(sender As Object, Expanded As Boolean)
     ''' <summary>
-    ''' Raised at the end of every resize pass, from a click or from the Expand setter, unless
-    ''' the panel is hidden.
+    ''' Raised at the end of every resize pass, from a click on the shown panel or from the
+    ''' Expand setter.
     ''' </summary>
     Event mcAfterExpandChange(sender As Object, Expanded As Boolean)
 
@@ -321,9 +321,9 @@ Partial Public Class UserPanel
 #Region "MouseDown"
     Private Sub swfpAll_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
         Try
-            ' A hidden panel exits here before the event at the end is raised. Setting Expand
-            ' while hidden stores the value but leaves the height unchanged.
-            If Me.Visible = False Then Exit Sub
+            ' A click on a hidden panel exits here before the event at the end is raised.
+            ' Setting Expand while hidden still applies the height and the children's state.
+            If Me.Visible = False AndAlso e IsNot Nothing Then Exit Sub
             If e IsNot Nothing Then
                 ' Only BorderDefault and BorderNone collapse on a click. The other styles
                 ' always stay at their current height.
@@ -415,8 +415,13 @@ Partial Public Class UserPanel
                 Case inBorderSyle.BorderDefault, inBorderSyle.AsTitle
                     brush = New LinearGradientBrush(oRect2, mBackColorTitle1, oColorMiddle, LinearGradientMode.Vertical)
                     brush2 = New LinearGradientBrush(oRect3, oColorMiddle, mBackColorTitle2, LinearGradientMode.Vertical)
-                    Using oMiddleBrush As New SolidBrush(oColorMiddle), oBorderPen As New Pen(mBorderColor), oInnerPen As New Pen(BackColor)
-                        oGraphics.FillRoundedRectangle(oMiddleBrush, oRectangleTitle, iShadowValue)
+                    Using oBorderPen As New Pen(mBorderColor), oInnerPen As New Pen(BackColor)
+                        ' Each half is filled with its own gradient, clipped to that half.
+                        oGraphics.SetClip(oRect2)
+                        oGraphics.FillRoundedRectangle(brush, oRectangleTitle, iShadowValue)
+                        oGraphics.SetClip(oRect3)
+                        oGraphics.FillRoundedRectangle(brush2, oRectangleTitle, iShadowValue)
+                        oGraphics.ResetClip()
                         oGraphics.DrawRoundedRectangle(oBorderPen, oRectangleTitle, iShadowValue)
                         ' A one-pixel inner outline in the background colour, inset inside the
                         ' border line.
