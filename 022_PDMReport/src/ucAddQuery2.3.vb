@@ -69,9 +69,11 @@ Partial Public Class ucAddQuery2
                     ' order, so they are what gets saved.
                     NewLvl.Tag = Query
 
-                    ' Looked up by the same stored name as the display text. If this lookup
-                    ' throws, the remaining combo fills are skipped.
-                    NewLvl.ToolTipText = SharedData.DcQueryToolTipText(Query.Name)
+                    ' Looked up by the same stored name as the display text. An unknown name
+                    ' gives an empty tooltip, as it gives an empty text.
+                    Dim sToolTip As String = String.Empty
+                    SharedData.DcQueryToolTipText.TryGetValue(Query.Name, sToolTip)
+                    NewLvl.ToolTipText = sToolTip
                 Next
             End If
 
