@@ -221,20 +221,19 @@ Partial Public Class swffPDMSearch
             ' stReq empty.
             Select Case sOperator
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg021")
-                    ' Convert.ToInt32 rounds to the nearest even integer, so 2.5 becomes 2 and 3.5
-                    ' becomes 4. Values outside the Int32 range throw and the method returns "".
-                    ' The fraction of the entered value is never compared.
-                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat = " & Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    ' The value is written with a point as decimal separator, whatever the
+                    ' current culture.
+                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat = " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg022")
-                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat != " & Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat != " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg023")
-                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat < " & Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat < " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg024")
-                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat <= " & Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat <= " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg025")
-                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat > " & Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat > " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg026")
-                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat >= " & Convert.ToInt32(sValue) & " and VariableID = " & edmVar.ID
+                    stReq = "intersect select DocumentID from AX_VariableValue where ValueFloat >= " & sValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and VariableID = " & edmVar.ID
             End Select
             ' Every fragment begins with "intersect", so OR is produced by swapping that word for
             ' "union". The fragment must therefore start with exactly that keyword.
@@ -266,7 +265,7 @@ Partial Public Class swffPDMSearch
     ''' Builds the query for one folder level and, through its first child node, for each nested
     ''' level below it. Each nested level opens a "(" that this method never closes, and i is
     ''' incremented once for every level with a path, so i counts the levels that produced a
-    ''' fragment. The same system criterion type esys applies at every level.
+    ''' fragment. A system criterion is built from the name in its row.
     ''' </summary>
     Private Function BuildLess(Node As TreeNode, ByRef i As Integer, ByVal esys As eSysCrit) As String
 
@@ -279,7 +278,7 @@ Partial Public Class swffPDMSearch
 
             itemInfo = CType(Node.Tag, myPDMStandard2013.myPDMtools.TaskConfigData.clPDMSearchLevels)
             ' An empty path ends the recursion here without incrementing i, so a child with no
-            ' path adds nothing after the "(" its parent opened.
+            ' path adds nothing and its parent opens no "(" for it.
             If itemInfo.stPath = "" Then Return stReq
             i += 1
 
@@ -305,23 +304,23 @@ Partial Public Class swffPDMSearch
                 ' value, all-versions flag.
                 Dim Var As IEdmVariable5 = CType(cVault, IEdmVariableMgr5).GetVariable(lst(1))
                 stCrit = ""
-                ' An unknown name is treated as the system criterion given by esys. A variable of
-                ' any type other than integer, float or text leaves stCrit empty, so that
-                ' criterion adds nothing.
+                ' An unknown name is a system criterion, state or file name; any other name adds
+                ' nothing. Integer and float variables use the numeric operators, every other
+                ' type the text operators.
                 If Not Var Is Nothing Then
                     Select Case Var.VariableType
                         Case EdmVariableType.EdmVar_Int, EdmVariableType.EdmVar_Float
                             ' CDec throws on a non-numeric value, and the catch then discards the
                             ' whole query for this level.
                             stCrit = BuildSQL_Operator_Number(lst(0), lst(2), lst(4), Var, CDec(lst(3)))
-                        Case EdmVariableType.EdmVar_Text
+                        Case Else
                             stCrit = BuildSQL_Operator(lst(0), lst(2), lst(4), Var, lst(3))
                     End Select
                 Else
-                    Select Case esys
-                        Case eSysCrit.Etat
+                    Select Case lst(1)
+                        Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg064")
                             stCrit = BuildSQL_Operator_system_State(lst(0), lst(2), lst(3))
-                        Case eSysCrit.Nom_du_fichier
+                        Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg065")
                             stCrit = BuildSQL_Operator_system_NameOfFile(lst(0), lst(2), lst(3))
                     End Select
                 End If
@@ -333,18 +332,22 @@ Partial Public Class swffPDMSearch
                 stReq += stCrit
             Next
 
-            ' Only the first child is followed; other children of this node are ignored.
+            ' Only the first child is followed; other children of this node are ignored. A child
+            ' that adds nothing opens no "(".
             If Node.FirstNode IsNot Nothing Then
+                Dim iLevels As Integer = i
+                Dim stChildReq As String = BuildLess(Node.FirstNode, i, esys)
 
                 ' A "+" in the child's label follows references downward (documents referenced by
                 ' the inner set). Otherwise it goes upward (documents that reference the inner
                 ' set).
-                If Node.FirstNode.Text.Contains("+") Then
-                    stReq = stReq & "intersect select xrefDocument from XRefs where Documentid in ("
+                If stChildReq = "" Then
+                    i = iLevels
+                ElseIf Node.FirstNode.Text.Contains("+") Then
+                    stReq = stReq & "intersect select xrefDocument from XRefs where Documentid in (" & stChildReq
                 Else
-                    stReq = stReq & "intersect select Documentid from XRefs where xrefDocument in ("
+                    stReq = stReq & "intersect select Documentid from XRefs where xrefDocument in (" & stChildReq
                 End If
-                stReq = stReq & BuildLess(Node.FirstNode, i, esys)
             End If
 
             Return stReq
