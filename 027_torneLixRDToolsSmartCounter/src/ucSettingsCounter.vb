@@ -62,12 +62,15 @@ Public Class ucSettingsCounter
             clCounter = ClCounters.GetInstance(edmvault, False)
         Catch ex As Exception
             clCounter = Nothing
+            clLibStandard?.WriteErrInLog(ex, Err)
+            Return False
         End Try
 
         If TypeCounter IsNot Nothing Then
             UcSmartCounter.ViewRangeCounter(TypeCounter)
         End If
 
+        Return True
     End Function
     Public Sub Traduction()
         clLibStandard.TraductionsForm(Me, Me, ToolTip1)
@@ -247,13 +250,13 @@ Public Class ucSettingsCounter
                  ByVal _LightLibrary As ClLightLibrary,
                  ByRef _clCounter As ClCounters)
         Try
-            Dim swff As New swffOptions(_LightLibrary, _clCounter)
             If _clCounter._enFormatSmartCounter <> ClCounters.enmFormatOptions.WEB Then
                 UcSmartCounter.OldOptions = _clCounter._enFormatSmartCounter
                 ' For non-web formats the current format is recorded first. If the control
                 ' refuses, no dialog is shown and SetupUIAfterOptionShowned is skipped.
                 If Not UcSmartCounter.IsOptionCanBeShowned Then Exit Sub
             End If
+            Dim swff As New swffOptions(_LightLibrary, _clCounter)
 
             swff.swftxtPathCounters.Text = _clCounter._PathXmlCounter
             swff.swfcbCreateReport.Checked = _clCounter._CreateReport
@@ -370,6 +373,7 @@ Public Class ucSettingsCounter
                 End If
 
             End If
+            swff.Dispose()
 
             ' This runs after both OK and Cancel of the options dialog.
             If _clCounter._enFormatSmartCounter <> ClCounters.enmFormatOptions.WEB Then
