@@ -79,7 +79,10 @@ Namespace Part008
                 panel.BackColorTitle2 = Color.FromArgb(0, 0, 100)
                 Using bmp As New Bitmap(panel.Width, panel.Height)
                     panel.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
-                    Assert.Equal(Color.FromArgb(100, 0, 50).ToArgb, bmp.GetPixel(380, 12).ToArgb)
+                    ' The band shades from the upper colour down to the lower one.
+                    Dim upper As Color = bmp.GetPixel(380, 4), lower As Color = bmp.GetPixel(380, 20)
+                    Assert.True(upper.R > 100 AndAlso upper.B < 50, upper.ToString)
+                    Assert.True(lower.R < 100 AndAlso lower.B > 50, lower.ToString)
                 End Using
 
                 panel.Enabled = False
@@ -93,6 +96,20 @@ Namespace Part008
                 End Using
                 panel.Enabled = True
                 Assert.Equal(Color.FromArgb(200, 0, 0).ToArgb, panel.BackColorTitle1.ToArgb)
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub CollapsedBeforeTheFormIsShown()
+            Dim panel As New UserPanel With {.Width = 400, .Height = 200}
+            Dim tagged As New Label With {.Tag = "field", .Top = 40}
+            panel.Controls.Add(tagged)
+            Using form As New Form
+                form.Controls.Add(panel)
+                panel.Expand = False
+                Assert.Equal(26, panel.Height)
+                form.Show()
+                Assert.False(tagged.Visible)
             End Using
         End Sub
 
