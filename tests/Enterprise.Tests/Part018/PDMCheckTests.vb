@@ -84,5 +84,26 @@ Namespace Part018
             End With
         End Sub
 
+        <Fact>
+        Public Sub AddingAColumnAgainListsEachVaultVariableOnce()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim data = IO.Path.Combine(vault.RootFolderPath, "vault.pdm.xml")
+            Dim x = XDocument.Load(data)
+            x.Root.Element("variables").Add(<variable id="901" name="Description" type="1"/>, <variable id="902" name="Number" type="1"/>)
+            x.Save(data)
+            Using host As New Form
+                Dim page As New cuControlPDMCheck With {.Dock = DockStyle.Fill}
+                host.Controls.Add(page)
+                host.Show()
+                page.loadData(vault, New myPDMtools_SaveLoadOptions(Of TaskConfigData), Part016.Std016.Create())
+                Dim add = CType(page.Controls.Find("swftsIco", True)(0), ToolStrip).Items("PDMCheck_swftsAddColumn")
+                add.PerformClick()
+                add.PerformClick()
+                Dim items = CType(page.Controls.Find("swfcbVar", True)(0), ComboBox).Items.Cast(Of String)()
+                Assert.Equal(1, items.Count(Function(i) i = "Description"))
+                Assert.Equal(1, items.Count(Function(i) i = "Number"))
+            End Using
+        End Sub
+
     End Class
 End Namespace
