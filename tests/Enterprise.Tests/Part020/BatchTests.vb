@@ -67,6 +67,21 @@ Namespace Part020
             Assert.Equal("P-7/A", Run(batch, "CalculateValueForFolder", vault.GetFolderFromPath(folder.LocalPath), "|Project|/A�"))
         End Sub
 
+        <Fact>
+        Public Sub EachCommitErrorNamesItsFile()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim f = Part016.Vault016.AddFile(vault, "bracket.txt")
+            ' A value for a variable the vault doesn't hold comes back as an error of that file.
+            Dim update As IEdmBatchUpdate2 = vault.CreateUtility(EdmUtility.EdmUtil_BatchUpdate)
+            update.SetVar(f.File.ID, 999, "x", "@")
+            Dim errors() As EdmBatchError2 = Nothing
+            update.CommitUpdate(errors)
+            Dim batch = NewBatch(vault)
+            Assert.StartsWith("bracket.txt|;|", Assert.Single(CType(Run(batch, "GetErrorsBatchUpdate", errors), List(Of String))))
+            ' A commit that hands back no error array has no error to tell.
+            Assert.Empty(CType(Run(batch, "GetErrorsBatchUpdate", New Object() {Nothing}), List(Of String)))
+        End Sub
+
     End Class
 
 End Namespace
