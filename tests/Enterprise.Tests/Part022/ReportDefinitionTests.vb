@@ -35,6 +35,22 @@ Namespace Part022
             Assert.Equal({"Ann;Designers", "0", begin, [end]}, q.lstParam.ToArray())
         End Sub
 
+        ''' <summary>A was-in-state query saved with manual dates and without its option slot opens in the editor with its dates.</summary>
+        <Fact>
+        Public Sub AWasInStateQueryWithoutItsOptionSlotOpensWithItsDates()
+            Dim begin = CStr(New Date(2024, 1, 2)), [end] = CStr(New Date(2024, 1, 31))
+            Dim uc = Report022.NewControl(Of ucAddQuery2)()
+            Using f As New Form
+                f.Controls.Add(uc)
+                f.Show()
+                uc.LoadData(Part016.Vault016.NewVault(), Report022.Std(), Queries(New PDMReportConfigData.clQuery("QueryDocumentsWasInState.sql", New List(Of String) From {"Flow", "", "Approved", "\Projects", "Ann", "0", begin, [end]})), New myPDMtools_SaveLoadOptions(Of TaskConfigData))
+                CType(uc.Controls.Find("swflvQuery", True)(0), ListView).Items(0).Selected = True
+                Assert.True(uc.Controls.Find("PDMReport_swfpWasInState", True)(0).Visible)
+                Assert.Equal(New Date(2024, 1, 31), CType(uc.Controls.Find("swfdtpWasInStateEnd", True)(0), DateTimePicker).Value.Date)
+                Assert.Equal(0, CType(uc.Controls.Find("swfcbOptionWasIn", True)(0), ComboBox).SelectedIndex)
+            End Using
+        End Sub
+
         ''' <summary>History on listed files: each event of each file through the vault's history utility.</summary>
         <Fact>
         Public Sub TheHistoryOfTheListedFilesShowsEachEventOfEachFile()

@@ -74,5 +74,37 @@ Namespace Part022
             Assert.Equal("[Default]", saved.Configuration.PDMReport_lstModel.Single().ModelName)
         End Sub
 
+        ''' <summary>A stored query whose name is no longer known keeps the reports and the queries listed after it.</summary>
+        <Fact>
+        Public Sub AnUnknownStoredQueryKeepsTheReportsAndQueriesAfterIt()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim options As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
+            options.Configuration.PDMReport_lstRapports = New List(Of TaskConfigData.clRapport) From {
+                New TaskConfigData.clRapport("Old", "Reports", New List(Of String), "[Default]", New List(Of TaskConfigData.clQuery) From {New TaskConfigData.clQuery("Gone.sql", New List(Of String))}, 80),
+                New TaskConfigData.clRapport("Checked out", "Reports", New List(Of String), "[Default]", New List(Of TaskConfigData.clQuery) From {New TaskConfigData.clQuery("Find_checkedout_files.sql", New List(Of String) From {"PC-12"})}, 81)}
+            Dim reports = Report022.NewControl(Of ucPDMReport)()
+            Dim editor = Report022.NewControl(Of ucAddQuery2)()
+            Dim shown As New List(Of String)
+            Using f As New Form, closer As New Timer With {.Interval = 200}
+                AddHandler closer.Tick, Sub()
+                                            For Each m In Application.OpenForms.Cast(Of Form)().Where(Function(o) o IsNot f).ToList()
+                                                shown.Add(m.Text)
+                                                m.Close()
+                                            Next
+                                        End Sub
+                f.Controls.Add(editor)
+                f.Show()
+                closer.Start()
+                reports.LoadData(vault, options, Report022.Std())
+                editor.LoadData(vault, Report022.Std(), New List(Of PDMReportConfigData.clQuery) From {
+                    New PDMReportConfigData.clQuery("Gone.sql", New List(Of String)),
+                    New PDMReportConfigData.clQuery("Find_checkedout_files.sql", New List(Of String) From {"PC-12"})}, New myPDMtools_SaveLoadOptions(Of TaskConfigData))
+            End Using
+            Assert.Empty(shown)
+            Dim root = CType(reports.Controls.Find("swftvRapports", True)(0), TreeView).Nodes(0)
+            Assert.Equal({"Old", "Checked out"}, root.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+            Assert.Equal({"Gone.sql", "Find_checkedout_files.sql"}, editor.StoreData().Select(Function(q) q.Name).ToArray())
+        End Sub
+
     End Class
 End Namespace
