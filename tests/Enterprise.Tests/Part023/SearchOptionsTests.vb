@@ -47,6 +47,25 @@ Namespace Part023
             Assert.Equal({"Released parts", "My drawings"}, options.Configuration.PDMSearch_lstFavorite.Select(Function(f) f.NameSearch).ToArray())
         End Sub
 
+        <Fact>
+        Public Sub TheColumnChoiceListsEachVaultVariableOnceHoweverOftenItIsOpened()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim data = IO.Path.Combine(vault.RootFolderPath, "vault.pdm.xml")
+            Dim x = XDocument.Load(data)
+            If x.Root.Element("variables") Is Nothing Then x.Root.Add(New XElement("variables"))
+            x.Root.Element("variables").Add(<variable id="901" name="Description" type="1"/>, <variable id="902" name="Weight" type="3"/>)
+            x.Save(data)
+            Dim page = Part022.Report022.NewControl(Of cuControlPDMSearch)()
+            page.loadData(vault, New myPDMtools_SaveLoadOptions(Of TaskConfigData), Part022.Report022.Std())
+            Dim addColumn = CType(page.Controls.Find("swftsIco", True)(0), ToolStrip).Items("PDMSearch_swftsAddColumn")
+            Dim choice = CType(page.Controls.Find("swfcbVar", True)(0), ComboBox)
+            addColumn.PerformClick()
+            Dim once = choice.Items.Cast(Of String).ToArray()
+            addColumn.PerformClick()
+            Assert.Contains("Weight", once)
+            Assert.Equal(once, choice.Items.Cast(Of String).ToArray())
+        End Sub
+
         ''' <summary>The state change dialog offers the transitions of the batch and gives back the one chosen.</summary>
         <Fact>
         Public Sub TheStateChangeDialogOffersTheTransitionsAndNeedsAChoice()
