@@ -164,6 +164,37 @@ Namespace Part027
         End Sub
 
         <Fact>
+        Public Sub ReservedRange_IsNotTaken_WhenItsFileCannotBeWritten()
+            Dim oCounter = NewCounter("Unreserved", clTypeCounter.enmTypeCounter._Number, "1", "")
+            Dim shown As New List(Of String)
+            Using frm As New frmRangeCounter(Library, Counters.GetAllCounter(), Counters._ovault, oCounter.Name, Counters),
+                  closer As New Timer With {.Interval = 200}
+                AddHandler closer.Tick, Sub()
+                                            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                shown.Add(f.Text)
+                                                f.Close()
+                                            Next
+                                        End Sub
+                frm.NumericUpDown1.Value = 2
+                frm.swftbReserveName.Text = "Lost"
+                frm.swftbUserID.Text = "Admin"
+                closer.Start()
+                Assert.False(Counters.CreateReservRange(frm, Counters.GetCounterbyId(oCounter.ID), Path.Combine(Folder, "missing", "Lost.scxml"), Counters, Library, ""))
+            End Using
+            Assert.Single(shown)
+            Assert.Equal("", Counters.GetCounterbyId(oCounter.ID).ValueCounter)
+        End Sub
+
+        <Fact>
+        Public Sub ListOfCounters_LevelsKeepTheirOwnListSeparator()
+            Dim oSizes As New clhigthCounter(Library, "Sizes", clTypeCounter.enmTypeCounter._List, "S", "S", "1", "", "", "S,M,L", 1) With {.SeparatorList = ","}
+            Dim oCounter = Add(New clTypeCounter(Library, "Sized", clTypeCounter.enmTypeCounter._ListOfCounter, "", "", "1", "", "", "") With {
+                .HightCounter = New List(Of clhigthCounter) From {oSizes}})
+            Assert.Equal(",", Counters.GetCounterbyId(oCounter.ID).HightCounter.Single().SeparatorList)
+            Assert.Equal("M", Counters.GetNextValue(oCounter.ID, New List(Of Tuple(Of String, String))))
+        End Sub
+
+        <Fact>
         Public Sub Reservations_AreListedAndSearched()
             Dim oCounter = NewCounter("Watched", clTypeCounter.enmTypeCounter._Number, "1", "")
             Reserve(oCounter, "First", 2, "")

@@ -30,6 +30,35 @@ Namespace Part027
         End Sub
 
         <Fact>
+        Public Sub CollapsedBeforeTheFormIsShown()
+            Dim panel As New UserPanel With {.Width = 400, .Height = 200}
+            Dim tagged As New Label With {.Tag = "field", .Top = 40}
+            panel.Controls.Add(tagged)
+            Using form As New Form
+                form.Controls.Add(panel)
+                panel.Expand = False
+                Assert.Equal(26, panel.Height)
+                form.Show()
+                Assert.False(tagged.Visible)
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub TitleBandShadesFromItsUpperToItsLowerColour()
+            Dim panel As New UserPanel With {.Width = 400, .Height = 120, .ColorStyle = UserPanel.inColorStyle.Custom}
+            Using form = ShowOnForm(panel)
+                panel.BackColorTitle1 = Color.FromArgb(200, 0, 0)
+                panel.BackColorTitle2 = Color.FromArgb(0, 0, 100)
+                Using bmp As New Bitmap(panel.Width, panel.Height)
+                    panel.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                    Dim upper As Color = bmp.GetPixel(380, 4), lower As Color = bmp.GetPixel(380, 20)
+                    Assert.True(upper.R > 100 AndAlso upper.B < 50, upper.ToString)
+                    Assert.True(lower.R < 100 AndAlso lower.B > 50, lower.ToString)
+                End Using
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub CustomColoursComeBackWhenEnabledAgain()
             Dim panel As New UserPanel With {.Width = 400, .Height = 120, .ColorStyle = UserPanel.inColorStyle.Custom}
             Using form = ShowOnForm(panel)
