@@ -22,8 +22,9 @@ Public NotInheritable Class Service
             ' The resource name is prefixed with the root namespace. A missing resource yields
             ' no stream, the reader throws, and an empty string is returned.
             Dim ReadStream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("myPDMStandard2013." + FileNameQuery)
-            Dim cTextStreamReader As New System.IO.StreamReader(ReadStream)
-            Result = cTextStreamReader.ReadToEnd()
+            Using cTextStreamReader As New System.IO.StreamReader(ReadStream)
+                Result = cTextStreamReader.ReadToEnd()
+            End Using
         Catch ex As Exception
             Return String.Empty
         End Try
@@ -39,33 +40,34 @@ Public NotInheritable Class Service
             ' The Using block disposes the connection passed in, so each call needs a
             ' connection the caller will not reuse.
             Using oConnection
-                Dim OleDbCommand As New OleDbCommand
-                Dim OleDbDataReader As Data.OleDb.OleDbDataReader = Nothing
-                Dim stResultLine As String
+                Using OleDbCommand As New OleDbCommand
+                    Dim OleDbDataReader As Data.OleDb.OleDbDataReader = Nothing
+                    Dim stResultLine As String
 
 
-                oConnection.ConnectionString = stConnectionSQL
-                OleDbCommand.Connection = oConnection
-                oConnection.Open()
+                    oConnection.ConnectionString = stConnectionSQL
+                    OleDbCommand.Connection = oConnection
+                    oConnection.Open()
 
-                OleDbCommand.CommandText = sQuery
-                OleDbDataReader = OleDbCommand.ExecuteReader()
+                    OleDbCommand.CommandText = sQuery
+                    OleDbDataReader = OleDbCommand.ExecuteReader()
 
-                While OleDbDataReader.Read
-                    Dim rowValues(OleDbDataReader.FieldCount - 1) As Object
-                    Dim fields As Integer = OleDbDataReader.GetValues(rowValues)
-                    stResultLine = ""
-                    For i As Integer = 0 To (fields - 1)
-                        ' A database null gives an empty string here, so null columns become
-                        ' empty fields rather than being skipped.
-                        stResultLine &= rowValues(i).ToString & "§"
-                    Next
-                    ' This drops the separator after the last field, so "A§B§" becomes "A§B".
-                    stResultLine = stResultLine.Remove(stResultLine.Length - 1, 1)
-                    lstPDMReportResults.Add(stResultLine)
-                End While
+                    While OleDbDataReader.Read
+                        Dim rowValues(OleDbDataReader.FieldCount - 1) As Object
+                        Dim fields As Integer = OleDbDataReader.GetValues(rowValues)
+                        stResultLine = ""
+                        For i As Integer = 0 To (fields - 1)
+                            ' A database null gives an empty string here, so null columns become
+                            ' empty fields rather than being skipped.
+                            stResultLine &= rowValues(i).ToString & "§"
+                        Next
+                        ' This drops the separator after the last field, so "A§B§" becomes "A§B".
+                        stResultLine = stResultLine.Remove(stResultLine.Length - 1, 1)
+                        lstPDMReportResults.Add(stResultLine)
+                    End While
 
-                OleDbDataReader.Close()
+                    OleDbDataReader.Close()
+                End Using
             End Using
         Catch ex As Exception
             ' Errors are logged and swallowed. Rows read before the failure stay in the list.
