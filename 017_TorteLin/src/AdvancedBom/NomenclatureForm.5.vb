@@ -347,7 +347,7 @@ Partial Class NomenclatureForm
             End With
 
             ' auto
-            For lgI = lgStartLigne To lgEndColunm
+            For lgI = lgStartColunm To lgEndColunm
                 With CType(exSheet.Columns(lgI, System.Reflection.Missing.Value), Microsoft.Office.Interop.Excel.Range)
                     .EntireColumn.AutoFit()
                     .EntireRow.AutoFit()

@@ -558,6 +558,7 @@ Partial Public Class Generate
                 ' TopMost keeps the modal report above the vault window that invoked it.
                 clResult.TopMost = True
                 clResult.ShowDialog()
+                clResult.Dispose()
             Else
                 ' The same translated refusal text is both shown and written to the log.
                 System.Windows.Forms.MessageBox.Show(_clStandard.mcmyCAD.Traduction2("PDMReport.msg095", clRapport.sName), "PDMReport", MessageBoxButtons.OK, MessageBoxIcon.Warning)
