@@ -273,6 +273,8 @@ Partial Public Class clResult
     ''' above the top are pinned to it. For example, with Maximum 100 a report of 120 shows as 100.
     ''' </summary>
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
+        ' A window closed and disposed while its report still runs has nothing left to show.
+        If IsDisposed Then Exit Sub
         'reporte l'avancement dans la ProgressBar
         'Update With backgroundworker
         If e.ProgressPercentage <= swfpbProgress.Maximum Then swfpbProgress.Value = e.ProgressPercentage Else swfpbProgress.Value = swfpbProgress.Maximum
@@ -286,6 +288,7 @@ Partial Public Class clResult
     ''' or a Nothing result still hides the progress display and re-enables the window.
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If IsDisposed Then Exit Sub
         If e.Cancelled Then
         ElseIf e.Error IsNot Nothing Then
             MessageBox.Show(e.Error.Message)
