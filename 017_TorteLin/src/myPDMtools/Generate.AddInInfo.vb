@@ -78,8 +78,8 @@ Namespace myPDMtools
 
                 ' These two commands are registered in every process, before the process check
                 ' below.
-                poCmdMgr.AddCmd(10, sTitle, CType(512, EdmMenuFlags))
-                poCmdMgr.AddCmd(1000, sSection, CType(512, EdmMenuFlags))
+                poCmdMgr.AddCmd(10, sTitle, EdmMenuFlags.EdmMenu_Administration)
+                poCmdMgr.AddCmd(1000, sSection, EdmMenuFlags.EdmMenu_Administration)
 
                 'Starter myPDMtools
                 Dim oProcess As Process
@@ -137,8 +137,8 @@ Namespace myPDMtools
                                     ' Commands 13 and 12 share the same base text and differ only
                                     ' in the translated suffix. With the default base, the text is
                                     ' "myPDMtools\PDMRebuild" followed by the message.
-                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(13, text & swStd.mcmyCAD.Traduction2("myPDMtools.msg002"), CType(1, EdmMenuFlags), "PDMRebuild", "PDMRebuild"))
-                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(12, text & swStd.mcmyCAD.Traduction2("myPDMtools.msg003"), CType(1, EdmMenuFlags), "PDMRebuild", "PDMRebuild"))
+                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(13, text & swStd.mcmyCAD.Traduction2("myPDMtools.msg002"), EdmMenuFlags.EdmMenu_OnlyFiles, "PDMRebuild", "PDMRebuild"))
+                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(12, text & swStd.mcmyCAD.Traduction2("myPDMtools.msg003"), EdmMenuFlags.EdmMenu_OnlyFiles, "PDMRebuild", "PDMRebuild"))
                                 Catch ex As Exception
                                     swStd.myCAD_WriteInLog("    - Error on Add PDMRebuild")
                                     swStd.myCAD_WriteErrInLog(ex, Err)
@@ -153,7 +153,7 @@ Namespace myPDMtools
                                     ' command 13. Its text is only the translated message, with no
                                     ' "myPDMtools\" prefix.
                                     If optmyPDMtools.Configuration.PDMRebuild_Activate = False Then
-                                        lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(13, swStd.mcmyCAD.Traduction2("myPDMtools.msg002"), CType(1, EdmMenuFlags), "PDMRebuild", "PDMRebuild"))
+                                        lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(13, swStd.mcmyCAD.Traduction2("myPDMtools.msg002"), EdmMenuFlags.EdmMenu_OnlyFiles, "PDMRebuild", "PDMRebuild"))
                                     End If
                                 Catch ex As Exception
                                     swStd.myCAD_WriteInLog("    - Error on Add Event PDMRebuild")
@@ -203,7 +203,7 @@ Namespace myPDMtools
                                     Else
                                         text = optmyPDMtools.Configuration.PDMCheck_ActivateName
                                     End If
-                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(15, text, CType(1, EdmMenuFlags), "PDMCheck", "PDMCheck"))
+                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(15, text, EdmMenuFlags.EdmMenu_OnlyFiles, "PDMCheck", "PDMCheck"))
                                 Catch ex As Exception
                                     swStd.myCAD_WriteInLog("    - Error on Add PDMCheck")
                                     swStd.myCAD_WriteErrInLog(ex, Err)
@@ -219,7 +219,7 @@ Namespace myPDMtools
                                     Else
                                         text = optmyPDMtools.Configuration.CopyLink_ActivateName
                                     End If
-                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(16, text, CType(1, EdmMenuFlags), "CopyLink", "CopyLink"))
+                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(16, text, EdmMenuFlags.EdmMenu_OnlyFiles, "CopyLink", "CopyLink"))
                                 Catch ex As Exception
                                     swStd.myCAD_WriteInLog("    - Error on Add CopyLink")
                                     swStd.myCAD_WriteErrInLog(ex, Err)
@@ -234,7 +234,7 @@ Namespace myPDMtools
                                 If optmyPDMtools.Configuration.AdvancedLinks IsNot Nothing Then
                                     For Each AdvancedLink In optmyPDMtools.Configuration.AdvancedLinks
                                         If AdvancedLink.Name IsNot Nothing Then
-                                            lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(AdvancedLink.CommandId, AdvancedLink.Name, CType(1, EdmMenuFlags), "CopyLink", "CopyLink"))
+                                            lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(AdvancedLink.CommandId, AdvancedLink.Name, EdmMenuFlags.EdmMenu_OnlyFiles, "CopyLink", "CopyLink"))
                                         End If
                                     Next
                                 End If
@@ -324,7 +324,7 @@ Namespace myPDMtools
                                     Else
                                         text = optmyPDMtools.Configuration.PDMPropertiesCard_ActivateName
                                     End If
-                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(24, text, CType(1, EdmMenuFlags), "PDMPropertiesCard", "PDMPropertiesCard"))
+                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(24, text, EdmMenuFlags.EdmMenu_OnlyFiles, "PDMPropertiesCard", "PDMPropertiesCard"))
                                 Catch ex As Exception
                                     swStd.myCAD_WriteInLog("    - Error on Add PDMPropertiesCard")
                                     swStd.myCAD_WriteErrInLog(ex, Err)
@@ -341,7 +341,7 @@ Namespace myPDMtools
                                         text = optmyPDMtools.Configuration.AdvancedBom_ActivateName
                                     End If
 
-                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(11, text, CType(1, EdmMenuFlags), "AdvancedBOM", "AdvancedBOM"))
+                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(11, text, EdmMenuFlags.EdmMenu_OnlyFiles, "AdvancedBOM", "AdvancedBOM"))
                                 Catch ex As Exception
                                     swStd.myCAD_WriteInLog("    - Error on Add AdvancedBOM")
                                     swStd.myCAD_WriteErrInLog(ex, Err)
@@ -383,7 +383,7 @@ Namespace myPDMtools
                                                     ' tooltip are the translated prefix plus the
                                                     ' serial-number name, even when a custom menu text
                                                     ' is configured.
-                                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(CInt(SerialNumber_lst.IdCmd), text, CType(1, EdmMenuFlags), swStd.mcmyCAD.Traduction2("myPDMtools.msg026") & SerialNumber_lst.Name, swStd.mcmyCAD.Traduction2("myPDMtools.msg026") & SerialNumber_lst.Name))
+                                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(CInt(SerialNumber_lst.IdCmd), text, EdmMenuFlags.EdmMenu_OnlyFiles, swStd.mcmyCAD.Traduction2("myPDMtools.msg026") & SerialNumber_lst.Name, swStd.mcmyCAD.Traduction2("myPDMtools.msg026") & SerialNumber_lst.Name))
                                                     lstSubMenuExist.Add(text.ToLower)
                                                 End If
 
@@ -402,7 +402,7 @@ Namespace myPDMtools
                                                 If Not lstSubMenuExist.Exists(Function(u As String) u = text.ToLower) Then
                                                     ' Rename-childs entries use IdCmdChild, so each
                                                     ' serial number can own two separate command IDs.
-                                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(CInt(SerialNumber_lst.IdCmdChild), text, CType(1, EdmMenuFlags), swStd.mcmyCAD.Traduction2("myPDMtools.msg031") & SerialNumber_lst.Name, swStd.mcmyCAD.Traduction2("myPDMtools.msg031") & SerialNumber_lst.Name))
+                                                    lstAddMenuPDM.Add(New SerialNumber.AddMenuPDM(CInt(SerialNumber_lst.IdCmdChild), text, EdmMenuFlags.EdmMenu_OnlyFiles, swStd.mcmyCAD.Traduction2("myPDMtools.msg031") & SerialNumber_lst.Name, swStd.mcmyCAD.Traduction2("myPDMtools.msg031") & SerialNumber_lst.Name))
                                                     lstSubMenuExist.Add(text.ToLower)
                                                 End If
                                             End If
