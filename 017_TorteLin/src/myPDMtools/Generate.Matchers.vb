@@ -4,10 +4,10 @@ Imports EPDM.Interop.epdm
 Namespace myPDMtools
 Partial Public Class Generate
     Implements EPDM.Interop.epdm.IEdmAddIn5
-    Partial Private Class af
-        Public gb As EPDM.Interop.epdm.IEdmUserGroup7
-        Friend Function IsSameGroup(ByVal m1 As myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchGroupRights) As Boolean
-            Return m1.NameOfGroup = gb.Name
+    Partial Private Class SearchGroupMatcher
+        Public group As EPDM.Interop.epdm.IEdmUserGroup7
+        Friend Function IsSameGroup(ByVal groupRights As myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchGroupRights) As Boolean
+            Return groupRights.NameOfGroup = group.Name
         End Function
     End Class
     ''' <summary>
@@ -21,8 +21,8 @@ Partial Public Class Generate
                 searchId = other.searchId
             End If
         End Sub
-        Friend Function MatchesFavorite(ByVal m1 As myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchFavorite) As Boolean
-            Return m1.SearchID = searchId
+        Friend Function MatchesFavorite(ByVal favorite As myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchFavorite) As Boolean
+            Return favorite.SearchID = searchId
         End Function
     End Class
     Private Class GroupRightsMatcher
@@ -32,8 +32,8 @@ Partial Public Class Generate
                 group = other.group
             End If
         End Sub
-        Friend Function MatchesGroup(ByVal m1 As myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchGroupRights) As Boolean
-            Return m1.NameOfGroup = group.Name
+        Friend Function MatchesGroup(ByVal groupRights As myPDMStandard2013.myPDMtools.TaskConfigData.PDMSearchGroupRights) As Boolean
+            Return groupRights.NameOfGroup = group.Name
         End Function
     End Class
     Private Class FolderFilter
@@ -44,8 +44,8 @@ Partial Public Class Generate
                 folderPath = other.folderPath
             End If
         End Sub
-        Friend Function ContainsFolder(ByVal m1 As String) As Boolean
-            Return context.owner.IsContainFolder(m1, folderPath, context.vault)
+        Friend Function ContainsFolder(ByVal folderId As String) As Boolean
+            Return context.owner.IsContainFolder(folderId, folderPath, context.vault)
         End Function
     End Class
     Private Class VaultContext
@@ -73,19 +73,19 @@ Partial Public Class Generate
         ''' This drops the result of addFileToList; call TryAddFile when the caller needs to know
         ''' whether the file was added.
         ''' </summary>
-        Friend Sub AddFile(ByVal a0 As myPDMStandard2013.myPDMtools.TaskConfigData.EPMRebuildFileList)
-            TryAddFile(a0)
+        Friend Sub AddFile(ByVal rebuildFile As myPDMStandard2013.myPDMtools.TaskConfigData.EPMRebuildFileList)
+            TryAddFile(rebuildFile)
         End Sub
-        Friend Function TryAddFile(ByVal m1 As myPDMStandard2013.myPDMtools.TaskConfigData.EPMRebuildFileList) As Boolean
-            Return context.owner.addFileToList(m1, fileList)
+        Friend Function TryAddFile(ByVal rebuildFile As myPDMStandard2013.myPDMtools.TaskConfigData.EPMRebuildFileList) As Boolean
+            Return context.owner.addFileToList(rebuildFile, fileList)
         End Function
     End Class
     Private Class RebuildFileMatcher
         Public file As myPDMStandard2013.myPDMtools.TaskConfigData.EPMRebuildFileList
-        Friend Function IsSameFile(ByVal m1 As myPDMStandard2013.myPDMtools.TaskConfigData.EPMRebuildFileList) As Boolean
+        Friend Function IsSameFile(ByVal otherFile As myPDMStandard2013.myPDMtools.TaskConfigData.EPMRebuildFileList) As Boolean
             ' Both the file ID and the parent folder ID must match, so one file reached through
             ' two folders gives two entries.
-            Return m1.EpdmFileID = file.EpdmFileID AndAlso m1.ParentFolderID = file.ParentFolderID
+            Return otherFile.EpdmFileID = file.EpdmFileID AndAlso otherFile.ParentFolderID = file.ParentFolderID
         End Function
     End Class
     Private Class MenuMatcher
@@ -95,9 +95,9 @@ Partial Public Class Generate
                 menuId = other.menuId
             End If
         End Sub
-        Friend Function MatchesMenu(ByVal m As myPDMStandard2013.DataRecovery.DataRecoveryConfigData.clMenu) As Boolean
+        Friend Function MatchesMenu(ByVal menu As myPDMStandard2013.DataRecovery.DataRecoveryConfigData.clMenu) As Boolean
             ' The ID is compared as text: 42 matches "42" but not "042".
-            Return m.sID = CStr(menuId)
+            Return menu.sID = CStr(menuId)
         End Function
     End Class
     Private Class GroupNameMatcher
@@ -107,22 +107,22 @@ Partial Public Class Generate
                 group = other.group
             End If
         End Sub
-        Friend Function MatchesName(ByVal m1 As String) As Boolean
-            Return m1 = group.Name
+        Friend Function MatchesName(ByVal groupName As String) As Boolean
+            Return groupName = group.Name
         End Function
     End Class
     Private Class CounterNameMatcher
         Public counterName As String
-        Friend Function MatchesName(ByVal m1 As torneLix.RD.Tools.SmartCounter.clTypeCounter) As Boolean
-            Return m1.Name = counterName
+        Friend Function MatchesName(ByVal counter As torneLix.RD.Tools.SmartCounter.clTypeCounter) As Boolean
+            Return counter.Name = counterName
         End Function
     End Class
     Private Class RangeCounterMatcher
         Public rangeForm As torneLix.RD.Tools.SmartCounter.frmRangeCounter
-        Friend Function MatchesSelected(ByVal m As torneLix.RD.Tools.SmartCounter.clTypeCounter) As Boolean
+        Friend Function MatchesSelected(ByVal counter As torneLix.RD.Tools.SmartCounter.clTypeCounter) As Boolean
             ' This reads the combo box text at call time, so the match follows the current
             ' selection, not the one when the matcher was made.
-            Return m.Name = rangeForm.swfcbCounterName.Text
+            Return counter.Name = rangeForm.swfcbCounterName.Text
         End Function
     End Class
     Private Class MessageTaskToggler
