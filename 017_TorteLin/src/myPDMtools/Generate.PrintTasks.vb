@@ -28,53 +28,53 @@ Namespace myPDMtools
                 End If
 
                 For Each oData As EdmCmdData In v_ppoData
-                    Dim fa As IEdmFile5 = Nothing
+                    Dim oFile As IEdmFile5 = Nothing
                     Dim lFileID As Long
                     Dim lFolderID As Long
                     Try
-                        Dim fb As IEdmFolder5 = Nothing
+                        Dim oFolder As IEdmFolder5 = Nothing
                         lFileID = oData.mlObjectID1
                         lFolderID = oData.mlObjectID2
 
                         ' An ID of 0 means no object, so no lookup is made.
                         If lFileID <> 0 Then
-                            fa = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_File, lFileID)
+                            oFile = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_File, lFileID)
                         Else
-                            fa = Nothing
+                            oFile = Nothing
                         End If
 
                         If lFolderID <> 0 Then
-                            fb = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_Folder, lFolderID)
+                            oFolder = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_Folder, lFolderID)
                         Else
-                            fb = Nothing
+                            oFolder = Nothing
                         End If
 
                         ' Entries that lack either the file or its folder are skipped silently.
-                        If Not fa Is Nothing AndAlso Not fb Is Nothing Then
+                        If Not oFile Is Nothing AndAlso Not oFolder Is Nothing Then
                             ' A CSV is expanded into the files it lists; the CSV itself is never
                             ' added. The extension test ignores case.
-                            If System.IO.Path.GetExtension(fa.Name).ToLower = ".csv" Then
-                                myPDMStandardDocPublication.myCAD_WriteInLog("Analyse CSV file to process " & fa.Name, False)
-                                myPDMStandardDocPublication.mcPdm.AddCSVFileToList(fa, fb, _gliedmFilesAndParents)
+                            If System.IO.Path.GetExtension(oFile.Name).ToLower = ".csv" Then
+                                myPDMStandardDocPublication.myCAD_WriteInLog("Analyse CSV file to process " & oFile.Name, False)
+                                myPDMStandardDocPublication.mcPdm.AddCSVFileToList(oFile, oFolder, _gliedmFilesAndParents)
                             Else
-                                Dim rfb As FileAndParentID = _gliedmAdditionnalFilesAndParents.Find(Function(n As FileAndParentID)
+                                Dim oStoredVersion As FileAndParentID = _gliedmAdditionnalFilesAndParents.Find(Function(n As FileAndParentID)
                                                                                                         Return (n.IDFolder = lFolderID And n.IDFile = lFileID)
                                                                                                     End Function)
                                 Dim ver As Integer
-                                If rfb IsNot Nothing Then
-                                    ver = rfb.Version
+                                If oStoredVersion IsNot Nothing Then
+                                    ver = oStoredVersion.Version
                                 Else
                                     ' -1 marks a file that has no stored version for this file and
                                     ' folder pair.
                                     ver = -1
                                 End If
 
-                                If fa IsNot Nothing Then
+                                If oFile IsNot Nothing Then
                                     ' Only the first entry for a given name in a given folder is
                                     ' kept. Files added from a CSV earlier in the loop also count
                                     ' as duplicates here.
-                                    If Not _gliedmFilesAndParents.Exists(Function(z As ePDMFile) z.Name = fa.Name And z.ParentFolder.ID = lFolderID) Then
-                                        _gliedmFilesAndParents.Add(New ePDMFile(_riedmGlobalVault, fa, fb) With {.Version = ver})
+                                    If Not _gliedmFilesAndParents.Exists(Function(z As ePDMFile) z.Name = oFile.Name And z.ParentFolder.ID = lFolderID) Then
+                                        _gliedmFilesAndParents.Add(New ePDMFile(_riedmGlobalVault, oFile, oFolder) With {.Version = ver})
                                     End If
                                 End If
                             End If
@@ -207,7 +207,7 @@ Namespace myPDMtools
                             End If
 
                             For Each oData As EdmCmdData In v_ppoData
-                                Dim ff As IEdmFile5 = Nothing
+                                Dim oFile As IEdmFile5 = Nothing
                                 Dim fdr As IEdmFolder5 = Nothing
                                 Dim lFileID As Long
                                 Dim lFolderID As Long
@@ -216,9 +216,9 @@ Namespace myPDMtools
                                 Try
 
                                     If lFileID <> 0 Then
-                                        ff = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_File, lFileID)
+                                        oFile = _riedmOnCmdVault.GetObject(EdmObjectType.EdmObject_File, lFileID)
                                     Else
-                                        ff = Nothing
+                                        oFile = Nothing
                                     End If
 
                                     If lFolderID <> 0 Then
@@ -227,25 +227,25 @@ Namespace myPDMtools
                                         fdr = Nothing
                                     End If
 
-                                    If Not ff Is Nothing AndAlso Not fdr Is Nothing Then
-                                        Dim rff As FileAndParentID = _gliedmAdditionnalFilesAndParents.Find(Function(n As FileAndParentID)
+                                    If Not oFile Is Nothing AndAlso Not fdr Is Nothing Then
+                                        Dim oStoredVersion As FileAndParentID = _gliedmAdditionnalFilesAndParents.Find(Function(n As FileAndParentID)
                                                                                                                 Return (n.IDFolder = lFolderID And n.IDFile = lFileID)
                                                                                                             End Function)
                                         Dim ver As Integer
-                                        If rff IsNot Nothing Then
-                                            ver = rff.Version
+                                        If oStoredVersion IsNot Nothing Then
+                                            ver = oStoredVersion.Version
                                         Else
                                             ' -1 marks a file that has no stored version for this file
                                             ' and folder pair.
                                             ver = -1
                                         End If
 
-                                        If ff IsNot Nothing Then
+                                        If oFile IsNot Nothing Then
                                             ' Only the first entry for a given name in a given folder
                                             ' is kept. A later duplicate is dropped even if its stored
                                             ' version differs.
-                                            If Not lstFiles.Exists(Function(z As ePDMFile) z.Name = ff.Name And z.ParentFolder.ID = lFolderID) Then
-                                                lstFiles.Add(New ePDMFile(_riedmOnCmdVault, ff, fdr) With {.Version = ver})
+                                            If Not lstFiles.Exists(Function(z As ePDMFile) z.Name = oFile.Name And z.ParentFolder.ID = lFolderID) Then
+                                                lstFiles.Add(New ePDMFile(_riedmOnCmdVault, oFile, fdr) With {.Version = ver})
                                             End If
                                         End If
 
