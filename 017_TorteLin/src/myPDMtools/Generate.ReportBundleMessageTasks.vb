@@ -32,9 +32,9 @@ Partial Public Class Generate
         End If
 
         Try
-            ' ep.ep holds the task's own report configuration. ep also supplies the predicate that
-            ' picks the selected model.
-            Dim ep As New mypdmreport_code
+            ' reportSelector.TaskReport holds the task's own report configuration. reportSelector
+            ' also supplies the predicate that picks the selected model.
+            Dim reportSelector As New TaskReportModelSelector
             swStandard.myCAD_WriteInLog("myPDMtools 2025 SP1.1 - " & 20250603, False, Nothing)
             swStandard.myCAD_WriteInLog("----------------------------------------------", False, Nothing)
 
@@ -64,11 +64,11 @@ Partial Public Class Generate
 
 
             ' Task configuration, which supplies TaskPDMReport with its path, file name and type.
-            ep.ep = New myPDMStandard2013.PDMReport.PDMReportConfigurationManagement(Of myPDMStandard2013.PDMReport.PDMReportConfigData)
-            ep.ep.LoadConfigurationFromConfigString(rtcmTaskConfigMng.Configuration.PDMReport_Options)
+            reportSelector.TaskReport = New myPDMStandard2013.PDMReport.PDMReportConfigurationManagement(Of myPDMStandard2013.PDMReport.PDMReportConfigData)
+            reportSelector.TaskReport.LoadConfigurationFromConfigString(rtcmTaskConfigMng.Configuration.PDMReport_Options)
 
             Try
-                Dim ProcessReport As New PDMReport.ProcessPDMReport(0, _riedmGlobalVault, swStandard, Options_General, ep.ep, Nothing, ep.ep.Configuration.TaskPDMReport, Nothing)
+                Dim ProcessReport As New PDMReport.ProcessPDMReport(0, _riedmGlobalVault, swStandard, Options_General, reportSelector.TaskReport, Nothing, reportSelector.TaskReport.Configuration.TaskPDMReport, Nothing)
                 ' The preview list always comes from the general configuration, whatever the task
                 ' configuration holds.
                 ProcessReport.PDMReport_rcmConfigManagement.Configuration.PDMReport_lstPreview = rtcmGeneralConfigMng.Configuration.PDMReport_lstPreview
@@ -77,20 +77,20 @@ Partial Public Class Generate
 
                 ' Both export branches below assign lResult again. So these checks leave it False
                 ' only when sType is neither ModelRep nor CSV.
-                If ep.ep.Configuration.TaskPDMReport.sPath = String.Empty Then
+                If reportSelector.TaskReport.Configuration.TaskPDMReport.sPath = String.Empty Then
                     swStandard.myCAD_WriteInLog(vbCrLf & swStandard.mcmyCAD.Traduction2("PDMReport.msg197") & vbCrLf & swStandard.mcmyCAD.Traduction2("PDMReport.msg199") & vbCrLf, False, Nothing)
                     lResult = False
                 End If
-                If ep.ep.Configuration.TaskPDMReport.sFileName = String.Empty Then
+                If reportSelector.TaskReport.Configuration.TaskPDMReport.sFileName = String.Empty Then
                     swStandard.myCAD_WriteInLog(vbCrLf & swStandard.mcmyCAD.Traduction2("PDMReport.msg198") & vbCrLf & swStandard.mcmyCAD.Traduction2("PDMReport.msg199") & vbCrLf, False, Nothing)
                     lResult = False
                 End If
 
                 ' Any other type exports nothing and leaves lstFile empty.
-                Select Case ep.ep.Configuration.TaskPDMReport.sType
+                Select Case reportSelector.TaskReport.Configuration.TaskPDMReport.sType
                     Case myPDMStandard2013.PDMReport.enType.ModelRep
                         Dim PDMReportModel As myPDMStandard2013.PDMReport.PDMReportConfigData.clPDMReportModels = Nothing
-                        PDMReportModel = rtcmGeneralConfigMng.Configuration.PDMReport_lstModel.Find(AddressOf ep.SelectModelDefault)
+                        PDMReportModel = rtcmGeneralConfigMng.Configuration.PDMReport_lstModel.Find(AddressOf reportSelector.SelectModelDefault)
                         ' Falls back to the model named exactly "[Default]". If that is missing
                         ' too, PDMReportModel stays Nothing and the access below throws into the
                         ' inner Catch.
@@ -99,13 +99,13 @@ Partial Public Class Generate
                         End If
                         ' Chooses between one workbook per query and a single workbook.
                         If PDMReportModel.ModelOneFilePerQuery Then
-                            lResult = ProcessReport.ExportExcelfromClassResultTask_PerFiles(ep.ep.Configuration.TaskPDMReport, PDMReportModel, lstFile)
+                            lResult = ProcessReport.ExportExcelfromClassResultTask_PerFiles(reportSelector.TaskReport.Configuration.TaskPDMReport, PDMReportModel, lstFile)
                         Else
-                            lResult = ProcessReport.ExportExcelfromClassResultTask(ep.ep.Configuration.TaskPDMReport, PDMReportModel, lstFile)
+                            lResult = ProcessReport.ExportExcelfromClassResultTask(reportSelector.TaskReport.Configuration.TaskPDMReport, PDMReportModel, lstFile)
 
                         End If
                     Case myPDMStandard2013.PDMReport.enType.CSV
-                        lResult = ProcessReport.ExportCSVfromClassResultTask(ep.ep.Configuration.TaskPDMReport, rtcmGeneralConfigMng.Configuration.PDMReport_SeparatorCSV, rtcmGeneralConfigMng.Configuration.PDMReport_ExportColCSV, lstFile)
+                        lResult = ProcessReport.ExportCSVfromClassResultTask(reportSelector.TaskReport.Configuration.TaskPDMReport, rtcmGeneralConfigMng.Configuration.PDMReport_SeparatorCSV, rtcmGeneralConfigMng.Configuration.PDMReport_ExportColCSV, lstFile)
                 End Select
                 ProcessReport = Nothing
                 swStandard.myCAD_WriteInLog(vbCrLf & swStandard.mcmyCAD.Traduction2("myPDMtools.msg034") & vbCrLf, False, Nothing)
