@@ -139,24 +139,24 @@ Partial Friend Class ucTaskProperties
             'load clTaskPropertiesGroup dans treeview
             Dim oTaskPropertiesConfigurationManagement As TaskPropertiesConfigurationManagement(Of TaskPropertiesConfigData) = New TaskPropertiesConfigurationManagement(Of TaskPropertiesConfigData)
             oTaskPropertiesConfigurationManagement.LoadConfigurationFromConfigString(stSetting)
-            Dim lstccThing As List(Of clTaskPropertiesGroup) = oTaskPropertiesConfigurationManagement.Configuration.TaskPropertiesGroupList
+            Dim lstGroups As List(Of clTaskPropertiesGroup) = oTaskPropertiesConfigurationManagement.Configuration.TaskPropertiesGroupList
             ' A Nothing group list gives one default group, which is then selected. An empty but
             ' non-Nothing list leaves the tree empty and nothing selected.
-            If lstccThing Is Nothing Then
+            If lstGroups Is Nothing Then
                 Dim lviLisView0 As ListViewItem = swflstvType.Items.Item(0)
                 Dim trnode0 As TreeNode = AddNode(lviLisView0)
                 swftreeListItem.SelectedNode = trnode0
             Else
                 Dim trnodeReturn As TreeNode = Nothing
-                For Each ccthing In lstccThing
+                For Each oGroup In lstGroups
                     ' Each saved group gets its own group node, and its properties are added right
                     ' after it through AddNode, before the next group is created. This keeps each
                     ' property with the group it was saved in.
                     Dim lviLisView As ListViewItem = swflstvType.Items.Item(0)
                     trnodeReturn = AddNode(lviLisView)
-                    trnodeReturn.Text = ccthing.Name
-                    trnodeReturn.Tag = ccthing
-                    For Each cprop In ccthing.lstProperties
+                    trnodeReturn.Text = oGroup.Name
+                    trnodeReturn.Tag = oGroup
+                    For Each cprop In oGroup.lstProperties
                         Select Case cprop.Type
                             Case enmTypeProperty.Counter
                                 ' The indexes into swflstvType.Items follow the order items are
@@ -226,14 +226,14 @@ Partial Friend Class ucTaskProperties
             ' Only root nodes are read as groups and only their direct children as properties. A
             ' root Tag that is not a clTaskPropertiesGroup makes CType throw, and the Catch
             ' returns an empty string.
-            For Each ccthing As TreeNode In swftreeListItem.Nodes
-                Dim TaskPropertiesGroup As clTaskPropertiesGroup = CType(ccthing.Tag, clTaskPropertiesGroup)
+            For Each groupNode As TreeNode In swftreeListItem.Nodes
+                Dim TaskPropertiesGroup As clTaskPropertiesGroup = CType(groupNode.Tag, clTaskPropertiesGroup)
                 ' The group object is the one held in the node Tag, so its list is cleared in
                 ' place and rebuilt from the child nodes. The saved order is therefore the order
                 ' shown in the tree after any moves.
                 TaskPropertiesGroup.lstProperties.Clear()
-                For Each cic As TreeNode In ccthing.Nodes
-                    TaskPropertiesGroup.lstProperties.Add(CType(cic.Tag, clProperties))
+                For Each propertyNode As TreeNode In groupNode.Nodes
+                    TaskPropertiesGroup.lstProperties.Add(CType(propertyNode.Tag, clProperties))
                 Next
                 lstTaskPropertiesGroup.Add(TaskPropertiesGroup)
             Next
@@ -388,9 +388,9 @@ Partial Friend Class ucTaskProperties
             If TypeOf AddNode.Tag Is clTaskPropertiesGroup Then
                 AddNode.SelectedImageIndex = 7
                 AddNode.ImageIndex = 7
-                For Each ccthing In AddNode.Nodes
+                For Each childNode In AddNode.Nodes
                     'cas groups
-                    AddNodeImage(ccthing)
+                    AddNodeImage(childNode)
                 Next
             Else
                 Select Case CType(AddNode.Tag, clProperties).Type
@@ -519,10 +519,10 @@ Partial Friend Class ucTaskProperties
 
             'on supprime les élements
             'ne plus faire oTreeView.nodes.remove
-            For Each ccthing In olistOfTreeviewItemDelete
+            For Each nodeToDelete In olistOfTreeviewItemDelete
                 ' Remove takes the node's children with it, so removing a group also removes its
                 ' properties.
-                ccthing.Remove()
+                nodeToDelete.Remove()
             Next
 
             GetAllNodes(oTreeView, olistOfTreeviewItem, -1)
