@@ -50,9 +50,9 @@ Partial Class NomenclatureForm
             If selectecELement.Count = 0 Then Exit Sub
 
             Dim oProc As New Process
-            Dim runaway2 As ePDMSWModel
+            Dim selectedModel As ePDMSWModel
 
-            runaway2 = selectecELement(0)
+            selectedModel = selectecELement(0)
             Dim pdmPath As String = IO.Path.Combine(stPathFolderAddins, "PDMViewer.exe")
             Dim stIni As String = 0
             If Options_myPDMtools.Configuration.General_CreateLog = True Then stIni = 1
@@ -63,7 +63,7 @@ Partial Class NomenclatureForm
             oProc.StartInfo.FileName = pdmPath
             ' The path is wrapped in quotes so that a path containing spaces reaches the viewer as
             ' a single argument.
-            oProc.StartInfo.Arguments = String.Format("FilePath:=""{0}"" Language:={1}", runaway2.FullPath, Options_myPDMtools.Configuration.General_Language)
+            oProc.StartInfo.Arguments = String.Format("FilePath:=""{0}"" Language:={1}", selectedModel.FullPath, Options_myPDMtools.Configuration.General_Language)
 
             oProc.Start()
             oProc.Dispose()
