@@ -131,13 +131,13 @@ Partial Friend Class frmTaskOptions
 
             Try
 
-                Dim vbitres1 As Integer
-                Dim vbitres2 As Integer
+                Dim iVersionMajor As Integer
+                Dim iVersionMinor As Integer
 
-                oVault.GetVersion(vbitres1, vbitres2)
+                oVault.GetVersion(iVersionMajor, iVersionMinor)
                 ' LastUpgrad and the three URL strings are read after this call and passed on to
                 ' the alert form. Only the first value from GetVersion is passed.
-                myPDMStandard.mcmyCAD.CheckUpGrad(InstalledVersion, LastUpgrad, sWhatsNewsULR, sSetupDirectULR, sLynkoaDirectULR, vbitres1)
+                myPDMStandard.mcmyCAD.CheckUpGrad(InstalledVersion, LastUpgrad, sWhatsNewsULR, sSetupDirectULR, sLynkoaDirectULR, iVersionMajor)
 
             Catch wex As System.Net.WebException
                 If _ForceDisplay Then
