@@ -28,7 +28,7 @@ Namespace myPDMtools
 
 #End Region
 
-#Region "Step 2 Decoupage en classe"
+#Region "Card actions"
         Private Function StartCardAction(poCmd As EdmCmd, ppoData() As EdmCmdData, _myPDMStandard As myPDMStandard2013.Standard, stPathDll As String, _rcmConfigManagement As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData)) As Object
             Try
                 Dim cardActionsCommands As List(Of CardActions.ICardActionsCommand) = MPT_Global.InitializeCardActionsCommands()
@@ -46,7 +46,7 @@ Namespace myPDMtools
 
 #End Region
 
-#Region "Step 3 Decoupage en classe"
+#Region "Add-in install"
 
         Private Function IsInstallFilemyPDMtools(mpoVault As IEdmVault5, path As String, ppoData() As EdmCmdData) As Boolean
             ' Only the first entry with both object IDs non-zero decides the result. If no entry
@@ -113,7 +113,7 @@ Namespace myPDMtools
 #Region "myPDMtoolsMenu"
 
 
-#Region "Step 1 découpage en classe"
+#Region "Menu commands"
         Private Sub SendMenuPDM(ByRef poCmd As EdmCmd, ByRef ppoData() As EdmCmdData, _riedmOnCmdVault As IEdmVault11)
             Try
                 Dim name As String = "2025"
