@@ -30,7 +30,7 @@ Namespace myPDMtools
 
             ' Called directly rather than through RunWorkerAsync, so loading runs on this thread
             ' before LoadData returns.
-            Call BackgroundWorker1_DoWork(Nothing, Nothing)
+            Call LoadBackgroundWorker_DoWork(Nothing, Nothing)
 
         End Sub
 

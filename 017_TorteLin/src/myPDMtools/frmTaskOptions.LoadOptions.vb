@@ -15,7 +15,7 @@ Partial Friend Class frmTaskOptions
   ''' section has its own handler, so a failure is logged and the other sections still load. Errors
   ''' outside these sections end the load at the outer handler.
   ''' </summary>
-  Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles LoadBackgroundWorker.DoWork
+  Private Sub LoadBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles LoadBackgroundWorker.DoWork
 
     Try
 
