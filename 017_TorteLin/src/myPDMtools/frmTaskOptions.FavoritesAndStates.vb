@@ -498,7 +498,7 @@ Partial Friend Class frmTaskOptions
         End If
     End Sub
 
-    Private Sub swfpbDataRecovery_Click(sender As Object, e As EventArgs) Handles swfpbHelpAdvancedBOM.Click, swfpbLicence.Click, swfpbOptions.Click, _
+    Private Sub HelpPicture_Click(sender As Object, e As EventArgs) Handles swfpbHelpAdvancedBOM.Click, swfpbLicence.Click, swfpbOptions.Click, _
                                                                         swfpbPDMrebuild.Click, swfpbPDMViewer.Click, sfpbDocBundle.Click, swfpbTraceWorkflow.Click
 
         ' One handler serves seven help buttons. Each button's Tag must hold its own help topic.
