@@ -98,14 +98,14 @@ Partial Friend Class frmTaskOptions
             Dim item2 As ListViewItem = CType(y, ListViewItem)
 
             ' Throws if a row has fewer subitems than the column index requires.
-            Dim str1 As ListViewItem.ListViewSubItem = item1.SubItems(_columnIndex)
-            Dim str2 As ListViewItem.ListViewSubItem = item2.SubItems(_columnIndex)
+            Dim subItem1 As ListViewItem.ListViewSubItem = item1.SubItems(_columnIndex)
+            Dim subItem2 As ListViewItem.ListViewSubItem = item2.SubItems(_columnIndex)
 
-            Dim stri1 As String = str1.Text
-            Dim stri2 As String = str2.Text
+            Dim text1 As String = subItem1.Text
+            Dim text2 As String = subItem2.Text
 
             ' Case-insensitive, so "abc" and "ABC" compare as 0.
-            Return String.Compare(stri1, stri2, True)
+            Return String.Compare(text1, text2, True)
         End Function
     End Class
 End Class
