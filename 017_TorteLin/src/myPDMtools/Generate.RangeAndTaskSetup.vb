@@ -206,23 +206,23 @@ Partial Public Class Generate
         Dim blError As Boolean = True
         Dim poAccess = New myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData)()
         Dim strConfig As String = ""
-        Dim myPDMtools As EPDM.Interop.epdm.IEdmTaskProperties
+        Dim edmTaskProperties As EPDM.Interop.epdm.IEdmTaskProperties
         Dim _myPDMStandard As myPDMStandard2013.Standard = Nothing
         Try
             If _redmCmd.meCmdType = EPDM.Interop.epdm.EdmCmdType.EdmCmd_TaskSetup Then
 
-                myPDMtools = _redmCmd.mpoExtra
+                edmTaskProperties = _redmCmd.mpoExtra
                 ' Adding works as a bitwise Or only while the two flags are different bits.
-                myPDMtools.TaskFlags = EPDM.Interop.epdm.EdmTaskFlag.EdmTask_SupportsCancel + EPDM.Interop.epdm.EdmTaskFlag.EdmTask_SupportsChangeState
+                edmTaskProperties.TaskFlags = EPDM.Interop.epdm.EdmTaskFlag.EdmTask_SupportsCancel + EPDM.Interop.epdm.EdmTaskFlag.EdmTask_SupportsChangeState
                 Try
                     ' Settings are looked up under three keys in order: "myPDMtools-Settings",
                     ' then "Set-" plus the task name, then the bare task name. The first non-empty
                     ' value wins. A read error leaves strConfig empty and poAccess unloaded.
-                    strConfig = myPDMtools.GetValEx("myPDMtools-Settings")
+                    strConfig = edmTaskProperties.GetValEx("myPDMtools-Settings")
                     If strConfig = "" Then
-                        strConfig = myPDMtools.GetValEx("Set-" & myPDMtools.TaskName)
+                        strConfig = edmTaskProperties.GetValEx("Set-" & edmTaskProperties.TaskName)
                         If strConfig = "" Then
-                            strConfig = myPDMtools.GetValEx(myPDMtools.TaskName)
+                            strConfig = edmTaskProperties.GetValEx(edmTaskProperties.TaskName)
                         End If
                     End If
                 Catch
@@ -303,7 +303,7 @@ Partial Public Class Generate
                 setuptoolsPages(2).mlPageHwnd = PDMMessageOptions.Handle.ToInt32
                 setuptoolsPages(2).mpoPageImpl = PDMMessageOptions
 
-                myPDMtools.SetSetupPages(setuptoolsPages)
+                edmTaskProperties.SetSetupPages(setuptoolsPages)
 
             ElseIf _redmCmd.meCmdType = EPDM.Interop.epdm.EdmCmdType.EdmCmd_TaskSetupButton Then
                 ' Nothing is stored unless TaskSetup built spOptions in this add-in instance
@@ -312,7 +312,7 @@ Partial Public Class Generate
                     ' Only the OK button saves. Any other button just clears the page references
                     ' below.
                     If _redmCmd.mbsComment = "OK" Then
-                        myPDMtools = _redmCmd.mpoExtra
+                        edmTaskProperties = _redmCmd.mpoExtra
 
                         ' Setting mbCancel rejects the OK. The early return also skips clearing
                         ' spOptions, so the pages stay in place.
@@ -332,13 +332,13 @@ Partial Public Class Generate
                             If spOptionsTools.ucOptionRevisionTable.IsContextMenuActive = True Then
                                 Dim RevisionTableNameContextMenu As String = spOptionsTools.ucOptionRevisionTable.getNameContextMenu
                                 If RevisionTableNameContextMenu = "" Then
-                                    RevisionTableNameContextMenu = "RevisionTable-" & myPDMtools.TaskName
+                                    RevisionTableNameContextMenu = "RevisionTable-" & edmTaskProperties.TaskName
                                 End If
                                 edmTMC(0).mbsMenuString = RevisionTableNameContextMenu
                                 edmTMC(0).mbsStatusBarHelp = RevisionTableNameContextMenu
                                 edmTMC(0).mlCmdID = 101
                                 edmTMC(0).mlEdmMenuFlags = EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_OnlyFiles + EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_ContextMenuItem
-                                myPDMtools.SetMenuCmds(edmTMC)
+                                edmTaskProperties.SetMenuCmds(edmTMC)
                                 bl_Menu = True
                             End If
                         End If
@@ -346,7 +346,7 @@ Partial Public Class Generate
                             If spOptionsTools.ucDocPublicationOptions.IsContextMenuActive = True Then
                                 Dim DocPublicationNameContextMenu As String = spOptionsTools.ucDocPublicationOptions.getNameContextMenu
                                 If DocPublicationNameContextMenu = "" Then
-                                    DocPublicationNameContextMenu = "DocPublication-" & myPDMtools.TaskName
+                                    DocPublicationNameContextMenu = "DocPublication-" & edmTaskProperties.TaskName
                                 End If
                                 edmTMC(0).mbsMenuString = DocPublicationNameContextMenu
                                 edmTMC(0).mbsStatusBarHelp = DocPublicationNameContextMenu
@@ -356,7 +356,7 @@ Partial Public Class Generate
                                 If spOptions.swfcbPlanification.Checked = True Then
                                     edmTMC(0).mlEdmMenuFlags = EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_OnlyFiles + EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_ContextMenuItem
                                 End If
-                                myPDMtools.SetMenuCmds(edmTMC)
+                                edmTaskProperties.SetMenuCmds(edmTMC)
                                 bl_Menu = True
                             End If
                         End If
@@ -364,13 +364,13 @@ Partial Public Class Generate
                             If spOptionsTools.IsContextMenuActive = True Then
                                 Dim DocPublicationNameContextMenu As String = spOptionsTools.getNameContextMenu
                                 If DocPublicationNameContextMenu = "" Then
-                                    DocPublicationNameContextMenu = "DocPublication-AddFile-" & myPDMtools.TaskName
+                                    DocPublicationNameContextMenu = "DocPublication-AddFile-" & edmTaskProperties.TaskName
                                 End If
                                 edmTMC(0).mbsMenuString = DocPublicationNameContextMenu
                                 edmTMC(0).mbsStatusBarHelp = DocPublicationNameContextMenu
                                 edmTMC(0).mlCmdID = 102
                                 edmTMC(0).mlEdmMenuFlags = EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_OnlyFiles + EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_ContextMenuItem
-                                myPDMtools.SetMenuCmds(edmTMC)
+                                edmTaskProperties.SetMenuCmds(edmTMC)
                                 bl_Menu = True
                             End If
                         End If
@@ -379,13 +379,13 @@ Partial Public Class Generate
                             If spOptionsTools.ucDocPrintOptions.IsContextMenuActive = True Then
                                 Dim DocPrintNameContextMenu As String = spOptionsTools.ucDocPrintOptions.getNameContextMenu
                                 If DocPrintNameContextMenu = "" Then
-                                    DocPrintNameContextMenu = "DocPrinter-" & myPDMtools.TaskName
+                                    DocPrintNameContextMenu = "DocPrinter-" & edmTaskProperties.TaskName
                                 End If
                                 edmTMC(0).mbsMenuString = DocPrintNameContextMenu
                                 edmTMC(0).mbsStatusBarHelp = DocPrintNameContextMenu
                                 edmTMC(0).mlCmdID = 102
                                 edmTMC(0).mlEdmMenuFlags = EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_OnlyFiles + EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_ContextMenuItem
-                                myPDMtools.SetMenuCmds(edmTMC)
+                                edmTaskProperties.SetMenuCmds(edmTMC)
                                 bl_Menu = True
                             End If
                         End If
@@ -394,7 +394,7 @@ Partial Public Class Generate
                             If spOptionsTools.IsDocBundleContextMenuActive = True Then
                                 Dim DocBundleNameContextMenu As String = spOptionsTools.DocBundleNameContextMenu
                                 If String.IsNullOrEmpty(DocBundleNameContextMenu) = True Then
-                                    DocBundleNameContextMenu = "DocBundle-" & myPDMtools.TaskName
+                                    DocBundleNameContextMenu = "DocBundle-" & edmTaskProperties.TaskName
                                 End If
                                 edmTMC(0).mbsMenuString = DocBundleNameContextMenu
                                 edmTMC(0).mbsStatusBarHelp = DocBundleNameContextMenu
@@ -406,7 +406,7 @@ Partial Public Class Generate
                                 Else
                                     edmTMC(0).mlEdmMenuFlags = EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_OnlyFiles
                                 End If
-                                myPDMtools.SetMenuCmds(edmTMC)
+                                edmTaskProperties.SetMenuCmds(edmTMC)
                                 bl_Menu = True
                             End If
                         End If
@@ -415,7 +415,7 @@ Partial Public Class Generate
                             If spOptionsTools.IsPDMTaskActions_ContextMenuActive = True Then
                                 Dim ContextMenuName As String = spOptionsTools.PDMTaskActions_ContextMenuName
                                 If String.IsNullOrEmpty(ContextMenuName) = True Then
-                                    ContextMenuName = "TaskActions-" & myPDMtools.TaskName
+                                    ContextMenuName = "TaskActions-" & edmTaskProperties.TaskName
                                 End If
                                 edmTMC(0).mbsMenuString = ContextMenuName
                                 edmTMC(0).mbsStatusBarHelp = ContextMenuName
@@ -426,7 +426,7 @@ Partial Public Class Generate
                                     edmTMC(0).mlEdmMenuFlags = EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_OnlyFiles + EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_ContextMenuItem
                                 End If
 
-                                myPDMtools.SetMenuCmds(edmTMC)
+                                edmTaskProperties.SetMenuCmds(edmTMC)
                                 bl_Menu = True
                             End If
                         End If
@@ -435,14 +435,14 @@ Partial Public Class Generate
                             If spOptionsTools.IsPDMmessage_ContextMenuActive = True Then
                                 Dim ContextMenuName As String = spOptionsTools.PDMMessage_ContextMenuName
                                 If String.IsNullOrEmpty(ContextMenuName) = True Then
-                                    ContextMenuName = "PDMMessage-" & myPDMtools.TaskName
+                                    ContextMenuName = "PDMMessage-" & edmTaskProperties.TaskName
                                 End If
                                 edmTMC(0).mbsMenuString = ContextMenuName
                                 edmTMC(0).mbsStatusBarHelp = ContextMenuName
                                 edmTMC(0).mlCmdID = 105 'Cmd_ID
                                 edmTMC(0).mlEdmMenuFlags = EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_OnlyFiles + EPDM.Interop.epdm.EdmMenuFlags.EdmMenu_ContextMenuItem
 
-                                myPDMtools.SetMenuCmds(edmTMC)
+                                edmTaskProperties.SetMenuCmds(edmTMC)
                                 bl_Menu = True
                             End If
                         End If
@@ -450,7 +450,7 @@ Partial Public Class Generate
                         ' Passing Nothing clears any menu command left by an earlier save when no
                         ' tool has its context menu active.
                         If bl_Menu = False Then
-                            myPDMtools.SetMenuCmds(Nothing)
+                            edmTaskProperties.SetMenuCmds(Nothing)
                         End If
 
 
@@ -462,11 +462,11 @@ Partial Public Class Generate
                             ' The settings are read again after StoreData, using the same
                             ' three-key order as at setup, so the copy below reflects what was
                             ' just saved.
-                            strConfig = myPDMtools.GetValEx("myPDMtools-Settings")
+                            strConfig = edmTaskProperties.GetValEx("myPDMtools-Settings")
                             If strConfig = "" Then
-                                strConfig = myPDMtools.GetValEx("Set-" & myPDMtools.TaskName)
+                                strConfig = edmTaskProperties.GetValEx("Set-" & edmTaskProperties.TaskName)
                                 If strConfig = "" Then
-                                    strConfig = myPDMtools.GetValEx(myPDMtools.TaskName)
+                                    strConfig = edmTaskProperties.GetValEx(edmTaskProperties.TaskName)
                                 End If
 
                             End If
@@ -503,7 +503,7 @@ Partial Public Class Generate
     End Function
 
     Private Sub OnTaskDetails(ByRef poCmd As EPDM.Interop.epdm.EdmCmd, ByRef ppoData As System.Array)
-        Dim myPDMtools As EPDM.Interop.epdm.IEdmTaskInstance
+        Dim edmTaskInstance As EPDM.Interop.epdm.IEdmTaskInstance
 
         Dim PDMGeneralOptions As myPDMStandard2013.myPDMtools.myPDMtools_SaveLoadOptions(Of myPDMStandard2013.myPDMtools.TaskConfigData) = myPDMStandard2013.OptionsmPDMtools.LoadmyPDMtoolsOptions(poCmd.mpoVault, CInt("2025"))
         Dim _myPDMStandard As myPDMStandard2013.Standard = New myPDMStandard2013.Standard("FARO2014", PDMGeneralOptions.Configuration.General_Language)
@@ -512,7 +512,7 @@ Partial Public Class Generate
         ' The task instance must be read from mpoExtra before the next lines overwrite mpoExtra
         ' with the details control. Reversing the order would hand LoadData the control instead of
         ' the instance.
-        myPDMtools = poCmd.mpoExtra
+        edmTaskInstance = poCmd.mpoExtra
         Dim taskDetail As New UcTaskDetail(_myPDMStandard)
         taskDetail.CreateControl()
         poCmd.mpoExtra = taskDetail
@@ -520,7 +520,7 @@ Partial Public Class Generate
         ' caption.
         poCmd.mlParentWnd = taskDetail.Handle.ToInt32
         poCmd.mbsComment = _myPDMStandard.mcmyCAD.Traduction2("UcTaskDetail.msg01")
-        taskDetail.LoadData(myPDMtools)
+        taskDetail.LoadData(edmTaskInstance)
     End Sub
 
     ''' <summary>
