@@ -376,7 +376,7 @@ Partial Friend Class ucTaskProperties
             End If
         End Sub
 
-        Private Sub oButton_SelectedIndexChanged(sender As Object, e As EventArgs) Handles swEventComboBox.TextChanged
+        Private Sub swEventComboBox_TextChanged(sender As Object, e As EventArgs) Handles swEventComboBox.TextChanged
 
             swftbPropertyName_TextChanged(sender, oCheckBox)
             If Not oCustomizeValue.Checked Then
@@ -397,7 +397,7 @@ Partial Friend Class ucTaskProperties
         End Sub
 
 
-        Private Sub ucConcat_Click(sender As Object, e As EventArgs) Handles swEventUcConcatFileName.ucConcatFileName_textChanged
+        Private Sub swEventUcConcatFileName_TextChanged(sender As Object, e As EventArgs) Handles swEventUcConcatFileName.ucConcatFileName_textChanged
             Me.oTaskProperties.SaveTagUpdateChilds()
         End Sub
 

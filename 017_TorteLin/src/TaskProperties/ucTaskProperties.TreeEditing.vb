@@ -429,7 +429,7 @@ Partial Class ucTaskProperties
         swfupFile.AllControlLocalize(False)
     End Sub
 
-    Private Sub CopyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles swftsmCopy.Click
+    Private Sub swftsmCopy_Click(sender As Object, e As EventArgs) Handles swftsmCopy.Click
         CopySelectionInTreeView()
 
     End Sub
@@ -471,7 +471,7 @@ Partial Class ucTaskProperties
         End Try
     End Sub
 
-    Private Sub PasteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles swftsmPaste.Click
+    Private Sub swftsmPaste_Click(sender As Object, e As EventArgs) Handles swftsmPaste.Click
         PasteSelectionInTreeView()
     End Sub
     Private Sub PasteSelectionInTreeView()
