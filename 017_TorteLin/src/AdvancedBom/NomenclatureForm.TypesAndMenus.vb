@@ -42,7 +42,7 @@ Partial Class NomenclatureForm
     ''' Opens only the first selected file in PDMViewer.exe from the add-ins folder and does nothing
     ''' when no file is selected. Any failure is written to the log and never shown to the user.
     ''' </summary>
-    Private Sub PDMViewerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles tsmiOpenPDMViewer.Click
+    Private Sub tsmiOpenPDMViewer_Click(sender As Object, e As EventArgs) Handles tsmiOpenPDMViewer.Click
         Dim selectecELement As New List(Of myPDMStandard2013.Talsaro.ePDMCore.Library.ePDMSWModel)
         Try
 
