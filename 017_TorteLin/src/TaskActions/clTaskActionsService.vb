@@ -1009,7 +1009,7 @@ Friend Class clTaskActionsService
         Dim TempSelectFileTools As String = ""
         Dim TempSelectFileOption As String = ""
         Try
-            Dim lx As String = ""
+            Dim stPathToolFile As String = ""
             Dim blToolFailed As Boolean = False
 
             'create Temp file for myCAD tools 
@@ -1041,7 +1041,7 @@ Friend Class clTaskActionsService
             myPDMStandardPDMTaskActions.mcTaskPlanner.CopyOptionSettingTaskInTools("RdSelectFilesAndFolders", TempSelectFileOption, _lEDition)
 
             'Launch tool only with  selectfiles in temp file.
-            myPDMStandardPDMTaskActions.mcTaskPlanner.CopyXmlParameterTaskInFile(TempXMLFileTools, lx)
+            myPDMStandardPDMTaskActions.mcTaskPlanner.CopyXmlParameterTaskInFile(TempXMLFileTools, stPathToolFile)
 
             'write temp file
             Try
@@ -1119,7 +1119,7 @@ Friend Class clTaskActionsService
                     ' closes.
                     MCADProcess.StartInfo.Arguments = "PathLoadSelectFileAndFolder:=" & TempSelectFileTools & " " &
                         "PathXMLReport:=" & TempXMLFileReport & " " &
-                        "PathToolFile:=" & lx & ""
+                        "PathToolFile:=" & stPathToolFile & ""
 
                     MCADProcess.Start()
                     MCADProcess.WaitForExit()
