@@ -1133,17 +1133,17 @@ Friend Class clTaskActionsService
                     ' A report entry matches when its lowercased name contains both the file name
                     ' and the file's folder. The first match wins; no match marks the file
                     ' Warning.
-                    Dim z1 As Integer = lstxml.FindIndex(Function(m) m.name.ToLower.Contains(oFile.Name.ToLower) AndAlso m.name.ToLower.Contains(IO.Path.GetDirectoryName(oFile.FullPath.ToLower)))
-                    If z1 = -1 Then
+                    Dim iReportEntry As Integer = lstxml.FindIndex(Function(m) m.name.ToLower.Contains(oFile.Name.ToLower) AndAlso m.name.ToLower.Contains(IO.Path.GetDirectoryName(oFile.FullPath.ToLower)))
+                    If iReportEntry = -1 Then
                         oFile.Status = myPDMStandard2013.clPDM.StatusTaskPropertiesFiles.Warning
                         oFile.Comment &= "no process by " & tools
                     Else
                         oFile.Status = myPDMStandard2013.clPDM.StatusTaskPropertiesFiles.ProcessOK
-                        oFile.Comment &= lstxml(z1).name & "<BR>" & vbCrLf & lstxml(z1).comment & "<BR>"
+                        oFile.Comment &= lstxml(iReportEntry).name & "<BR>" & vbCrLf & lstxml(iReportEntry).comment & "<BR>"
                         Try
                             ' The entry following the match is appended too when it exists; past
                             ' the end of the list the index error is swallowed.
-                            oFile.Comment &= lstxml(z1 + 1).name & "<BR>" & lstxml(z1 + 1).comment & "<BR>"
+                            oFile.Comment &= lstxml(iReportEntry + 1).name & "<BR>" & lstxml(iReportEntry + 1).comment & "<BR>"
                         Catch
                         End Try
                     End If
