@@ -609,16 +609,16 @@ suivant:
 
             Dim refsList = New List(Of IEdmReference9)
 
-            Dim EpdmRy As IEdmReference9
-            Dim ryPos As IEdmPos5
+            Dim oRefTree As IEdmReference9
+            Dim oRefPos As IEdmPos5
             Dim refPath As String = ""
-            Dim EpdmRYallRef = New List(Of IEdmReference9)
+            Dim lstVaultRefs = New List(Of IEdmReference9)
             Try
-                EpdmRy = File.EpdmFile.GetReferenceTree(File.ParentFolder.ID)
-                ryPos = CObj(EpdmRy).GetFirstChildPosition4(refPath, True, False, True, CType(1, EdmRefFlags), "", 0)
+                oRefTree = File.EpdmFile.GetReferenceTree(File.ParentFolder.ID)
+                oRefPos = CObj(oRefTree).GetFirstChildPosition4(refPath, True, False, True, CType(1, EdmRefFlags), "", 0)
 
-                While Not ryPos.IsNull
-                    EpdmRYallRef.Add(EpdmRy.GetNextChild(ryPos))
+                While Not oRefPos.IsNull
+                    lstVaultRefs.Add(oRefTree.GetNextChild(oRefPos))
                     System.Windows.Forms.Application.DoEvents()
                     ' Stopping here returns False before any reference is compared.
                     If StopProcess = True Then Return False
@@ -662,7 +662,7 @@ suivant:
                         End If
 
                         ' Check if the reference already exist
-                        If EpdmRYallRef.Find(Function(m1) m1.Name.ToLower = stRefCorresponding.ToLower) Is Nothing Then
+                        If lstVaultRefs.Find(Function(m1) m1.Name.ToLower = stRefCorresponding.ToLower) Is Nothing Then
                             ' Search the reference into the vault
                             Dim stFoundPath As String = ""
                             If oSearch IsNot Nothing Then

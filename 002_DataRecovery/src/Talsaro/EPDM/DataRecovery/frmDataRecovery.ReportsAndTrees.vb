@@ -124,8 +124,8 @@ Partial Public Class frmDataRecovery
                         For Each oMessage As String In oCopy.lstmessage
                             ' Each message must be "name§text". A message without § throws here,
                             ' which aborts the remaining rows and makes the function return False.
-                            Dim myTMP2() As String = oMessage.Split("§"c)
-                            oCopy.ReportInfo.AddItem(myTMP2(0), myCADstandard.mcmyCAD.Traduction2("msg079-1", "", "", "", "", "", ""), myTMP2(1), 0.0, 0)
+                            Dim stMessageParts() As String = oMessage.Split("§"c)
+                            oCopy.ReportInfo.AddItem(stMessageParts(0), myCADstandard.mcmyCAD.Traduction2("msg079-1", "", "", "", "", "", ""), stMessageParts(1), 0.0, 0)
                         Next
                     End If
 

@@ -137,12 +137,12 @@ Partial Public Class frmDataRecovery
             If Not Me.swfbSettingModel.Tag Is Nothing Then
                 ' DirectCast throws when the Tag holds any other type. The outer Catch then stops
                 ' all remaining saves.
-                Dim rt As FilesTemplatesOptions = DirectCast(Me.swfbSettingModel.Tag, FilesTemplatesOptions)
+                Dim oTemplatesOptions As FilesTemplatesOptions = DirectCast(Me.swfbSettingModel.Tag, FilesTemplatesOptions)
                 ' The count is written before the entries, and TemplateN keys are numbered from 1.
                 ' Keys left over from a longer earlier list are not removed, so readers must trust
                 ' NbrOfTemplates rather than probe for TemplateN.
-                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "NbrOfTemplates", CStr(rt.lstModels.Count), "", "", "", "")
-                For Each clMod As clTemplates In rt.lstModels
+                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "NbrOfTemplates", CStr(oTemplatesOptions.lstModels.Count), "", "", "", "")
+                For Each clMod As clTemplates In oTemplatesOptions.lstModels
                     Dim stTemp As String = String.Empty
                     iNbrOfTemplates += 1
                     ' The fields are joined with ";", for example "ext;path;name". A ";" inside
@@ -152,13 +152,13 @@ Partial Public Class frmDataRecovery
                 Next
             End If
             If Me.swfbSettingsCheckIn.Tag IsNot Nothing Then
-                Dim rtO As clCheckInOptions = DirectCast(Me.swfbSettingsCheckIn.Tag, clCheckInOptions)
-                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "sNbrLignes", CStr(rtO.sNbrLignes), "", "", "", "")
+                Dim oCheckInOptions As clCheckInOptions = DirectCast(Me.swfbSettingsCheckIn.Tag, clCheckInOptions)
+                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "sNbrLignes", CStr(oCheckInOptions.sNbrLignes), "", "", "", "")
                 ' The enum is stored through CStr, so reading it back must convert the text to the
                 ' enum type again.
-                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "enCkeckInType", CStr(rtO.enCkeckInType), "", "", "", "")
-                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "sComment", CStr(rtO.sComment), "", "", "", "")
-                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "ReplaceCheckin", CStr(rtO.ReplaceCheckin), "", "", "", "")
+                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "enCkeckInType", CStr(oCheckInOptions.enCkeckInType), "", "", "", "")
+                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "sComment", CStr(oCheckInOptions.sComment), "", "", "", "")
+                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "ReplaceCheckin", CStr(oCheckInOptions.ReplaceCheckin), "", "", "", "")
             End If
             myCADstandard.mcmyCAD.SaveXMLSetting("Options", "swftxtTemplateNameColumn", swftxtColunmTemplateFolder.Text, "", "", "", "")
 

@@ -45,10 +45,10 @@ Partial Public Class frmDataRecovery
                             ' The General section is read in a first pass and the other groups in
                             ' a second, so general items come first whatever their order in the
                             ' file.
-                            For Each dows As XmlNode In oXMLRoot.ChildNodes
+                            For Each xnGroup As XmlNode In oXMLRoot.ChildNodes
 
-                                If dows.Name = "General" Then
-                                    For Each dow As XmlNode In dows.ChildNodes
+                                If xnGroup.Name = "General" Then
+                                    For Each xnItem As XmlNode In xnGroup.ChildNodes
                                         Dim stNameFile As String = String.Empty
                                         Dim stResult As String = String.Empty
                                         Dim pstComment As String = String.Empty
@@ -56,18 +56,18 @@ Partial Public Class frmDataRecovery
                                         ' Elements are matched by LocalName, so a namespace prefix
                                         ' is ignored. A missing element leaves an empty string,
                                         ' and a repeated one keeps the last value.
-                                        For Each dbvs As XmlNode In dow.ChildNodes
+                                        For Each xnField As XmlNode In xnItem.ChildNodes
 
-                                            If dbvs.LocalName = "PathName" Then
-                                                stNameFile = dbvs.InnerText
+                                            If xnField.LocalName = "PathName" Then
+                                                stNameFile = xnField.InnerText
                                             End If
 
-                                            If dbvs.LocalName = "Result" Then
-                                                stResult = dbvs.InnerText
+                                            If xnField.LocalName = "Result" Then
+                                                stResult = xnField.InnerText
                                             End If
 
-                                            If dbvs.LocalName = "Comment" Then
-                                                pstComment = dbvs.InnerText
+                                            If xnField.LocalName = "Comment" Then
+                                                pstComment = xnField.InnerText
                                             End If
 
                                         Next
@@ -77,28 +77,28 @@ Partial Public Class frmDataRecovery
                                     Next
                                 End If
                             Next
-                            For Each dow As XmlNode In oXMLRoot.ChildNodes
-                                If dow.Name <> "General" Then
+                            For Each xnGroup As XmlNode In oXMLRoot.ChildNodes
+                                If xnGroup.Name <> "General" Then
                                     ' Every group element other than General must carry a Name
                                     ' attribute, or the exception aborts the merge.
-                                    Dim myNewGroup As MyReportGroup = myNewPDMReport.AddGroup(dow.Attributes("Name").InnerText)
+                                    Dim myNewGroup As MyReportGroup = myNewPDMReport.AddGroup(xnGroup.Attributes("Name").InnerText)
 
-                                    For Each dbv As XmlNode In dow.ChildNodes
+                                    For Each xnItem As XmlNode In xnGroup.ChildNodes
                                         Dim stNameFile As String = String.Empty
                                         Dim stResult As String = String.Empty
                                         Dim pstComment As String = String.Empty
-                                        For Each cln As XmlNode In dbv.ChildNodes
+                                        For Each xnField As XmlNode In xnItem.ChildNodes
 
-                                            If cln.LocalName = "PathName" Then
-                                                stNameFile = cln.InnerText
+                                            If xnField.LocalName = "PathName" Then
+                                                stNameFile = xnField.InnerText
                                             End If
 
-                                            If cln.LocalName = "Result" Then
-                                                stResult = cln.InnerText
+                                            If xnField.LocalName = "Result" Then
+                                                stResult = xnField.InnerText
                                             End If
 
-                                            If cln.LocalName = "Comment" Then
-                                                pstComment = cln.InnerText
+                                            If xnField.LocalName = "Comment" Then
+                                                pstComment = xnField.InnerText
                                             End If
 
                                         Next
@@ -142,23 +142,23 @@ Partial Public Class frmDataRecovery
                     Next
 
                 Next
-                For Each mytk In myxmlRapport.clInfoG.GetItems
+                For Each xmlItem In myxmlRapport.clInfoG.GetItems
 
                     ' General items are matched by NameFile. The first report that has a given
                     ' name seeds the item, and later reports are combined according to its
                     ' Comment.
-                    Dim myitG As MyReportItem = myPDMReport.clInfoG.GetItems.Find(Function(myitemG) myitemG.NameFile = mytk.NameFile)
+                    Dim mergedItem As MyReportItem = myPDMReport.clInfoG.GetItems.Find(Function(item) item.NameFile = xmlItem.NameFile)
 
-                    If myitG Is Nothing Then
-                        myPDMReport.clInfoG.addItem(mytk.NameFile, mytk.Result, mytk.Comment)
+                    If mergedItem Is Nothing Then
+                        myPDMReport.clInfoG.addItem(xmlItem.NameFile, xmlItem.Result, xmlItem.Comment)
                     Else
-                        Select Case mytk.Comment
+                        Select Case xmlItem.Comment
                             Case "Time"
 
-                                ' myitG holds the running total already in the merged report and
-                                ' mytk holds the value from the report being merged in.
-                                Dim stTime() As String = myitG.Result.Split(Convert.ToChar(","))
-                                Dim stTimeG() As String = mytk.Result.Split(Convert.ToChar(","))
+                                ' mergedItem holds the running total already in the merged report and
+                                ' xmlItem holds the value from the report being merged in.
+                                Dim stTime() As String = mergedItem.Result.Split(Convert.ToChar(","))
+                                Dim stTimeG() As String = xmlItem.Result.Split(Convert.ToChar(","))
 
                                 ' Each part's leading digits are read as days (2 digits), then
                                 ' hours, minutes and seconds (3 characters each), so the stored
@@ -173,7 +173,7 @@ Partial Public Class frmDataRecovery
                                 ' The total is rebuilt with translated unit suffixes, so the next
                                 ' report merged into this item must parse back through the same
                                 ' split.
-                                myitG.Result = tsTotal.Days & myCADstandard.mcmyCAD.Traduction2("msg217", "", "", "", "", "", "") & tsTotal.Hours & myCADstandard.mcmyCAD.Traduction2("msg218", "", "", "", "", "", "") & tsTotal.Minutes & myCADstandard.mcmyCAD.Traduction2("msg219", "", "", "", "", "", "") & tsTotal.Seconds & myCADstandard.mcmyCAD.Traduction2("msg220", "", "", "", "", "", "")
+                                mergedItem.Result = tsTotal.Days & myCADstandard.mcmyCAD.Traduction2("msg217", "", "", "", "", "", "") & tsTotal.Hours & myCADstandard.mcmyCAD.Traduction2("msg218", "", "", "", "", "", "") & tsTotal.Minutes & myCADstandard.mcmyCAD.Traduction2("msg219", "", "", "", "", "", "") & tsTotal.Seconds & myCADstandard.mcmyCAD.Traduction2("msg220", "", "", "", "", "", "")
 
                             Case "Nbr"
                                 ' Counts are summed for every item except the one whose name
@@ -181,30 +181,30 @@ Partial Public Class frmDataRecovery
                                 ' That item keeps the value from the first report that held it.
                                 Select Case swftbDataRecovery.SelectedIndex
                                     Case 2
-                                        If myitG.NameFile <> myCADstandard.mcmyCAD.Traduction2("msg066", "", "", "", "", "", "") Then
+                                        If mergedItem.NameFile <> myCADstandard.mcmyCAD.Traduction2("msg066", "", "", "", "", "", "") Then
                                             ' A non-numeric Result throws here and ends the whole
                                             ' merge in the Catch, so no report is created and no
                                             ' XML file is deleted.
-                                            myitG.Result = Convert.ToString(Convert.ToInt32(myitG.Result) + Convert.ToInt32(mytk.Result))
+                                            mergedItem.Result = Convert.ToString(Convert.ToInt32(mergedItem.Result) + Convert.ToInt32(xmlItem.Result))
                                         End If
                                     Case 3
 
-                                        If myitG.NameFile <> myCADstandard.mcmyCAD.Traduction2("msg066-1", "", "", "", "", "", "") Then
-                                            myitG.Result = Convert.ToString(Convert.ToInt32(myitG.Result) + Convert.ToInt32(mytk.Result))
+                                        If mergedItem.NameFile <> myCADstandard.mcmyCAD.Traduction2("msg066-1", "", "", "", "", "", "") Then
+                                            mergedItem.Result = Convert.ToString(Convert.ToInt32(mergedItem.Result) + Convert.ToInt32(xmlItem.Result))
                                         End If
                                     Case 4
 
-                                        If myitG.NameFile <> myCADstandard.mcmyCAD.Traduction2("msg114", "", "", "", "", "", "") Then
-                                            myitG.Result = Convert.ToString(Convert.ToInt32(myitG.Result) + Convert.ToInt32(mytk.Result))
+                                        If mergedItem.NameFile <> myCADstandard.mcmyCAD.Traduction2("msg114", "", "", "", "", "", "") Then
+                                            mergedItem.Result = Convert.ToString(Convert.ToInt32(mergedItem.Result) + Convert.ToInt32(xmlItem.Result))
                                         End If
                                     Case Else
-                                        myitG.Result = Convert.ToString(Convert.ToInt32(myitG.Result) + Convert.ToInt32(mytk.Result))
+                                        mergedItem.Result = Convert.ToString(Convert.ToInt32(mergedItem.Result) + Convert.ToInt32(xmlItem.Result))
                                 End Select
                             ' In Visual Basic, Nothing compares equal to an empty string, so both
                             ' cases match here. Items without a comment take the value from the
                             ' last report merged, and any other comment keeps the first value.
                             Case String.Empty, Nothing
-                                myitG.Result = mytk.Result
+                                mergedItem.Result = xmlItem.Result
                         End Select
                     End If
 
@@ -323,9 +323,9 @@ Partial Public Class frmDataRecovery
 
             oReportvalidation.swffTreeListView.mcListTreeView.BeginUpdate()
 
-            For Each resultdbd In lstEpdm
+            For Each oFileAndParent In lstEpdm
 
-                Dim stPath As String = resultdbd.EpdmFile.GetLocalPath(resultdbd.ParentFolder.ID)
+                Dim stPath As String = oFileAndParent.EpdmFile.GetLocalPath(oFileAndParent.ParentFolder.ID)
 
                 Dim lvi As ListViewItem = oReportvalidation.swffTreeListView.mcListTreeView.Items.Add(stPath)
 
@@ -346,7 +346,7 @@ Partial Public Class frmDataRecovery
                         lvi.ImageIndex = 2
                 End Select
 
-                For Each itemStr In resultdbd.lstRefOutOfePDM
+                For Each itemStr In oFileAndParent.lstRefOutOfePDM
 
                     ' Index 0 of each entry is the referenced path, and its file name becomes the
                     ' row text.
