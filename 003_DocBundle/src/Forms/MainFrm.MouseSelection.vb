@@ -251,7 +251,7 @@ Partial Public Class MainFrm
 
     End Sub
     ''' <summary>The form's place and size are kept when it closes, as GetFormState3 restored them on load.</summary>
-    Private Sub hk(sender As Object, e As FormClosedEventArgs)
+    Private Sub SaveFormStateOnClose(sender As Object, e As FormClosedEventArgs)
         _Shared.Standard.mcControl.SaveFormState2(Me, False, "", "", "", "")
     End Sub
 

@@ -250,7 +250,7 @@ Partial Public Class MainFrm
             ' This assumes Settings holds at least one entry.
             Text &= "-" & G_context.Data.Settings(0).BundleName
             _Shared.Standard.mcControl.GetFormState3(Me, False, "", "", "", "", False)
-            AddHandler FormClosed, AddressOf hk
+            AddHandler FormClosed, AddressOf SaveFormStateOnClose
             TreeView1.Nodes.Clear()
         Catch ex As System.Exception
             FormLogger.Instance(IsTaskMode, _Shared.Standard, EdmVault).Log(Me, ex)
@@ -467,8 +467,8 @@ Partial Public Class MainFrm
     Private Sub CatchDocumentNotFoundException(ex As DocBundleException, ByRef ignoreNotFoundFiles As Boolean, ByRef ignoreNotPossibleConversion As Boolean, ByRef ignoreDeletedDocuments As Boolean)
         Dim lNames As List(Of String) = ex.Args
         Dim message As String = _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg043", "", "", "", "", "", "")
-        For Each lnames_ In lNames
-            message &= vbCr & lnames_
+        For Each sName In lNames
+            message &= vbCr & sName
         Next
         message &= vbCr & _Shared.Standard.mcmyCAD.Traduction2("DocBundle.msg044", "", "", "", "", "", "")
 

@@ -150,16 +150,16 @@ Partial Public Class MainFrm
             ' The view is refreshed only when nothing failed; otherwise RemoveCmd and the error
             ' message take over.
             If ids.Count > 0 Then
-                Dim lis As String = ""
+                Dim savedPaths As String = ""
                 ' Each path goes on a new line after a carriage return, and documents without a
                 ' saved path are left out of the list.
                 For Each id As String In ids.Select(Function(d) CType(d, Document).LastSavedPath)
                     If Not id Is Nothing Then
-                        lis = lis & vbCr & id
+                        savedPaths = savedPaths & vbCr & id
                     End If
                 Next
                 RaiseEvent RemoveCmd(ids, True, False, False)
-                Invoke(Sub() MySendErrorMessage("" & ids.Count & IIf(False, _Shared.Standard.mcmyCAD.Traduction2("vault.nbbad"), _Shared.Standard.mcmyCAD.Traduction2("vault.nbbad2")) + lis))
+                Invoke(Sub() MySendErrorMessage("" & ids.Count & IIf(False, _Shared.Standard.mcmyCAD.Traduction2("vault.nbbad"), _Shared.Standard.mcmyCAD.Traduction2("vault.nbbad2")) + savedPaths))
             Else
                 If refresh Then
                     RefreshView(context)
