@@ -157,7 +157,7 @@ Partial Public Class frmDataRecovery
                 ' The enum is stored through CStr, so reading it back must convert the text to the
                 ' enum type again.
                 myCADstandard.mcmyCAD.SaveXMLSetting("Options", "enCkeckInType", CStr(oCheckInOptions.enCkeckInType), "", "", "", "")
-                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "sComment", CStr(oCheckInOptions.sComment), "", "", "", "")
+                myCADstandard.mcmyCAD.SaveXMLSetting("Options", "sComment", oCheckInOptions.sComment, "", "", "", "")
                 myCADstandard.mcmyCAD.SaveXMLSetting("Options", "ReplaceCheckin", CStr(oCheckInOptions.ReplaceCheckin), "", "", "", "")
             End If
             myCADstandard.mcmyCAD.SaveXMLSetting("Options", "swftxtTemplateNameColumn", swftxtColunmTemplateFolder.Text, "", "", "", "")
