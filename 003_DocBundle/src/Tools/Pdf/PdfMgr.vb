@@ -127,9 +127,7 @@ Namespace Tools.Pdf
                           margin-top: 400px;
                           width:100%;
                           height:700px;"">" & htmlContent & "</div></body></html>"
-            Dim documentInfos As PdfLoadedDocument = HtmlToPdf(htmlContent)
-
-            Return documentInfos
+            Return HtmlToPdf(htmlContent)
         End Function
 
         ''' <summary>
