@@ -146,7 +146,7 @@ Namespace Tools.Pdf
             Dim htmlConverter As New Syncfusion.HtmlConverter.HtmlToPdfConverter(Syncfusion.HtmlConverter.HtmlRenderingEngine.IE)
 
             Dim blinkConverterSettings As New Syncfusion.HtmlConverter.IEConverterSettings()
-            blinkConverterSettings.AspectRatio = CType(3, Syncfusion.HtmlConverter.AspectRatio)
+            blinkConverterSettings.AspectRatio = Syncfusion.HtmlConverter.AspectRatio.KeepWidth
             blinkConverterSettings.EnableHyperLink = True
             blinkConverterSettings.EnableJavaScript = True
             blinkConverterSettings.PdfPageSize = PdfPageSize.A4
@@ -176,7 +176,7 @@ Namespace Tools.Pdf
             Dim htmlConverter As New Syncfusion.HtmlConverter.HtmlToPdfConverter(Syncfusion.HtmlConverter.HtmlRenderingEngine.IE)
 
             Dim blinkConverterSettings As New Syncfusion.HtmlConverter.IEConverterSettings()
-            blinkConverterSettings.AspectRatio = CType(3, Syncfusion.HtmlConverter.AspectRatio)
+            blinkConverterSettings.AspectRatio = Syncfusion.HtmlConverter.AspectRatio.KeepWidth
             blinkConverterSettings.EnableHyperLink = True
             blinkConverterSettings.EnableJavaScript = True
             blinkConverterSettings.PdfPageSize = PdfPageSize.A4

@@ -76,7 +76,7 @@ Public Class ServiceDependencies
         myCADSolidWorks = New myPDMSolidWorks.SolidWorks("CLIENTX2014", Nothing, "")
         Dim intVersion As myPDMSolidWorks.Application.e_swVersion
         If Not String.IsNullOrEmpty(SWversion) Then Try : intVersion = SWversion : Catch ex As Exception : intVersion = Nothing : End Try
-        g_swApp = myCADSolidWorks.mcSolidWorks.GetSolidWorks3(-1, CType(16, swDocTemplateTypes_e), False, False, True, Nothing, True, Nothing, intVersion)
+        g_swApp = myCADSolidWorks.mcSolidWorks.GetSolidWorks3(-1, swDocTemplateTypes_e.swDocTemplateTypeInContext, False, False, True, Nothing, True, Nothing, intVersion)
         If g_swApp Is Nothing Then Throw New Exception(myCADstandard.mcmyCAD.Traduction("Dependencies.msg53"))
 
         edmVault = _edmVault
@@ -615,7 +615,7 @@ suivant:
             Dim lstVaultRefs = New List(Of IEdmReference9)
             Try
                 oRefTree = File.EpdmFile.GetReferenceTree(File.ParentFolder.ID)
-                oRefPos = CObj(oRefTree).GetFirstChildPosition4(refPath, True, False, True, CType(1, EdmRefFlags), "", 0)
+                oRefPos = CObj(oRefTree).GetFirstChildPosition4(refPath, True, False, True, EdmRefFlags.EdmRef_File, "", 0)
 
                 While Not oRefPos.IsNull
                     lstVaultRefs.Add(oRefTree.GetNextChild(oRefPos))
@@ -667,9 +667,9 @@ suivant:
                             Dim stFoundPath As String = ""
                             If oSearch IsNot Nothing Then
                                 oSearch.Clear()
-                                oSearch.SetToken(CType(31, EdmSearchToken), True)
-                                oSearch.SetToken(CType(3, EdmSearchToken), stRefCorresponding)
-                                oSearch.SetToken(CType(2, EdmSearchToken), False)
+                                oSearch.SetToken(EdmSearchToken.Edmstok_Recursive, True)
+                                oSearch.SetToken(EdmSearchToken.Edmstok_Name, stRefCorresponding)
+                                oSearch.SetToken(EdmSearchToken.Edmstok_FindFolders, False)
                                 Dim oResult As IEdmSearchResult5 = oSearch.GetFirstResult()
                                 While oResult IsNot Nothing
                                     ' Only results whose file name equals the wanted name,
