@@ -214,7 +214,7 @@ Namespace Tools.PDM
 
             Dim edmrefTree As IEdmReference10 = edmFile.GetReferenceTree(folderId, 0)
 
-            Dim iPos As IEdmPos5 = edmrefTree.GetFirstChildPosition4(projectName, True, True, False, 1, configName, 0)
+            Dim iPos As IEdmPos5 = edmrefTree.GetFirstChildPosition4(projectName, True, True, False, EdmRefFlags.EdmRef_File, configName, 0)
             Dim iRef As IEdmReference10
 
             Dim exit1 As Boolean = False
