@@ -242,7 +242,7 @@ Public Class clExtract
                 _ssIndexColumnConfigName = ""
             End If
 
-            Dim ewws1 As Excel.Worksheet = CType(objWorkBook.ActiveSheet(), Microsoft.Office.Interop.Excel.Worksheet)
+            Dim objActiveSheet As Excel.Worksheet = CType(objWorkBook.ActiveSheet(), Microsoft.Office.Interop.Excel.Worksheet)
             ew_ViewValeur = New List(Of String)()
 
             oForm.swfProgress.Refresh()
@@ -260,7 +260,7 @@ Public Class clExtract
             nbItem = 1
             For Each strChaine As String In glHeaders
                 'écriture dans le fichier excel
-                ewws1.Cells(1, nbItem) = strChaine
+                objActiveSheet.Cells(1, nbItem) = strChaine
                 nbItem += 1
             Next
 
@@ -296,13 +296,13 @@ Public Class clExtract
 
                 'ouverture du classeur
                 objWorkBook = ExcelApp.Workbooks.Open(stExcelFile)
-                ewws1 = CType(objWorkBook.ActiveSheet(), Microsoft.Office.Interop.Excel.Worksheet)
+                objActiveSheet = CType(objWorkBook.ActiveSheet(), Microsoft.Office.Interop.Excel.Worksheet)
                 ' Example: 10 used rows and 5 new lines fill rows 11 to 15.
-                ObjRg = ewws1.Range(ewws1.Cells(ewws1.UsedRange.Rows.Count + 1, 1), ewws1.Cells(ewws1.UsedRange.Rows.Count + ew_ViewValeur.Count, ewws1.UsedRange.Columns.Count))
+                ObjRg = objActiveSheet.Range(objActiveSheet.Cells(objActiveSheet.UsedRange.Rows.Count + 1, 1), objActiveSheet.Cells(objActiveSheet.UsedRange.Rows.Count + ew_ViewValeur.Count, objActiveSheet.UsedRange.Columns.Count))
             Else
                 ' Rows 2 to count + 1, and one column more than there are headers, to match the
                 ' array. Example: 3 lines and 4 headers fill A2:E4.
-                ObjRg = ewws1.Range(ewws1.Cells(2, 1), ewws1.Cells(ew_ViewValeur.Count + 1, glHeaders.Count + 1))
+                ObjRg = objActiveSheet.Range(objActiveSheet.Cells(2, 1), objActiveSheet.Cells(ew_ViewValeur.Count + 1, glHeaders.Count + 1))
             End If
 
             ' One block assignment, so all rows cross COM in a single call instead of one call per

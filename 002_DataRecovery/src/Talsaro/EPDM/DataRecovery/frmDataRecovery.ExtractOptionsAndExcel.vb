@@ -34,9 +34,9 @@ Partial Public Class frmDataRecovery
             ' "Vault1" and root "C:\Vault1" becomes "C:\Vault1\Tpl\a.xlsx". The path is left
             ' unchanged unless the split yields exactly two parts.
             If Not Directory.Exists(Path.GetDirectoryName(oSettingsExtract.TemplateExcelExtract)) Then
-                Dim tbC() As String = myCADstandard.mcStrings.Split(oSettingsExtract.TemplateExcelExtract, "\" & oVault.Name & "\")
-                If tbC.Count = 2 Then
-                    oSettingsExtract.TemplateExcelExtract = oVault.RootFolderPath & "\" & tbC(1)
+                Dim stPathParts() As String = myCADstandard.mcStrings.Split(oSettingsExtract.TemplateExcelExtract, "\" & oVault.Name & "\")
+                If stPathParts.Count = 2 Then
+                    oSettingsExtract.TemplateExcelExtract = oVault.RootFolderPath & "\" & stPathParts(1)
                 End If
             End If
         End If
