@@ -384,15 +384,15 @@ Public Module DocumentExtension
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function AddWatermarkToOnDoc(tempPath As String, bundleSettings As Settings, context As Context) As String
-        Dim wat As String = String.Empty
+        Dim waterMark As String = String.Empty
         ' Any other watermark type passes an empty string.
         Select Case bundleSettings.WaterMarkType
             Case WaterMarkType.TEXT
-                wat = bundleSettings.WaterMarkText
+                waterMark = bundleSettings.WaterMarkText
             Case WaterMarkType.IMAGE
-                wat = bundleSettings.GetWaterMarkImagePath(context)
+                waterMark = bundleSettings.GetWaterMarkImagePath(context)
         End Select
-        Return PDF_mgr.AddWaterMark(tempPath, wat, 0, bundleSettings.BundleCreationType)
+        Return PDF_mgr.AddWaterMark(tempPath, waterMark, 0, bundleSettings.BundleCreationType)
     End Function
 
     ''' <summary>

@@ -329,14 +329,14 @@ Public Class PreviewForm
                 For Each itm As ListViewItem In copied
                     Dim bExiste As Boolean = False
                     ' Each item is cloned because a ListViewItem can belong to only one ListView.
-                    Dim cpitm As ListViewItem = CType(itm.Clone, ListViewItem)
+                    Dim copiedItem As ListViewItem = CType(itm.Clone, ListViewItem)
                     For Each itm2 As ListViewItem In Me.ListViewVar.Items
                         ' Names are compared without regard to case, and a pasted variable whose
                         ' name already exists is skipped.
-                        If itm2.Text.ToLower = cpitm.Text.ToLower Then bExiste = True
+                        If itm2.Text.ToLower = copiedItem.Text.ToLower Then bExiste = True
                     Next
                     If bExiste = False Then
-                        Me.ListViewVar.Items.Add(cpitm)
+                        Me.ListViewVar.Items.Add(copiedItem)
                         Me.ListViewVar.Refresh()
                     End If
                 Next

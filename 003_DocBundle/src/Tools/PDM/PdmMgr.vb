@@ -217,7 +217,7 @@ Namespace Tools.PDM
             Dim iPos As IEdmPos5 = edmrefTree.GetFirstChildPosition4(projectName, True, True, False, EdmRefFlags.EdmRef_File, configName, 0)
             Dim iRef As IEdmReference10
 
-            Dim exit1 As Boolean = False
+            Dim alreadyListed As Boolean = False
 
             While Not iPos.IsNull
 
@@ -226,14 +226,14 @@ Namespace Tools.PDM
                 ' FileId, File, FolderId, FoundPath and RefConfiguration must keep the same names
                 ' in every New With block. Lookups such as drawing.foundpath work only because
                 ' late binding ignores case.
-                exit1 = result.Exists(Function(o) o.FileId = iRef.FileID AndAlso o.RefConfiguration = iRef.RefConfiguration)
+                alreadyListed = result.Exists(Function(o) o.FileId = iRef.FileID AndAlso o.RefConfiguration = iRef.RefConfiguration)
 
                 If (iRef.Folder IsNot Nothing) Then
-                    If Not exit1 Then
+                    If Not alreadyListed Then
                         result.Add(New With {.FileId = iRef.FileID, .File = iRef.File, .FolderId = iRef.Folder.ID, .FoundPath = iRef.FoundPath, .RefConfiguration = iRef.RefConfiguration})
                     End If
 
-                    If Not exit1 AndAlso Not onlyTopLevel Then
+                    If Not alreadyListed AndAlso Not onlyTopLevel Then
                         'look for parents
                         If (ParentExtensions IsNot Nothing) Then
                             'look for different configuartion of the same file (parent)
