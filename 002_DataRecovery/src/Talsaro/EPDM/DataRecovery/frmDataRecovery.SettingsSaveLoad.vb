@@ -193,7 +193,7 @@ Namespace Talsaro.EPDM.DataRecovery
             swfpDateModification.Enabled = swfcbDateModify.Checked
         End Sub
 
-        Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swfcbCorrespondingName.CheckedChanged
+        Private Sub swfcbCorrespondingName_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swfcbCorrespondingName.CheckedChanged
             upName.Enabled = swfcbCorrespondingName.Checked
         End Sub
 
