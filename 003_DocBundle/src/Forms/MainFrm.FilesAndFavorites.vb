@@ -475,15 +475,15 @@ Namespace Forms
 
         End Sub
 
-        Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs) Handles swftsbSortSections.Click
+        Private Sub swftsbSortSections_Click(sender As Object, e As EventArgs) Handles swftsbSortSections.Click
             RaiseEvent SortSections(Me, swftsbSortSections.Checked)
         End Sub
 
-        Private Sub ToolStripButton13_Click(sender As Object, e As EventArgs) Handles swftsbSortDocuments.Click
+        Private Sub swftsbSortDocuments_Click(sender As Object, e As EventArgs) Handles swftsbSortDocuments.Click
             RaiseEvent SortDocuments(Me, swftsbSortDocuments.Checked)
         End Sub
 
-        Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles swfmiCollapse.Click
+        Private Sub swfmiCollapse_Click(sender As Object, e As EventArgs) Handles swfmiCollapse.Click
             Try
                 Dim selectedNodes = GetAllSelectedNodes()
                 ' The expand action applies only when exactly one node is selected. Any exception
@@ -499,7 +499,7 @@ Namespace Forms
             End Try
         End Sub
 
-        Private Sub ToolStripMenuItem2_Click_1(sender As Object, e As EventArgs) Handles swftsmUpdate.Click
+        Private Sub swftsmUpdate_Click(sender As Object, e As EventArgs) Handles swftsmUpdate.Click
             Try
                 Dim selectedNodes = GetAllSelectedNodes()
                 ' With one section node selected, only that section is refreshed. Any other count
