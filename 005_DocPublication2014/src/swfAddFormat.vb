@@ -275,13 +275,13 @@ Public Class swfAddFormat
         D3D_3dxml.Tag = "1,2"
         D3D_3dxml.ImageIndex = 1
 
-        Dim MicrojuidXaml As System.Windows.Forms.ListViewItem = swflvExportFormats.Items.Add("Microsoft XAML (*.xaml)")
-        MicrojuidXaml.Name = "Microsoft XAML (*.xaml)"
-        MicrojuidXaml.SubItems.Add(myPDMStandard.mcmyCAD.Traduction2("DocPublication.Format.msg044", "", "", "", "", "", ""))
-        MicrojuidXaml.ToolTipText = myPDMStandard.mcmyCAD.Traduction2("DocPublication.Format.msg053", "", "", "", "", "", "") & " (Microsoft Transaction Authority Markup Language)"
-        MicrojuidXaml.Group = group02
-        MicrojuidXaml.Tag = "1,2"
-        MicrojuidXaml.ImageIndex = 1
+        Dim Microsoft_Xaml As System.Windows.Forms.ListViewItem = swflvExportFormats.Items.Add("Microsoft XAML (*.xaml)")
+        Microsoft_Xaml.Name = "Microsoft XAML (*.xaml)"
+        Microsoft_Xaml.SubItems.Add(myPDMStandard.mcmyCAD.Traduction2("DocPublication.Format.msg044", "", "", "", "", "", ""))
+        Microsoft_Xaml.ToolTipText = myPDMStandard.mcmyCAD.Traduction2("DocPublication.Format.msg053", "", "", "", "", "", "") & " (Microsoft Transaction Authority Markup Language)"
+        Microsoft_Xaml.Group = group02
+        Microsoft_Xaml.Tag = "1,2"
+        Microsoft_Xaml.ImageIndex = 1
 
         Dim Universal3DU3D As System.Windows.Forms.ListViewItem = swflvExportFormats.Items.Add("U3D (*.u3d)")
         Universal3DU3D.Name = "U3D (*.u3d)"

@@ -153,7 +153,7 @@ Partial Public Class GenerateDoc
 
                     ' This list stays Nothing unless sizes come from variables. The converter then
                     ' works from pWidth and pLenght or from the automatic mapping.
-                    Dim SetpModelFormat As List(Of String()) = Nothing
+                    Dim lstConfSize As List(Of String()) = Nothing
 
                     Dim tmpFile As EPDM.Interop.epdm.IEdmFile5 = fconver.File
                     Dim tmpFolder As EPDM.Interop.epdm.IEdmFolder5 = fconver.Folder
@@ -161,34 +161,34 @@ Partial Public Class GenerateDoc
                     ' mapping is used only when this option is off.
                     If TaskConfigMngDocPublication.Configuration.PDF_Drafsight_FormatByVAR Then
                         myPDMStandard.ralreTia_WriteInLog(myPDMStandard.mcmyCAD.Traduction("DocPublication.msg104"))
-                        SetpModelFormat = New List(Of String())
+                        lstConfSize = New List(Of String())
                         Dim ConfMgr = tmpFile.GetConfigurations()
                         Dim confpos As EPDM.Interop.epdm.IEdmPos5 = ConfMgr.GetHeadPosition
                         While Not confpos.IsNull
                             ' Each row holds one configuration: index 0 is the configuration name,
                             ' and indexes 1 and 2 are the two format dimensions read from its
                             ' variables.
-                            Dim _foo(2) As String
+                            Dim confSize(2) As String
                             Dim cConfstr As String = ConfMgr.GetNext(confpos)
                             myPDMStandard.ralreTia_WriteInLog(vbTab & cConfstr)
-                            _foo(0) = cConfstr
+                            confSize(0) = cConfstr
                             Dim tmpFileWithVar As New Library.FieldConverter2(tmpFile, tmpFolder, cConfstr)
                             If TaskConfigMngDocPublication.Configuration.PDF_Drafsight_FormatByVARMapping Then
                                 ' Both values start as the string "0" (the Integer 0 converted
                                 ' implicitly).
-                                Dim _tmpsn As String = 0
-                                Dim _tmpsw As String = 0
-                                oDraftSightConvert.GetFormatSizebyName(tmpFileWithVar.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_Drafsight_VARFMappingFormat), _tmpsn, _tmpsw)
-                                _foo(1) = _tmpsw
-                                _foo(2) = _tmpsn
+                                Dim stHeight As String = 0
+                                Dim stWidth As String = 0
+                                oDraftSightConvert.GetFormatSizebyName(tmpFileWithVar.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_Drafsight_VARFMappingFormat), stHeight, stWidth)
+                                confSize(1) = stWidth
+                                confSize(2) = stHeight
                                 tmpFileWithVar = Nothing
                             Else
-                                _foo(1) = tmpFileWithVar.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_Drafsight_VARFFormatlength)
-                                _foo(2) = tmpFileWithVar.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_Drafsight_VARFFormatWidth)
-                                myPDMStandard.ralreTia_WriteInLog(vbTab & vbTab & "Width: " & _foo(1) & vbTab & "Height: " & _foo(2))
+                                confSize(1) = tmpFileWithVar.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_Drafsight_VARFFormatlength)
+                                confSize(2) = tmpFileWithVar.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_Drafsight_VARFFormatWidth)
+                                myPDMStandard.ralreTia_WriteInLog(vbTab & vbTab & "Width: " & confSize(1) & vbTab & "Height: " & confSize(2))
                                 tmpFileWithVar = Nothing
                             End If
-                            SetpModelFormat.Add(_foo)
+                            lstConfSize.Add(confSize)
                         End While
                     ElseIf TaskConfigMngDocPublication.Configuration.PDF_Drafsight_FormatAuto Then
                         oDraftSightConvert.blFormatAuto = True
@@ -200,7 +200,7 @@ Partial Public Class GenerateDoc
 
 
                     Dim sMessage As String = ""
-                    If oDraftSightConvert.ConvertFile(sFilePath, sTempPdfComputedFullPath, sMessage, _lsFiles, pLenght, pWidth, SetpModelFormat, TaskConfigMngDocPublication.Configuration.PDF_Drafsight_Separator_MultiSheet) Then
+                    If oDraftSightConvert.ConvertFile(sFilePath, sTempPdfComputedFullPath, sMessage, _lsFiles, pLenght, pWidth, lstConfSize, TaskConfigMngDocPublication.Configuration.PDF_Drafsight_Separator_MultiSheet) Then
                         stCommentConvert &= sMessage
                         glsFiles.AddRange(_lsFiles)
                         Return True
@@ -214,7 +214,7 @@ Partial Public Class GenerateDoc
                             ' The first attempt's message is cleared, so the comment only carries
                             ' the retry's result.
                             sMessage = ""
-                            If oDraftSightConvert.ConvertFile(sFilePath, sTempPdfComputedFullPath, sMessage, _lsFiles, pLenght, pWidth, SetpModelFormat, TaskConfigMngDocPublication.Configuration.PDF_Drafsight_Separator_MultiSheet) Then
+                            If oDraftSightConvert.ConvertFile(sFilePath, sTempPdfComputedFullPath, sMessage, _lsFiles, pLenght, pWidth, lstConfSize, TaskConfigMngDocPublication.Configuration.PDF_Drafsight_Separator_MultiSheet) Then
                                 stCommentConvert &= sMessage
                                 glsFiles.AddRange(_lsFiles)
                                 Return True

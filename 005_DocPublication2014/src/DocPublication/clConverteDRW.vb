@@ -122,10 +122,10 @@ Public Class clConverteDRW
             ' The PDM string list is walked by position until the returned position is null.
             While Not posConfig.IsNull
                 ' Three slots: configuration name, length, width.
-                Dim SbVARP(2) As String
+                Dim confSize(2) As String
                 Dim sconfig As String = strLstConfig.GetNext(posConfig)
                 pdmStandard.myCAD_WriteInLog(vbTab & sconfig, False, Nothing)
-                SbVARP(0) = sconfig
+                confSize(0) = sconfig
                 Dim fieldConvert As New FieldConverter2(fileEdm, folEdm, sconfig)
                 If TaskConfigMngDocPublication.Configuration.PDF_eDrawings_FormatByVARMapping Then
                     ' These "0" strings stay in place when the format name is not found, because
@@ -134,16 +134,16 @@ Public Class clConverteDRW
                     Dim stLength As String = 0
                     Dim stFormat As String = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFMappingFormat)
                     GetFormatSizebyName(stFormat, stWidth, stLength)
-                    SbVARP(1) = stLength
-                    SbVARP(2) = stWidth
+                    confSize(1) = stLength
+                    confSize(2) = stWidth
                     fieldConvert = Nothing
                 Else
-                    SbVARP(1) = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFFormatlength)
-                    SbVARP(2) = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFFormatWidth)
-                    pdmStandard.myCAD_WriteInLog(vbTab & vbTab & "Width: " & SbVARP(1) & vbTab & "Height: " & SbVARP(2), False, Nothing)
+                    confSize(1) = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFFormatlength)
+                    confSize(2) = fieldConvert.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_eDrawings_VARFFormatWidth)
+                    pdmStandard.myCAD_WriteInLog(vbTab & vbTab & "Width: " & confSize(1) & vbTab & "Height: " & confSize(2), False, Nothing)
                     fieldConvert = Nothing
                 End If
-                lstConfSize.Add(SbVARP)
+                lstConfSize.Add(confSize)
             End While
         End If
 
