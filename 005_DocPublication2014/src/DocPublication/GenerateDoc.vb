@@ -241,8 +241,7 @@ Partial Public Class GenerateDoc
 
 
         Dim stWarning As String = ""
-        Dim bres = ConverteFile(mFilesAndParents, oConvertSW, oConverteDRW, rrgBilan, rrgFilesDocPDF, stWarning)
-        Return bres
+        Return ConverteFile(mFilesAndParents, oConvertSW, oConverteDRW, rrgBilan, rrgFilesDocPDF, stWarning)
     End Function
 
     Public Function Dispose() As Boolean
