@@ -17,7 +17,7 @@ namespace ConvertACAD
         private System.ComponentModel.IContainer components;
         internal System.Windows.Forms.Timer Timer1;
 
-        private string fileList;
+        private string filePath;
         private string PathGeneration;
         private string SOptions;
 
@@ -67,7 +67,7 @@ namespace ConvertACAD
         {
             string[] s = Environment.GetCommandLineArgs();
             List<string> ListeFichiersAttache = new List<string>();
-            fileList = null;
+            filePath = null;
 
             foreach (string arg in s)
             {
@@ -87,7 +87,7 @@ namespace ConvertACAD
                     // later argument with the same name replaces an earlier one.
                     if (sNomLower == "file")
                     {
-                        fileList = sValeur;
+                        filePath = sValeur;
                     }
                     else if (sNomLower == "Attachedfile".ToLower())
                     {
@@ -118,7 +118,7 @@ namespace ConvertACAD
 
             // All three of file, Options and PathGeneration are required. If any is missing the
             // form closes with exit code 4 before any conversion work starts.
-            if (string.IsNullOrEmpty(fileList) || string.IsNullOrEmpty(SOptions) || string.IsNullOrEmpty(PathGeneration))
+            if (string.IsNullOrEmpty(filePath) || string.IsNullOrEmpty(SOptions) || string.IsNullOrEmpty(PathGeneration))
             {
                 Environment.ExitCode = (int)exitCode.invalidArgument;
                 Close();
@@ -140,7 +140,7 @@ namespace ConvertACAD
             // A false return still writes a normal result when at least one file was generated;
             // only an empty result list is treated as a failure, and sError is then kept as the
             // comment.
-            if (!clConvertAutoCAD.ConvertFile(fileList, ListeFichiersAttache, PathGeneration, ref sError, ref sresult, config.Configuration.PDF_Drafsight_Separator_MultiSheet, ref bEnd))
+            if (!clConvertAutoCAD.ConvertFile(filePath, ListeFichiersAttache, PathGeneration, ref sError, ref sresult, config.Configuration.PDF_Drafsight_Separator_MultiSheet, ref bEnd))
             {
                 if (sresult.Count == 0)
                 {
@@ -153,8 +153,8 @@ namespace ConvertACAD
                 }
             }
 
-            myPDMStandard2013.clSerialization<List<DocPublication_2014.DocPublication.GenerateDoc.GeneratedFile>> otest = new myPDMStandard2013.clSerialization<List<DocPublication_2014.DocPublication.GenerateDoc.GeneratedFile>>();
-            string sres = otest.SerializeData(sresult);
+            myPDMStandard2013.clSerialization<List<DocPublication_2014.DocPublication.GenerateDoc.GeneratedFile>> serializer = new myPDMStandard2013.clSerialization<List<DocPublication_2014.DocPublication.GenerateDoc.GeneratedFile>>();
+            string sres = serializer.SerializeData(sresult);
 
             // Values are XML-encoded before storage because the serialized list and the error text
             // may contain markup characters.
