@@ -136,8 +136,8 @@ Public Class clRevisionTable
         Dim lstAllSuccess As New List(Of FileAndParent)
         Dim lstAllFail As New List(Of FileAndParent)
         Dim MyReport As MyReport
-        Dim MaFailGroup As MyReportGroup
         Dim MaReussiteGroup As MyReportGroup
+        Dim MaFailGroup As MyReportGroup
         Dim StartTime As DateTime
         Dim sReportName As String
         Try
@@ -176,8 +176,8 @@ Public Class clRevisionTable
 
         MyReport = New MyReport("VELNONOR2014", "RevisionTable", Nothing, "", -1)
         MyReport.blIsTask = True
-        MaFailGroup = MyReport.AddGroup(myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg002", "", "", "", "", "", ""))
-        MaReussiteGroup = MyReport.AddGroup(myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg003", "", "", "", "", "", ""))
+        MaReussiteGroup = MyReport.AddGroup(myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg002", "", "", "", "", "", ""))
+        MaFailGroup = MyReport.AddGroup(myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg003", "", "", "", "", "", ""))
         StartTime = Date.Now
 
         ' When oProcessSW is Nothing this setup throws and is ignored, and every later
@@ -204,7 +204,7 @@ Public Class clRevisionTable
                     myPDMStandard.myCAD_WriteInLog(vbTab & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg005", "", "", "", "", "", "") & riedmFilet.File.Name, False, Nothing)
 
                     InfoLog = InfoLog & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg006", "", "", "", "", "", "") & riedmFilet.File.Name & vbCrLf
-                    MaReussiteGroup.AddItem(riedmFilet.File.GetLocalPath(riedmFilet.ParentFolder.ID), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg007", "", "", "", "", "", ""), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg005", "", "", "", "", "", "") & vbCrLf & stCommentError, GetMemoryValue(), 0)
+                    MaFailGroup.AddItem(riedmFilet.File.GetLocalPath(riedmFilet.ParentFolder.ID), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg007", "", "", "", "", "", ""), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg005", "", "", "", "", "", "") & vbCrLf & stCommentError, GetMemoryValue(), 0)
                     riedmFilet.Comment = riedmFilet.Comment & vbCrLf & vbTab & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg005", "", "", "", "", "", "") & vbCrLf & stCommentError
                     riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Valid_File
                     bHasBeenInError = True
@@ -229,7 +229,7 @@ Public Class clRevisionTable
                 Else
                     myPDMStandard.myCAD_WriteInLog(vbTab & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg008", "", "", "", "", "", "") & riedmFilet.File.Name, False, Nothing)
 
-                    MaFailGroup.AddItem(riedmFilet.File.GetLocalPath(riedmFilet.ParentFolder.ID), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg008", "", "", "", "", "", ""), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg009", "", "", "", "", "", ""), GetMemoryValue(), 0)
+                    MaReussiteGroup.AddItem(riedmFilet.File.GetLocalPath(riedmFilet.ParentFolder.ID), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg008", "", "", "", "", "", ""), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg009", "", "", "", "", "", ""), GetMemoryValue(), 0)
                     riedmFilet.Comment = riedmFilet.Comment & vbCrLf & vbTab & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg009", "", "", "", "", "", "")
                     riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Undo_File
                     If Not (TaskAction) Then
@@ -288,8 +288,8 @@ Public Class clRevisionTable
                 Dim MyReportGeneral As myPDMReport.MyReportGeneral = MyReport.AddGroupGeneral
                 MyReportGeneral.addItem(myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg010", "", "", "", "", "", ""), tempsDePriseEnCharge.Hours.ToString("d2") & ":" & tempsDePriseEnCharge.Minutes.ToString("d2") & ":" & tempsDePriseEnCharge.Seconds.ToString("d2"), "")
                 MyReportGeneral.addItem(myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg011", "", "", "", "", "", ""), riedmFile.Count.ToString, "")
-                MyReportGeneral.addItem(myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg012", "", "", "", "", "", ""), CStr(MaFailGroup.GetItems.Count), "")
-                MyReportGeneral.addItem(myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg013", "", "", "", "", "", ""), CStr(MaReussiteGroup.GetItems.Count), "")
+                MyReportGeneral.addItem(myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg012", "", "", "", "", "", ""), CStr(MaReussiteGroup.GetItems.Count), "")
+                MyReportGeneral.addItem(myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg013", "", "", "", "", "", ""), CStr(MaFailGroup.GetItems.Count), "")
                 myPDMStandard.mcIO.CreateFolder(stPathReport)
                 Try
                     ' An empty report folder gives an empty report path for CreateReport.
