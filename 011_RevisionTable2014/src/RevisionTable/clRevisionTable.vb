@@ -742,7 +742,7 @@ Public Class clRevisionTable
 
             ' Rebuild and save happen only when every sheet was processed without an exception.
             Call oSWModel.EditRebuild3()
-            oSWModel.Save3(1, 0, 0)
+            oSWModel.Save3(swSaveAsOptions_e.swSaveAsOptions_Silent, 0, 0)
             Return True
 
         Catch ex As Exception
