@@ -233,7 +233,7 @@ Public Class PrintDoc
                     ' Envoi le message
                     msn.SendNotification(rtcmTask.Configuration.PDMmessage_FailMsgModelGuid,
                                          listFilesFailNotification,
-                                         CType(1, myPDMStandard2013.PDMMessage.Services.SendMode),
+                                         SendMode.SEND,
                                          True,
                                          notifyemail,
                                          listRecipientsUserID,
@@ -254,7 +254,7 @@ Public Class PrintDoc
                     ' Envoi le message
                     msn.SendNotification(rtcmTask.Configuration.PDMmessage_SuccessMsgModelGuid,
                                          listFilesSuccessNotification,
-                                         CType(1, myPDMStandard2013.PDMMessage.Services.SendMode),
+                                         SendMode.SEND,
                                          True,
                                          notifyemail,
                                          listRecipientsUserID,
