@@ -302,16 +302,16 @@ Partial Public Class frmDocPrintOptionSW
             tsspbJauge.Maximum = SelPrinterSettings.PaperSizes.Count
             tsspbJauge.Value = 0
             tsspbJauge.Visible = True
-            Dim igeti As Integer
+            Dim iPaperSize As Integer
             ' Starting at -1 puts the translated placeholder at index 0 of every format list,
             ' so paper size i ends up at list index i + 1. Saved SelectedIndex values rely on
             ' this layout, and 0 means the placeholder.
-            For igeti = -1 To SelPrinterSettings.PaperSizes.Count - 1
-                If igeti = -1 Then
+            For iPaperSize = -1 To SelPrinterSettings.PaperSizes.Count - 1
+                If iPaperSize = -1 Then
                     stTitle = myPDMStandard.mcmyCAD.Traduction("DocPrinter-msg016")
                 Else
                     Me.tsspbJauge.Value += 1
-                    With SelPrinterSettings.PaperSizes.Item(igeti)
+                    With SelPrinterSettings.PaperSizes.Item(iPaperSize)
                         stTitle = .PaperName & " (" & .RawKind.ToString & ")"
                     End With
                 End If
