@@ -64,7 +64,7 @@ Public Class ClPrintSW
                 SwVer = myPDMSWManager.myPDMSolidWorks.Application.e_swVersion.swV_Undefined
             End Try
         End If
-        g_swApp = myCADSolidWorks.mcSolidWorks.GetSolidWorks3(-1, swDocTemplateTypes_e.swDocTemplateTypeInContext, False, False, True, Nothing, True, oProcessSW, SwVer)
+        g_swApp = myCADSolidWorks.mcSolidWorks.GetSolidWorks3(myPDMSWManager.myPDMSolidWorks.Application.e_swVersion.swV_Undefined, swDocTemplateTypes_e.swDocTemplateTypeInContext, False, False, True, Nothing, True, oProcessSW, SwVer)
         g_swApp.CommandInProgress = True
         g_swApp.EnableBackgroundProcessing = True
         g_swApp.TaskPaneIsPinned = False
