@@ -16,7 +16,7 @@ Public Class FormTest
 
 
 		Dim changes As New List(Of String)
-		mcSolidWorks.mcSolidWorks.GetSolidWorks(mcSwApp, CType(-1, e_swVersion), SwConst.swDocTemplateTypes_e.swDocTemplateTypeInContext, False, False, True, Nothing)
+		mcSolidWorks.mcSolidWorks.GetSolidWorks(mcSwApp, e_swVersion.swV_Undefined, SwConst.swDocTemplateTypes_e.swDocTemplateTypeInContext, False, False, True, Nothing)
 		' ActiveDoc gives Nothing when no document is open, and mcModel is then passed on as
 		' Nothing.
 		mcModel = CType(mcSwApp.ActiveDoc, SldWorks.ModelDoc2)

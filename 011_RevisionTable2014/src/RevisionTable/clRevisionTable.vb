@@ -161,10 +161,10 @@ Public Class clRevisionTable
 
             ' swAppTask is used only to look for drawings that are already open. New documents are
             ' opened in swApp, whose process is kept in oProcessSW.
-            swAppTask = myPDMSW.mcSolidWorks.GetSolidWorks3(-1, swDocTemplateTypes_e.swDocTemplateTypeInContext, False, True, True, Nothing, False, Nothing, lVersion)
+            swAppTask = myPDMSW.mcSolidWorks.GetSolidWorks3(myPDMSWManager.myPDMSolidWorks.Application.e_swVersion.swV_Undefined, swDocTemplateTypes_e.swDocTemplateTypeInContext, False, True, True, Nothing, False, Nothing, lVersion)
 
 
-            swApp = myPDMSW.mcSolidWorks.GetSolidWorks3(-1, swDocTemplateTypes_e.swDocTemplateTypeInContext, False, False, True, Nothing, True, oProcessSW, lVersion)
+            swApp = myPDMSW.mcSolidWorks.GetSolidWorks3(myPDMSWManager.myPDMSolidWorks.Application.e_swVersion.swV_Undefined, swDocTemplateTypes_e.swDocTemplateTypeInContext, False, False, True, Nothing, True, oProcessSW, lVersion)
 
         Catch ex As Exception
 
