@@ -176,11 +176,11 @@ Partial Public Class GenerateDoc
                             If TaskConfigMngDocPublication.Configuration.PDF_Drafsight_FormatByVARMapping Then
                                 ' Both values start as the string "0" (the Integer 0 converted
                                 ' implicitly).
-                                Dim stHeight As String = 0
                                 Dim stWidth As String = 0
-                                oDraftSightConvert.GetFormatSizebyName(tmpFileWithVar.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_Drafsight_VARFMappingFormat), stHeight, stWidth)
-                                confSize(1) = stWidth
-                                confSize(2) = stHeight
+                                Dim stLength As String = 0
+                                oDraftSightConvert.GetFormatSizebyName(tmpFileWithVar.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_Drafsight_VARFMappingFormat), stWidth, stLength)
+                                confSize(1) = stLength
+                                confSize(2) = stWidth
                                 tmpFileWithVar = Nothing
                             Else
                                 confSize(1) = tmpFileWithVar.getFieldValue(TaskConfigMngDocPublication.Configuration.PDF_Drafsight_VARFFormatlength)
