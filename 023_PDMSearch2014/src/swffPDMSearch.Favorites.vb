@@ -1,21 +1,21 @@
 Partial Public Class swffPDMSearch
 
     ''' <summary>The "save as favourite" dialog and the test for a public favourite of the same name.</summary>
-    Private Class m
-        Public ci As swffNewSearch
+    Private Class NewSearchData
+        Public Dialog As swffNewSearch
 
-        Public Function cj(ByVal fav As TaskConfigData.PDMSearchFavorite) As Boolean
-            Return fav.SeachType = "Public" AndAlso fav.NameSearch = ci.swftbSearchName.Text
+        Public Function IsSamePublicFavorite(ByVal fav As TaskConfigData.PDMSearchFavorite) As Boolean
+            Return fav.SeachType = "Public" AndAlso fav.NameSearch = Dialog.swftbSearchName.Text
         End Function
     End Class
 
     ''' <summary>The logged-in user and the test for a private favourite of the same name, which carries the user's name.</summary>
-    Private Class n
-        Public ck As IEdmUser8
-        Public cl As m
+    Private Class UserData
+        Public User As IEdmUser8
+        Public NewSearch As NewSearchData
 
-        Public Function cm(ByVal fav As TaskConfigData.PDMSearchFavorite) As Boolean
-            Return fav.SeachType = "Private" AndAlso fav.NameSearch = cl.ci.swftbSearchName.Text & " (" & ck.Name & ")"
+        Public Function IsSamePrivateFavorite(ByVal fav As TaskConfigData.PDMSearchFavorite) As Boolean
+            Return fav.SeachType = "Private" AndAlso fav.NameSearch = NewSearch.Dialog.swftbSearchName.Text & " (" & User.Name & ")"
         End Function
     End Class
 

@@ -397,7 +397,7 @@ Partial Public Class swffPDMSearch
 
     Private Sub Save_NewSearch()
         Try
-            Dim oNewSearchData As New m()
+            Dim oNewSearchData As New NewSearchData()
 
             Dim MTN As TreeNode = Search_NodeN(swftvLevels.Nodes(0))
 
@@ -415,30 +415,30 @@ Partial Public Class swffPDMSearch
                 End If
 
             End If
-            oNewSearchData.ci = New swffNewSearch
+            oNewSearchData.Dialog = New swffNewSearch
 
-            myPDMStandard.mcmyCAD.TraductionsForm(oNewSearchData.ci, oNewSearchData.ci, Nothing)
-            If swftsbFavorites.Text = "" = False Then oNewSearchData.ci.swftbSearchName.Text = swftsbFavorites.Text
+            myPDMStandard.mcmyCAD.TraductionsForm(oNewSearchData.Dialog, oNewSearchData.Dialog, Nothing)
+            If swftsbFavorites.Text = "" = False Then oNewSearchData.Dialog.swftbSearchName.Text = swftsbFavorites.Text
 
             ' Without the Add right the search is forced private, and the user cannot change the
             ' choice.
             If CheckRights("Add") = False Then
-                oNewSearchData.ci.swfrbPrivateSearch.Checked = True
-                oNewSearchData.ci.swfrbPublicSearch.Enabled = False
-                oNewSearchData.ci.swfrbPrivateSearch.Enabled = False
+                oNewSearchData.Dialog.swfrbPrivateSearch.Checked = True
+                oNewSearchData.Dialog.swfrbPublicSearch.Enabled = False
+                oNewSearchData.Dialog.swfrbPrivateSearch.Enabled = False
             Else
-                oNewSearchData.ci.swfrbPublicSearch.Checked = True
+                oNewSearchData.Dialog.swfrbPublicSearch.Checked = True
             End If
 
-            If oNewSearchData.ci.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If oNewSearchData.Dialog.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-                Dim oUserData As New n()
-                oUserData.cl = oNewSearchData
-                oUserData.ck = CType(CType(CObj(cVault), IEdmUserMgr5).GetLoggedInUser, IEdmUser8)
+                Dim oUserData As New UserData()
+                oUserData.NewSearch = oNewSearchData
+                oUserData.User = CType(CType(CObj(cVault), IEdmUserMgr5).GetLoggedInUser, IEdmUser8)
                 Dim lstCritères As New List(Of TaskConfigData.clPDMSearchLevels)
 
                 Dim SearchT = ""
-                If oUserData.cl.ci.swfrbPublicSearch.Checked = True Then
+                If oUserData.NewSearch.Dialog.swfrbPublicSearch.Checked = True Then
                     SearchT = "Public"
                 Else
                     SearchT = "Private"
@@ -460,9 +460,9 @@ Partial Public Class swffPDMSearch
                     If SearchT = "Public" Then
                         ' The duplicate test uses a different predicate for public and private
                         ' searches. Any match stops the save.
-                        revConfig = rcmConfigManagement.Configuration.PDMSearch_lstFavorite.Find(AddressOf oUserData.cl.cj)
+                        revConfig = rcmConfigManagement.Configuration.PDMSearch_lstFavorite.Find(AddressOf oUserData.NewSearch.IsSamePublicFavorite)
                     Else
-                        revConfig = rcmConfigManagement.Configuration.PDMSearch_lstFavorite.Find(AddressOf oUserData.cm)
+                        revConfig = rcmConfigManagement.Configuration.PDMSearch_lstFavorite.Find(AddressOf oUserData.IsSamePrivateFavorite)
                     End If
 
 
@@ -480,9 +480,9 @@ Partial Public Class swffPDMSearch
                 If SearchT = "Private" Then
                     ' A private name carries the owner's user name, for example "Bolts (<user
                     ' name>)". Two users can therefore reuse the same base name.
-                    NameSearch = oUserData.cl.ci.swftbSearchName.Text & " (" & oUserData.ck.Name & ")"
+                    NameSearch = oUserData.NewSearch.Dialog.swftbSearchName.Text & " (" & oUserData.User.Name & ")"
                 Else
-                    NameSearch = oUserData.cl.ci.swftbSearchName.Text
+                    NameSearch = oUserData.NewSearch.Dialog.swftbSearchName.Text
                 End If
                 ' The save is refused when the last ID is 34, so no favourite 35 is ever created
                 ' here.
@@ -491,7 +491,7 @@ Partial Public Class swffPDMSearch
                     Exit Sub
                 End If
 
-                Dim revPDMSearchFavorite As TaskConfigData.PDMSearchFavorite = New TaskConfigData.PDMSearchFavorite(NameSearch, SearchT, lstCritères, ID + 1, CStr(oUserData.ck.ID), tsbFilterWithPreviewCrit.Checked)
+                Dim revPDMSearchFavorite As TaskConfigData.PDMSearchFavorite = New TaskConfigData.PDMSearchFavorite(NameSearch, SearchT, lstCritères, ID + 1, CStr(oUserData.User.ID), tsbFilterWithPreviewCrit.Checked)
 
                 rcmConfigManagement.Configuration.PDMSearch_lstFavorite.Add(revPDMSearchFavorite)
                 Me.swftsbFavorites.Items.Add(revPDMSearchFavorite.NameSearch)
@@ -499,7 +499,7 @@ Partial Public Class swffPDMSearch
 
                 ' The caption holds the base name without the user suffix. Save_Favorites later
                 ' looks favourites up by the selected entry in the favourites box.
-                Me.Text = oUserData.cl.ci.swftbSearchName.Text
+                Me.Text = oUserData.NewSearch.Dialog.swftbSearchName.Text
                 Me.Refresh()
 
             End If
