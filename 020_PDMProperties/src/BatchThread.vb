@@ -194,10 +194,10 @@ Public Class BatchThread
         ' The collection is 1-based and holds pairs: an odd index is the variable name and the
         ' next index is its template. Only the names are read here.
         For indx As Integer = 1 To clAllStandardProperties.Count Step 2
-            Dim v_getied_var5 As IEdmVariable5 = Nothing
-            v_getied_var5 = mgr5.GetVariable(CStr(clAllStandardProperties.Item(indx)))
-            If Not v_getied_var5 Is Nothing Then
-                If myPDMstandard.mcPdm.isFreeVariable(v_getied_var5) = False Then
+            Dim oVariable As IEdmVariable5 = Nothing
+            oVariable = mgr5.GetVariable(CStr(clAllStandardProperties.Item(indx)))
+            If Not oVariable Is Nothing Then
+                If myPDMstandard.mcPdm.isFreeVariable(oVariable) = False Then
                     Return False
                 End If
             End If
@@ -448,7 +448,7 @@ Public Class BatchThread
 
                     End Select
 
-                    Dim CheckizDateVariable As Date = Nothing
+                    Dim dtNewValue As Date = Nothing
                     Dim blIsADateVariable As Boolean = False
 
 
@@ -459,7 +459,7 @@ Public Class BatchThread
                         ' value is then written as that culture's short date string. An unparsable
                         ' value fails the file but skips only this variable.
                         If _edmVariable5.VariableType = EdmVariableType.EdmVarType_Date Then
-                            If Date.TryParse(stNewValue, CheckizDateVariable) Then
+                            If Date.TryParse(stNewValue, dtNewValue) Then
                                 blIsADateVariable = True
                             Else
                                 oFileAttInfo.Sucess = False
@@ -477,7 +477,7 @@ Public Class BatchThread
                                 If blIsADateVariable = False Then
                                     Batch.SetVar(edmFile.ID, _edmVariable5.ID, stNewValue, stUsedConfig)
                                 Else
-                                    Batch.SetVar(edmFile.ID, _edmVariable5.ID, CheckizDateVariable.ToShortDateString, stUsedConfig)
+                                    Batch.SetVar(edmFile.ID, _edmVariable5.ID, dtNewValue.ToShortDateString, stUsedConfig)
                                 End If
                             Case clOptions.blrbConfig
 
@@ -493,7 +493,7 @@ Public Class BatchThread
                                             If blIsADateVariable = False Then
                                                 Batch.SetVar(edmFile.ID, _edmVariable5.ID, stNewValue, stValuesConfig)
                                             Else
-                                                Batch.SetVar(edmFile.ID, _edmVariable5.ID, CheckizDateVariable.ToShortDateString, stValuesConfig)
+                                                Batch.SetVar(edmFile.ID, _edmVariable5.ID, dtNewValue.ToShortDateString, stValuesConfig)
                                             End If
                                             blIsValide = True
                                         End If
@@ -517,7 +517,7 @@ Public Class BatchThread
                                         ' once per configuration.
                                         Batch.SetVar(edmFile.ID, _edmVariable5.ID, stNewValue, "", 1)
                                     Else
-                                        Batch.SetVar(edmFile.ID, _edmVariable5.ID, CheckizDateVariable.ToShortDateString, "", 1)
+                                        Batch.SetVar(edmFile.ID, _edmVariable5.ID, dtNewValue.ToShortDateString, "", 1)
                                     End If
 
                                 Else
@@ -530,7 +530,7 @@ Public Class BatchThread
                                         If blIsADateVariable = False Then
                                             Batch.SetVar(edmFile.ID, _edmVariable5.ID, stNewValue, stValuesConfig)
                                         Else
-                                            Batch.SetVar(edmFile.ID, _edmVariable5.ID, CheckizDateVariable.ToShortDateString, stValuesConfig)
+                                            Batch.SetVar(edmFile.ID, _edmVariable5.ID, dtNewValue.ToShortDateString, stValuesConfig)
                                         End If
                                     Next
                                 End If

@@ -71,12 +71,12 @@ Public Class swffMain
 
             inStepLine = CInt(myCADStandard.mcmyCAD.GetXMLSetting("frmMain", "swfnudStepLine.Value", "40", "", "", ""))
 
-            Dim AListMaterials(swftbPropertyName001.Items.Count - 1) As String
+            Dim AListPropertyNames(swftbPropertyName001.Items.Count - 1) As String
             Dim inLastPosition As Integer = 0
             Try
                 For Each obj As Object In swftbPropertyName001.Items
 
-                    AListMaterials(inIndex) = CStr(obj)
+                    AListPropertyNames(inIndex) = CStr(obj)
 
                     inIndex = inIndex + 1
 
@@ -112,23 +112,23 @@ Public Class swffMain
                             swfpbJauge.Value = inIndex
                         End If
                         If CInt(swfnudNumberProperties.Tag) < inIndex Then
-                            Dim obj As New CheckBox
-                            Dim obj2 As New ComboBox
-                            Dim obj3 As New TextBox
+                            Dim oCheckBox As New CheckBox
+                            Dim oComboBox As New ComboBox
+                            Dim oTextBox As New TextBox
                             Dim ucName As New myPDMStandard2013.ucConcatFileName
                             Dim oButton As New Button
 
-                            obj.Visible = False
-                            obj.Name = "swfcbPropertyCheck" & data
-                            obj.Parent = SplitContainer1.Panel1
-                            obj.Text = inIndex
-                            obj.AutoSize = swfcbPropertyCheck001.AutoSize
-                            obj.CheckAlign = swfcbPropertyCheck001.CheckAlign
-                            obj.Top = swfcbPropertyCheck001.Top + (inStepLine * (inIndex - 1)) - 3
-                            obj.Left = swfcbPropertyCheck001.Left
-                            obj.Width = swfcbPropertyCheck001.Width
-                            obj.Anchor = swfcbPropertyCheck001.Anchor
-                            obj.Visible = True
+                            oCheckBox.Visible = False
+                            oCheckBox.Name = "swfcbPropertyCheck" & data
+                            oCheckBox.Parent = SplitContainer1.Panel1
+                            oCheckBox.Text = inIndex
+                            oCheckBox.AutoSize = swfcbPropertyCheck001.AutoSize
+                            oCheckBox.CheckAlign = swfcbPropertyCheck001.CheckAlign
+                            oCheckBox.Top = swfcbPropertyCheck001.Top + (inStepLine * (inIndex - 1)) - 3
+                            oCheckBox.Left = swfcbPropertyCheck001.Left
+                            oCheckBox.Width = swfcbPropertyCheck001.Width
+                            oCheckBox.Anchor = swfcbPropertyCheck001.Anchor
+                            oCheckBox.Visible = True
 
                             ucName.Visible = False
                             ucName.Name = "UcConcatFileName" & data
@@ -147,22 +147,22 @@ Public Class swffMain
                             ucName.mcShowPDMVarFolder = True
                             ucName.mcShowSysVar = True
 
-                            obj2.Visible = False
-                            obj2.Name = "swftbPropertyName" & data
-                            obj2.Parent = SplitContainer1.Panel1
-                            obj2.Top = swftbPropertyName001.Top + (inStepLine * (inIndex - 1))
-                            obj2.Left = swftbPropertyName001.Left
-                            obj2.Width = swftbPropertyName001.Width
-                            obj2.Anchor = swftbPropertyName001.Anchor
-                            obj2.Items.AddRange(AListMaterials)
-                            obj2.Visible = True
+                            oComboBox.Visible = False
+                            oComboBox.Name = "swftbPropertyName" & data
+                            oComboBox.Parent = SplitContainer1.Panel1
+                            oComboBox.Top = swftbPropertyName001.Top + (inStepLine * (inIndex - 1))
+                            oComboBox.Left = swftbPropertyName001.Left
+                            oComboBox.Width = swftbPropertyName001.Width
+                            oComboBox.Anchor = swftbPropertyName001.Anchor
+                            oComboBox.Items.AddRange(AListPropertyNames)
+                            oComboBox.Visible = True
 
                             swfnudNumberProperties.Tag = CInt(swfnudNumberProperties.Tag) + 1
 
-                            Dim oEventTextChange As New EventTextChange(obj)
-                            oEventTextChange.swEventComboBox = obj2
+                            Dim oEventTextChange As New EventTextChange(oCheckBox)
+                            oEventTextChange.swEventComboBox = oComboBox
 
-                            Dim oEventButton As New EventButton(obj2, obj3)
+                            Dim oEventButton As New EventButton(oComboBox, oTextBox)
                             oEventButton.swEventsButton = oButton
 
                         End If
