@@ -77,16 +77,16 @@ Partial Public Class ProcessPDMReport
 
                         stEmplacement = stStartFolder & tmppath
 
-                        Dim sSqlReq_CheckNames_Mating As String
-                        sSqlReq_CheckNames_Mating = _
+                        Dim sSqlReq_CheckNames As String
+                        sSqlReq_CheckNames = _
                         "select DocumentID, DocumentName, DocumentPath, dbo.AX_GetspecialValue(5 ,  DocumentID)+'/'+dbo.AX_GetspecialValue(5 ,  DocumentID) as 'Derniere version', '-' as Utilisateur, '-' as LastVersionCreateOn"
                         Dim stLastCreateON As String = String.Empty
                         Service.AddVarInQuery(lstVariables, stLastCreateON, myPDMStandard, False)
                         ' The * becomes the SQL LIKE wildcard %. Single quotes are doubled so the
                         ' path stays inside the string literal.
-                        sSqlReq_CheckNames_Mating &= stLastCreateON & " from Ax_DocumentsProjects where FullName like '" & stEmplacement.Replace("*", "%").Replace("'", "''") & "'"
+                        sSqlReq_CheckNames &= stLastCreateON & " from Ax_DocumentsProjects where FullName like '" & stEmplacement.Replace("*", "%").Replace("'", "''") & "'"
                         lstResult_Files.Clear()
-                        Service.ExecuteQuery(oConnection, stConnectionSQL, myPDMStandard, sSqlReq_CheckNames_Mating, lstResult_Files)
+                        Service.ExecuteQuery(oConnection, stConnectionSQL, myPDMStandard, sSqlReq_CheckNames, lstResult_Files)
 
                         For Each tmpfile As String In lstResult_Files
                             lstCheckNames.Add(New Service.PDMCheckFilesToProcess With {.Concat = tmpVerifyName.sConcat, .sFile = tmpfile})
@@ -94,15 +94,15 @@ Partial Public Class ProcessPDMReport
                     Next
                 Else
 
-                    Dim sSqlReq_CheckNames_Mating As String
-                    sSqlReq_CheckNames_Mating = _
+                    Dim sSqlReq_CheckNames As String
+                    sSqlReq_CheckNames = _
                         "select DocumentID, DocumentName, DocumentPath, dbo.AX_GetspecialValue(5 ,  DocumentID)+'/'+dbo.AX_GetspecialValue(5 ,  DocumentID) as 'Derniere version', '-' as Utilisateur, '-' as LastVersionCreateOn"
                     Dim stLastCreateON As String = String.Empty
                     Service.AddVarInQuery(lstVariables, stLastCreateON, myPDMStandard, False)
                     ' Same query as in the loop above, for the single location built earlier.
-                    sSqlReq_CheckNames_Mating &= stLastCreateON & " from Ax_DocumentsProjects where FullName like '" & stEmplacement.Replace("*", "%").Replace("'", "''") & "'"
+                    sSqlReq_CheckNames &= stLastCreateON & " from Ax_DocumentsProjects where FullName like '" & stEmplacement.Replace("*", "%").Replace("'", "''") & "'"
                     lstResult_Files.Clear()
-                    Service.ExecuteQuery(oConnection, stConnectionSQL, myPDMStandard, sSqlReq_CheckNames_Mating, lstResult_Files)
+                    Service.ExecuteQuery(oConnection, stConnectionSQL, myPDMStandard, sSqlReq_CheckNames, lstResult_Files)
 
                     For Each tmpfile As String In lstResult_Files
                         lstCheckNames.Add(New Service.PDMCheckFilesToProcess With {.Concat = tmpVerifyName.sConcat, .sFile = tmpfile})
@@ -132,9 +132,9 @@ Partial Public Class ProcessPDMReport
                 ' The select returns DocumentID, DocumentName and DocumentPath in that order.
                 ' Index 1 is used as the name and index 2 as the folder, so a row with fewer than
                 ' three parts throws and ends the whole check in the outer Catch.
-                Dim tmpPath_StupidResult_Split() As String = Names.sFile.Split("§")
-                Dim _stFileName As String = tmpPath_StupidResult_Split(1).ToString
-                Dim _stFile As String = tmpPath_StupidResult_Split(2) & tmpPath_StupidResult_Split(1)
+                Dim sFileParts() As String = Names.sFile.Split("§")
+                Dim _stFileName As String = sFileParts(1).ToString
+                Dim _stFile As String = sFileParts(2) & sFileParts(1)
 
                 'on récupère l'examplaire
                 Dim tmpFile As IEdmFile5 = Nothing

@@ -80,13 +80,13 @@ Partial Public Class ProcessPDMReport
 
             Dim VarTested As String = Query.lstParam(0)
             Dim VarValueID As String = String.Empty
-            Dim mvvar As EPDM.Interop.epdm.IEdmVariableMgr5 = cVault
-            Dim tmpvar As IEdmVariable5 = mvvar.GetVariable(VarTested)
+            Dim oVarMgr As EPDM.Interop.epdm.IEdmVariableMgr5 = cVault
+            Dim tmpvar As IEdmVariable5 = oVarMgr.GetVariable(VarTested)
 
             ' Names containing "[" are special values with no variable ID. Their empty ID selects
             ' the GetspecialValue branch below.
             If Not VarTested.Contains("[") Then
-                tmpvar = mvvar.GetVariable(VarTested)
+                tmpvar = oVarMgr.GetVariable(VarTested)
                 If tmpvar IsNot Nothing Then
                     VarValueID = VarTested & ";" & tmpvar.ID
                 Else
@@ -494,15 +494,15 @@ Partial Public Class ProcessPDMReport
                             Dim stFullName As String = cVault.RootFolderPath & stLIne.Split(CChar("§"))(2) & stLIne.Split(CChar("§"))(1)
                             Dim CurStateName As String = stLIne.Split(CChar("§"))(9)
                             Dim dtModified As Date = Convert.ToDateTime(stLIne.Split(CChar("§"))(6))
-                            Dim tuSheck = GetPreviewStateTuple(stFullName, cVault, myPDMStandard)
-                            If Not tuSheck Is Nothing Then
-                                If Not Query.lstParam(0) & "." & Query.lstParam(2) = tuSheck.Item1 Then
+                            Dim tuPreviewState = GetPreviewStateTuple(stFullName, cVault, myPDMStandard)
+                            If Not tuPreviewState Is Nothing Then
+                                If Not Query.lstParam(0) & "." & Query.lstParam(2) = tuPreviewState.Item1 Then
                                     lstKeyRes.Remove(stLIne)
                                 Else
-                                    If Not CurStateName = tuSheck.Item2 Then
+                                    If Not CurStateName = tuPreviewState.Item2 Then
                                         lstKeyRes.Remove(stLIne)
                                     Else
-                                        If Not dtModified = tuSheck.Item3 Then
+                                        If Not dtModified = tuPreviewState.Item3 Then
                                             lstKeyRes.Remove(stLIne)
                                         End If
                                     End If

@@ -114,11 +114,11 @@ Partial Public Class ProcessPDMReport
                     End Select
 
 
-                    Dim dD As Date
-                    Dim dH As Date
-                    GetDates(dD, dH, iRelative)
-                    sQuery = sQuery.Replace("Enter_the_date_Begin", dD.ToString("yyyyMMdd"))
-                    sQuery = sQuery.Replace("Enter_the_date_End", dH.ToString("yyyyMMdd"))
+                    Dim dtBegin As Date
+                    Dim dtEnd As Date
+                    GetDates(dtBegin, dtEnd, iRelative)
+                    sQuery = sQuery.Replace("Enter_the_date_Begin", dtBegin.ToString("yyyyMMdd"))
+                    sQuery = sQuery.Replace("Enter_the_date_End", dtEnd.ToString("yyyyMMdd"))
                 End If
 
 
@@ -377,7 +377,7 @@ Partial Public Class ProcessPDMReport
                         Next
 
                         'Recuperation des variables
-                        Dim cvrV As IEdmEnumeratorVariable5 = CType(cVault.GetFolderFromPath(cVault.RootFolderPath & FolderPath), IEdmEnumeratorVariable5)
+                        Dim oFolderVars As IEdmEnumeratorVariable5 = CType(cVault.GetFolderFromPath(cVault.RootFolderPath & FolderPath), IEdmEnumeratorVariable5)
                         Dim oVarVal As Object = Nothing
 
                         ' Each entry is "name;status". An empty status gives "-", and "NOT FOUND"
@@ -392,7 +392,7 @@ Partial Public Class ProcessPDMReport
                                 Case "NOT FOUND"
                                     sValue += myPDMStandard.mcmyCAD.Traduction2("PDMCheck.msg049") & ";"
                                 Case Else
-                                    If cvrV.GetVar(s(0), "", oVarVal) Then
+                                    If oFolderVars.GetVar(s(0), "", oVarVal) Then
                                         sValue += oVarVal & ";"
                                     Else
                                         ' A missing value still adds its separator, so every row has

@@ -214,15 +214,15 @@ Partial Public Class clResult
     Private Function GetSelectedeLVitemFiles(ByVal swflv As ListView) As List(Of ListViewItem)
 
         Try
-            Dim myMachine As New List(Of ListViewItem)
+            Dim lstSelectedItems As New List(Of ListViewItem)
             ' An empty selection returns an empty list, and the callers return at once when Count
             ' is 0.
             If swflv.SelectedItems.Count <> 0 Then
                 For i As Integer = 0 To swflv.SelectedItems.Count - 1
-                    myMachine.Add(swflv.SelectedItems(i))
+                    lstSelectedItems.Add(swflv.SelectedItems(i))
                 Next i
             End If
-            Return myMachine
+            Return lstSelectedItems
         Catch myError As Exception
             MsgBox(myError.Message)
             myPDMStandard.ralreTia_WriteInLog("Erreur dans GetSelectedLVitemFiles", , )
