@@ -515,9 +515,9 @@ Public Class BatchThread
                                     If blIsADateVariable = False Then
                                         ' Queued once with an empty configuration name rather than
                                         ' once per configuration.
-                                        Batch.SetVar(edmFile.ID, _edmVariable5.ID, stNewValue, "", 1)
+                                        Batch.SetVar(edmFile.ID, _edmVariable5.ID, stNewValue, "", EdmBatchFlags.EdmBatch_AllConfigs)
                                     Else
-                                        Batch.SetVar(edmFile.ID, _edmVariable5.ID, dtNewValue.ToShortDateString, "", 1)
+                                        Batch.SetVar(edmFile.ID, _edmVariable5.ID, dtNewValue.ToShortDateString, "", EdmBatchFlags.EdmBatch_AllConfigs)
                                     End If
 
                                 Else

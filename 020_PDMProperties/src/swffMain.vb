@@ -918,7 +918,7 @@ Public Class swffMain
                 End Select
 
                 Dim VariableID As Integer = Ctrl.VariableID
-                Dim Variable As IEdmVariable5 = CType(edmVault.GetObject(9, VariableID), IEdmVariable5)
+                Dim Variable As IEdmVariable5 = CType(edmVault.GetObject(EdmObjectType.EdmObject_Variable, VariableID), IEdmVariable5)
 
                 If swfcbFreeVar.Checked Then
                     If myCADStandard.mcPdm.isFreeVariable(Variable) Then

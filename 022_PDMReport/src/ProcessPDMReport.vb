@@ -225,7 +225,7 @@ Partial Public Class ProcessPDMReport
                 Dim oFile As IEdmFile5 = cVault.GetFileFromPath(Ref)
                 ' Gets a local copy of the file so it is on disk before Document Manager opens it
                 ' by path.
-                oFile.GetFileCopy(0, Nothing, Nothing, 1)
+                oFile.GetFileCopy(0, Nothing, Nothing, EdmGetFlag.EdmGet_Refs)
                 oResult.FileAssembly = Ref
                 oResult.lstFile.Add(line)
 
