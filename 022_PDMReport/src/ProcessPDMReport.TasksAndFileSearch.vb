@@ -551,8 +551,7 @@ Partial Public Class ProcessPDMReport
             Dim stream As Stream = Assembly.GetCallingAssembly.GetManifestResourceStream("PDMReport." & FileNameQuery)
             Using reader As StreamReader = New StreamReader(stream)
 
-                Dim query As String = reader.ReadToEnd
-                Return query
+                Return reader.ReadToEnd
             End Using
 
         Catch ex As Exception
