@@ -37,7 +37,7 @@ Public Class Test
             End If
         End If
     End Sub
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Test_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Login is attempted only when no session is already open.
         If (Not (oVault.IsLoggedIn)) Then
             oVault.Login("admin", "", "Ralmeno")

@@ -502,7 +502,7 @@ Partial Public Class cuControlPDMCheck
         PDMCheck_Label6.Width = PDMCheck_UserPanel1.Width - 40
         swflvColumnResult.Width = PDMCheck_UserPanel1.Width - 40
     End Sub
-    Private Sub swfpbPDMSearch_Click(sender As Object, e As EventArgs) Handles swfpbHelp.Click
+    Private Sub swfpbHelp_Click(sender As Object, e As EventArgs) Handles swfpbHelp.Click
         ' The help topic is the picture box Tag, which the designer sets to "PDMCheck".
         Me.myPDMstandard.mcmyCAD.ShowHelp(sender.tag)
     End Sub

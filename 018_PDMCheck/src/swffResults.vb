@@ -1102,7 +1102,7 @@ Public Class swffResults
         End Try
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles swfbRetour.Click
+    Private Sub swfbRetour_Click(sender As Object, e As EventArgs) Handles swfbRetour.Click
         ' Set once the user answers Yes so that the Close below skips the FormClosing prompt. The window
         ' closes with Cancel and shows the caller again.
         If MessageBox.Show(myPDMStandard.mcmyCAD.Traduction2("PDMCheck.msg036"), "PDMCheck", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then

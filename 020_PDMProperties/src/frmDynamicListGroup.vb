@@ -34,7 +34,7 @@ Public Class frmDynamicListGroup
 
     End Sub
 
-    Private Sub Dialog1_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frmDynamicListGroup_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         ' The list is read only once, at Load, so later changes to it are not shown. Nothing
         ' leaves the drop-down empty.
         If Me.lstDynamicListGroupName IsNot Nothing Then

@@ -1611,7 +1611,7 @@ Public Class swffMain
             End If
 
         End Sub
-        Private Sub oButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles swEventComboBox.TextChanged
+        Private Sub swEventComboBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles swEventComboBox.TextChanged
             swftbPropertyName_TextChanged(sender, oCheckBox)
         End Sub
 

@@ -47,7 +47,7 @@ Partial Public Class clResult
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub swfsbAllExportExcelWithoutTab_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles swfsbAllExportCSV.Click
+    Private Sub swfsbAllExportCSV_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles swfsbAllExportCSV.Click
         ' The CSV separator and the exported columns both come from the report configuration, not
         ' from the lists on screen.
         ProcessWork.ExportCSVfromClassResult(clRapport, PDMReport_rtcmTaskConfigMng.Configuration.PDMReport_SeparatorCSV, PDMReport_rtcmTaskConfigMng.Configuration.PDMReport_ExportColCSV, FolderBrowserDialog1, swflComment, swfpbProgress, TabControl1, SaveFileDialog1)

@@ -296,7 +296,7 @@ Partial Public Class clResult
     End Sub
 
 
-    Private Sub swftsbCheckin_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles swftsbCheckout.Click
+    Private Sub swftsbCheckout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles swftsbCheckout.Click
         If swflvCheckout.ShowGroups = False Then
             ShowGroups(swflvCheckout)
         Else

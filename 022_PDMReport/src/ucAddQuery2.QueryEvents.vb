@@ -471,7 +471,7 @@ Partial Public Class ucAddQuery2
         End Select
     End Sub
 
-    Private Sub swftbAddUsersAndGroups_Click(ByVal sender As Object, ByVal e As EventArgs) Handles swfbAddUsersAndGroupsTasks.Click
+    Private Sub swfbAddUsersAndGroupsTasks_Click(ByVal sender As Object, ByVal e As EventArgs) Handles swfbAddUsersAndGroupsTasks.Click
         ComputeUsersAndGroupsForTextBox(swftbUsersAndGroupsTasks)
     End Sub
 

@@ -454,7 +454,7 @@ Public Class ucPDMReport
 
     End Sub
 
-    Private Sub ContextMenuStrip1_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuPDMReport.Opening
+    Private Sub ContextMenuPDMReport_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuPDMReport.Opening
 
         ' All items are disabled first so that no state is carried over from the node selected
         ' before.

@@ -460,7 +460,7 @@ Public Class cuControlPDMSearch
         TableLayoutPanel2.Width = PDMSearch_UserPanel1.Width - 40
     End Sub
 
-    Private Sub swfpbPDMSearch_Click(sender As Object, e As EventArgs) Handles swfpbHelp.Click
+    Private Sub swfpbHelp_Click(sender As Object, e As EventArgs) Handles swfpbHelp.Click
         ' The PictureBox Tag, set to "PDMSearch" in the designer, is the key passed to the help
         ' call.
         pdmStandard.mcmyCAD.ShowHelp(sender.tag, "", Nothing)

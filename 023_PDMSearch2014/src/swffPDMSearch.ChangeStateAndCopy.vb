@@ -12,7 +12,7 @@ Imports myPDMStandard2013
 Partial Public Class swffPDMSearch
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click_2(sender As Object, e As EventArgs) Handles swfbFile.Click
+    Private Sub swfbFile_Click(sender As Object, e As EventArgs) Handles swfbFile.Click
         ' The vault session must exist before BrowseForFile and GetFileFromPath can be called, so
         ' log in silently if it has lapsed.
         If Not cVault.IsLoggedIn Then
@@ -86,7 +86,7 @@ Partial Public Class swffPDMSearch
 
     End Sub
 
-    Private Sub Button1_Click_3(sender As Object, e As EventArgs) Handles swfbStopProcess.Click
+    Private Sub swfbStopProcess_Click(sender As Object, e As EventArgs) Handles swfbStopProcess.Click
         myPDMStandard.myCAD_WriteInLog("Stop requested by the user...", False)
         ' Demande d'annulation
         If cts IsNot Nothing Then cts.Cancel()

@@ -246,7 +246,7 @@ Partial Public Class swffPDMSearch
         End Try
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swfbClosePDMSearch.Click
+    Private Sub swfbClosePDMSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swfbClosePDMSearch.Click
         Me.Close()
     End Sub
 

@@ -19,7 +19,7 @@ Partial Public Class swffPDMSearch
 #Region "Controls"
 #End Region
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles swftsbNew.Click
+    Private Sub swftsbNew_Click(sender As Object, e As EventArgs) Handles swftsbNew.Click
         Try
 #Region "New Search"
             NewSearch()
@@ -93,7 +93,7 @@ Partial Public Class swffPDMSearch
     End Sub
 #End Region
 
-    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles swftsbSave.Click
+    Private Sub swftsbSave_Click(sender As Object, e As EventArgs) Handles swftsbSave.Click
         '==============================================================
         '** Give the focus to the text box
         '==============================================================
@@ -109,7 +109,7 @@ Partial Public Class swffPDMSearch
         Save_Favorites()
     End Sub
 
-    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles swftsbDeleteSearch.Click
+    Private Sub swftsbDeleteSearch_Click(sender As Object, e As EventArgs) Handles swftsbDeleteSearch.Click
         Try
             '==============================================================
             '** Si la recherche en cours n'est pas enregistrée on sort
