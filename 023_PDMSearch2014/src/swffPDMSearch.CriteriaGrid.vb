@@ -376,17 +376,17 @@ Partial Public Class swffPDMSearch
 
             'Recuperer l'instruction SQL
             Dim sQuery As String = ""
-            Dim humm As Stream
+            Dim sqlStream As Stream
             Select Case DataGridView1.Rows(RowIndex).Cells(1).Value.ToString
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg064")
-                    humm = Assembly.GetCallingAssembly.GetManifestResourceStream("PDMSearch_2014.SearchPossibleValues_State_InStructure.sql")
+                    sqlStream = Assembly.GetCallingAssembly.GetManifestResourceStream("PDMSearch_2014.SearchPossibleValues_State_InStructure.sql")
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg065")
-                    humm = Assembly.GetCallingAssembly.GetManifestResourceStream("PDMSearch_2014.SearchPossibleValues_NameOfFile_InStructure.sql")
+                    sqlStream = Assembly.GetCallingAssembly.GetManifestResourceStream("PDMSearch_2014.SearchPossibleValues_NameOfFile_InStructure.sql")
                 Case Else
-                    humm = Assembly.GetCallingAssembly.GetManifestResourceStream("PDMSearch_2014.SearchPossibleValuesInStructure.sql")
+                    sqlStream = Assembly.GetCallingAssembly.GetManifestResourceStream("PDMSearch_2014.SearchPossibleValuesInStructure.sql")
             End Select
 
-            Using oReader As New System.IO.StreamReader(humm)
+            Using oReader As New System.IO.StreamReader(sqlStream)
                 sQuery = oReader.ReadToEnd
             End Using
             sQuery = sQuery.Replace("'MesRefs'", sRefs)

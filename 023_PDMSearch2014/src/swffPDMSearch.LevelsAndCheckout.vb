@@ -248,10 +248,10 @@ Partial Public Class swffPDMSearch
             For i = 0 To lstToExtract.Count - 1
                 Dim loged As Boolean = False
                 Dim swfl As EPDM.Interop.epdm.IEdmFile5
-                Dim swflopath As String = IO.Path.GetExtension(lstToExtract.Item(i).Tag)
+                Dim sExtension As String = IO.Path.GetExtension(lstToExtract.Item(i).Tag)
                 ' Rows whose Tag path has no extension are skipped, so only file rows are checked
                 ' in.
-                If swflopath = "" Then Continue For
+                If sExtension = "" Then Continue For
                 swfl = cVault.GetFileFromPath(lstToExtract.Item(i).Tag)
                 If swfl Is Nothing Then
                     MessageBox.Show(myPDMStandard.mcmyCAD.Traduction2("PDMCheck.msg024"), "PDMCheck", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -330,8 +330,8 @@ Partial Public Class swffPDMSearch
                 Dim loged As Boolean = False
                 Dim swfl As EPDM.Interop.epdm.IEdmFile5
                 Dim swflf As EPDM.Interop.epdm.IEdmFolder5 = Nothing
-                Dim swflopath As String = IO.Path.GetExtension(lstToExtract.Item(i).Tag)
-                If swflopath = "" Then Continue For
+                Dim sExtension As String = IO.Path.GetExtension(lstToExtract.Item(i).Tag)
+                If sExtension = "" Then Continue For
                 ' The folder returned with the file supplies the folder ID that LockFile needs.
                 swfl = cVault.GetFileFromPath(lstToExtract.Item(i).Tag, swflf)
                 If swfl Is Nothing Then
