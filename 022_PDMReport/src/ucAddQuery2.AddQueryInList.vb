@@ -20,7 +20,7 @@ Partial Public Class ucAddQuery2
         ' stored layout, so reordering, inserting or dropping an Add shifts every later slot.
         ' Integers and dates added to this list of strings are turned into text by implicit
         ' conversion.
-        Dim lstFunction As New List(Of String)
+        Dim lstParams As New List(Of String)
         ' Filled only by cases 19, 20 and 21. When it is set, the four-argument clQuery
         ' constructor is used below.
         Dim lstBadStatus As List(Of PDMCheckBomBadStatus) = Nothing
@@ -69,35 +69,35 @@ Partial Public Class ucAddQuery2
 
                     PDMReport_swfpAllOperationsUser.Visible = True
 
-                    lstFunction.Add(swftbUsersAndGroupsAllOp.Text)
+                    lstParams.Add(swftbUsersAndGroupsAllOp.Text)
                     If swfrbManual.Checked = True Then
                         ' 0 marks fixed dates and 1 marks a relative period. The manual layout is
                         ' [users, "0", begin, end], four entries. The automatic layout is [users,
                         ' "1", period], three entries.
-                        lstFunction.Add(0)
+                        lstParams.Add(0)
                         ' Only the date part is kept. It is converted to text in the current
                         ' culture's short date form, so the stored string depends on the culture
                         ' the form runs under.
-                        lstFunction.Add(swfdtpDate_Begin.Value.Date)
-                        lstFunction.Add(swfdtpDate_End.Value.Date)
+                        lstParams.Add(swfdtpDate_Begin.Value.Date)
+                        lstParams.Add(swfdtpDate_End.Value.Date)
                     Else
-                        lstFunction.Add(1)
+                        lstParams.Add(1)
                         ' The translated period label is stored rather than the index, so the
                         ' stored text follows the language in use. An index outside 0 to 5 adds
                         ' nothing, and the list ends one slot short.
                         Select Case swfcbAuto.SelectedIndex
                             Case 0
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg179", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg179", "", "", "", "", "", ""))
                             Case 1
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg180", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg180", "", "", "", "", "", ""))
                             Case 2
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg181", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg181", "", "", "", "", "", ""))
                             Case 3
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg182", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg182", "", "", "", "", "", ""))
                             Case 4
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg183", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg183", "", "", "", "", "", ""))
                             Case 5
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg184", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg184", "", "", "", "", "", ""))
                         End Select
                     End If
 
@@ -127,7 +127,7 @@ Partial Public Class ucAddQuery2
                     PDMReport_swfpCheckOutFiles.Visible = True
 
                     ' Layout: [machine name], one entry.
-                    lstFunction.Add(swftbMachineName.Text)
+                    lstParams.Add(swftbMachineName.Text)
 
                 Case 5
                     If PDMReport_swfpAllOperationsUser.Visible = True Then PDMReport_swfpAllOperationsUser.Visible = False
@@ -155,40 +155,40 @@ Partial Public Class ucAddQuery2
                     ' only-extension flag, extensions, ignore flag]. Match mode is "0" for file
                     ' name and "1" otherwise. Each flag is "1" when its box is checked.
                     If swfrbFileNameDuplicate.Checked = True Then
-                        lstFunction.Add("0")
+                        lstParams.Add("0")
                     Else
-                        lstFunction.Add("1")
+                        lstParams.Add("1")
                     End If
 
                     ' Stored in both match modes, so the later slots never move.
-                    lstFunction.Add(swfcbVariableDuplicate.Text)
+                    lstParams.Add(swfcbVariableDuplicate.Text)
 
                     If swfcbVariableValueEmptyValue.Checked = True Then
-                        lstFunction.Add("1")
+                        lstParams.Add("1")
                     Else
-                        lstFunction.Add("0")
+                        lstParams.Add("0")
                     End If
 
                     ' The "1" is added before the empty-extension check. A rejection drops the
                     ' whole list, so this order does not change what is stored.
                     If swfcbOnlyExt.Checked = True Then
-                        lstFunction.Add("1")
+                        lstParams.Add("1")
                         If swftbExt.Text = String.Empty Then
                             Dim msg As String = mcmyCAD.Traduction2("PDMReport.msg083", "", "", "", "", "", "")
                             MessageBox.Show(msg, "PDMReport", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Return False
                         End If
                     Else
-                        lstFunction.Add("0")
+                        lstParams.Add("0")
                     End If
                     ' Stored even when the filter is off, which keeps the ignore flag in the sixth
                     ' slot.
-                    lstFunction.Add(swftbExt.Text)
+                    lstParams.Add(swftbExt.Text)
 
                     If swfcbIgnore.Checked = True Then
-                        lstFunction.Add("1")
+                        lstParams.Add("1")
                     Else
-                        lstFunction.Add("0")
+                        lstParams.Add("0")
                     End If
 
                 Case 6
@@ -210,7 +210,7 @@ Partial Public Class ucAddQuery2
                     PDMReport_swfpDeleteFiles.Visible = True
                     ' Layout: [folder]. There is no check, so an empty text is stored as an empty
                     ' string.
-                    lstFunction.Add(swftbFolder.Text)
+                    lstParams.Add(swftbFolder.Text)
                 Case 8
                     If PDMReport_swfpAllOperationsUser.Visible = True Then PDMReport_swfpAllOperationsUser.Visible = False
                     If PDMReport_swfpNoSetting.Visible = True Then PDMReport_swfpNoSetting.Visible = False
@@ -230,8 +230,8 @@ Partial Public Class ucAddQuery2
 
                     PDMReport_swfpRevisions.Visible = True
                     ' Two entries, taken unchecked from TextBox1 and TextBox2 in that order.
-                    lstFunction.Add(TextBox1.Text)
-                    lstFunction.Add(TextBox2.Text)
+                    lstParams.Add(TextBox1.Text)
+                    lstParams.Add(TextBox2.Text)
 
                 Case 9
                     ' The workflow and target state are required. The source state read below is
@@ -286,43 +286,43 @@ Partial Public Class ucAddQuery2
                     ' Layout with manual dates: [workflow, source state, target state, path,
                     ' users, "0", begin, end, number, option], ten entries. In automatic mode the
                     ' two dates are replaced by one period label, giving nine entries.
-                    lstFunction.Add(swfcbFluxWasInState.Text)
-                    lstFunction.Add(swfcbStateWasInStateSource.Text)
-                    lstFunction.Add(swfcbStateWasInState.Text)
-                    lstFunction.Add(swftbPathWasInState.Text)
-                    lstFunction.Add(swftbUsersAndGroupsWasIn.Text)
+                    lstParams.Add(swfcbFluxWasInState.Text)
+                    lstParams.Add(swfcbStateWasInStateSource.Text)
+                    lstParams.Add(swfcbStateWasInState.Text)
+                    lstParams.Add(swftbPathWasInState.Text)
+                    lstParams.Add(swftbUsersAndGroupsWasIn.Text)
                     If swfrbManualWasInState.Checked = True Then
-                        lstFunction.Add(0)
-                        lstFunction.Add(swfdtpWasInStateBegin.Value.Date)
-                        lstFunction.Add(swfdtpWasInStateEnd.Value.Date)
+                        lstParams.Add(0)
+                        lstParams.Add(swfdtpWasInStateBegin.Value.Date)
+                        lstParams.Add(swfdtpWasInStateEnd.Value.Date)
                     Else
-                        lstFunction.Add(1)
+                        lstParams.Add(1)
                         ' These are the same period labels as in the other cases, plus msg252 for
                         ' index 6.
                         Select Case swfcbAutoWasInState.SelectedIndex
                             Case 0
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg179", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg179", "", "", "", "", "", ""))
                             Case 1
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg180", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg180", "", "", "", "", "", ""))
                             Case 2
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg181", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg181", "", "", "", "", "", ""))
                             Case 3
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg182", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg182", "", "", "", "", "", ""))
                             Case 4
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg183", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg183", "", "", "", "", "", ""))
                             Case 5
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg184", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg184", "", "", "", "", "", ""))
                             Case 6
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg252", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg252", "", "", "", "", "", ""))
 
                         End Select
 
                     End If
                     ' Stored in every mode, so the last two slots are always present. The decimal
                     ' is formatted with the current culture.
-                    lstFunction.Add(NumericUpDown1.Value.ToString)
+                    lstParams.Add(NumericUpDown1.Value.ToString)
                     ' Stored as "-1" when no option is selected.
-                    lstFunction.Add(swfcbOptionWasIn.SelectedIndex.ToString())
+                    lstParams.Add(swfcbOptionWasIn.SelectedIndex.ToString())
 
                 Case 11
                     ' An empty project list is rejected.
@@ -334,7 +334,7 @@ Partial Public Class ucAddQuery2
                     ' One entry per project, in list order. This case does not change which panel
                     ' is shown.
                     For Each project As String In swflbProjects.Items
-                        lstFunction.Add(project)
+                        lstParams.Add(project)
 
                     Next
 
@@ -382,29 +382,29 @@ Partial Public Class ucAddQuery2
                     PDMReport_swfpTasks.Visible = True
                     ' The same layout as case 2, with the task name in second place: [users, task,
                     ' "0", begin, end] or [users, task, "1", period].
-                    lstFunction.Add(swftbUsersAndGroupsTasks.Text)
-                    lstFunction.Add(swfcbTaskNames.Text)
+                    lstParams.Add(swftbUsersAndGroupsTasks.Text)
+                    lstParams.Add(swfcbTaskNames.Text)
                     If swfrbTaskDatesManual.Checked = True Then
-                        lstFunction.Add(0)
-                        lstFunction.Add(swfdtpTasksBegin.Value.Date)
-                        lstFunction.Add(swfdtpTasksEnd.Value.Date)
+                        lstParams.Add(0)
+                        lstParams.Add(swfdtpTasksBegin.Value.Date)
+                        lstParams.Add(swfdtpTasksEnd.Value.Date)
 
                     Else
-                        lstFunction.Add(1)
+                        lstParams.Add(1)
                         ' As in case 2, an index outside 0 to 5 adds no period label.
                         Select Case swfcbAutoTasks.SelectedIndex
                             Case 0
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg179", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg179", "", "", "", "", "", ""))
                             Case 1
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg180", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg180", "", "", "", "", "", ""))
                             Case 2
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg181", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg181", "", "", "", "", "", ""))
                             Case 3
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg182", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg182", "", "", "", "", "", ""))
                             Case 4
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg183", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg183", "", "", "", "", "", ""))
                             Case 5
-                                lstFunction.Add(mcmyCAD.Traduction2("PDMReport.msg184", "", "", "", "", "", ""))
+                                lstParams.Add(mcmyCAD.Traduction2("PDMReport.msg184", "", "", "", "", "", ""))
                         End Select
                     End If
                 Case 17
@@ -434,11 +434,11 @@ Partial Public Class ucAddQuery2
                     If swfcbFirstLevel.Checked = True Then
                         ' TrueString and FalseString store "True" and "False", not the "1" and "0"
                         ' used by other cases. Layout: [first level flag, extensions].
-                        lstFunction.Add(Boolean.TrueString)
+                        lstParams.Add(Boolean.TrueString)
                     Else
-                        lstFunction.Add(Boolean.FalseString)
+                        lstParams.Add(Boolean.FalseString)
                     End If
-                    lstFunction.Add(swftbExtBomLatest.Text)
+                    lstParams.Add(swftbExtBomLatest.Text)
 
                 Case 18
                     If swftbCharProhibited.Text = String.Empty Then
@@ -464,7 +464,7 @@ Partial Public Class ucAddQuery2
 
                     PDMReport_swfpCharProhibited.Visible = True
                     ' Layout: [characters], one entry. It must not be empty.
-                    lstFunction.Add(swftbCharProhibited.Text)
+                    lstParams.Add(swftbCharProhibited.Text)
 
                 Case 19
                     If PDMReport_swfpAllOperationsUser.Visible = True Then PDMReport_swfpAllOperationsUser.Visible = False
@@ -484,7 +484,7 @@ Partial Public Class ucAddQuery2
                     If PDMReport_swfpOutVault.Visible = True Then PDMReport_swfpOutVault.Visible = False
 
                     PDMReport_swfpDrw3D.Visible = True
-                    ' Nothing is added to lstFunction here. It stays an empty list, not Nothing,
+                    ' Nothing is added to lstParams here. It stays an empty list, not Nothing,
                     ' and the settings travel in lstBadStatus.
                     lstBadStatus = UcDrw3D1.StoreData()
 
@@ -526,11 +526,11 @@ Partial Public Class ucAddQuery2
                     ' The same flag form as case 17. Layout: [first level flag, extensions]. The
                     ' statuses travel separately in lstBadStatus.
                     If PDMReport_swfcbFirstNiv_BomBadStatus.Checked = True Then
-                        lstFunction.Add(Boolean.TrueString)
+                        lstParams.Add(Boolean.TrueString)
                     Else
-                        lstFunction.Add(Boolean.FalseString)
+                        lstParams.Add(Boolean.FalseString)
                     End If
-                    lstFunction.Add(swftbExtensionsBomBadStatus.Text)
+                    lstParams.Add(swftbExtensionsBomBadStatus.Text)
 
                     If PDMReport_swfpAllOperationsUser.Visible = True Then PDMReport_swfpAllOperationsUser.Visible = False
                     If PDMReport_swfpNoSetting.Visible = True Then PDMReport_swfpNoSetting.Visible = False
@@ -577,7 +577,7 @@ Partial Public Class ucAddQuery2
                     If PDMReport_swfpOutVault.Visible = True Then PDMReport_swfpOutVault.Visible = False
                     PDMReport_swfpVerifyName.Visible = True
 
-                    ' lstFunction stays empty; the names travel in lstVerifName.
+                    ' lstParams stays empty; the names travel in lstVerifName.
                     lstVerifName = UcVerifyName1.StoreData()
 
                 Case 23
@@ -608,9 +608,9 @@ Partial Public Class ucAddQuery2
 
                     ' Layout: [workflow, state, path]. The workflow and state are required. The
                     ' path is not checked and may be empty.
-                    lstFunction.Add(swfcbFluxGoToState.Text)
-                    lstFunction.Add(swfcbStateGoToState.Text)
-                    lstFunction.Add(swftbPathGoToState.Text)
+                    lstParams.Add(swfcbFluxGoToState.Text)
+                    lstParams.Add(swfcbStateGoToState.Text)
+                    lstParams.Add(swftbPathGoToState.Text)
 
                 Case 24
                     If swfcbVariableValueConditions.Text = String.Empty Then
@@ -640,24 +640,24 @@ Partial Public Class ucAddQuery2
                     ' Layout, six entries: [variable, option index, value, folder, only-extension
                     ' flag, extensions]. The option index is "-1" when nothing is selected. The
                     ' value and folder are not checked and may be empty.
-                    lstFunction.Add(swfcbVariableValueConditions.Text)
-                    lstFunction.Add(swfcbOptionsVariable.SelectedIndex.ToString)
-                    lstFunction.Add(swftbVariableValue.Text)
-                    lstFunction.Add(swftbPathFolderVariable.Text)
+                    lstParams.Add(swfcbVariableValueConditions.Text)
+                    lstParams.Add(swfcbOptionsVariable.SelectedIndex.ToString)
+                    lstParams.Add(swftbVariableValue.Text)
+                    lstParams.Add(swftbPathFolderVariable.Text)
 
                     If swfcbOnlyExt_VarValue.Checked = True Then
-                        lstFunction.Add("1")
+                        lstParams.Add("1")
                         If swftbExt_VarValue.Text = String.Empty Then
                             Dim msg As String = mcmyCAD.Traduction2("PDMReport.msg083", "", "", "", "", "", "")
                             MessageBox.Show(msg, "PDMReport", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Return False
                         End If
                     Else
-                        lstFunction.Add("0")
+                        lstParams.Add("0")
 
                     End If
                     ' Stored even when the filter is off, so the layout keeps six entries.
-                    lstFunction.Add(swftbExt_VarValue.Text)
+                    lstParams.Add(swftbExt_VarValue.Text)
 
                 Case 26
                     If PDMReport_swfpAllOperationsUser.Visible = True Then PDMReport_swfpAllOperationsUser.Visible = False
@@ -687,15 +687,15 @@ Partial Public Class ucAddQuery2
                             MessageBox.Show(msg, "PDMReport", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Return False
                         End If
-                        lstFunction.Add("1")
+                        lstParams.Add("1")
                     Else
-                        lstFunction.Add("0")
+                        lstParams.Add("0")
 
                     End If
                     ' Layout, always four entries: [only-extension flag, extensions,
                     ' only-reference-extension flag, reference extensions]. Each text is stored
                     ' even when its flag is "0".
-                    lstFunction.Add(swftbExt_OutVault.Text)
+                    lstParams.Add(swftbExt_OutVault.Text)
 
                     If swfcbOnlyExtRefs_OutVault.Checked = True Then
                         If swftbExtRefs_OutVault.Text = String.Empty Then
@@ -703,12 +703,12 @@ Partial Public Class ucAddQuery2
                             MessageBox.Show(msg, "PDMReport", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             Return False
                         End If
-                        lstFunction.Add("1")
+                        lstParams.Add("1")
                     Else
-                        lstFunction.Add("0")
+                        lstParams.Add("0")
 
                     End If
-                    lstFunction.Add(swftbExtRefs_OutVault.Text)
+                    lstParams.Add(swftbExtRefs_OutVault.Text)
 
                 Case 27
                     If swftbCustomQueryName.Text = String.Empty Then
@@ -742,8 +742,8 @@ Partial Public Class ucAddQuery2
                     PDMReport_swfpCustomQuery.Visible = True
 
                     ' Layout: [name, query text]. Both were required above.
-                    lstFunction.Add(swftbCustomQueryName.Text)
-                    lstFunction.Add(swftbCustomQuery.Text)
+                    lstParams.Add(swftbCustomQueryName.Text)
+                    lstParams.Add(swftbCustomQuery.Text)
                 Case Else
 
                     If PDMReport_swfpAllOperationsUser.Visible = True Then PDMReport_swfpAllOperationsUser.Visible = False
@@ -768,7 +768,7 @@ Partial Public Class ucAddQuery2
                     PDMReport_swfpNoSetting.Visible = True
                     ' Query types without settings hand Nothing to clQuery instead of an empty
                     ' list.
-                    lstFunction = Nothing
+                    lstParams = Nothing
 
             End Select
 
@@ -799,15 +799,15 @@ Partial Public Class ucAddQuery2
                             ' and never both. That holds because 19, 20 and 21 fill only the
                             ' status list and 22 fills only the name list.
                             If lstBadStatus Is Nothing Then
-                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstFunction)
+                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstParams)
                             Else
 
-                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstFunction, lstBadStatus, Nothing)
+                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstParams, lstBadStatus, Nothing)
                             End If
                             ' When the name list is set, the status list is Nothing, so the plain
                             ' object built just above is replaced here.
                             If lstVerifName IsNot Nothing Then
-                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstFunction, Nothing, lstVerifName)
+                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstParams, Nothing, lstVerifName)
 
                             End If
                             ' Only the Tag is replaced. The item keeps the text, image and tooltip
@@ -818,13 +818,13 @@ Partial Public Class ucAddQuery2
                         Else
                             Dim oClquery As myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery = Nothing
                             If lstBadStatus Is Nothing Then
-                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstFunction)
+                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstParams)
                             Else
 
-                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstFunction, lstBadStatus, Nothing)
+                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstParams, lstBadStatus, Nothing)
                             End If
                             If lstVerifName IsNot Nothing Then
-                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstFunction, Nothing, lstVerifName)
+                                oClquery = New myPDMStandard2013.PDMReport.PDMReportConfigData.clQuery(kvp.Key, lstParams, Nothing, lstVerifName)
 
                             End If
                             ' The item text is the display name of the query type. Image 0 and the
