@@ -33,7 +33,7 @@ Public Class BatchThread
     Private FunctionInitialiseProgressBar As New InitialisePb(AddressOf InitialiseProgressBar)
 
     Public Delegate Sub DisplayProgressBar()
-    Private FunctionDisplayProgressBar As New DisplayProgressBar(AddressOf UpDateDisplay3)
+    Private FunctionDisplayProgressBar As New DisplayProgressBar(AddressOf UpdateProgressBar)
 
     Private Sub EndOfTreatment()
         oForm.EndTreatment()
@@ -46,7 +46,7 @@ Public Class BatchThread
         oForm.InitialiseProgressBar(iMin, iMax, sCommentPb)
     End Sub
 
-    Private Sub UpDateDisplay3()
+    Private Sub UpdateProgressBar()
         oForm.DisplayProgressBar(inCpte)
     End Sub
 
