@@ -42,7 +42,7 @@ namespace DragToPDM.Helper
                 return;
 
             // Load Parameters
-            var paramOption = OptionsmPDMtools.LoadmyPDMtoolsOptions(edmVault, Convert.ToInt32("2025"));
+            var paramOption = OptionsmPDMtools.LoadmyPDMtoolsOptions(edmVault, Convert.ToInt32(myPDMtools_Enumeration.myTools.DragToPDM));
             var rules = new Models.DTPRules(paramOption.Configuration.DragToPDM_Rules);
 
             // One progress step per file and rule pair. Example: 3 files and 4 rules give a

@@ -70,7 +70,7 @@ namespace DragToPDM.Windows
                 // Options are looked up by the version number also passed to RegistrationsPDM
                 // below; the two must stay in step.
                 _rtOptions = OptionsmPDMtools.LoadmyPDMtoolsOptions((IEdmVault5)_oVault,
-                    Convert.ToInt32("2025"));
+                    Convert.ToInt32(myPDMtools_Enumeration.myTools.DragToPDM));
                 
                 _SharedDragToPDM.Language = _rtOptions.Configuration.General_Language;
                 _SharedDragToPDM.PathLog = _rtOptions.Configuration.General_Pathlog;

@@ -41,7 +41,7 @@ namespace DragToPDM.Windows
         private void SettingsForm_Load(object sender, EventArgs e)
         {
             ((IEdmVault7)_oVault).LoginAuto(Arguments.Get(Arguments.Args.View), Handle.ToInt32());
-            _options = OptionsmPDMtools.LoadmyPDMtoolsOptions((IEdmVault5)_oVault, Convert.ToInt32("2025"));
+            _options = OptionsmPDMtools.LoadmyPDMtoolsOptions((IEdmVault5)_oVault, Convert.ToInt32(myPDMtools_Enumeration.myTools.DragToPDM));
             setupPage.LoadData((IEdmVault15)_oVault, _options);
         }
     }
