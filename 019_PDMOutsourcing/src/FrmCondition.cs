@@ -145,7 +145,7 @@ namespace PDMOutsourcing
                 // "C:\Vault\Parts\Bolts".
                 string conditionFolderPath = System.IO.Path.Combine(lastFolderPath, folderName);
 
-                conditionFolder = (IEdmFolder5)Shared.PDMVault.GetFolderFromPath(conditionFolderPath);
+                conditionFolder = Shared.PDMVault.GetFolderFromPath(conditionFolderPath);
 
                 if (conditionFolder == null)
                 {

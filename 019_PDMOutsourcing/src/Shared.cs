@@ -189,8 +189,7 @@ namespace PDMOutsourcing
                 var binaryFormatter = new BinaryFormatter();
                 binaryFormatter.Serialize(memoryStream, obj);
                 memoryStream.Seek(0, SeekOrigin.Begin);
-                var returnObj = (T)binaryFormatter.Deserialize(memoryStream);
-                return returnObj;
+                return (T)binaryFormatter.Deserialize(memoryStream);
             }
         }
 

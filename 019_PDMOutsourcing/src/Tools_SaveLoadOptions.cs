@@ -11,7 +11,7 @@ namespace PDMOutsourcing
         }
         public OutsourcingOptionData Configuration
         {
-            get => (OutsourcingOptionData)_cdConfiguration;
+            get => _cdConfiguration;
             // Throws InvalidCastException unless value is a T.
             set => _cdConfiguration = (T)value;
         }
