@@ -60,19 +60,19 @@ namespace PDMOutsourcing.Objects
                 switch (value.Extension.ToUpper())
                 {
                     case ".SLDASM":
-                        FileType = 2;
+                        FileType = (int)eFileType.SLDASM;
                         break;
 
                     case ".SLDPRT":
-                        FileType = 1;
+                        FileType = (int)eFileType.SLDPRT;
                         break;
 
                     case ".SLDDRW":
-                        FileType = 3;
+                        FileType = (int)eFileType.SLDDRW;
                         break;
 
                     default:
-                        FileType = -1;
+                        FileType = (int)eFileType.Other;
                         break;
                 }
                 // The file is read here to compute its hash, so the file must exist when FileInfo
