@@ -139,11 +139,11 @@ namespace PDMOutsourcing
 
             if ((Objects.eConditionType)swfcbConditionType.SelectedValue == Objects.eConditionType.LOCATION)
             {
-                string lastFolderPath = Shared.PDMVault.RootFolderPath;
+                string rootFolderPath = Shared.PDMVault.RootFolderPath;
                 string folderName = swftbEmplacementFolderName.Text;
                 // An empty folder name yields the root path. "Parts\Bolts" yields
                 // "C:\Vault\Parts\Bolts".
-                string conditionFolderPath = System.IO.Path.Combine(lastFolderPath, folderName);
+                string conditionFolderPath = System.IO.Path.Combine(rootFolderPath, folderName);
 
                 conditionFolder = Shared.PDMVault.GetFolderFromPath(conditionFolderPath);
 
@@ -233,13 +233,13 @@ namespace PDMOutsourcing
         private void SwfbEmplacementFolder_Click(object sender, EventArgs e)
         {
             IEdmFolder5 varCurrentFolder;
-            string templates;
+            string folderPath;
 
             // Returns null when the user cancels the browse dialog.
             varCurrentFolder = Shared.PDMVault.BrowseForFolder(this.Handle.ToInt32(), Shared.Standard.mcmyCAD.Traduction2("formConditionSelectFolderCondition", "", "", "", "", "", ""));
             if (varCurrentFolder == null) { return; }
 
-            templates = varCurrentFolder.LocalPath;
+            folderPath = varCurrentFolder.LocalPath;
 
 
             // Same rule as when loading: ID 1 leaves the relative path empty.
@@ -251,8 +251,8 @@ namespace PDMOutsourcing
             {
                 // Same stripping as in the constructor: "C:\Vault\Parts" becomes "Parts".
                 string currentValue = Shared.PDMVault.RootFolderPath + Path.DirectorySeparatorChar;
-                int index = templates.IndexOf(currentValue);
-                swftbEmplacementFolderName.Text = templates.Remove(index, currentValue.Length);
+                int index = folderPath.IndexOf(currentValue);
+                swftbEmplacementFolderName.Text = folderPath.Remove(index, currentValue.Length);
             }
 
         }
