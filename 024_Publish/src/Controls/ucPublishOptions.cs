@@ -725,7 +725,7 @@ namespace Publish.Controls
                     ResizeTypePublishPanel();
 
                     var message = standard.mcmyCAD.Traduction2("Publish.ucPublishOption.SuccessConnectionSharepoint");
-                    ((StandardShared)standard.mcmyCAD).myCAD_WriteInLog(message);
+                    standard.mcmyCAD.myCAD_WriteInLog(message);
 
                     UserPanelLock();
                     OkButtonLock();
@@ -736,13 +736,13 @@ namespace Publish.Controls
                     UserPanelLock();
                     OkButtonLock();
                     var message = standard.mcmyCAD.Traduction2("Publish.ucPublishOption.ErrorConnectionSharepoint", ex.Message);
-                    ((StandardShared)standard.mcmyCAD).myCAD_WriteErrInLog(ex);
+                    standard.mcmyCAD.myCAD_WriteErrInLog(ex);
 
                     // Exceptions coming through the token task are wrapped, so the inner exception
                     // holds the message that is worth showing.
                     if (ex.InnerException != null)
                     {
-                        ((StandardShared)standard.mcmyCAD).myCAD_WriteErrInLog(ex.InnerException);
+                        standard.mcmyCAD.myCAD_WriteErrInLog(ex.InnerException);
                         Syncfusion.Windows.Forms.MessageBoxAdv.Show(ParentForm, message, "Publish", new[] { "Ok" }, MessageBoxIcon.Warning, ex.InnerException.Message);
                     }
                     else
@@ -779,7 +779,7 @@ namespace Publish.Controls
                 if (TokenResponse?.StatusCode == HttpStatusCode.OK)
                 {
                     var message = standard.mcmyCAD.Traduction2("UcPublishOption.my3DViewer.SuccessConnectionMy3DViewer");
-                    ((StandardShared)standard.mcmyCAD).myCAD_WriteInLog(message);
+                    standard.mcmyCAD.myCAD_WriteInLog(message);
 
                     // On success the panel collapses and the layout is recomputed, so the
                     // dependent panels unlock at their new positions.
