@@ -377,11 +377,11 @@ namespace Publish
 
 
             // Retreive or create folder path if not exists
-            PublishShared.CreateSPFoldersFromPath(myPDMStandard, clientContext, RootSPFolder, directoryName, out Folder[] liteFolder, out string folderRelPath);
+            PublishShared.CreateSPFoldersFromPath(myPDMStandard, clientContext, RootSPFolder, directoryName, out Folder[] folders, out string errMsg);
 
             // Returns the deepest folder created or found. If none comes back, this is null, and
             // reading ServerRelativeUrl afterwards throws into the upload catch.
-            return liteFolder.LastOrDefault();
+            return folders.LastOrDefault();
         }
 
         public PublishFile[] FindFiles(List<ePDMFile> _lstePDMFile)
@@ -931,8 +931,8 @@ namespace Publish
         /// <param name="Reference"> An <see cref="IEdmReference10"/> for the root and ref files</param>
         /// <param name="TopFile"> A <see cref="ePDMFile"/> given </param>
         /// <param name="ProjectName"> Project name defined by user </param>
-        /// <param name="RefFilesDictionary"> A list of IEdmFile5 and IEdmFolder5 pairs </param>
-        public void GetReferencedFiles (IEdmReference10 Reference, ePDMFile TopFile, string ProjectName, ref List<Tuple<IEdmFile5,IEdmFolder5>> RefFilesDictionary)
+        /// <param name="RefFiles"> A list of IEdmFile5 and IEdmFolder5 pairs </param>
+        public void GetReferencedFiles (IEdmReference10 Reference, ePDMFile TopFile, string ProjectName, ref List<Tuple<IEdmFile5,IEdmFolder5>> RefFiles)
         {
             try
             {
@@ -941,9 +941,9 @@ namespace Publish
                 if (Reference == null)
                 {
                     bGetRefDocs = true;
-                    RefFilesDictionary.Add(new Tuple<IEdmFile5, IEdmFolder5>(TopFile.File, TopFile.ParentFolder));
+                    RefFiles.Add(new Tuple<IEdmFile5, IEdmFolder5>(TopFile.File, TopFile.ParentFolder));
                     Reference = (IEdmReference10)TopFile.File.GetReferenceTree(TopFile.ParentFolder.ID, 0);
-                    GetReferencedFiles(Reference, null, ProjectName, ref RefFilesDictionary);
+                    GetReferencedFiles(Reference, null, ProjectName, ref RefFiles);
                 }
                 else
                 {
@@ -956,20 +956,20 @@ namespace Publish
                     while (pos.IsNull == false)
                     {
                         ChildRef = (IEdmReference10)Reference.GetNextChild(pos);
-                        RefFilesDictionary.Add(new Tuple<IEdmFile5, IEdmFolder5>(ChildRef.File, ChildRef.Folder));
-                        GetReferencedFiles(ChildRef, null, ProjectName, ref RefFilesDictionary);
+                        RefFiles.Add(new Tuple<IEdmFile5, IEdmFolder5>(ChildRef.File, ChildRef.Folder));
+                        GetReferencedFiles(ChildRef, null, ProjectName, ref RefFiles);
                     }
                 }
             }
             catch (COMException ex)
             {                
                 myPDMStandard.myCAD_WriteInLog("HRESULT = 0x" + ex.ErrorCode.ToString("X") + " " + ex.Message);
-                RefFilesDictionary.Add(null);
+                RefFiles.Add(null);
             }
             catch (Exception ex)
             {
                 myPDMStandard.myCAD_WriteInLog(ex.Message);
-                RefFilesDictionary.Add(null);
+                RefFiles.Add(null);
             }
         }
 

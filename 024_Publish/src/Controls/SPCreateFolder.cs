@@ -80,7 +80,7 @@ namespace Publish.Controls
                 spclientContext.Credentials = context.Credentials;
 
                 var web = spclientContext.Web;
-                Folder folderPath;
+                Folder parentFolder;
             
                 try
                 {
@@ -91,9 +91,9 @@ namespace Publish.Controls
 
                     spclientContext.ExecuteQuery();
 
-                    folderPath = web.GetFolderByServerRelativeUrl(node.Tag.ToString());
-                    spclientContext.Load(folderPath);
-                    spclientContext.Load(folderPath.Folders);
+                    parentFolder = web.GetFolderByServerRelativeUrl(node.Tag.ToString());
+                    spclientContext.Load(parentFolder);
+                    spclientContext.Load(parentFolder.Folders);
                     spclientContext.ExecuteQuery();
                 }
                 catch (Exception ex1)
@@ -106,7 +106,7 @@ namespace Publish.Controls
 
                 // Both names are lowercased so an existing folder that differs only by case blocks
                 // creation. This relies on the child folders loaded just above.
-                if (folderPath.Folders.FirstOrDefault(f => f.Name.ToLower() == swftbFolderName.Text.ToLower()) is object)
+                if (parentFolder.Folders.FirstOrDefault(f => f.Name.ToLower() == swftbFolderName.Text.ToLower()) is object)
                 {
                     MessageBox.Show(standard.mcmyCAD.Traduction2("UcPublishOption.SPCreateFolderFolderAlreadyExistMsg", "", "", "", "", "", ""),//TRANSLATE
                         "Publish", MessageBoxButtons.OK, MessageBoxIcon.Warning);
@@ -116,7 +116,7 @@ namespace Publish.Controls
             
                 // FoldersCreated and ErrMsg are filled through out parameters and left on the form
                 // with Successful for the opener to read.
-                Successful = PublishShared.CreateSPFoldersFromPath(standard, spclientContext, folderPath, swftbFolderName.Text, out FoldersCreated, out ErrMsg);
+                Successful = PublishShared.CreateSPFoldersFromPath(standard, spclientContext, parentFolder, swftbFolderName.Text, out FoldersCreated, out ErrMsg);
 
                 if (!Successful)
                 {

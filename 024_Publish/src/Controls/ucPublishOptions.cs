@@ -419,14 +419,14 @@ namespace Publish.Controls
             {
                 return;
             }
-            var moveOption = new SPFolderDialog(accessToken, context, standard, TaskOptions.Configuration);
+            var folderDialog = new SPFolderDialog(accessToken, context, standard, TaskOptions.Configuration);
             // Follows the owner form's TopMost setting so the dialog is not hidden behind it.
-            moveOption.TopMost = this.FindForm()?.TopMost ?? false;
+            folderDialog.TopMost = this.FindForm()?.TopMost ?? false;
 
-            if (moveOption.ShowDialog(this) == DialogResult.OK)
+            if (folderDialog.ShowDialog(this) == DialogResult.OK)
             {
-                swftxbFolderRootPath.Text = moveOption.SelectedPath;
-                swfttToolTip.SetToolTip(swftxbFolderRootPath, moveOption.SelectedPath);
+                swftxbFolderRootPath.Text = folderDialog.SelectedPath;
+                swfttToolTip.SetToolTip(swftxbFolderRootPath, folderDialog.SelectedPath);
 
                 TaskOptions.Configuration.RootSPFolderPath = swftxbFolderRootPath.Text;
                 // The site is cleared first so it is never left pointing at the previous folder.
@@ -437,8 +437,8 @@ namespace Publish.Controls
                     if (pathSplit.Count() >= 2)
                     {
                         // If "sites" is absent, IndexOf returns -1 and the first segment is taken.
-                        string nextValue = pathSplit[Array.IndexOf(pathSplit, "sites") + 1];
-                        TaskOptions.Configuration.RootSPSite = nextValue ?? "";
+                        string site = pathSplit[Array.IndexOf(pathSplit, "sites") + 1];
+                        TaskOptions.Configuration.RootSPSite = site ?? "";
                     }
                 }
                 else
