@@ -26,7 +26,7 @@ namespace SmartCounterWeb.Controls.UserControls
             if (bindingSource.DataSource == null || swflvHightCounter.SelectedItems.Count <= 0) return;
 
             var selectedSubCounter = (SmartCounter)swflvHightCounter.SelectedItems[0].Tag;
-            var currentSubCounter = (SmartCounter)bindingSource.Current;
+            var currentCounter = (SmartCounter)bindingSource.Current;
 
             switch (selectedSubCounter.Type)
             {
@@ -36,7 +36,7 @@ namespace SmartCounterWeb.Controls.UserControls
                     var frmSimpleCounter = new frmSimpleCounter(selectedSubCounter, !IsFirstCharOrNumberSubCounter(selectedSubCounter), true);
                     if (frmSimpleCounter.ShowDialog(this) != DialogResult.OK) break;
                     selectedSubCounter = frmSimpleCounter.ModifiedSmartCounter;
-                    currentSubCounter.Modify = true;
+                    currentCounter.Modify = true;
                     ModifiedSubCounters.Add(selectedSubCounter);
                     break;
                 case SmartCounterType.Text:
@@ -45,7 +45,7 @@ namespace SmartCounterWeb.Controls.UserControls
                         selectedSubCounter.Value, this);
                     if (string.IsNullOrWhiteSpace(text)) break;
                     selectedSubCounter.Value = text;
-                    currentSubCounter.Modify = true;
+                    currentCounter.Modify = true;
                     break;
             }
 
@@ -111,18 +111,18 @@ namespace SmartCounterWeb.Controls.UserControls
         {
             if (bindingSource.DataSource == null) return;
 
-            var currentSubCounter = (SmartCounter)bindingSource.Current;
+            var currentCounter = (SmartCounter)bindingSource.Current;
 
             var newSubCounter = new SmartCounter("")
             {
-                Level = currentSubCounter.SubCounters.Count + 1,
+                Level = currentCounter.SubCounters.Count + 1,
             };
 
             var frmSimpleCounter = new frmSimpleCounter(newSubCounter, !IsFirstCharOrNumberSubCounter(newSubCounter), false);
             if (frmSimpleCounter.ShowDialog(this) != DialogResult.OK) return;
 
-            currentSubCounter.SubCounters.Add(newSubCounter);
-            currentSubCounter.Modify = true;
+            currentCounter.SubCounters.Add(newSubCounter);
+            currentCounter.Modify = true;
             AddedSubCounters.Add(newSubCounter);
 
             FillListView();
