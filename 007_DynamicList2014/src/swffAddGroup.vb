@@ -216,10 +216,10 @@ Public Class swffAddGroup
                 ' Gets a local copy of the file before reading it. The copy is skipped when the
                 ' file is checked out on this computer, so the local working copy is not replaced.
                 If Not edmFile5.IsLocked Then
-                    edmFile5.GetFileCopy(0, Nothing, Nothing, 1, "")
+                    edmFile5.GetFileCopy(0, Nothing, Nothing, EdmGetFlag.EdmGet_Refs, "")
                 Else
                     If edmFile5.LockedOnComputer <> My.Computer.Name Then
-                        edmFile5.GetFileCopy(0, Nothing, Nothing, 1, "")
+                        edmFile5.GetFileCopy(0, Nothing, Nothing, EdmGetFlag.EdmGet_Refs, "")
                     End If
                 End If
             End If
@@ -263,10 +263,10 @@ Public Class swffAddGroup
                 End If
 
                 If Not edmFile5.IsLocked Then
-                    edmFile5.GetFileCopy(0, Nothing, Nothing, 1, "")
+                    edmFile5.GetFileCopy(0, Nothing, Nothing, EdmGetFlag.EdmGet_Refs, "")
                 Else
                     If edmFile5.LockedOnComputer <> My.Computer.Name Then
-                        edmFile5.GetFileCopy(0, Nothing, Nothing, 1, "")
+                        edmFile5.GetFileCopy(0, Nothing, Nothing, EdmGetFlag.EdmGet_Refs, "")
                     End If
                 End If
             End If
@@ -351,10 +351,10 @@ Public Class swffAddGroup
                 End If
 
                 If Not edmFile5.IsLocked Then
-                    edmFile5.GetFileCopy(0, Nothing, Nothing, 1, "")
+                    edmFile5.GetFileCopy(0, Nothing, Nothing, EdmGetFlag.EdmGet_Refs, "")
                 Else
                     If edmFile5.LockedOnComputer <> My.Computer.Name Then
-                        edmFile5.GetFileCopy(0, Nothing, Nothing, 1, "")
+                        edmFile5.GetFileCopy(0, Nothing, Nothing, EdmGetFlag.EdmGet_Refs, "")
                     End If
                 End If
             End If

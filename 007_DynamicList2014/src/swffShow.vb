@@ -177,7 +177,7 @@ Public Class swffShow
                         myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DynamicList.msg028") & dnGroup.PathName)
                         Return False
                     End If
-                ElseIf dnGroup.PathName.Chars(0) = "\" Or dnGroup.PathName.ToLower.StartsWith(CStr(edmVault.RootFolderPath).ToLower) Then
+                ElseIf dnGroup.PathName.Chars(0) = "\" Or dnGroup.PathName.ToLower.StartsWith(edmVault.RootFolderPath.ToLower) Then
                     If dnGroup.PathName.Chars(0) = "\" Then
                         _path = edmVault.RootFolderPath & dnGroup.PathName
                     End If
@@ -208,9 +208,9 @@ Public Class swffShow
                     ' Get a local copy unless the file is checked out on this computer. A copy
                     ' there is kept as it is.
                     If Not File.IsLocked Then
-                        File.GetFileCopy(0, , , 1)
+                        File.GetFileCopy(0, , , EdmGetFlag.EdmGet_Refs)
                     ElseIf File.LockedOnComputer <> My.Computer.Name Then
-                        File.GetFileCopy(0, , , 1)
+                        File.GetFileCopy(0, , , EdmGetFlag.EdmGet_Refs)
                     End If
                     If Not System.IO.File.Exists(_path) Then
                         MessageBox.Show(myPDMStandard.mcmyCAD.Traduction2("DynamicList.msg028") & _path, "DynamicList", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -522,7 +522,7 @@ Public Class swffShow
             Dim iHeightSup As Integer = 0
             ' Extra height needed to show every row without scrolling: with Maximum 300 and
             ' LargeChange 61, that is 239 px.
-            Dim iHeightSupVSC As Integer = CType(swfpParent.VerticalScroll.Maximum, Integer) - CType(swfpParent.VerticalScroll.LargeChange, Integer)
+            Dim iHeightSupVSC As Integer = swfpParent.VerticalScroll.Maximum - swfpParent.VerticalScroll.LargeChange
 
 
             iHeightSup = iHeightSup + Me.Height + iHeightSupVSC + 20
