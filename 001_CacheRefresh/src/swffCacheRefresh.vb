@@ -276,7 +276,7 @@ Public Class swffCacheRefresh
             Next
 
             oBatchGet.AddSelection(Vault, sFoldersSelections)
-            oBatchGet.CreateTree(0, 0)
+            oBatchGet.CreateTree(0, EdmGetCmdFlags.Egcf_Nothing)
             swfpbProgressBar.Style = ProgressBarStyle.Marquee
             swfpbProgressBar.Value = 1
             Me.Refresh()
@@ -594,12 +594,12 @@ Public Class swffCacheRefresh
                                     ' locked is still reported OK and counted.
                                     If blGetCheckout Then
                                         If oFile.IsLocked Then
-                                            oFile.UnlockFile(0, sComment, 33, Nothing)
+                                            oFile.UnlockFile(0, sComment, EdmUnlockFlag.EdmUnlock_KeepLocked Or EdmUnlockFlag.EdmUnlock_IgnoreRefsNotLockedByCaller, Nothing)
                                             myPDMStandard.myCAD_WriteInLog(vbTab & "--> " & oFile.Name & " : OK", False)
                                         End If
                                     Else
                                         If oFile.IsLocked Then
-                                            oFile.UnlockFile(0, sComment, 32, Nothing)
+                                            oFile.UnlockFile(0, sComment, EdmUnlockFlag.EdmUnlock_IgnoreRefsNotLockedByCaller, Nothing)
                                             myPDMStandard.myCAD_WriteInLog(vbTab & "--> " & oFile.Name & " : OK", False)
                                         End If
                                     End If
