@@ -30,7 +30,7 @@ Public Class swfLog
             swcClose.Content = TT_Global.rdStandard.mcmyCAD.Traduction("frmLogFiles.swfbClose.Text", "", "", "", "", "")
 
         Catch ex As Exception
-            CType(TT_Global.rdStandard, myPDMStandard2013.StandardShared).myCAD_WriteErrInLog(ex, Err, Nothing)
+            TT_Global.rdStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
     End Sub
     Private Sub swcClose_Click(sender As Object, e As RoutedEventArgs) Handles swcClose.Click
@@ -38,7 +38,7 @@ Public Class swfLog
             Me.DialogResult = True
             Me.Close()
         Catch ex As Exception
-            CType(TT_Global.rdStandard, myPDMStandard2013.StandardShared).myCAD_WriteErrInLog(ex, Err, Nothing)
+            TT_Global.rdStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
     End Sub
 
@@ -49,7 +49,7 @@ Public Class swfLog
                     swcClose_Click(swcClose, Nothing)
             End Select
         Catch ex As Exception
-            CType(TT_Global.rdStandard, myPDMStandard2013.StandardShared).myCAD_WriteErrInLog(ex, Err, Nothing)
+            TT_Global.rdStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
     End Sub
 
@@ -77,7 +77,7 @@ Public Class swfLog
                 IO.File.Delete(MyLogFileNameTempo)
             End Try
         Catch ex As Exception
-            CType(TT_Global.rdStandard, myPDMStandard2013.StandardShared).myCAD_WriteErrInLog(ex, Err, Nothing)
+            TT_Global.rdStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
         End Try
     End Sub
 
@@ -130,7 +130,7 @@ Public Class swfLog
                     End If
                 End If
             Catch ex As Exception
-                CType(TT_Global.rdStandard, myPDMStandard2013.StandardShared).myCAD_WriteErrInLog(ex, Err, Nothing)
+                TT_Global.rdStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
             End Try
         End If
 
