@@ -264,8 +264,7 @@ Partial Public Class ClCounters
             ' The call runs on a thread-pool thread and the caller blocks on Result, so the
             ' awaits inside do not need the caller's synchronisation context. A failure
             ' arrives wrapped in AggregateException and yields Nothing.
-            Dim valueNextValue = Task.Run(Function() ControllerWeb.GetNextValue(_IDName, stNameAuto, False, stConfiguration, stPathName, Path.GetFileName(stPathName), login)).Result
-            Return valueNextValue
+            Return Task.Run(Function() ControllerWeb.GetNextValue(_IDName, stNameAuto, False, stConfiguration, stPathName, Path.GetFileName(stPathName), login)).Result
 
         Catch ex As Exception
             clLibStandard.WriteInLog("Error in GetNextValueWeb", False)
