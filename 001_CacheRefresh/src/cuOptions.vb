@@ -657,17 +657,17 @@ Public Class cuOptions
             Dim arrChildNodes(onode.Nodes.Count - 1) As TreeNode
             onode.Nodes.CopyTo(arrChildNodes, 0)
             For Each oChildNode As TreeNode In arrChildNodes
-                Dim ag() As String = stId.Split("\")
-                Dim ah() As String = oChildNode.Text.Split("\")
+                Dim stIdParts() As String = stId.Split("\")
+                Dim stChildParts() As String = oChildNode.Text.Split("\")
                 Dim i As Integer = 0
-                If ag.Length = ah.Length Then
+                If stIdParts.Length = stChildParts.Length Then
                     If stId.ToLower = oChildNode.Text.ToLower Then
                         bexiste = True
                         Dim st As String = oChildNode.Text
                         Exit For
                     Else
-                        For i = 1 To ag.Length
-                            If ah(i) = ag(i) Then
+                        For i = 1 To stIdParts.Length
+                            If stChildParts(i) = stIdParts(i) Then
                                 bexiste = True
                             Else
                                 bexiste = False
@@ -676,14 +676,14 @@ Public Class cuOptions
                         Next
                     End If
 
-                ElseIf ah.Length < ag.Length Then
+                ElseIf stChildParts.Length < stIdParts.Length Then
                     If oChildNode.Text.ToLower.Contains(stId.ToLower) Then
                         bexiste = True
                         Exit For
                     Else
                         bexiste = False
                         If stId.ToLower.Contains(oChildNode.Text.ToLower) Then
-                            If ah(1) <> ag(1) Then
+                            If stChildParts(1) <> stIdParts(1) Then
                                 bexiste = False
                                 Exit For
                             Else
@@ -694,7 +694,7 @@ Public Class cuOptions
                     End If
 
                 End If
-                If ah.Length > ag.Length Then
+                If stChildParts.Length > stIdParts.Length Then
                     If oChildNode.Text.ToLower.Contains(stId.ToLower) Then
                         onode.Nodes.Remove(oChildNode)
                         bexiste = False
