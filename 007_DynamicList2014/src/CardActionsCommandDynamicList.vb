@@ -74,15 +74,15 @@ Public Class CardActionsCommandDynamicList
 			Dim iVault As IEdmVault9 = CType(poCmd.mpoVault, IEdmVault9)
 			' The workflow passes the card variable enumerator in mpoExtra; it is filled by
 			' DynamicList_Work and handed back below.
-			Dim wf_stationCurrent As IEdmEnumeratorVariable5 = CType(mpoExtra, IEdmEnumeratorVariable5)
+			Dim edmEnum As IEdmEnumeratorVariable5 = CType(mpoExtra, IEdmEnumeratorVariable5)
 
             Dim dynamicList As New clDynamicList(dlGroup, iVault, ppoData, standard, CardActions.Shared._rtOptions.Configuration.DynamicList_OnlyActiveConfig, poCmd)
             standard.myCAD_WriteInLog(standard.mcmyCAD.Traduction2("myPDMtools.msg013", "", "", "", "", "", ""))
 
-            dynamicList.DynamicList_Work(wf_stationCurrent, poCmd.mlParentWnd, runData.CheckedOutByCardAction)
+            dynamicList.DynamicList_Work(edmEnum, poCmd.mlParentWnd, runData.CheckedOutByCardAction)
 
             ' Hands the updated enumerator back to the caller through the ByRef command.
-            poCmd.mpoExtra = wf_stationCurrent
+            poCmd.mpoExtra = edmEnum
 
             standard.myCAD_WriteInLog(standard.mcmyCAD.Traduction2("myPDMtools.msg014", "", "", "", "", "", ""))
             If dynamicList.RefreshExplorer Then

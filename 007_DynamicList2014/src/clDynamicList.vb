@@ -474,7 +474,7 @@ Public Class clDynamicList
     Public Property PathFolder As String
 
 
-    Public Sub New(ByVal _sNameList As myPDMStandard2013.myPDMtools.TaskConfigData.DynamicListGroup,
+    Public Sub New(ByVal _dnGroup As myPDMStandard2013.myPDMtools.TaskConfigData.DynamicListGroup,
                    ByVal _edmVault As IEdmVault9, ByVal _ppoData As Array,
                    ByVal _myPDMStandard As myPDMStandard2013.Standard, ByVal _blOnlyActiveConfig As Boolean,
                    ByVal _poCmd As EdmCmd)
@@ -483,7 +483,7 @@ Public Class clDynamicList
         edmVault = _edmVault
         ppoData = _ppoData
         blOnlyActiveConfig = _blOnlyActiveConfig
-        dnGroup = _sNameList
+        dnGroup = _dnGroup
         poCmd = _poCmd
     End Sub
 
