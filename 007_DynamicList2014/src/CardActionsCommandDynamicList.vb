@@ -136,7 +136,7 @@ Public Class CardActionsCommandDynamicList
 
             ' The dialog is only built here; the caller shows it, and the OK handler below stores
             ' the result into the action.
-            formAddGroup = New swffAddGroup(DirectCast(vault, IEdmVault5), listeAction, standard, False)
+            formAddGroup = New swffAddGroup(vault, listeAction, standard, False)
             formAddGroup.swftbName.Focus()
             formAddGroup.swftbName.Text = action.Name
             standard.mcmyCAD.TraductionsForm(formAddGroup, formAddGroup)
@@ -250,7 +250,7 @@ Public Class CardActionsCommandDynamicList
             Dim VarList As String()
             Dim VarListListe As String()
 
-            formAddGroup = New swffAddGroup(DirectCast(vault, IEdmVault5), listeGroupName, standard, True, tcGroup)
+            formAddGroup = New swffAddGroup(vault, listeGroupName, standard, True, tcGroup)
             standard.mcmyCAD.TraductionsForm(formAddGroup, formAddGroup)
 
             formAddGroup.swfbPreview.Text = standard.mcmyCAD.Traduction("DynamicList.msg014")
