@@ -14,7 +14,7 @@ Public Class Drawing
 
         Try
 
-            Dim myListSheets As Object = CType(swDraw.GetSheetNames, Object)
+            Dim myListSheets As Object = swDraw.GetSheetNames
             Dim actSht As String = CStr(myListSheets(0))
             swDraw.ActivateSheet(actSht)
         Catch ex As Exception
@@ -32,7 +32,7 @@ Public Class Drawing
 
         Try
 
-            Dim myListSheets As Object = CType(swDraw.GetSheetNames, Object)
+            Dim myListSheets As Object = swDraw.GetSheetNames
 
             If (inCpte > swDraw.GetSheetCount) Then
                 Return Nothing
@@ -216,7 +216,7 @@ Public Class Drawing
 
         Try
 
-            Dim vSheetProperties As Object = CType(swSheet.GetProperties, Object)
+            Dim vSheetProperties As Object = swSheet.GetProperties
 
             Dim formatsize As Long
             Dim widthSize As Double

@@ -104,7 +104,7 @@ Public Class Application
             End Select
             Return ""
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
             Return ""
         End Try
     End Function
@@ -125,7 +125,7 @@ Public Class Application
         Catch ex As Exception
             ' On error the function falls through and returns the default Color structure, not
             ' black.
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
         End Try
     End Function
 
@@ -153,7 +153,7 @@ Public Class Application
                 Return Nothing
             End If
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
             Return Nothing
         End Try
     End Function
@@ -177,7 +177,7 @@ Public Class Application
                 Return Nothing
             End If
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
             Return Nothing
         End Try
     End Function
@@ -296,7 +296,7 @@ Public Class Application
             End If
             Return True
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
         End Try
     End Function
 
@@ -403,7 +403,7 @@ Public Class Application
             End If
             Return swApp
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
         End Try
         Return Nothing
     End Function
@@ -528,7 +528,7 @@ Public Class Application
             End If
             Return swApp
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
         End Try
         Return Nothing
     End Function
@@ -715,7 +715,7 @@ Public Class Application
             End If
             Return swApp
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
         End Try
         Return Nothing
     End Function
@@ -798,7 +798,7 @@ Public Class Application
             ' On failure (Nothing swAppLoc, no dot, or a non-numeric major) the result is the
             ' Integer default 0. That is below every version from sw1995 up, so a minimum-version
             ' check rejects it.
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
         End Try
     End Function
 
@@ -1182,17 +1182,17 @@ Public Class Application
             swModelDoc = CType(swApp.ActiveDoc, ModelDoc2)
             Select Case inType
                 Case swDocTemplateTypes_e.swDocTemplateTypePART
-                    If CType(swModelDoc, ModelDoc2).GetType = swDocumentTypes_e.swDocPART Then Return swModelDoc
+                    If swModelDoc.GetType = swDocumentTypes_e.swDocPART Then Return swModelDoc
                 Case swDocTemplateTypes_e.swDocTemplateTypeASSEMBLY
-                    If CType(swModelDoc, ModelDoc2).GetType = swDocumentTypes_e.swDocASSEMBLY Then Return swModelDoc
+                    If swModelDoc.GetType = swDocumentTypes_e.swDocASSEMBLY Then Return swModelDoc
                 Case swDocTemplateTypes_e.swDocTemplateTypeDRAWING
-                    If CType(swModelDoc, ModelDoc2).GetType = swDocumentTypes_e.swDocDRAWING Then Return swModelDoc
+                    If swModelDoc.GetType = swDocumentTypes_e.swDocDRAWING Then Return swModelDoc
                 Case swDocTemplateTypes_e.swDocTemplateTypeInContext
                     Return swModelDoc
             End Select
             Return Nothing
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
             Return Nothing
         End Try
     End Function
@@ -1279,7 +1279,7 @@ Public Class Application
         Catch ex As Exception
             ' This replaces, rather than appends to, any earlier comment text.
             stComments = "TryCatchErreur"
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
         End Try
         Return Nothing
     End Function
@@ -1359,7 +1359,7 @@ Public Class Application
             ' Without oLog the exception is swallowed and stComments keeps its earlier content.
             If oLog IsNot Nothing Then
                 stComments = "TryCatchErreur"
-                CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+                rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
             End If
         End Try
         Return Nothing
@@ -1477,7 +1477,7 @@ Public Class Application
             ' was given.
             stComments = "TryCatchErreur"
             If oLog IsNot Nothing Then
-                CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+                rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
             End If
 
         End Try
@@ -1548,7 +1548,7 @@ Public Class Application
                 End Using
             End If
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
         End Try
     End Sub
 
@@ -1579,7 +1579,7 @@ Public Class Application
                 End Using
             End If
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
         End Try
     End Sub
 
@@ -1607,7 +1607,7 @@ Public Class Application
             Else
                 Dim processSW As Process = rd_Global.GetRDStandard(0).mcStandard.GetProcessByName("SldWorks", True)
                 If processSW IsNot Nothing Then
-                    CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteInLog("Close SW process")
+                    rd_Global.GetRDStandard(0).ralreTia_WriteInLog("Close SW process")
                     processSW.Kill()
 
                     processSW.CloseMainWindow()
@@ -1625,7 +1625,7 @@ Public Class Application
 
 
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
         End Try
     End Sub
 
@@ -1644,7 +1644,7 @@ Public Class Application
             End Select
             Return swDocumentTypes_e.swDocNONE
         Catch ex As Exception
-            CType(rd_Global.GetRDStandard(0), StandardShared).ralreTia_WriteErrInLog(ex, Err)
+            rd_Global.GetRDStandard(0).ralreTia_WriteErrInLog(ex, Err)
             Return swDocumentTypes_e.swDocNONE
         End Try
     End Function
