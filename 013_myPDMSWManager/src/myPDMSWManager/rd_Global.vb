@@ -31,7 +31,7 @@ Public Class rd_Global
             If swAppLocal Is Nothing Then
 
                 ' The connection is created on first read and kept for later reads.
-                swAppLocal = New myPDMSolidWorks.SolidWorks(RD_PASSWORD, Nothing, "").mcSolidWorks.GetSolidWorks3(CType(-1, e_swVersion), CType(16, swDocTemplateTypes_e), False, False, True, Nothing, NewVersion, Nothing, versionSW)
+                swAppLocal = New myPDMSolidWorks.SolidWorks(RD_PASSWORD, Nothing, "").mcSolidWorks.GetSolidWorks3(CType(-1, e_swVersion), swDocTemplateTypes_e.swDocTemplateTypeInContext, False, False, True, Nothing, NewVersion, Nothing, versionSW)
             Else
                 ' Reading Visible only tests whether the stored connection still answers; if the
                 ' application was closed, the call throws and a new connection is made.
@@ -39,7 +39,7 @@ Public Class rd_Global
                     Dim bRes As Boolean = swAppLocal.Visible
                 Catch ex As Exception
                     swAppLocal = Nothing
-                    swAppLocal = New myPDMSolidWorks.SolidWorks(RD_PASSWORD, Nothing, "").mcSolidWorks.GetSolidWorks3(CType(-1, e_swVersion), CType(16, swDocTemplateTypes_e), False, False, True, Nothing, NewVersion, Nothing, versionSW)
+                    swAppLocal = New myPDMSolidWorks.SolidWorks(RD_PASSWORD, Nothing, "").mcSolidWorks.GetSolidWorks3(CType(-1, e_swVersion), swDocTemplateTypes_e.swDocTemplateTypeInContext, False, False, True, Nothing, NewVersion, Nothing, versionSW)
 
                 End Try
             End If
