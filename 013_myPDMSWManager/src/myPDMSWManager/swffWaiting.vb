@@ -21,24 +21,24 @@ Public NotInheritable Class swffWaiting
 
 
             Dim mySwThread As New myPDMSWManager.myPDMSolidWorks.Thread_StartSW
-            Dim RevitMonitorWaiting = New System.Threading.Thread(AddressOf mySwThread.StartSolidWorks)
+            Dim swStartThread = New System.Threading.Thread(AddressOf mySwThread.StartSolidWorks)
 
             Me.swftRefresh.Start()
             ' The form is shown and painted here, before the loop below holds the Load handler.
             Me.Visible = True
             Me.Refresh()
 
-            RevitMonitorWaiting.Start()
+            swStartThread.Start()
 
             ' Pumping messages keeps the form and its refresh timer running; the loop ends once
             ' the worker is in any state other than Running.
             Do
                 Application.DoEvents()
-            Loop While RevitMonitorWaiting.ThreadState = System.Threading.ThreadState.Running
+            Loop While swStartThread.ThreadState = System.Threading.ThreadState.Running
 
             'end swProcess
-            RevitMonitorWaiting.Abort()
-            RevitMonitorWaiting = Nothing
+            swStartThread.Abort()
+            swStartThread = Nothing
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
 
