@@ -371,7 +371,7 @@ Partial Public Class clInfo
                             lVarId = oControl.VariableID
                             ' The control's VariableID is resolved to the vault variable so that
                             ' its name can label the row and key the value lookup.
-                            oVariable = edmVault.GetObject(9, lVarId)
+                            oVariable = edmVault.GetObject(EPDM.Interop.epdm.EdmObjectType.EdmObject_Variable, lVarId)
                             oListView.Items.Add(oVariable.Name, 11).SubItems.Add(oFieldConverter.getFieldValue(oVariable.Name))
                         Case Else
                             Continue Do
@@ -634,8 +634,8 @@ Partial Public Class clInfo
             Dim stImage As String = ""
             Dim iImage As Integer
             If Not listFileRef Is Nothing Then
-                For Each FikeRef As myPDMStandard2013.Talsaro.ePDMCore.Library.ePDMFile In listFileRef
-                    Select Case myPDMSWdocumentMgr.mcDocument.GetDocumentTypeByName(FikeRef.Name)
+                For Each FileRef As myPDMStandard2013.Talsaro.ePDMCore.Library.ePDMFile In listFileRef
+                    Select Case myPDMSWdocumentMgr.mcDocument.GetDocumentTypeByName(FileRef.Name)
                         Case SolidWorks.Interop.swdocumentmgr.SwDmDocumentType.swDmDocumentPart
                             stImage = myPDMStandard.mcmyCAD.Traduction("msg32", "", "", "", "", "")
                             iImage = 7
@@ -651,8 +651,8 @@ Partial Public Class clInfo
                     End Select
                     Dim NewItem As ListViewItem
                     NewItem = oListViewRef.Items.Add(stImage, iImage)
-                    NewItem.SubItems.Add(FikeRef.FullPath)
-                    NewItem.SubItems.Add(FikeRef.File.CurrentState.Name)
+                    NewItem.SubItems.Add(FileRef.FullPath)
+                    NewItem.SubItems.Add(FileRef.File.CurrentState.Name)
                 Next
 
             End If
