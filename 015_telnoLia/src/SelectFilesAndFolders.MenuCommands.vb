@@ -253,7 +253,7 @@ Partial Public Class SelectFilesAndFolders
             swfofdAddFile.FilterIndex = 0
             If swfofdAddFile.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
-            Dim file As String = CType(swfofdAddFile, System.Windows.Forms.OpenFileDialog).FileName
+            Dim file As String = swfofdAddFile.FileName
 
             Select Case Path.GetExtension(file).ToUpper
                 Case ".MCLST", ".LST", ".MCFVT", ".FVT"
@@ -283,7 +283,7 @@ Partial Public Class SelectFilesAndFolders
             swfofdAddFile.FilterIndex = 0
             If swfofdAddFile.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
-            Dim file As String = CType(swfofdAddFile, System.Windows.Forms.OpenFileDialog).FileName
+            Dim file As String = swfofdAddFile.FileName
 
             'Control path
             Select Case Path.GetExtension(file).ToUpper
