@@ -1540,9 +1540,7 @@ Public Class clPDM
                 Connexion.Open()
 
                 Dim cmd As New OleDb.OleDbCommand With {.Connection = Connexion, .CommandText = sQuery}
-                Dim readerData As String = CType(cmd.ExecuteScalar, String)
-
-                Return readerData
+                Return CType(cmd.ExecuteScalar, String)
             End Using
         Catch ex As Exception
             Throw
@@ -1561,9 +1559,7 @@ Public Class clPDM
                 Connexion.Open()
 
                 Dim cmd As New OdbcCommand With {.Connection = Connexion, .CommandText = sQuery}
-                Dim readerData As String = CType(cmd.ExecuteScalar, String)
-
-                Return readerData
+                Return CType(cmd.ExecuteScalar, String)
             End Using
         Catch ex As Exception
             Throw

@@ -2018,7 +2018,7 @@ ContextMenuStrip:   Dim o As ContextMenuStrip = oControlParent
             For i As Integer = CInt(stLibraryVersion) + 1 To CInt(stLibraryVersion) + 5
                 Dim subNode As XmlNode = rootNode.SelectSingleNode(String.Format("{0}{1}", "myPDMtools", i))
                 If Not (subNode Is Nothing) Then
-                    If Not (subNode.Attributes.GetNamedItem("CompatibleVersion").Value.Split(";"c).ToList.Contains(CInt(intVersionPDM).ToString)) Then Exit For
+                    If Not (subNode.Attributes.GetNamedItem("CompatibleVersion").Value.Split(";"c).ToList.Contains(intVersionPDM.ToString)) Then Exit For
                     _LastSetupVersion = subNode.Attributes.GetNamedItem("Version").Value.ToUpper.Replace("SP", String.Empty)
                     _WhatsNewURL = subNode.Attributes.GetNamedItem("UrlWhatsNew").Value
                     _RaldelixDirectUrl = subNode.Attributes.GetNamedItem("UrlPage").Value

@@ -22,8 +22,7 @@ Namespace PDMMessage.Common.Data.Serializer
             If String.IsNullOrEmpty(outPath) Then Throw New ArgumentNullException(NameOf(outPath))
             Dim formatter As SoapFormatter = New SoapFormatter
             Using aStream As Stream = File.OpenRead(outPath)
-                Dim obj = CType(formatter.Deserialize(aStream), T)
-                Return obj
+                Return CType(formatter.Deserialize(aStream), T)
             End Using
         End Function
 
@@ -69,8 +68,7 @@ Namespace PDMMessage.Common.Data.Serializer
 
             If File.Exists(outPath) Then
                 Using aStream As Stream = File.OpenRead(outPath)
-                    Dim obj = CType(formatter.ReadObject(aStream), T)
-                    Return obj
+                    Return CType(formatter.ReadObject(aStream), T)
                 End Using
             Else
                 Dim ms = New MemoryStream(Encoding.UTF8.GetBytes(outPath))
