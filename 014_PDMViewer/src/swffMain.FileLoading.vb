@@ -258,15 +258,15 @@ Partial Public Class swffMain
         Try
             Dim stTmp As String
             Dim inI As Integer
-            Dim str1 As String = "Variables"
+            Dim strVar As String = "Variables"
             ' The recent list is stored as File1..FileN plus the count in Number. For example, 3
             ' items are written as File1, File2, File3 and Number = 3.
             For Each stTmp In swfcbAddress.Items
                 inI = inI + 1
-                myPDMStandard.mcmyCAD.SaveXMLSetting(str1, "File" & inI.ToString, stTmp)
+                myPDMStandard.mcmyCAD.SaveXMLSetting(strVar, "File" & inI.ToString, stTmp)
             Next
-            myPDMStandard.mcmyCAD.SaveXMLSetting(str1, "Number", CStr(inI))
-            myPDMStandard.mcmyCAD.SaveXMLSetting(str1, "Tab", CStr(swftcTabs.SelectedIndex))
+            myPDMStandard.mcmyCAD.SaveXMLSetting(strVar, "Number", CStr(inI))
+            myPDMStandard.mcmyCAD.SaveXMLSetting(strVar, "Tab", CStr(swftcTabs.SelectedIndex))
 
         Catch ex As Exception
             swftTitle.mcShowLog = True
