@@ -64,9 +64,9 @@ Partial Public Class SelectFilesAndFolders
         If swflvFiles.SelectedItems.Count = 1 Then
             swItem = swflvFiles.SelectedItems(0)
             Dim openError As SolidWorks.Interop.swdocumentmgr.SwDmDocumentOpenError = SolidWorks.Interop.swdocumentmgr.SwDmDocumentOpenError.swDmDocumentOpenErrorFail
-            Dim swDMDoc10 As SolidWorks.Interop.swdocumentmgr.SwDMDocument13 = swDoc.mcDocument.GetDocument(swItem.SubItems(1).Text, True, openError)
-            If Not swDMDoc10 Is Nothing Then
-                img = swDoc.mcDocument.GetPreviewBitmap2(swDMDoc10.FullName, "")
+            Dim swDMDoc As SolidWorks.Interop.swdocumentmgr.SwDMDocument13 = swDoc.mcDocument.GetDocument(swItem.SubItems(1).Text, True, openError)
+            If Not swDMDoc Is Nothing Then
+                img = swDoc.mcDocument.GetPreviewBitmap2(swDMDoc.FullName, "")
             End If
         End If
         ' No window opens if the document could not be opened or has no preview bitmap.
