@@ -154,7 +154,7 @@ Public Class ucBadStatus
 
             ' The vault is cast to the workflow manager interface to list every workflow in the
             ' vault.
-            Dim vault5 As IEdmWorkflowMgr6 = CType(edmVault, IEdmWorkflowMgr6)
+            Dim workflowMgr As IEdmWorkflowMgr6 = CType(edmVault, IEdmWorkflowMgr6)
             Dim pos As IEdmPos5
 
             Dim DataGridComboBoxCell1 As DataGridViewComboBoxCell = New DataGridViewComboBoxCell
@@ -164,9 +164,9 @@ Public Class ucBadStatus
             DataGridComboBoxCell1.Sorted = True
             DataGridComboBoxCell2.Sorted = True
 
-            pos = vault5.GetFirstWorkflowPosition()
+            pos = workflowMgr.GetFirstWorkflowPosition()
             Do While pos.IsNull = False
-                Dim wf5 As IEdmWorkflow5 = vault5.GetNextWorkflow(pos)
+                Dim wf5 As IEdmWorkflow5 = workflowMgr.GetNextWorkflow(pos)
 
                 DataGridComboBoxCell1.Items.Add(wf5.Name)
                 DataGridComboBoxCell2.Items.Add(wf5.Name)
