@@ -1924,9 +1924,9 @@ Public Class clPDM
                 If _ListDocPublication.Configuration.DocPublication_ListFile.Count = 0 Then
                     lstAddVersion = newListFile
                 Else
-                    ' IsPresentInList returns True for entries absent from the stored list, so
+                    ' IsNotInList returns True for entries absent from the stored list, so
                     ' FindAll keeps exactly the entries to add.
-                    lstAddVersion = newListFile.FindAll(Function(m1) IsPresentInList(m1, _ListDocPublication.Configuration.DocPublication_ListFile, checkDoublonVersion))
+                    lstAddVersion = newListFile.FindAll(Function(m1) IsNotInList(m1, _ListDocPublication.Configuration.DocPublication_ListFile, checkDoublonVersion))
                 End If
                 _ListDocPublication.Configuration.DocPublication_ListFile.AddRange(lstAddVersion.ToArray)
 
@@ -1980,7 +1980,7 @@ Public Class clPDM
     ''' Returns True when m1 is not in Existlist, and False when it is or on error, so an error
     ''' keeps the entry out.
     ''' </summary>
-    Private Function IsPresentInList(ByVal m1 As TaskListDocPublication.FileList, ByVal Existlist As List(Of TaskListDocPublication.FileList), ByVal checkDoublonVersion As Boolean) As Boolean
+    Private Function IsNotInList(ByVal m1 As TaskListDocPublication.FileList, ByVal Existlist As List(Of TaskListDocPublication.FileList), ByVal checkDoublonVersion As Boolean) As Boolean
         Try
             Dim Existm2 As TaskListDocPublication.FileList = Nothing
             If checkDoublonVersion Then
