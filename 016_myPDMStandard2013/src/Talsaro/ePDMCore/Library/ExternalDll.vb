@@ -16,15 +16,15 @@ Namespace Talsaro.ePDMCore.Library
         Private stStandardFullPath As String
         Private stmyPDMtoolsFullName As String
         Private stmyPDMtoolsFullPath As String
-        Private ststmDocPrinterFullNameFullName As String
-        Private ststmDocPrinterFullNameFullPath As String
+        Private stDocPrinterFullName As String
+        Private stDocPrinterFullPath As String
         Private stDocPublicationFullName As String
         Private stDocPublicationFullPath As String
         Private stRevisionTableFullName As String
         Private stRevisionTableFullPath As String
         Private stmyPDMStandardFullName As String
-        Private ststmDocBundleFullNameFullPath As String
-        Private ststmDragToPDMFullNameFullPath As String
+        Private stDocBundleFullPath As String
+        Private stDragToPDMFullPath As String
         Private loFilesPath As List(Of String)
 
 #End Region
@@ -104,11 +104,11 @@ Namespace Talsaro.ePDMCore.Library
                         ElseIf (Path.GetFileName(stFilename) = "myPDMtools.dll") Then
                             stmyPDMtoolsFullPath = stFilename
                         ElseIf (Path.GetFileName(stFilename) = "DocPrinter.dll") Then
-                            ststmDocPrinterFullNameFullPath = stFilename
+                            stDocPrinterFullPath = stFilename
                         ElseIf (Path.GetFileName(stFilename) = "DocBundle.exe") Then
-                            ststmDocBundleFullNameFullPath = stFilename
+                            stDocBundleFullPath = stFilename
                         ElseIf (Path.GetFileName(stFilename) = "DragToPDM.exe") Then
-                            ststmDragToPDMFullNameFullPath = stFilename
+                            stDragToPDMFullPath = stFilename
                         End If
 
                     End If
@@ -149,11 +149,11 @@ Namespace Talsaro.ePDMCore.Library
                 ElseIf args.Name.Contains("myPDMtools") Then
                     loDll = Reflection.Assembly.LoadFrom(stmyPDMtoolsFullPath)
                 ElseIf args.Name.Contains("DocPrinter") Then
-                    loDll = Reflection.Assembly.LoadFrom(ststmDocPrinterFullNameFullPath)
+                    loDll = Reflection.Assembly.LoadFrom(stDocPrinterFullPath)
                 ElseIf args.Name.Contains("DocBundle") Then
-                    loDll = Reflection.Assembly.LoadFrom(ststmDocBundleFullNameFullPath)
+                    loDll = Reflection.Assembly.LoadFrom(stDocBundleFullPath)
                 ElseIf args.Name.Contains("DragToPDM") Then
-                    loDll = Reflection.Assembly.LoadFrom(ststmDragToPDMFullNameFullPath)
+                    loDll = Reflection.Assembly.LoadFrom(stDragToPDMFullPath)
                 End If
             Catch ex As Exception
                 ' If a path was never found, LoadFrom fails and Nothing is returned, so the
