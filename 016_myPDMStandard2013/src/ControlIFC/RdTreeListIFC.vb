@@ -11,20 +11,20 @@ Public Class RdTreeListIFC
     Private MouseX As Integer
     Private MouseY As Integer
 
-    Private _mcICFValue As String = String.Empty
+    Private _mcIFCValue As String = String.Empty
     <Category("myCAD")>
     <Browsable(True)>
     <DisplayName("mcValue")>
     <Description("Valeur IFC")>
-    Public Property mcICFValue() As String
+    Public Property mcIFCValue() As String
         Get
-            Return _mcICFValue
+            Return _mcIFCValue
         End Get
         Set(ByVal Value As String)
             ' Keeps the box and the stored value equal; Load copies the stored value back into the
             ' box.
             swftbValue.Text = Value
-            _mcICFValue = Value
+            _mcIFCValue = Value
         End Set
     End Property
 
@@ -57,7 +57,7 @@ Public Class RdTreeListIFC
 
 
     ''' <summary>
-    ''' Only the category and the box are reset; mcICFValue still returns the previous value until
+    ''' Only the category and the box are reset; mcIFCValue still returns the previous value until
     ''' it is set again.
     ''' </summary>
     Public Sub Clear()
@@ -75,7 +75,7 @@ Public Class RdTreeListIFC
 
         If swffValues.ShowDialog = DialogResult.OK Then
             swftbValue.Text = swffValues.SelectedName
-            mcICFValue = swffValues.SelectedName
+            mcIFCValue = swffValues.SelectedName
             mcIFCName = swffValues.IFCCategory
             swffValues.Close()
         End If
@@ -90,7 +90,7 @@ Public Class RdTreeListIFC
             swftbValue.Text = "IFC directory not Found"
         Else
             Me.Enabled = True
-            swftbValue.Text = mcICFValue
+            swftbValue.Text = mcIFCValue
         End If
     End Sub
 
@@ -110,7 +110,7 @@ Public Class RdTreeListIFC
             End If
             If swffValues.ShowDialog(ParentForm) = DialogResult.OK Then
                 swftbValue.Text = swffValues.SelectedName
-                mcICFValue = swffValues.SelectedName
+                mcIFCValue = swffValues.SelectedName
                 mcIFCName = swffValues.IFCCategory
                 swffValues.Close()
             End If
