@@ -96,7 +96,7 @@ Public Class Part
                 If swFeat.GetTypeName2 = "FlatPattern" Then
                     ' The first entry of this array is the only one ResetAllFlatPattern reads when
                     ' it restores the earlier suppression state.
-                    clFlatDummy.blSuppress = CType(swFeat.IsSuppressed2(1, Nothing), Boolean())
+                    clFlatDummy.blSuppress = CType(swFeat.IsSuppressed2(Global.SolidWorks.Interop.swconst.swInConfigurationOpts_e.swThisConfiguration, Nothing), Boolean())
                     clFlatDummy.swFeature = swFeat
                     ' ListFlatPattern is a Structure, so Add boxes a copy and reusing clFlatDummy
                     ' on the next pass leaves stored entries unchanged.
