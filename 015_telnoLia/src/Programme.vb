@@ -663,23 +663,23 @@ Module Programme
                     Application.DoEvents()
                 Loop Until stPathName = ""
             Next
-            Dim clinfofile5 As List(Of InfoFile)
+            Dim clFolderFiles As List(Of InfoFile)
             intCount = 0
             Do
                 intCount += 1
-                clinfofile5 = New List(Of InfoFile)
+                clFolderFiles = New List(Of InfoFile)
                 stPathName = GetXMLFile(stPathFavorite, "Folder", "Item" & intCount.ToString, "")
                 ' An empty path adds nothing and ends the loop after this pass.
-                If stPathName <> "" Then AddFolderToFileListPDM(stPathName, clinfofile5, blRecursivity)
+                If stPathName <> "" Then AddFolderToFileListPDM(stPathName, clFolderFiles, blRecursivity)
                 Application.DoEvents()
                 ' These files already passed CheckThisFile in GetFolderFiles and are checked again
                 ' here, together with the vault and hidden tests.
-                For Each clinfofile4 As InfoFile In clinfofile5
-                    If oVault.GetFileFromPath(clinfofile4.stFileName) IsNot Nothing Then
-                        Dim myFileInfo As New System.IO.FileInfo(clinfofile4.stFileName)
+                For Each oFolderFile As InfoFile In clFolderFiles
+                    If oVault.GetFileFromPath(oFolderFile.stFileName) IsNot Nothing Then
+                        Dim myFileInfo As New System.IO.FileInfo(oFolderFile.stFileName)
                         If (myFileInfo.Attributes And System.IO.FileAttributes.Hidden) <> System.IO.FileAttributes.Hidden Then
-                            If CheckThisFile(clinfofile4.stFileName) = True Then
-                                clDocumentList.Add(clinfofile4)
+                            If CheckThisFile(oFolderFile.stFileName) = True Then
+                                clDocumentList.Add(oFolderFile)
                             End If
                         End If
                     End If
