@@ -74,15 +74,15 @@ Public Class CardActionsCommandDynamicList
 			Dim iVault As IEdmVault9 = CType(poCmd.mpoVault, IEdmVault9)
 			' The workflow passes the card variable enumerator in mpoExtra; it is filled by
 			' DynamicList_Work and handed back below.
-			Dim wf_stationCurrent As IEdmEnumeratorVariable5 = CType(mpoExtra, IEdmEnumeratorVariable5)
+			Dim edmEnum As IEdmEnumeratorVariable5 = CType(mpoExtra, IEdmEnumeratorVariable5)
 
             Dim dynamicList As New clDynamicList(dlGroup, iVault, ppoData, standard, CardActions.Shared._rtOptions.Configuration.DynamicList_OnlyActiveConfig, poCmd)
             standard.myCAD_WriteInLog(standard.mcmyCAD.Traduction2("myPDMtools.msg013", "", "", "", "", "", ""))
 
-            dynamicList.DynamicList_Work(wf_stationCurrent, poCmd.mlParentWnd, runData.CheckedOutByCardAction)
+            dynamicList.DynamicList_Work(edmEnum, poCmd.mlParentWnd, runData.CheckedOutByCardAction)
 
             ' Hands the updated enumerator back to the caller through the ByRef command.
-            poCmd.mpoExtra = wf_stationCurrent
+            poCmd.mpoExtra = edmEnum
 
             standard.myCAD_WriteInLog(standard.mcmyCAD.Traduction2("myPDMtools.msg014", "", "", "", "", "", ""))
             If dynamicList.RefreshExplorer Then
@@ -136,7 +136,7 @@ Public Class CardActionsCommandDynamicList
 
             ' The dialog is only built here; the caller shows it, and the OK handler below stores
             ' the result into the action.
-            formAddGroup = New swffAddGroup(DirectCast(vault, IEdmVault5), listeAction, standard, False)
+            formAddGroup = New swffAddGroup(vault, listeAction, standard, False)
             formAddGroup.swftbName.Focus()
             formAddGroup.swftbName.Text = action.Name
             standard.mcmyCAD.TraductionsForm(formAddGroup, formAddGroup)
@@ -250,7 +250,7 @@ Public Class CardActionsCommandDynamicList
             Dim VarList As String()
             Dim VarListListe As String()
 
-            formAddGroup = New swffAddGroup(DirectCast(vault, IEdmVault5), listeGroupName, standard, True, tcGroup)
+            formAddGroup = New swffAddGroup(vault, listeGroupName, standard, True, tcGroup)
             standard.mcmyCAD.TraductionsForm(formAddGroup, formAddGroup)
 
             formAddGroup.swfbPreview.Text = standard.mcmyCAD.Traduction("DynamicList.msg014")

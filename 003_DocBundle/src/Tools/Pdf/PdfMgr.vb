@@ -127,9 +127,7 @@ Namespace Tools.Pdf
                           margin-top: 400px;
                           width:100%;
                           height:700px;"">" & htmlContent & "</div></body></html>"
-            Dim documentInfos As PdfLoadedDocument = HtmlToPdf(htmlContent)
-
-            Return documentInfos
+            Return HtmlToPdf(htmlContent)
         End Function
 
         ''' <summary>
@@ -148,7 +146,7 @@ Namespace Tools.Pdf
             Dim htmlConverter As New Syncfusion.HtmlConverter.HtmlToPdfConverter(Syncfusion.HtmlConverter.HtmlRenderingEngine.IE)
 
             Dim blinkConverterSettings As New Syncfusion.HtmlConverter.IEConverterSettings()
-            blinkConverterSettings.AspectRatio = CType(3, Syncfusion.HtmlConverter.AspectRatio)
+            blinkConverterSettings.AspectRatio = Syncfusion.HtmlConverter.AspectRatio.KeepWidth
             blinkConverterSettings.EnableHyperLink = True
             blinkConverterSettings.EnableJavaScript = True
             blinkConverterSettings.PdfPageSize = PdfPageSize.A4
@@ -178,7 +176,7 @@ Namespace Tools.Pdf
             Dim htmlConverter As New Syncfusion.HtmlConverter.HtmlToPdfConverter(Syncfusion.HtmlConverter.HtmlRenderingEngine.IE)
 
             Dim blinkConverterSettings As New Syncfusion.HtmlConverter.IEConverterSettings()
-            blinkConverterSettings.AspectRatio = CType(3, Syncfusion.HtmlConverter.AspectRatio)
+            blinkConverterSettings.AspectRatio = Syncfusion.HtmlConverter.AspectRatio.KeepWidth
             blinkConverterSettings.EnableHyperLink = True
             blinkConverterSettings.EnableJavaScript = True
             blinkConverterSettings.PdfPageSize = PdfPageSize.A4
