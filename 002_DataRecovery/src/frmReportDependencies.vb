@@ -283,11 +283,11 @@ Public Class frmReportDependencies
             ' the report dialog returns Yes.
             If Auto Then
                 Report.CreateReport(PathTemp, Nothing, "")
-                myCADstandard.mcStandard.SellFile(PathTemp, "")
+                myCADstandard.mcStandard.ShellFile(PathTemp, "")
             Else
                 If Form.ShowDialog() = Windows.Forms.DialogResult.Yes Then
                     Report.CreateReport(PathTemp, Nothing, "")
-                    myCADstandard.mcStandard.SellFile(PathTemp, "")
+                    myCADstandard.mcStandard.ShellFile(PathTemp, "")
                     Report = Nothing
                 End If
             End If

@@ -453,7 +453,7 @@ Partial Public Class SelectFilesAndFolders
             ' The writer is closed before Notepad opens the file, so the whole list has been
             ' written to disk.
             sw.Close()
-            myCADstandard.mcStandard.SellExecute("NotePad.exe", l_stFilePath)
+            myCADstandard.mcStandard.ShellExecute("NotePad.exe", l_stFilePath)
 
         Catch ex As Exception
             myCADstandard.myCAD_WriteErrInLog(ex, Err)

@@ -224,7 +224,7 @@ Partial Public Class clStandard
         End Try
     End Function
 
-    Public Function SellExecute(EXECommande As String, Optional Argument As String = "", Optional WinStyle As AppWinStyle = AppWinStyle.NormalFocus, Optional Synchrone As Boolean = False) As Boolean
+    Public Function ShellExecute(EXECommande As String, Optional Argument As String = "", Optional WinStyle As AppWinStyle = AppWinStyle.NormalFocus, Optional Synchrone As Boolean = False) As Boolean
 
         Try
             ' The command and its argument are joined by a space. With Synchrone = True, Shell
@@ -251,7 +251,7 @@ Partial Public Class clStandard
 
     End Function
 
-    Public Function SellFile(PathName As String, Optional ByRef MessageError As String = "") As Boolean
+    Public Function ShellFile(PathName As String, Optional ByRef MessageError As String = "") As Boolean
 
         Try
             Dim newProcess As New Process()

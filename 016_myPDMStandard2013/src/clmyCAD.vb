@@ -420,9 +420,9 @@ Public Class clmyCAD
             Dim stRegistration2 = Path.Combine(stSharedFolder, "Registration.exe")
             ' The copy in the shared folder wins over the one next to the executable.
             If IsValideFile(stRegistration2) Then
-                mcStandard.SellExecute(stRegistration2, Path.GetFileName(applicationFileName), AppWinStyle.NormalFocus, True)
+                mcStandard.ShellExecute(stRegistration2, Path.GetFileName(applicationFileName), AppWinStyle.NormalFocus, True)
             ElseIf IsValideFile(stRegistration1) Then
-                mcStandard.SellExecute(stRegistration1, Path.GetFileName(applicationFileName), AppWinStyle.NormalFocus, True)
+                mcStandard.ShellExecute(stRegistration1, Path.GetFileName(applicationFileName), AppWinStyle.NormalFocus, True)
             Else
                 If Silence Then MsgBox("Protection not found", MsgBoxStyle.Exclamation)
                 Return False

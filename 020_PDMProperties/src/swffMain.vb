@@ -433,7 +433,7 @@ Public Class swffMain
     Private Sub swfbHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swfbHelp.Click
         Dim stPdf As String = IO.Path.Combine(Application.StartupPath, "myPDMtools_FR.chm")
         If System.IO.File.Exists(stPdf) Then
-            myCADStandard.mcStandard.SellFile(stPdf, "")
+            myCADStandard.mcStandard.ShellFile(stPdf, "")
         Else
             myCADStandard.mcControl.ShowMessage(myCADStandard.mcmyCAD.Traduction2("msg050", "", "", "", "", "", ""), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Nothing, "")
         End If
@@ -1198,7 +1198,7 @@ Public Class swffMain
 
                 Dim stFileResult As String = ""
                 myPDMReport.CreateReport(stFileResult, Nothing, "", Nothing)
-                myCADStandard.mcStandard.SellFile(stFileResult, "")
+                myCADStandard.mcStandard.ShellFile(stFileResult, "")
 
             End If
             myPDMReport.Close()

@@ -300,7 +300,7 @@ namespace DragToPDM.Windows
                             if (result == MessageBoxResult.Yes)
                             {
                                 var tempOutput = "";
-                                _SharedDragToPDM.Standard.mcStandard.SellFile(Reportpath, ref tempOutput);
+                                _SharedDragToPDM.Standard.mcStandard.ShellFile(Reportpath, ref tempOutput);
                             }
                             
                                 oldErrorCount = incorrectGroup.GetItems.Count;
@@ -330,7 +330,7 @@ namespace DragToPDM.Windows
         private void Report_Click(object sender, RoutedEventArgs e)
         {
             var tempOutput = "";
-            _SharedDragToPDM.Standard.mcStandard.SellFile(Reportpath, ref tempOutput);
+            _SharedDragToPDM.Standard.mcStandard.ShellFile(Reportpath, ref tempOutput);
         }
         
         private void Settings_Click(object sender, RoutedEventArgs e)

@@ -466,7 +466,7 @@ Partial Friend Class NomenclatureForm
             oStreamWrite.WriteLine(strListBom)
             oStreamWrite.Close()
             ' The list is shown in Notepad and is not kept anywhere else.
-            myPDMStandard.mcStandard.SellExecute("notepad.exe", stTempFile, AppWinStyle.NormalFocus, False)
+            myPDMStandard.mcStandard.ShellExecute("notepad.exe", stTempFile, AppWinStyle.NormalFocus, False)
 
         Catch ex As Exception
             myPDMStandard.myCAD_WriteInLog("Erreur dans swftsbExportListDrw_Click")

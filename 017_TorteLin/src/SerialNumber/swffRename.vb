@@ -146,7 +146,7 @@ Friend Class swffRename
 
 
                 myPDMReport.CreateReport(nameFile)
-                myPDMStandard.mcStandard.SellFile(nameFile)
+                myPDMStandard.mcStandard.ShellFile(nameFile)
                 ' The report is released here; RenameFiles creates a new one on each run.
                 myPDMReport = Nothing
             Catch ex As Exception

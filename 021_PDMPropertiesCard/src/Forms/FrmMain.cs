@@ -464,7 +464,7 @@ namespace PDMPropertiesCard.Forms
                     string error = "";
                     string file = "";
                     Report.CreateReport(ref path, (System.Collections.ArrayList)null, ref error, new DateTime());
-                    _rdStandard.mcStandard.SellFile(path, ref file);
+                    _rdStandard.mcStandard.ShellFile(path, ref file);
                 }
             }
         }

@@ -74,7 +74,7 @@ Partial Public Class frmDataRecovery
 
                         Dim SpathFile As String
                         myPDMReport.CreateReport(SpathFile, Nothing, "", Date.MinValue)
-                        myCADstandard.mcStandard.SellFile(SpathFile, "")
+                        myCADstandard.mcStandard.ShellFile(SpathFile, "")
                     End If
                 End If
             Else

@@ -45,7 +45,7 @@ Partial Public Class frmDataRecovery
             With myPDMReport
                 .CreateReport(stPath, Nothing, "", oDateTime)
                 If blshow = True Then
-                    myCADstandard.mcStandard.SellFile(stPath, "")
+                    myCADstandard.mcStandard.ShellFile(stPath, "")
 
                     ' Explorer is opened with the file selected only for the report that created
                     ' the folder.
