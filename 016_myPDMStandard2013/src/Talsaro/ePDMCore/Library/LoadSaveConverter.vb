@@ -111,15 +111,41 @@ Namespace Talsaro.ePDMCore.Library
     End Class
 
 
+    ''' <summary>
+    ''' Maps the names of settings stored by earlier versions to the current assemblies, and
+    ''' refuses any type that stored settings can't hold.
+    ''' </summary>
     Public NotInheritable Class Version1ToVersion2DeserializationBinder
         Inherits SerializationBinder
 
+        ''' <summary>
+        ''' The plain framework values, collections and memory streams the settings classes' fields
+        ''' use.
+        ''' </summary>
+        Private Shared ReadOnly PlainTypes As Type() = {GetType(String), GetType(Decimal), GetType(Date), GetType(TimeSpan), GetType(Guid), GetType(Nullable(Of )),
+            GetType(List(Of )), GetType(Dictionary(Of ,)), GetType(KeyValuePair(Of ,)), GetType(HashSet(Of )), GetType(Tuple(Of ,)), GetType(IO.MemoryStream), GetType(Drawing.Color), GetType(Drawing.Font),
+            Type.GetType("System.Collections.Generic.GenericEqualityComparer`1"), Type.GetType("System.Collections.Generic.ObjectEqualityComparer`1"), Type.GetType("System.Collections.Generic.EnumEqualityComparer`1")}
+
+        ''' <summary>
+        ''' A type stored settings hold: a class of this library or of a part built on it, an enum,
+        ''' a plain value, collection or memory stream, or an array or generic of those.
+        ''' </summary>
+        Private Shared Function IsSettingsType(ByVal t As Type) As Boolean
+            If t Is Nothing Then Return False
+            If t.IsArray Then Return IsSettingsType(t.GetElementType)
+            If t.IsGenericType Then
+                If Not t.GetGenericArguments.All(AddressOf IsSettingsType) Then Return False
+                t = t.GetGenericTypeDefinition
+            End If
+            Dim library = GetType(Version1ToVersion2DeserializationBinder).Assembly
+            Return t.IsPrimitive OrElse t.IsEnum OrElse PlainTypes.Contains(t) OrElse t.Assembly Is library OrElse t.Assembly.GetReferencedAssemblies.Any(Function(a) a.Name = library.GetName.Name)
+        End Function
+
         Public Overrides Function BindToType(ByVal assemblyName As [String], ByVal typeName As [String]) As Type
+            Dim typeToDeserialize As Type = Nothing
+            Dim firstTypeName = typeName
+            Dim firstAssemblyName = assemblyName
             Try
-                Dim typeToDeserialize As Type = Nothing
-
-                Dim firstTypeName = typeName
-
                 If typeName.Contains("DocPublication") Or typeName.Contains("TaskListDocPublication") Then
                     typeName = typeName.Replace("DocPublication, Version=2015.15.3.0, Culture=neutral, PublicKeyToken=d3975381818299f2", "DocPublication, Version=2019.19.2.0, Culture=neutral, PublicKeyToken=2284a76ad9bd98c0")
 
@@ -189,11 +215,14 @@ Namespace Talsaro.ePDMCore.Library
                     typeToDeserialize = Type.GetType(String.Format("{0}, {1}", firstTypeName, assemblyName))
                 End If
 
-                Return typeToDeserialize
             Catch ex As Exception
             End Try
 
-            Return Nothing
+            ' Returning Nothing would let the formatter load any type itself: the type is loaded
+            ' here by its names as stored, and refused unless stored settings can hold it.
+            If typeToDeserialize Is Nothing Then typeToDeserialize = Type.GetType(String.Format("{0}, {1}", firstTypeName, firstAssemblyName))
+            If Not IsSettingsType(typeToDeserialize) Then Throw New SerializationException("Type not allowed in stored settings: " & firstTypeName & ", " & firstAssemblyName)
+            Return typeToDeserialize
         End Function
     End Class
 End Namespace
