@@ -333,7 +333,7 @@ Partial Public Class frmDataRecovery
             Dim o As Object = Nothing
             Dim Bytearray() As Byte = Convert.FromBase64String(serializationString)
             Using ms As New IO.MemoryStream(Bytearray)
-                Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter With {.AssemblyFormat = System.Runtime.Serialization.Formatters.FormatterAssemblyStyle.Simple}
+                Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter With {.AssemblyFormat = System.Runtime.Serialization.Formatters.FormatterAssemblyStyle.Simple, .Binder = New myPDMStandard2013.Talsaro.ePDMCore.Library.Version1ToVersion2DeserializationBinder}
                 o = binaryFormatter.Deserialize(ms)
             End Using
             Return o
