@@ -480,6 +480,8 @@ Partial Public Class frmDataRecovery
 
             If swfbSettingModel.Tag IsNot Nothing Then
                 oSettings.clOptTemplates = DirectCast(swfbSettingModel.Tag, clDeclare.FilesTemplatesOptions)
+            Else
+                oSettings.clOptTemplates = New clDeclare.FilesTemplatesOptions
             End If
 
 

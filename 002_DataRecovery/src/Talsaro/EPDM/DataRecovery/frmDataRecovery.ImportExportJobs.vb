@@ -67,7 +67,8 @@ Partial Public Class frmDataRecovery
         Dim ofolderStart As IEdmFolder6 = Nothing
         Dim clt As clDeclare.clTemplates
         Dim oFileX As IEdmFolder5
-        Dim oSettingsM As clDeclare.FilesTemplatesOptions = Nothing
+        ' With no template options on the button's Tag, the import runs with no templates.
+        Dim oSettingsM As New clDeclare.FilesTemplatesOptions
 
         ofolderStart = DirectCast(oVault.GetFolderFromPath(swftxtRootFolderPath.Text), IEdmFolder6)
         Watch = Stopwatch.StartNew

@@ -519,6 +519,7 @@ Namespace Talsaro.EPDM.DataRecovery
                 swfbSettingModel.Tag = oSettingsImport.clOptTemplates
             Else
                 Dim newOptionFileTemplate As New clDeclare.FilesTemplatesOptions()
+                oSettingsImport.clOptTemplates = newOptionFileTemplate
                 swfbSettingModel.Tag = newOptionFileTemplate
             End If
 
