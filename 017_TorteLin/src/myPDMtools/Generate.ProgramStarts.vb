@@ -91,11 +91,16 @@ Partial Public Class Generate
                 End If
 
                 someProcess.StartInfo.FileName = pathProgExe
-                ' Example: View:="Vault" Login:="svc" PassWord:="<encoded>" SettingsMode:="True"
-                ' SettingsID:="3" AutoMode:="True". The user and password come from the menu
-                ' entry, not from the logged-in user.
-                someProcess.StartInfo.Arguments = String.Format("View:=""{0}"" Login:=""{1}"" PassWord:=""{2}"" SettingsMode:=""{3}"" SettingsID:=""{4}"" AutoMode:=""{5}""", _riedmGlobalVault.Name, _clMenu.sUser, _clStandard.mcStandard.EncodingText(_clMenu.sPassWord, "OL"), "True", _clMenu.sID, "True")
+                ' Example: View:="Vault" Login:="svc" SettingsMode:="True" SettingsID:="3"
+                ' AutoMode:="True". The user and password come from the menu entry, not from the
+                ' logged-in user. The password goes encoded to standard input, not on the command
+                ' line that other processes can read.
+                someProcess.StartInfo.Arguments = String.Format("View:=""{0}"" Login:=""{1}"" SettingsMode:=""{2}"" SettingsID:=""{3}"" AutoMode:=""{4}""", _riedmGlobalVault.Name, _clMenu.sUser, "True", _clMenu.sID, "True")
+                someProcess.StartInfo.UseShellExecute = False
+                someProcess.StartInfo.RedirectStandardInput = True
                 someProcess.Start()
+                someProcess.StandardInput.WriteLine(_clStandard.mcStandard.EncodingText(_clMenu.sPassWord, "OL"))
+                someProcess.StandardInput.Close()
             Else
                 MessageBox.Show(_clStandard.mcmyCAD.Traduction2("PDMProperties.msg001"), "DataRecovery", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If

@@ -451,10 +451,15 @@ Partial Public Class frmDataRecovery
                 Process.StartInfo.FileName = pathSource
                 ' The restarted instance always gets SettingsMode and AutoMode set to True, so it
                 ' resumes unattended from the saved settings. The password goes out encoded rather
-                ' than as typed. Each "Name:=value" pair is wrapped in double quotes so a view
-                ' name or path with spaces stays one argument.
-                Process.StartInfo.Arguments = String.Format("""View:={0}"" ""Login:={1}"" ""PassWord:={2}"" ""SettingsMode:={3}"" ""SettingsID:={4}"" ""AutoMode:={5}"" ""Language:={6}"" ""ManualMode:={7}"" ""PathRapport:={8}"" ""PathFolderXmlRapports:={9}""", swfcbViewsEpdm.Text, swftxtLoginEpdm.Text, myCADstandard.mcStandard.EncodingText(PassWordEPDM, "OL"), True, SettingsID, True, Language, ManualMode, PathRapport, PathFolderXmlRapports)
+                ' than as typed, on standard input rather than on the command line. Each
+                ' "Name:=value" pair is wrapped in double quotes so a view name or path with spaces
+                ' stays one argument.
+                Process.StartInfo.Arguments = String.Format("""View:={0}"" ""Login:={1}"" ""SettingsMode:={2}"" ""SettingsID:={3}"" ""AutoMode:={4}"" ""Language:={5}"" ""ManualMode:={6}"" ""PathRapport:={7}"" ""PathFolderXmlRapports:={8}""", swfcbViewsEpdm.Text, swftxtLoginEpdm.Text, True, SettingsID, True, Language, ManualMode, PathRapport, PathFolderXmlRapports)
+                Process.StartInfo.UseShellExecute = False
+                Process.StartInfo.RedirectStandardInput = True
                 Process.Start()
+                Process.StandardInput.WriteLine(myCADstandard.mcStandard.EncodingText(PassWordEPDM, "OL"))
+                Process.StandardInput.Close()
 
                 ' Closes this instance once the new one has been started, so only one instance
                 ' runs the settings.

@@ -111,8 +111,12 @@ Partial Public Class frmDataRecovery
 
             myCADstandard = New myPDMStandard2013.Standard("FARO2014", 0, "")
 
-            If Not String.IsNullOrEmpty(GetArgument(Args.PassWord)) Then
-                PassWordEPDM = myCADstandard.mcStandard.DecodingText(GetArgument(Args.PassWord), "OL")
+            ' An unattended run started by the add-in's menu entry or by a restart gets its
+            ' password on standard input, off the command line.
+            Dim sPassWord As String = GetArgument(Args.PassWord)
+            If sPassWord = "" AndAlso sAutoMode <> String.Empty AndAlso CBool(sAutoMode) Then sPassWord = Console.In.ReadLine()
+            If Not String.IsNullOrEmpty(sPassWord) Then
+                PassWordEPDM = myCADstandard.mcStandard.DecodingText(sPassWord, "OL")
             Else
                 PassWordEPDM = ""
             End If
