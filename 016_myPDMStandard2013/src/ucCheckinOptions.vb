@@ -283,7 +283,8 @@ Public Class ucCheckinOptions
 
             Using memoryStream As IO.MemoryStream = New IO.MemoryStream(bytes)
                 deserializedObject = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter() With {
-                        .AssemblyFormat = System.Runtime.Serialization.Formatters.FormatterAssemblyStyle.Simple
+                        .AssemblyFormat = System.Runtime.Serialization.Formatters.FormatterAssemblyStyle.Simple,
+                        .Binder = New Library.Version1ToVersion2DeserializationBinder
                     }.Deserialize(memoryStream)
             End Using
 
