@@ -1292,7 +1292,7 @@ Public Class swffMain
             Dim b() As Byte = Convert.FromBase64String(serializationString)
             Using memoryStream As New System.IO.MemoryStream(b)
 
-                Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter With {.AssemblyFormat = System.Runtime.Serialization.Formatters.FormatterAssemblyStyle.Simple}
+                Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter With {.AssemblyFormat = System.Runtime.Serialization.Formatters.FormatterAssemblyStyle.Simple, .Binder = New myPDMStandard2013.Talsaro.ePDMCore.Library.Version1ToVersion2DeserializationBinder}
                 oObject = binaryFormatter.Deserialize(memoryStream)
 
             End Using
