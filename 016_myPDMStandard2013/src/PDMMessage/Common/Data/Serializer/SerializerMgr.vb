@@ -20,7 +20,7 @@ Namespace PDMMessage.Common.Data.Serializer
 
         Public Function DeserializeFromXml(outPath As String) As T Implements ISerializerMgr(Of T).DeserializeFromXml
             If String.IsNullOrEmpty(outPath) Then Throw New ArgumentNullException(NameOf(outPath))
-            Dim formatter As SoapFormatter = New SoapFormatter
+            Dim formatter As SoapFormatter = New SoapFormatter With {.Binder = New Talsaro.ePDMCore.Library.Version1ToVersion2DeserializationBinder}
             Using aStream As Stream = File.OpenRead(outPath)
                 Return CType(formatter.Deserialize(aStream), T)
             End Using
@@ -42,7 +42,7 @@ Namespace PDMMessage.Common.Data.Serializer
 
         Public Function DeserializeFromBinary(outPath As String) As T Implements ISerializerMgr(Of T).DeserializeFromBinary
             If String.IsNullOrEmpty(outPath) Then Throw New ArgumentNullException(NameOf(outPath))
-            Dim formatter As BinaryFormatter = New BinaryFormatter
+            Dim formatter As BinaryFormatter = New BinaryFormatter With {.Binder = New Talsaro.ePDMCore.Library.Version1ToVersion2DeserializationBinder}
             Dim aStream As Stream = File.OpenRead(outPath)
             Try
                 Return CType(formatter.Deserialize(aStream), T)
