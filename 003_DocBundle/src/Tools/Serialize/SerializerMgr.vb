@@ -33,7 +33,7 @@ Namespace Tools.Serialize
                 Throw New ArgumentNullException("outPath")
             End If
 
-            Dim formatter As New SoapFormatter()
+            Dim formatter As New SoapFormatter() With {.Binder = New myPDMStandard2013.Talsaro.ePDMCore.Library.Version1ToVersion2DeserializationBinder()}
 
             Using fs As FileStream = File.OpenRead(outPath)
                 Return formatter.Deserialize(fs)
@@ -69,7 +69,7 @@ Namespace Tools.Serialize
                 Throw New ArgumentNullException("outPath")
             End If
 
-            Dim formatter As New BinaryFormatter()
+            Dim formatter As New BinaryFormatter() With {.Binder = New myPDMStandard2013.Talsaro.ePDMCore.Library.Version1ToVersion2DeserializationBinder()}
             Dim fs As FileStream = File.OpenRead(outPath)
             Try
                 Return formatter.Deserialize(fs)
