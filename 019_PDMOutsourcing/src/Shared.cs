@@ -177,7 +177,7 @@ namespace PDMOutsourcing
         {
             using (var ms = new MemoryStream(Convert.FromBase64String(str)))
             {
-                var formatter = new BinaryFormatter();
+                var formatter = new BinaryFormatter { Binder = new Version1ToVersion2DeserializationBinder() };
                 return formatter.Deserialize(ms);
             }
         }

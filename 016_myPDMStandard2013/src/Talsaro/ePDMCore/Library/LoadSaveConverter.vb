@@ -119,16 +119,16 @@ Namespace Talsaro.ePDMCore.Library
         Inherits SerializationBinder
 
         ''' <summary>
-        ''' The plain framework values, collections and memory streams the settings classes' fields
-        ''' use.
+        ''' The plain framework values, collections, memory streams and file infos the settings
+        ''' classes' fields use.
         ''' </summary>
         Private Shared ReadOnly PlainTypes As Type() = {GetType(String), GetType(Decimal), GetType(Date), GetType(TimeSpan), GetType(Guid), GetType(Nullable(Of )),
-            GetType(List(Of )), GetType(Dictionary(Of ,)), GetType(KeyValuePair(Of ,)), GetType(HashSet(Of )), GetType(Tuple(Of ,)), GetType(IO.MemoryStream), GetType(Drawing.Color), GetType(Drawing.Font),
+            GetType(List(Of )), GetType(Dictionary(Of ,)), GetType(KeyValuePair(Of ,)), GetType(HashSet(Of )), GetType(Tuple(Of ,)), GetType(IO.MemoryStream), GetType(IO.FileInfo), GetType(Drawing.Color), GetType(Drawing.Font),
             Type.GetType("System.Collections.Generic.GenericEqualityComparer`1"), Type.GetType("System.Collections.Generic.ObjectEqualityComparer`1"), Type.GetType("System.Collections.Generic.EnumEqualityComparer`1")}
 
         ''' <summary>
         ''' A type stored settings hold: a class of this library or of a part built on it, an enum,
-        ''' a plain value, collection or memory stream, or an array or generic of those.
+        ''' a plain value, collection, memory stream or file info, or an array or generic of those.
         ''' </summary>
         Private Shared Function IsSettingsType(ByVal t As Type) As Boolean
             If t Is Nothing Then Return False
