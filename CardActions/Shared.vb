@@ -21,7 +21,7 @@ Namespace CardActions
         ''' <summary>The object that SerializeObject wrote; Nothing for an empty text.</summary>
         Public Shared Function DeserializeObject(text As String) As Object
             If String.IsNullOrWhiteSpace(text) Then Return Nothing
-            Dim formatter As New BinaryFormatter With {.AssemblyFormat = FormatterAssemblyStyle.Simple}
+            Dim formatter As New BinaryFormatter With {.AssemblyFormat = FormatterAssemblyStyle.Simple, .Binder = New myPDMStandard2013.Talsaro.ePDMCore.Library.Version1ToVersion2DeserializationBinder}
             Using s As New MemoryStream(Convert.FromBase64String(text))
                 Return formatter.Deserialize(s)
             End Using

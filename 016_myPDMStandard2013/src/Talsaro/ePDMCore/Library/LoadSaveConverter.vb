@@ -119,12 +119,12 @@ Namespace Talsaro.ePDMCore.Library
         Inherits SerializationBinder
 
         ''' <summary>
-        ''' The plain framework values, collections, memory streams and file infos the settings
-        ''' classes' fields use.
+        ''' The plain framework values, collections and their comparers, memory streams and file infos
+        ''' the settings classes' fields use.
         ''' </summary>
         Private Shared ReadOnly PlainTypes As Type() = {GetType(String), GetType(Decimal), GetType(Date), GetType(TimeSpan), GetType(Guid), GetType(Nullable(Of )),
             GetType(List(Of )), GetType(Dictionary(Of ,)), GetType(KeyValuePair(Of ,)), GetType(HashSet(Of )), GetType(Tuple(Of ,)), GetType(IO.MemoryStream), GetType(IO.FileInfo), GetType(Drawing.Color), GetType(Drawing.Font),
-            Type.GetType("System.Collections.Generic.GenericEqualityComparer`1"), Type.GetType("System.Collections.Generic.ObjectEqualityComparer`1"), Type.GetType("System.Collections.Generic.EnumEqualityComparer`1")}
+            Type.GetType("System.Collections.Generic.GenericEqualityComparer`1"), Type.GetType("System.Collections.Generic.ObjectEqualityComparer`1"), Type.GetType("System.Collections.Generic.EnumEqualityComparer`1"), Type.GetType("System.OrdinalComparer")}
 
         ''' <summary>
         ''' A type stored settings hold: a class of this library or of a part built on it, an enum,
