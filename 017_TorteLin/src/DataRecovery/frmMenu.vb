@@ -169,10 +169,9 @@ Friend Class frmMenu
 
 
     Private Sub swfbOK_Click(sender As Object, e As EventArgs) Handles swfbOK.Click
-        blClickButtonOKCancel = True
-
         If CheckSetting() = True Then
 
+            blClickButtonOKCancel = True
             DialogResult = DialogResult.OK
             Me.Close()
 
@@ -262,8 +261,8 @@ Friend Class frmMenu
 
     Private Sub frmMenu_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
-        ' OK and Cancel set this flag first, so only the title-bar close or Alt+F4 reaches the
-        ' save prompt.
+        ' Cancel and a validated OK set this flag first, so only the title-bar close or Alt+F4
+        ' reaches the save prompt, also after an OK that failed validation.
         If Not blClickButtonOKCancel Then
 
             Dim DlgResult As DialogResult = MessageBox.Show(Me, myPDMStandard.mcmyCAD.Traduction("DataRecovery.msg014", "", "", "", "", ""), "DataRecovery", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)

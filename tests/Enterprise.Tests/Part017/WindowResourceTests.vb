@@ -8,7 +8,7 @@ Imports Xunit
 
 Namespace Part017
 
-    ''' <summary>The add-in's windows and pages, built and filled as their commands build them (behind ShowDialog, which is not reached here).</summary>
+    ''' <summary>The add-in's windows and pages, built and filled as their commands build them (mostly behind ShowDialog, which is not reached here).</summary>
     Public Class WindowResourceTests
 
         Private ReadOnly _vault As EdmVault5 = Part016.Vault016.NewVault()
@@ -67,6 +67,40 @@ Namespace Part017
             Assert.Equal("Tools\Links", stored.Configuration.CopyLink_ActivateName)
             Assert.Equal("Tools\Recovery", config.Configuration.DataRecovery_ActivateName)
             Assert.Equal("Tools\Card", config.Configuration.PDMPropertiesCard_ActivateName)
+        End Sub
+
+        <Fact>
+        Public Sub RecoveryMenuClosedAfterAFailedOkStillAsksAndPutsBackItsSettings()
+            Dim settings As New myPDMStandard2013.Talsaro.ePDMCore.Library.DictionaryManagement(_vault, "DataRecovery", True)
+            settings.SetValue("500", "before")
+            Dim edited As New myPDMStandard2013.DataRecovery.DataRecoveryConfigData.clMenu With {.sNameMenu = "Recover A", .sID = "500", .sUser = "", .Time = "00:01"}
+            Dim asked = 0, stage = 0
+            Using menu As New TorteLin.DataRecovery.frmMenu(edited, _vault, "", New myPDMtools_SaveLoadOptions(Of TaskConfigData), _std, New List(Of String) From {"Recover A"}) With {.EditMode = True}
+                Dim t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       ' Each message box is answered No (the close prompt's "discard").
+                                       Dim boxes = Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot menu).ToList()
+                                       For Each box In boxes
+                                           asked += 1
+                                           box.DialogResult = DialogResult.No
+                                       Next
+                                       If boxes.Count > 0 OrElse Not menu.Visible Then Return
+                                       stage += 1
+                                       If stage = 1 Then
+                                           ' The recovery program has saved new settings; OK fails, as no user is given.
+                                           settings.SetValue("500", "after")
+                                           menu.BeginInvoke(New Action(AddressOf menu.swfbOK.PerformClick))
+                                       ElseIf stage = 2 Then
+                                           ' Then the title bar's close.
+                                           menu.BeginInvoke(New Action(AddressOf menu.Close))
+                                       End If
+                                   End Sub
+                t.Start()
+                Assert.Equal(DialogResult.Cancel, menu.ShowDialog())
+                t.Dispose()
+            End Using
+            Assert.Equal(2, asked)
+            Assert.Equal("before", settings.GetValue("500"))
         End Sub
 
         <Fact>
