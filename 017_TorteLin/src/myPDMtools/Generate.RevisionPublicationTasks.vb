@@ -130,7 +130,7 @@ Namespace myPDMtools
                         If OptionsTaskRevisionTable.Configuration.Task_UseWorkFlows AndAlso OptionsTaskRevisionTable.Configuration.Task_WorkFlowsGlobalResult Then
                             myPDMStandardRevisionTable.myCAD_WriteInLog("WorkRevisionTable -> ChangeState")
                             For Each oFilePassed As Talsaro.ePDMCore.Library.ePDMFile In listFileOrigin
-                                myPDMStandardRevisionTable.mcPdm.ChangeState(OptionsTaskRevisionTable.Configuration.Task_WorkFlowsStatesSucces, OptionsTaskRevisionTable.Configuration.Task_WorkFlowsTransitionCommentSucces, oFilePassed.File, oFilePassed.ParentFolder)
+                                myPDMStandardRevisionTable.mcPdm.ChangeState(OptionsTaskRevisionTable.Configuration.Task_WorkFlowsStatesEchec, OptionsTaskRevisionTable.Configuration.Task_WorkFlowsTransitionCommentEchec, oFilePassed.File, oFilePassed.ParentFolder)
                             Next
                         End If
 
