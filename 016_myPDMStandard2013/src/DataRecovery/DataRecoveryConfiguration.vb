@@ -42,8 +42,8 @@ Public Class DataRecoveryConfigData
         Normal
         Defined
         Time
-        ' The type 017's DataRecovery menus add first.
-        PasswordRecovery
+        ' The type 017's DataRecovery menus add first: the menu form's first entry.
+        PasswordRecovery = Normal
     End Enum
     <Serializable>
     Public Enum enTimeProcess

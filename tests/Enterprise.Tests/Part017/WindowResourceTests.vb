@@ -104,6 +104,17 @@ Namespace Part017
         End Sub
 
         <Fact>
+        Public Sub ANewRecoveryMenuOpensOnTheFormsFirstTypeWithItsDefaultName()
+            ' The add button's new menu, as ucDataRecovery makes it.
+            Dim added As New myPDMStandard2013.DataRecovery.DataRecoveryConfigData.clMenu With {.sNameMenu = "", .Type = myPDMStandard2013.DataRecovery.DataRecoveryConfigData.enType.PasswordRecovery, .sID = "500", .sUser = "", .Time = "00:01"}
+            Using menu As New TorteLin.DataRecovery.frmMenu(added, _vault, "", New myPDMtools_SaveLoadOptions(Of TaskConfigData), _std, New List(Of String)) With {.EditMode = False}
+                menu.Show()
+                Assert.Equal(0, menu.swfcbType.SelectedIndex)
+                Assert.Equal("myPDMtools\DataRecovery 0", menu.swftbContextMenuDataRecovery.Text)
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub CopyLinkPagesLinkFormOffersTheNextFreeLinkName()
             Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
             config.Configuration.AdvancedLinks = New List(Of TaskConfigData.AdvancedLink) From {New TaskConfigData.AdvancedLink With {.Id = Guid.NewGuid(), .CommandId = 200, .Name = "myPDMtools\CopyLink1"}}
