@@ -1172,7 +1172,7 @@ Public Module DocumentExtension
     ''' <remarks></remarks>
     <Extension()>
     Public Sub MoveUp(document As Document, context As Context)
-        document.SectionId = document.GetSection(context).Id
+        document.SectionId = document.GetSection(context).ParentSectionId
     End Sub
     ''' <summary>
     ''' Get file to retrieve
