@@ -101,7 +101,8 @@ Partial Public Class SectionSettingsFrm
                 'Dans ce cas on supprime la section
                 Try
                     'Dans le cas où au moins un PDF a été joint au groupe, alors il faut annuler la totalité des opérations de création de groupe
-                    RaiseEvent ValidateCmd()
+                    ' The editor that owns this form takes the section out of its tree as well.
+                    Call New Services.BundleService(TryCast(Me.Owner, IMainView)).Delete(New List(Of Node) From {_Shared.G_context.Data.Sections.First(Function(s) s.Id = Me.SectionId)}, False, False, False, True)
 
                 Catch ex As Exception
                     ' A failure while undoing a new section is logged and the form stays open.

@@ -386,6 +386,28 @@ Namespace Part003
         End Sub
 
         <Fact>
+        Public Sub DocumentsMoveUpToTheEnclosingSectionAndANewSectionCancelledInItsDialogIsTakenOut()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim docs = Bundle003.NewDocFolder(vault, "A.pdf")
+            Dim service = Editor(vault, root, fileId)
+            service.AddSection("Plans", 0)
+            service.AddSection("Sheets", SectionOf(service, "Plans").Id)
+            service.AddFiles({Path.Combine(docs.LocalPath, "A.pdf")}, SectionOf(service, "Sheets").Id)
+            Dim moved = SectionOf(service, "Sheets").MoveDocumentChilrenUp(service.Context)
+            Assert.Equal(SectionOf(service, "Plans").Id, moved.Single().SectionId)
+            ' A section just added, with its dialog opened as the editor opens it; Cancel (or Escape) undoes the section.
+            service.AddSection("Spare", 0)
+            Using frm As New DocBundle.Forms.SectionSettingsFrm With {.EdmVault = vault, .EdmFileId = fileId, .EdmFolderId = root.ID, .SectionId = SectionOf(service, "Spare").Id, .SectionName = "Spare", .IsNewSection = True}
+                Assert.NotEqual(IntPtr.Zero, frm.Handle)
+                Click(frm, "LoadPresenter")
+                Click(frm, "swfbCancel_Click")
+            End Using
+            Assert.DoesNotContain(service.Context.Data.Sections, Function(s) s.Name = "Spare")
+        End Sub
+
+        <Fact>
         Public Sub InTaskModeErrorsAreLoggedWithNoWindow()
             Dim vault = Vault016.NewVault()
             Dim std = Std016.Create()
