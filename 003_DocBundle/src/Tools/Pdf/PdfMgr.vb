@@ -469,13 +469,13 @@ Namespace Tools.Pdf
             page = Nothing
             pdfGrid = Nothing
             layoutFormat = Nothing
-
-            document.Close(True)
-            document = Nothing
             pathIn = Nothing
 
             Dim path As String = GetTempFile()
+            ' The appended pages are read from the source document when the new one is saved.
             finalDocument.Save(path)
+            document.Close(True)
+            document = Nothing
 
             Return path
         End Function
