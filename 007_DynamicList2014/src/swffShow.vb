@@ -910,8 +910,8 @@ Public Class swffShow
                 If Not stPathMD.Contains(edmVault.Name) Then stPathMD = edmVault.RootFolderPath & stPathMD
             End If
 
-            ' This file is read as UTF-7, while GetLevelMax_Text reads the same file as UTF-8.
-            reader = New StreamReader(stPathMD, System.Text.Encoding.UTF7)
+            ' Read as UTF-8, as GetLevelMax_Text and the group editor read the same file.
+            reader = New StreamReader(stPathMD, System.Text.Encoding.UTF8)
             ' Index is the level, so at most LevelMax levels; Lvl(n) holds the last node seen at
             ' level n and is the parent for the next level n+1 line.
             Dim Lvl(LevelMax) As TreeNode

@@ -304,6 +304,21 @@ Namespace Part007
         End Sub
 
         <Fact>
+        Public Sub ATextListKeepsItsAccentsAndPlusSigns()
+            Dim card As New Card007
+            Dim p = Path.Combine(Part016.Std016.NewFolder(), "finishes.txt")
+            File.WriteAllText(p, "Peint+vernis" & vbLf & vbTab & "Gris clair" & vbLf & "Zingué" & vbLf & vbTab & "Électrolytique" & vbLf)
+            Dim seen As New List(Of String)
+            Using show As New swffShow(card.Vault, Part016.Std016.Create(), Group(p), Nothing)
+                Dim answer = Card007.Answer({"Zingué", "Électrolytique"}, True, seen)
+                Assert.Equal(DialogResult.OK, show.ShowDialog())
+                answer.Dispose()
+                Assert.Equal({"Peint+vernis,Zingué", "Électrolytique"}, seen.ToArray())
+                Assert.Equal({"Material=Zingué", "Grade=Électrolytique"}, show.GetVarAndValuesControls().Select(Function(nv) nv.name & "=" & nv.value).ToArray())
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub OptionsPagePreviewsTheListOfAGroup()
             Dim card As New Card007
             Dim config As New myPDMtools_SaveLoadOptions(Of TaskConfigData)
