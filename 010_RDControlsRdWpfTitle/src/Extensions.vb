@@ -45,9 +45,7 @@ Friend Module Extensions
     Public Sub LoadRtf(_rtb As System.Windows.Controls.RichTextBox, _fileStream As System.IO.UnmanagedMemoryStream)
         If _fileStream IsNot Nothing Then
             Dim Range As New System.Windows.Documents.TextRange(_rtb.Document.ContentStart, _rtb.Document.ContentEnd)
-            ' This overload reads the stream as plain text, unlike the Stream overload, which
-            ' reads RTF.
-            Range.Load(_fileStream, System.Windows.DataFormats.Text)
+            Range.Load(_fileStream, System.Windows.DataFormats.Rtf)
         End If
     End Sub
     ''' <summary>
