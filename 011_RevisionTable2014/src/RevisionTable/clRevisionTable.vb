@@ -206,7 +206,7 @@ Public Class clRevisionTable
                     InfoLog = InfoLog & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg006", "", "", "", "", "", "") & riedmFilet.File.Name & vbCrLf
                     MaFailGroup.AddItem(riedmFilet.File.GetLocalPath(riedmFilet.ParentFolder.ID), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg007", "", "", "", "", "", ""), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg005", "", "", "", "", "", "") & vbCrLf & stCommentError, GetMemoryValue(), 0)
                     riedmFilet.Comment = riedmFilet.Comment & vbCrLf & vbTab & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg005", "", "", "", "", "", "") & vbCrLf & stCommentError
-                    riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Valid_File
+                    riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Undo_File
                     bHasBeenInError = True
 
                     ' In TaskAction mode no state change or notification is queued per file, and
@@ -231,7 +231,7 @@ Public Class clRevisionTable
 
                     MaReussiteGroup.AddItem(riedmFilet.File.GetLocalPath(riedmFilet.ParentFolder.ID), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg008", "", "", "", "", "", ""), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg009", "", "", "", "", "", ""), GetMemoryValue(), 0)
                     riedmFilet.Comment = riedmFilet.Comment & vbCrLf & vbTab & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg009", "", "", "", "", "", "")
-                    riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Undo_File
+                    riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Valid_File
                     If Not (TaskAction) Then
                         If rtcmTaskConfigMngGeneral.Configuration.PDMmessage_EnableSuccessNotification Then
                             lstAllSuccess.Add(New FileAndParent With {.EdmFileId = riedmFilet.File.ID, .EdmFolderId = riedmFilet.ParentFolder.ID, .TaskComment = stCommentError _
