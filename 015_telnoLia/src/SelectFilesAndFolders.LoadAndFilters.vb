@@ -56,8 +56,7 @@ Partial Public Class SelectFilesAndFolders
         e.WithDrawing = WithDrawing
         e.WithFolder = withFolder
 
-        ' The filter is written to the frmType settings before the apply button is clicked below.
-        ' That way, the apply runs with these values and not with older ones.
+        ' The filter is written to the frmType settings, which are then applied below.
         myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbPart.Checked", withPart.ToString, "2025", stApplicationName)
         myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbAssembly.Checked", withAssembly.ToString, "2025", stApplicationName)
         myCADstandard.mcmyCAD.SaveXMLSetting("frmType", "swfcbDrawing.Checked", WithDrawing.ToString, "2025", stApplicationName)
@@ -82,7 +81,7 @@ Partial Public Class SelectFilesAndFolders
 
             mEnableProgressFolders = False
         End If
-        FiTy.swfbApply.PerformClick()
+        InitialyseSelectTypeFiles()
         FiTy.Dispose()
 
         RaiseEvent mcFilterChanged(Me, e)
