@@ -119,7 +119,7 @@ Public Class ucFileNameField
 
     End Sub
 
-    Private Sub AddFunctionToText(ByVal sender As Object, ByVal e As EventArgs) Handles VersionDuFichierToolStripMenuItem.Click, DateDaujourdhuiToolStripMenuItem.Click, HorodatageToolStripMenuItem.Click, AnnéeToolStripMenuItem.Click, MinutesToolStripMenuItem.Click, JoursToolStripMenuItem.Click, HeuresToolStripMenuItem.Click, ConfigurationToolStripMenuItem.Click, EtatToolStripMenuItem.Click
+    Private Sub AddFunctionToText(ByVal sender As Object, ByVal e As EventArgs) Handles VersionDuFichierToolStripMenuItem.Click, DateDaujourdhuiToolStripMenuItem.Click, HorodatageToolStripMenuItem.Click, AnnéeToolStripMenuItem.Click, MinutesToolStripMenuItem.Click, SecondesToolStripMenuItem.Click, JoursToolStripMenuItem.Click, HeuresToolStripMenuItem.Click, ConfigurationToolStripMenuItem.Click, EtatToolStripMenuItem.Click
 
         Try
 

@@ -130,6 +130,11 @@ Namespace Part016
                 Dim menu = Member(Of ToolStripMenuItem)(box, "VariablesToolStripMenuItem")
                 CType(menu.DropDownItems(0), ToolStripMenuItem).DropDownItems(0).PerformClick()
                 Assert.Equal("PART-|Number|", Member(Of TextBox)(box, "txtFields").Text)
+                ' A function of its menu goes in where the caret is; the seconds as well.
+                Dim text = Member(Of TextBox)(box, "txtFields")
+                text.SelectionStart = text.TextLength
+                Member(Of ToolStripMenuItem)(box, "SecondesToolStripMenuItem").PerformClick()
+                Assert.Equal("PART-|Number||I#Secondes|", text.Text)
             End Using
         End Sub
 
