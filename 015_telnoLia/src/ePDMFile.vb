@@ -37,7 +37,8 @@ Friend Class Crypto
             DES.Padding = Security.Cryptography.PaddingMode.Zeros
             Dim DESDecrypter As Security.Cryptography.ICryptoTransform = DES.CreateDecryptor
             Dim Buffer As Byte() = Convert.FromBase64String(stText)
-            Return Encoding.GetString(DESDecrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
+            ' The zeros that pad the last block to eight bytes are not part of the text.
+            Return Encoding.GetString(DESDecrypter.TransformFinalBlock(Buffer, 0, Buffer.Length)).TrimEnd(ChrW(0))
         Catch ex As Exception
             Throw
         End Try

@@ -53,6 +53,13 @@ Namespace Part015
         End Sub
 
         <Fact>
+        Public Sub TheTextCipherGivesBackTheTextWithoutItsPadding()
+            Dim cipher As Object = Activator.CreateInstance(GetType(telnoLia.ePDMFile).Assembly.GetType("telnoLia.Crypto"), {"CHANGEME", Nothing})
+            Assert.Equal("Bolt M8", cipher.Decrypt(cipher.Encrypt("Bolt M8")))
+            Assert.Equal("Washer16", cipher.Decrypt(cipher.Encrypt("Washer16")))
+        End Sub
+
+        <Fact>
         Public Sub EqualDatesSizesAndVersionsSortAsEqualBothWays()
             Dim x As New ListViewItem({"a.sldprt", "Part", "C:\v\a.sldprt", "2024-02-01", "12 KB", "3"})
             Dim y As New ListViewItem({"b.sldprt", "Part", "C:\v\b.sldprt", "2024-02-01", "12 KB", "3"})
