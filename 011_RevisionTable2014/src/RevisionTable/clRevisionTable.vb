@@ -194,9 +194,9 @@ Public Class clRevisionTable
         Try
 
             For Each riedmFilet In riedmFile
-                ' In TaskAction mode, files already marked Valid_File are skipped, so a second run
-                ' only handles the remaining files.
-                If TaskAction AndAlso riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Valid_File Then Continue For
+                ' In TaskAction mode, files an earlier action marked failed (Warning) are skipped, as
+                ' the other actions skip them.
+                If TaskAction AndAlso riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Warning Then Continue For
                 myPDMStandard.myCAD_WriteInLog(vbTab & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg004", "", "", "", "", "", "") & riedmFilet.File.Name, False, Nothing)
 
                 stCommentError = ""
@@ -206,7 +206,7 @@ Public Class clRevisionTable
                     InfoLog = InfoLog & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg006", "", "", "", "", "", "") & riedmFilet.File.Name & vbCrLf
                     MaFailGroup.AddItem(riedmFilet.File.GetLocalPath(riedmFilet.ParentFolder.ID), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg007", "", "", "", "", "", ""), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg005", "", "", "", "", "", "") & vbCrLf & stCommentError, GetMemoryValue(), 0)
                     riedmFilet.Comment = riedmFilet.Comment & vbCrLf & vbTab & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg005", "", "", "", "", "", "") & vbCrLf & stCommentError
-                    riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Undo_File
+                    riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Warning
                     bHasBeenInError = True
 
                     ' In TaskAction mode no state change or notification is queued per file, and
@@ -231,7 +231,7 @@ Public Class clRevisionTable
 
                     MaReussiteGroup.AddItem(riedmFilet.File.GetLocalPath(riedmFilet.ParentFolder.ID), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg008", "", "", "", "", "", ""), myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg009", "", "", "", "", "", ""), GetMemoryValue(), 0)
                     riedmFilet.Comment = riedmFilet.Comment & vbCrLf & vbTab & myPDMStandard.mcmyCAD.Traduction2("RevisionTable.msg009", "", "", "", "", "", "")
-                    riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.Valid_File
+                    riedmFilet.Status = clPDM.StatusTaskPropertiesFiles.ProcessOK
                     If Not (TaskAction) Then
                         If rtcmTaskConfigMngGeneral.Configuration.PDMmessage_EnableSuccessNotification Then
                             lstAllSuccess.Add(New FileAndParent With {.EdmFileId = riedmFilet.File.ID, .EdmFolderId = riedmFilet.ParentFolder.ID, .TaskComment = stCommentError _
