@@ -1265,7 +1265,7 @@ Public Class swffMain
 
             clOptions.blrbSQL = CBool(myCADStandard.mcmyCAD.GetXMLSetting("frmOptions", "swfrbSQL.Checked", "False", "", "", ""))
             clOptions.sUserSQL = myCADStandard.mcmyCAD.GetXMLSetting("frmOptions", "swftbUserSQL.Text", "sa", "", "", "")
-            clOptions.sPasswordSQL = myCADStandard.mcmyCAD.GetXMLSetting("frmOptions", "swftbPasswordSQL.Text", "", "", "", "")
+            clOptions.sPasswordSQL = frmOptions.GetPasswordSQL(myCADStandard, "")
 
             clOptions.blrbFromFirstConfig = CBool(myCADStandard.mcmyCAD.GetXMLSetting("frmOptions", "swfrbFromFirstConfiguration.Checked", "True", "", "", ""))
             clOptions.blrbFromAllConfigs = CBool(myCADStandard.mcmyCAD.GetXMLSetting("frmOptions", "swfrbFromAllConfigurations.Checked", "True", "", "", ""))
@@ -1292,7 +1292,7 @@ Public Class swffMain
             Dim b() As Byte = Convert.FromBase64String(serializationString)
             Using memoryStream As New System.IO.MemoryStream(b)
 
-                Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter With {.AssemblyFormat = System.Runtime.Serialization.Formatters.FormatterAssemblyStyle.Simple}
+                Dim binaryFormatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter With {.AssemblyFormat = System.Runtime.Serialization.Formatters.FormatterAssemblyStyle.Simple, .Binder = New myPDMStandard2013.Talsaro.ePDMCore.Library.Version1ToVersion2DeserializationBinder}
                 oObject = binaryFormatter.Deserialize(memoryStream)
 
             End Using
