@@ -46,7 +46,7 @@ Public Class frmOptions
             swfrbSQL.Checked = CBool(myPDMstandard.mcmyCAD.GetXMLSetting("frmOptions", "swfrbSQL.Checked", swfrbSQL.Checked.ToString()))
 
             swftbUserSQL.Text = myPDMstandard.mcmyCAD.GetXMLSetting("frmOptions", "swftbUserSQL.Text", swftbUserSQL.Text)
-            swftbPasswordSQL.Text = GetPasswordSQL(myPDMstandard, swftbPasswordSQL.Text)
+            swftbPasswordSQL.Text = myPDMStandard2013.Talsaro.ePDMCore.Library.UserProtection.Unprotect(myPDMstandard.mcmyCAD.GetXMLSetting("frmOptions", "swftbPasswordSQL.Text", swftbPasswordSQL.Text))
 
             Dim SQL As String = myPDMstandard.mcmyCAD.GetXMLSetting("Options", "SerializeOptionsCheckIn", "")
             ' Si chaine serialize vide
@@ -68,17 +68,6 @@ Public Class frmOptions
             swffMain.swftTitle.mcShowLog = True
         End Try
     End Sub
-    ''' <summary>
-    ''' The SQL password of the settings: the value protected for this Windows user, else the plain
-    ''' value that earlier saves left, else stDefault. The main form reads it here too.
-    ''' </summary>
-    Friend Shared Function GetPasswordSQL(ByVal _myPDMstandard As myPDMStandard2013.Standard, ByVal stDefault As String) As String
-        Dim stProtected As String = _myPDMstandard.mcmyCAD.GetXMLSetting("frmOptions", "swftbPasswordSQLProtected.Text", "")
-        If stProtected = String.Empty Then
-            Return _myPDMstandard.mcmyCAD.GetXMLSetting("frmOptions", "swftbPasswordSQL.Text", stDefault)
-        End If
-        Return System.Text.Encoding.UTF8.GetString(System.Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(stProtected), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
-    End Function
     Private Function GetOldOptionsCheckIn() As SettingCheckIn
         Dim ret As New SettingCheckIn
         Try
@@ -111,10 +100,8 @@ Public Class frmOptions
             myPDMstandard.mcmyCAD.SaveXMLSetting("frmOptions", "swfrbSQL.Checked", swfrbSQL.Checked.ToString)
 
             myPDMstandard.mcmyCAD.SaveXMLSetting("frmOptions", "swftbUserSQL.Text", swftbUserSQL.Text)
-            ' The password is kept protected for this Windows user, and the plain value that earlier
-            ' saves left is emptied.
-            myPDMstandard.mcmyCAD.SaveXMLSetting("frmOptions", "swftbPasswordSQLProtected.Text", Convert.ToBase64String(System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(swftbPasswordSQL.Text), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser)))
-            myPDMstandard.mcmyCAD.SaveXMLSetting("frmOptions", "swftbPasswordSQL.Text", "")
+            ' The password is kept protected for this Windows user: only this user's runs read it back.
+            myPDMstandard.mcmyCAD.SaveXMLSetting("frmOptions", "swftbPasswordSQL.Text", myPDMStandard2013.Talsaro.ePDMCore.Library.UserProtection.Protect(swftbPasswordSQL.Text))
 
             If UcCheckinOptions1.StoreData() = String.Empty Then
                 Exit Sub

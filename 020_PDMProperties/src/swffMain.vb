@@ -1265,7 +1265,7 @@ Public Class swffMain
 
             clOptions.blrbSQL = CBool(myCADStandard.mcmyCAD.GetXMLSetting("frmOptions", "swfrbSQL.Checked", "False", "", "", ""))
             clOptions.sUserSQL = myCADStandard.mcmyCAD.GetXMLSetting("frmOptions", "swftbUserSQL.Text", "sa", "", "", "")
-            clOptions.sPasswordSQL = frmOptions.GetPasswordSQL(myCADStandard, "")
+            clOptions.sPasswordSQL = myPDMStandard2013.Talsaro.ePDMCore.Library.UserProtection.Unprotect(myCADStandard.mcmyCAD.GetXMLSetting("frmOptions", "swftbPasswordSQL.Text", "", "", "", ""))
 
             clOptions.blrbFromFirstConfig = CBool(myCADStandard.mcmyCAD.GetXMLSetting("frmOptions", "swfrbFromFirstConfiguration.Checked", "True", "", "", ""))
             clOptions.blrbFromAllConfigs = CBool(myCADStandard.mcmyCAD.GetXMLSetting("frmOptions", "swfrbFromAllConfigurations.Checked", "True", "", "", ""))

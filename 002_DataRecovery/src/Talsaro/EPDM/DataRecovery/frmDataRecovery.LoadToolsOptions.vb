@@ -16,19 +16,6 @@ Partial Public Class frmDataRecovery
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The SQL password as SaveToolsOptions keeps it, protected for this Windows user. A value kept
-    ''' plain (by an earlier version, in the all-users file, or the vault options' default) is
-    ''' returned as it is.
-    ''' </summary>
-    Private Shared Function UnprotectSQLPassword(ByVal stValue As String) As String
-        Try
-            Return System.Text.Encoding.UTF8.GetString(System.Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(stValue), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
-        Catch ex As Exception
-            Return stValue
-        End Try
-    End Function
-
-    ''' <summary>
     ''' Restores every saved option into the form controls. Any exception not caught locally jumps
     ''' to the Catch at the end, so every setting after the failing one keeps the value it already
     ''' had.
@@ -206,10 +193,10 @@ Partial Public Class frmDataRecovery
             ' not stored in the settings.
             If rtOptions IsNot Nothing Then
                 swftxtSQLUser.Text = myCADstandard.mcmyCAD.GetXMLSetting("Options", "swftxtSQLUser.Text", rtOptions.Configuration.General_UserSQL, "", "", "")
-                swftxtSQLPassword.Text = UnprotectSQLPassword(myCADstandard.mcmyCAD.GetXMLSetting("Options", "swftxtSQLPassword.Text", rtOptions.Configuration.General_SQLPassWord, "", "", ""))
+                swftxtSQLPassword.Text = myPDMStandard2013.Talsaro.ePDMCore.Library.UserProtection.Unprotect(myCADstandard.mcmyCAD.GetXMLSetting("Options", "swftxtSQLPassword.Text", rtOptions.Configuration.General_SQLPassWord, "", "", ""))
             Else
                 swftxtSQLUser.Text = myCADstandard.mcmyCAD.GetXMLSetting("Options", "swftxtSQLUser.Text", "", "", "", "")
-                swftxtSQLPassword.Text = UnprotectSQLPassword(myCADstandard.mcmyCAD.GetXMLSetting("Options", "swftxtSQLPassword.Text", "", "", "", ""))
+                swftxtSQLPassword.Text = myPDMStandard2013.Talsaro.ePDMCore.Library.UserProtection.Unprotect(myCADstandard.mcmyCAD.GetXMLSetting("Options", "swftxtSQLPassword.Text", "", "", "", ""))
             End If
 
             swftxtDestExcelExtract.Text = myCADstandard.mcmyCAD.GetXMLSetting("Options", "swftxtDestExcelExtract.Text", "", "", "", "")

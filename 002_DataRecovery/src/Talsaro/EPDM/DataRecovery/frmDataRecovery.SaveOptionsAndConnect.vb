@@ -166,7 +166,7 @@ Partial Public Class frmDataRecovery
             myCADstandard.mcmyCAD.SaveXMLSetting("Options", "swftxtSQLUser.Text", Me.swftxtSQLUser.Text, "", "", "", "")
             ' The password is kept protected for this Windows user: only this user's runs read this
             ' file back.
-            myCADstandard.mcmyCAD.SaveXMLSetting("Options", "swftxtSQLPassword.Text", Convert.ToBase64String(System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(Me.swftxtSQLPassword.Text), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser)), "", "", "", "")
+            myCADstandard.mcmyCAD.SaveXMLSetting("Options", "swftxtSQLPassword.Text", myPDMStandard2013.Talsaro.ePDMCore.Library.UserProtection.Protect(Me.swftxtSQLPassword.Text), "", "", "", "")
 
             myCADstandard.mcmyCAD.SaveXMLSetting("Options", "swftxtDestExcelExtract.Text", Me.swftxtDestExcelExtract.Text, "", "", "", "")
             myCADstandard.mcmyCAD.SaveXMLSetting("Options", "swftxtTemplateExcelExtract.Text", Me.swftxtTemplateExcelExtract.Text, "", "", "", "")
