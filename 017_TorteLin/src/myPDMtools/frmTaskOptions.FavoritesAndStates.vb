@@ -410,6 +410,7 @@ Partial Friend Class frmTaskOptions
                         Viewer_swfuccName.mcShowSysVar = True
                         Viewer_swfuccName.loadData(oVault, rtcmTaskConfigMng.Configuration.General_Language)
                         Viewer_swfuccName.Visible = True
+                        swfnudNumberProperties.Tag = i
 
                     End If
                 Next
