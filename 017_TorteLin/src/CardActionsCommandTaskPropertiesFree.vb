@@ -59,6 +59,7 @@ Class CardActionsCommandTaskPropertiesFree
         ' The action status is reset at the start of each run. Any exception below ends with
         ' ERROR and is rethrown to the caller.
         action.ActionStatus = ActionStatus.READY
+        Dim TargetConnection As OleDbConnection = Nothing
         Try
             'récupération du fichiers sur lequel appliquer les propriétés
             If ppoData(0).mlObjectID1 <> 0 Then file = poCmd.mpoVault.GetObject(EdmObjectType.EdmObject_File, ppoData(0).mlObjectID1) : basicTask = True
@@ -98,7 +99,6 @@ Class CardActionsCommandTaskPropertiesFree
             Dim Cnx_str As String = ""
             ' This list is only handed to the empty-folder pass.
             Dim DataBaseMatchToFilePropertiesFaild As New List(Of Integer)
-            Dim TargetConnection As OleDbConnection
             ' Missing server or database settings are not an error at this point. They are
             ' only logged, and the decision is deferred to the SQL-need check below.
             If Not standard.mcPdm.GetDbServerAndDbName(DbServerName, DbName, poCmd.mpoVault) Then
@@ -195,6 +195,8 @@ Class CardActionsCommandTaskPropertiesFree
         Catch ex As Exception
             action.ActionStatus = ActionStatus.ERROR
             Throw
+        Finally
+            If TargetConnection IsNot Nothing Then TargetConnection.Dispose()
         End Try
 
     End Function
