@@ -256,6 +256,7 @@ Class CardActionsCommandTaskProperties
         Dim folder As IEdmFolder5
 
         action.ActionStatus = ActionStatus.READY
+        Dim TargetConnection As OleDbConnection = Nothing
         Try
             'récupération du fichiers sur lequel appliquer les propriétés
             If ppoData(0).mlObjectID1 <> 0 Then file = poCmd.mpoVault.GetObject(EdmObjectType.EdmObject_File, ppoData(0).mlObjectID1) : basicTask = True
@@ -283,7 +284,6 @@ Class CardActionsCommandTaskProperties
             Dim DbName As String = ""
             Dim Cnx_str As String = ""
             Dim DataBaseMatchToFilePropertiesFaild As New List(Of Integer)
-            Dim TargetConnection As OleDbConnection
             If Not standard.mcPdm.GetDbServerAndDbName(DbServerName, DbName, poCmd.mpoVault) Then
                 TargetConnection = Nothing
                 standard.myCAD_WriteInLog(standard.mcmyCAD.Traduction2("TaskProperties.msg007"))
@@ -377,6 +377,8 @@ Class CardActionsCommandTaskProperties
         Catch ex As Exception
             action.ActionStatus = ActionStatus.ERROR
             Throw
+        Finally
+            If TargetConnection IsNot Nothing Then TargetConnection.Dispose()
         End Try
 
     End Function
