@@ -11,11 +11,17 @@ Partial Friend Class frmTaskOptions
 #Region "Global Variable"
 
   ''' <summary>
-  ''' Runs on the background worker and fills the form from the saved configuration. Each tool
+  ''' Fills the form from the saved configuration, on the form's own thread: started by the
+  ''' background worker, it hands itself to that thread and waits there. Each tool
   ''' section has its own handler, so a failure is logged and the other sections still load. Errors
   ''' outside these sections end the load at the outer handler.
   ''' </summary>
   Private Sub LoadBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles LoadBackgroundWorker.DoWork
+
+    If InvokeRequired Then
+      Invoke(New Action(Sub() LoadBackgroundWorker_DoWork(sender, e)))
+      Return
+    End If
 
     Try
 
