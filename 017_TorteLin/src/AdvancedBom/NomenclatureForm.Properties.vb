@@ -64,7 +64,7 @@ Partial Friend Class NomenclatureForm
             Dim oSwComponent As ePDMSWModel = Nothing
             Dim clElementList As New List(Of ListViewItem)
             For i = 0 To (vGDElementList.Count - 1)
-                ' A failing element is dropped from the list without logging, and the loop goes on
+                ' A failing element is logged and dropped from the list, and the loop goes on
                 ' with the next one.
                 Try
                     swfpbProgress.Refresh()
@@ -254,7 +254,8 @@ Suite:
                     System.Windows.Forms.Application.DoEvents()
 
                 Catch er As Exception
-
+                    myPDMStandard.myCAD_WriteInLog("Error in AddItemInView", False, Nothing)
+                    myPDMStandard.myCAD_WriteErrInLog(er, Err, Nothing)
                 End Try
 
             Next
