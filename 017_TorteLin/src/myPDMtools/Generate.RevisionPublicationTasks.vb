@@ -176,7 +176,10 @@ Namespace myPDMtools
                 End If
 
             Catch ex As Exception
-
+                myPDMStandardRevisionTable.myCAD_WriteInLog("Error in processTaskRevisionTable")
+                myPDMStandardRevisionTable.myCAD_WriteErrInLog(ex, Err)
+                riedmtiTaskInstance.SetValEx("myPDMtools-myLog", myPDMStandardRevisionTable.GetLogString)
+                riedmtiTaskInstance.SetStatus(EdmTaskStatus.EdmTaskStat_DoneFailed, -1, myPDMStandardRevisionTable.mcmyCAD.Traduction2("myPDMtools.msg007"), Nothing, myPDMStandardRevisionTable.GetLogString.Replace(vbNewLine, "<BR>"))
 
             Finally
 
