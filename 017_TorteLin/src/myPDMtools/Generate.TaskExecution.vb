@@ -407,15 +407,22 @@ Partial Public Class Generate
             taskiconNotify.BalloonTipIcon = System.Windows.Forms.ToolTipIcon.Info
             taskiconNotify.BalloonTipText = stInfo
 
-            ' The timeout is 8000 ms. The call does not block, and the icon is hidden and disposed
-            ' right after, so no tray icon is left behind.
+            ' The timeout is 8000 ms. The call does not block, so the icon is hidden and disposed
+            ' only once the balloon closes or is clicked, and no tray icon is left behind.
             taskiconNotify.ShowBalloonTip(8000)
 
-            If Not taskiconNotify Is Nothing Then
-                taskiconNotify.Visible = False
-                taskiconNotify.Dispose()
-                taskiconNotify = Nothing
-            End If
+            ' Hiding the icon closes the balloon, which can raise BalloonTipClosed again at once,
+            ' so the icon is taken out of the variable before it is hidden.
+            Dim releaseIcon As EventHandler = Sub(s, e)
+                                                  Dim shownIcon As System.Windows.Forms.NotifyIcon = taskiconNotify
+                                                  taskiconNotify = Nothing
+                                                  If Not shownIcon Is Nothing Then
+                                                      shownIcon.Visible = False
+                                                      shownIcon.Dispose()
+                                                  End If
+                                              End Sub
+            AddHandler taskiconNotify.BalloonTipClosed, releaseIcon
+            AddHandler taskiconNotify.BalloonTipClicked, releaseIcon
 
         Catch ex As Exception
 

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Windows.Forms
 Imports EPDM.Interop.epdm
 Imports myPDMStandard2013.myPDMtools
 Imports myPDMStandard2013.Talsaro.ePDMCore.Library
@@ -55,6 +56,18 @@ Namespace Part017
             Assert.Equal("a.sldprt", Assert.Single(files).Name)
             Assert.Equal(1, files(0).Version)
             Assert.Equal("gone.sldprt", Assert.Single(errors).name)
+        End Sub
+
+        <Fact>
+        Public Sub TaskNotificationStaysShownUntilTheUserClicksIt()
+            Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+            ' As a task tells the user that it starts; the call does not wait for the balloon.
+            Addin017.Invoke(Addin017.Create(_vault), "NotifyStatus", "RevisionTable", "Started")
+            Dim balloon = Assert.Single(Application.OpenForms.Cast(Of Form)().Except(before))
+            Assert.True(balloon.Visible)
+            ' The user clicks it away.
+            GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(balloon, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+            Assert.Empty(Application.OpenForms.Cast(Of Form)().Except(before))
         End Sub
 
     End Class
