@@ -15,7 +15,7 @@ Public Class Editor
   End Sub
   ''' <summary>
   ''' Returns Nothing before Complete, or when queryCommandValue yields null or DBNull, as with a
-  ''' mixed selection.
+  ''' mixed selection, or a font name that is not installed on this machine.
   ''' </summary>
   Public Property EditorFont As FontFamily
     Get
@@ -26,7 +26,11 @@ Public Class Editor
       Dim ffont As Object = domdocument.queryCommandValue("FontName")
       If ffont Is Nothing OrElse TypeOf (ffont) Is DBNull Then Return Nothing
 
-      Return New Drawing.FontFamily(CStr(ffont))
+      Try
+        Return New Drawing.FontFamily(CStr(ffont))
+      Catch ex As ArgumentException
+        Return Nothing
+      End Try
     End Get
     Set(value As FontFamily)
       ' Names are compared ignoring case, so re-applying the current font sends no command.
