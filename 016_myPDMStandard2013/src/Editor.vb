@@ -33,8 +33,9 @@ Public Class Editor
       End Try
     End Get
     Set(value As FontFamily)
-      ' Names are compared ignoring case, so re-applying the current font sends no command.
-      If value Is Nothing OrElse String.IsNullOrEmpty(value.Name) OrElse value.Name.ToLower.Equals(EditorFont.Name.ToLower) Then Return
+      ' Names are compared ignoring case, so re-applying the current font sends no command. With
+      ' no single current font, as with a mixed selection, the font is always sent.
+      If value Is Nothing OrElse String.IsNullOrEmpty(value.Name) OrElse value.Name.ToLower.Equals(EditorFont?.Name.ToLower) Then Return
       WebBrowser.Document.ExecCommand("FontName", False, value.Name)
     End Set
 
@@ -199,7 +200,8 @@ Public Class Editor
 
   ''' <summary>
   ''' Typed names that are not installed families make the FontFamily constructor throw. In that
-  ''' case the box is reset to the document's current font under the guard.
+  ''' case the box is reset to the document's current font under the guard, or emptied when the
+  ''' selection has no single font.
   ''' </summary>
   Private Sub UpdateFontName(sender As Object, e As EventArgs)
     Try
@@ -213,7 +215,7 @@ Public Class Editor
       Catch exp As Exception
         newfont = EditorFont
         updatefont = True
-        FontComboBox.Text = newfont.Name
+        FontComboBox.Text = newfont?.Name
         updatefont = False
         Return
       End Try
