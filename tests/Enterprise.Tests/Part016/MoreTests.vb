@@ -23,6 +23,24 @@ Namespace Part016
             Assert.Equal("rev-", Regex.Replace("|C#rev|-|Missing|", "[|]{1}([^|]*)[|]{1}", AddressOf converter.matchEvaluatorFunction))
         End Sub
 
+        <Fact>
+        Public Sub AFolderFieldFoundHigherUpLeavesTheConverterOnItsOwnFolder()
+            Dim vault = Vault016.NewVault()
+            Dim project As IEdmFolder5 = CType(vault.RootFolder, IEdmFolder5).AddFolder(0, "P-100")
+            Dim bolts As IEdmFolder5 = project.AddFolder(0, "Parts").AddFolder(0, "Bolts")
+            Dim vars As IEdmEnumeratorVariable5 = CType(project, IEdmEnumeratorVariable5)
+            vars.SetVar("Client", "", "ACME")
+            vars.SetVar("Code", "", "P")
+            vars.Flush()
+            vars = CType(bolts, IEdmEnumeratorVariable5)
+            vars.SetVar("Code", "", "B")
+            vars.Flush()
+            Dim converter As New FieldConverter2(bolts)
+            ' Empty on the parent folder, the client is found on the project folder above it.
+            Assert.Equal("ACME", converter.getFieldValue("|D#Client|", True))
+            Assert.Equal("B", converter.getFieldValue("|Code|", False))
+        End Sub
+
     End Class
 
     Public Class TranslationTests

@@ -717,22 +717,22 @@ Namespace Talsaro.ePDMCore.Library
                         If bIsOnFolder AndAlso _iedmFolder.ParentFolder.ID <> _iedmVault.RootFolder.ID Then
                             getVarFromIedmFolder(v_sField, ssResult, _iedmFolder.ParentFolder, EnumVar)
                             If v_vbRecursive And ssResult = "" Then
-                                ' This loop reassigns _iedmFolder. Later calls on the same
-                                ' instance, and the Folder property, start from the folder where
-                                ' the walk stopped.
-                                While ssResult = "" AndAlso Not _iedmFolder.ParentFolder Is Nothing AndAlso _iedmFolder.ID <> _iedmFolder.ParentFolder.ID
-                                    getVarFromIedmFolder(v_sField, ssResult, _iedmFolder.ParentFolder)
-                                    _iedmFolder = _iedmFolder.ParentFolder
+                                ' The walk moves a local copy, so the bound folder stays the one
+                                ' the converter was made for.
+                                Dim iedmFolder As EPDM.Interop.epdm.IEdmFolder5 = _iedmFolder
+                                While ssResult = "" AndAlso Not iedmFolder.ParentFolder Is Nothing AndAlso iedmFolder.ID <> iedmFolder.ParentFolder.ID
+                                    getVarFromIedmFolder(v_sField, ssResult, iedmFolder.ParentFolder)
+                                    iedmFolder = iedmFolder.ParentFolder
                                 End While
                             End If
                         Else
                             getVarFromIedmFolder(v_sField, ssResult, _iedmFolder, EnumVar)
                             If v_vbRecursive And ssResult = "" Then
-                                ' Like the loop above, this one moves _iedmFolder upward for the
-                                ' rest of the instance's life.
-                                While ssResult = "" AndAlso Not _iedmFolder.ParentFolder Is Nothing AndAlso _iedmFolder.ID <> _iedmFolder.ParentFolder.ID
-                                    getVarFromIedmFolder(v_sField, ssResult, _iedmFolder)
-                                    _iedmFolder = _iedmFolder.ParentFolder
+                                ' Like the loop above, this one walks a local copy.
+                                Dim iedmFolder As EPDM.Interop.epdm.IEdmFolder5 = _iedmFolder
+                                While ssResult = "" AndAlso Not iedmFolder.ParentFolder Is Nothing AndAlso iedmFolder.ID <> iedmFolder.ParentFolder.ID
+                                    getVarFromIedmFolder(v_sField, ssResult, iedmFolder)
+                                    iedmFolder = iedmFolder.ParentFolder
                                 End While
                             End If
                         End If
