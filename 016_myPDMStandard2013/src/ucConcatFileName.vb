@@ -815,13 +815,13 @@ Public Property mcShowSysVar() As Boolean
             If swcDefine.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Select Case True
                     Case swcDefine.swfrbFixe.Checked
-                        ' Changing to fixed text removes the button and appends a new one, so that
-                        ' element moves to the end. Every other type is updated in place and keeps
-                        ' its position.
-                        UcConcatValue.ControlSuppress(bApC)
+                        ' Fixed text is a text block, not a button: it is added just right of the
+                        ' button, which is then removed, so the element keeps its position as
+                        ' every other type, updated in place, does.
                         If swcDefine.swftbFixe.Text <> "" Then
-                            UcConcatValue.AddButton(UCConcatButton.TypeButton.Text, swcDefine.swftbFixe.Text, swcDefine.swftbFixe.Text)
+                            UcConcatValue.AddButton(UCConcatButton.TypeButton.Text, swcDefine.swftbFixe.Text, swcDefine.swftbFixe.Text, bApC.Left + 1)
                         End If
+                        UcConcatValue.ControlSuppress(bApC)
                     Case swcDefine.swfrbePDMVar.Checked
                         Dim stValue As String = ""
                         If swcDefine.swfcbePDMVar.Tag Is Nothing Or swcDefine.swfcbePDMVar.Tag = "" Then

@@ -61,6 +61,30 @@ Namespace Part016
         End Sub
 
         <Fact>
+        Public Sub AFieldTurnedIntoFixedTextKeepsItsPlaceInThePattern()
+            Dim uc As New ucConcatFileName
+            Using shown = Host(uc), closer As New Timer With {.Interval = 200}
+                Dim s = Std016.Create()
+                SetField(GetType(ucConcatFileName), uc, "myPDMStandard", s)
+                Dim fields = Member(Of UCConcatButton)(uc, "UcConcatValue")
+                Invoke(fields, "loadData", s, Nothing, uc)
+                uc.TextValue = "A-|Number|-|D#Project|"
+                ' The user picks fixed text "N" in the field's dialog and clicks OK.
+                AddHandler closer.Tick, Sub()
+                                            For Each f In Application.OpenForms.OfType(Of swffProperties)().ToList()
+                                                Member(Of RadioButton)(f, "swfrbFixe").Checked = True
+                                                Member(Of TextBox)(f, "swftbFixe").Text = "N"
+                                                Member(Of Button)(f, "Button_OK").PerformClick()
+                                            Next
+                                        End Sub
+                closer.Start()
+                Dim number = Member(Of Panel)(fields, "swfpDefineName").Controls.OfType(Of Button)().First(Function(b) CStr(b.Tag) = "|Number|")
+                Invoke(uc, "UcConcatValue_ButtonC_Click", number)
+                Assert.Equal("A-N-|D#Project|", uc.TextValue)
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub CheckInOptionsAreSavedAsTextAndLoadedBack()
             Dim saved As New ucCheckinOptions.SettingCheckIn With {.CommentCheckIn = "nightly", .KeepLocked = True, .AnalyseDependencies = True, .CheckExtension = True, .ListExtension = "sldprt;sldasm"}
             Dim text As String = ""
