@@ -20,6 +20,8 @@ Partial Public Class frmDataRecovery
     ''' <remarks></remarks>
     Public Sub CreateRapportByXmlList(lstPathXml As List(Of String), ByVal blShow As Boolean)
         Dim lstMyReport As New List(Of myPDMStandard2013.myPDMReport.MyReport)
+        ' Files that cannot be read as XML are left out of the merge and left in the folder.
+        Dim lstXmlNotRead As New List(Of String)
 
         Try
 
@@ -33,7 +35,14 @@ Partial Public Class frmDataRecovery
 
                     If System.IO.File.Exists(stXmlDocumentPath) Then
 
-                        oXmlDocument.Load(stXmlDocumentPath)
+                        Try
+                            oXmlDocument.Load(stXmlDocumentPath)
+                        Catch ex As Exception
+                            myCADstandard.myCAD_WriteInLog("error in 'CreateRapportByXmlList' reading " & stXmlDocumentPath, False, Nothing)
+                            myCADstandard.myCAD_WriteErrInLog(ex, Err, Nothing)
+                            lstXmlNotRead.Add(stXmlDocumentPath)
+                            Continue For
+                        End Try
 
 
                         ' Only a Report element directly under the document element is read.
@@ -182,23 +191,22 @@ Partial Public Class frmDataRecovery
                                 Select Case swftbDataRecovery.SelectedIndex
                                     Case 2
                                         If mergedItem.NameFile <> myCADstandard.mcmyCAD.Traduction2("msg066", "", "", "", "", "", "") Then
-                                            ' A non-numeric Result throws here and ends the whole
-                                            ' merge in the Catch, so no report is created and no
-                                            ' XML file is deleted.
-                                            mergedItem.Result = Convert.ToString(Convert.ToInt32(mergedItem.Result) + Convert.ToInt32(xmlItem.Result))
+                                            ' A Result that is not a number counts as 0, so one
+                                            ' bad count does not end the whole merge.
+                                            mergedItem.Result = Convert.ToString(CInt(Val(mergedItem.Result)) + CInt(Val(xmlItem.Result)))
                                         End If
                                     Case 3
 
                                         If mergedItem.NameFile <> myCADstandard.mcmyCAD.Traduction2("msg066-1", "", "", "", "", "", "") Then
-                                            mergedItem.Result = Convert.ToString(Convert.ToInt32(mergedItem.Result) + Convert.ToInt32(xmlItem.Result))
+                                            mergedItem.Result = Convert.ToString(CInt(Val(mergedItem.Result)) + CInt(Val(xmlItem.Result)))
                                         End If
                                     Case 4
 
                                         If mergedItem.NameFile <> myCADstandard.mcmyCAD.Traduction2("msg114", "", "", "", "", "", "") Then
-                                            mergedItem.Result = Convert.ToString(Convert.ToInt32(mergedItem.Result) + Convert.ToInt32(xmlItem.Result))
+                                            mergedItem.Result = Convert.ToString(CInt(Val(mergedItem.Result)) + CInt(Val(xmlItem.Result)))
                                         End If
                                     Case Else
-                                        mergedItem.Result = Convert.ToString(Convert.ToInt32(mergedItem.Result) + Convert.ToInt32(xmlItem.Result))
+                                        mergedItem.Result = Convert.ToString(CInt(Val(mergedItem.Result)) + CInt(Val(xmlItem.Result)))
                                 End Select
                             ' In Visual Basic, Nothing compares equal to an empty string, so both
                             ' cases match here. Items without a comment take the value from the
@@ -215,9 +223,10 @@ Partial Public Class frmDataRecovery
             CreateReport(blShow, Date.Now)
 
             ' Files are deleted only after every report has been merged and CreateReport has
-            ' returned. Any exception before this point leaves them on disk.
+            ' returned. Any exception before this point leaves them on disk, as are the files that
+            ' could not be read.
             For Each stXmlPath In lstPathXml
-                System.IO.File.Delete(stXmlPath)
+                If Not lstXmlNotRead.Contains(stXmlPath) Then System.IO.File.Delete(stXmlPath)
             Next
 
         Catch ex As Exception
