@@ -1659,8 +1659,12 @@ Namespace Services
             For Each section In dataSaved.Sections
                 If Not section.IsGenerated Then
                     newSectionId = GenerateSectionId(_Context.Data.Sections, dataSaved.Sections)
-                    ' Documents and settings are matched by the saved section's old id, so they
-                    ' must be remapped before section.Id is overwritten below.
+                    ' Child sections, documents and settings are matched by the saved section's old
+                    ' id, so they must be remapped before section.Id is overwritten below.
+                    For Each k In From s In dataSaved.Sections Where s.ParentSectionId = section.Id
+                        k.ParentSectionId = newSectionId
+                    Next
+
                     For Each doc In From d In dataSaved.Documents Where d.SectionId = section.Id
                         doc.SectionId = newSectionId
                     Next

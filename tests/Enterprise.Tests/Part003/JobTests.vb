@@ -250,6 +250,27 @@ Namespace Part003
         End Sub
 
         <Fact>
+        Public Sub AFavouritesSubSectionStaysUnderItsSectionInTheNewBundle()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId)
+            Dim service = Editor(vault, root, fileId)
+            service.AddSection("Plans", 0)
+            service.AddSection("Details", SectionOf(service, "Plans").Id)
+            service.SaveFavorite("Nested", False)
+            Dim wizard As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID}
+            wizard.LoadPresenter()
+            wizard.BundleName = "Other"
+            wizard.RaiseValidateCmd(True)
+            Dim otherView As DocBundle.Mock.MainMock = Nothing
+            Dim other = Editor(vault, root, wizard.EdmFileId, otherView)
+            otherView.Favorite = "Nested"
+            other.LoadFavorite()
+            Assert.Equal({"Plans", "Details"}, other.Context.Data.Sections.Where(Function(s) Not s.IsGenerated).Select(Function(s) s.Name))
+            Assert.Equal(SectionOf(other, "Plans").Id, SectionOf(other, "Details").ParentSectionId)
+        End Sub
+
+        <Fact>
         Public Sub AFolderBundleIsWrittenOutWithAnHtmlOrAPdfSummaryOfItsFiles()
             Dim vault = Vault016.NewVault()
             Dim fileId As Integer
