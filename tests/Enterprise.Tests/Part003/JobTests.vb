@@ -303,6 +303,42 @@ Namespace Part003
         End Sub
 
         <Fact>
+        Public Sub AFolderBundleWithCoverSheetsAndWatermarkWritesASourceTextFileAsItIs()
+            Dim vault = Vault016.NewVault()
+            Dim fileId As Integer
+            Dim root = Bundle003.NewBundle(vault, fileId, True)
+            Dim docs = Bundle003.NewDocFolder(vault)
+            Dim src = Path.Combine(Std016.NewFolder(), "Notes.txt")
+            File.WriteAllText(src, "plain notes")
+            CType(vault.GetObject(EdmObjectType.EdmObject_File, docs.AddFile(0, src)), IEdmFile5).UnlockFile(0, "added")
+            Dim wizard = OpenWizard(vault, root, fileId)
+            wizard.Zip = False
+            wizard.InsertIntercalaire = True
+            wizard.IntercalaireType = 0
+            wizard.IntercalaireHtml = "<p>Next |I#name|</p>"
+            wizard.AddWaterMark = True
+            wizard.WaterMarkType = WaterMarkType.TEXT
+            wizard.WaterMarkText = "DRAFT"
+            wizard.RaiseValidateCmd(True)
+            Dim service = Editor(vault, root, fileId)
+            service.AddSection("Plans", 0)
+            ' The section hands on its files' sources.
+            service.Context.Data.SectionSettings.Add(New SectionSettings With {.SectionId = SectionOf(service, "Plans").Id, .ObtainFilesMode = ObtainFilesMode.RETRIEVE_SOURCE_FILES})
+            service.AddFiles({Path.Combine(docs.LocalPath, "Notes.txt")}, SectionOf(service, "Plans").Id)
+            service.taskInstance = New EdmTaskInstance(vault, "DocBundle")
+            DocBundle._Shared.ReportOk = New myPDMStandard2013.myPDMReport.MyReportGroup("", 0, "OK", Nothing)
+            DocBundle._Shared.MessageReport = ""
+            Dim outPath = Path.Combine(root.LocalPath, "Out")
+            DocBundle._Shared.ReportEchec = New myPDMStandard2013.myPDMReport.MyReportGroup("", 1, "Failed", Nothing)
+            DocBundle._Shared.DocBundleGenerateError = False
+            service.GetBundle().GenerateAsFolder(service.Context, outPath, True, service, False)
+            ' Cover sheets and watermark are for PDF pages: the text file is written out once, as it is, and nothing fails.
+            Assert.False(DocBundle._Shared.DocBundleGenerateError)
+            Assert.Empty(DocBundle._Shared.ReportEchec.GetItems)
+            Assert.Equal("plain notes", File.ReadAllText(Path.Combine(outPath, "Plans", "Notes.txt")))
+        End Sub
+
+        <Fact>
         Public Sub ARepeatedDocumentBecomesAPageThatLeadsBackToItsFirstCopy()
             Dim vault = Vault016.NewVault()
             Dim fileId As Integer

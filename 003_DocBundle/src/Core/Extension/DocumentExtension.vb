@@ -435,8 +435,9 @@ Public Module DocumentExtension
     ''' <remarks></remarks>
     Private Function ConcatAndReturn(inputPath As String, setting As Settings, document As Document, context As Context) As String
 
-        ' With cover sheets off, the input path is returned unchanged, even when it is empty.
-        If Not setting.InsertIntercalaire Then
+        ' With cover sheets off, or for an output format other than PDF, the input path is
+        ' returned unchanged, even when it is empty.
+        If Not setting.InsertIntercalaire OrElse Not ".PDF".Equals(document.GetExtensionToRetrieve(context).ToUpper()) Then
             Return inputPath
         End If
         If _Shared.CashOfConcatIntercalaireAndDoc Is Nothing Then _Shared.CashOfConcatIntercalaireAndDoc = New List(Of Tuple(Of Integer, Integer, Integer, String, String))
@@ -450,8 +451,8 @@ Public Module DocumentExtension
         Dim tempPath As String = GetTempPdf()
         'File not a PDF
         If String.IsNullOrWhiteSpace(inputPath) OrElse Not (".PDF".Equals(Path.GetExtension(inputPath).ToUpper())) Then
-            ' Non-PDF input gets no cover sheet. It is copied under a .PDF temp name and cached as
-            ' the final document.
+            ' PDF output under another name, such as an error page's temp file, gets no cover
+            ' sheet. It is copied under a .PDF temp name and cached as the final document.
             File.Copy(inputPath, tempPath, True)
             ' This clears attributes such as read-only that File.Copy carries over from the
             ' source.
