@@ -48,32 +48,41 @@ Partial Public Class swffPDMSearch
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg013")
                     ' Deleted documents are excluded and the status is matched by its name. An
                     ' unrecognised operator label falls to Case Else and matches by equality.
-                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name = '" & sValue & "' and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
+                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name = '" & sValue & "'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg014")
-                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name != '" & sValue & "' and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
+                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name != '" & sValue & "'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg015")
-                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name like '%" & sValue & "%' and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
+                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name like '%" & sValue & "%'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg016")
-                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name not like '%" & sValue & "%' and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
+                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name not like '%" & sValue & "%'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg017")
-                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name like '" & sValue & "%' and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
+                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name like '" & sValue & "%'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg018")
-                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name not like '" & sValue & "%' and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
+                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name not like '" & sValue & "%'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg019")
-                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name like '%" & sValue & "' and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
+                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name like '%" & sValue & "'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg020")
-                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name not like '%" & sValue & "' and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
+                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name not like '%" & sValue & "'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
                 Case Else
-                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name = '" & sValue & "' and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
+                    stReq = "intersect select DocumentID From Status S, Documents D where s.Name = '" & sValue & "'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and d.CurrentStatusID = s.StatusID and d.Deleted = 0"
             End Select
             ' Every fragment begins with "intersect", so OR is produced by swapping that word for
             ' "union". The fragment must therefore start with exactly that keyword.
