@@ -107,32 +107,41 @@ Partial Public Class swffPDMSearch
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg013")
                     ' Deleted documents are excluded. An unrecognised operator falls to Case Else
                     ' and matches the exact file name.
-                    stReq = "intersect select DocumentID From Documents where Filename = '" & sValue & "' and Deleted = 0"
+                    stReq = "intersect select DocumentID From Documents where Filename = '" & sValue & "'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg014")
-                    stReq = "intersect select DocumentID From Documents where Filename != '" & sValue & "' and Deleted = 0"
+                    stReq = "intersect select DocumentID From Documents where Filename != '" & sValue & "'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg015")
-                    stReq = "intersect select DocumentID From Documents where Filename like '%" & sValue & "%' and Deleted = 0"
+                    stReq = "intersect select DocumentID From Documents where Filename like '%" & sValue & "%'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg016")
-                    stReq = "intersect select DocumentID From Documents where Filename not like '%" & sValue & "%' and Deleted = 0"
+                    stReq = "intersect select DocumentID From Documents where Filename not like '%" & sValue & "%'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg017")
-                    stReq = "intersect select DocumentID From Documents where Filename like '" & sValue & "%' and Deleted = 0"
+                    stReq = "intersect select DocumentID From Documents where Filename like '" & sValue & "%'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg018")
-                    stReq = "intersect select DocumentID From Documents where Filename not like '" & sValue & "%' and Deleted = 0"
+                    stReq = "intersect select DocumentID From Documents where Filename not like '" & sValue & "%'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg019")
-                    stReq = "intersect select DocumentID From Documents where Filename like '%" & sValue & "' and Deleted = 0"
+                    stReq = "intersect select DocumentID From Documents where Filename like '%" & sValue & "'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and Deleted = 0"
                 Case myPDMStandard.mcmyCAD.Traduction2("PDMSearch.msg020")
-                    stReq = "intersect select DocumentID From Documents where Filename not like '%" & sValue & "' and Deleted = 0"
+                    stReq = "intersect select DocumentID From Documents where Filename not like '%" & sValue & "'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and Deleted = 0"
                 Case Else
-                    stReq = "intersect select DocumentID From Documents where Filename = '" & sValue & "' and Deleted = 0"
+                    stReq = "intersect select DocumentID From Documents where Filename = '" & sValue & "'"
                     If blOptionCase = True Then stReq = stReq & " COLLATE FRENCH_CS_AS"
+                    stReq = stReq & " and Deleted = 0"
             End Select
             ' Every fragment begins with "intersect", so OR is produced by swapping that word for
             ' "union". The fragment must therefore start with exactly that keyword.
