@@ -1175,6 +1175,7 @@ modifycountername:
                     Dim frm As New frmAddTypeCounter
                     _LightLibrary.TraductionsForm(frm, frm, Nothing)
                     frm.ucTypeCounter.LoadData(_LightLibrary, oHCounter)
+                    frm.swftxtName.Text = oHCounter.Name
 
                     If frm.ShowDialog(Me) = DialogResult.OK Then
                         blHightCounterModify = True

@@ -121,6 +121,8 @@ Partial Class frmAddTypeCounter
         Me.ClientSize = New System.Drawing.Size(675, 384)
         Me.Controls.Add(Me.swfbCancel)
         Me.Controls.Add(Me.swfbApply)
+        Me.Controls.Add(Me.swftxtName)
+        Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.UserPanel1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)

@@ -209,6 +209,15 @@ Namespace Part027
             End Using
         End Sub
 
+        <Fact>
+        Public Sub AddCounterDialog_ShowsTheNameBox()
+            Using frm = CType(Activator.CreateInstance(GetType(UcSmartCounter).Assembly.GetType("torneLix.RD.Tools.SmartCounter.frmAddTypeCounter")), Form)
+                frm.Show()
+                Dim box = frm.Controls.Find("swftxtName", True).Single()
+                Assert.Same(box, frm.GetChildAtPoint(New Drawing.Point(box.Left + 5, box.Top + 5)))
+            End Using
+        End Sub
+
     End Class
 
 End Namespace
