@@ -1357,9 +1357,9 @@ modifycountername:
             End Select
 
             frm.swftxtServerName.Text = _clCounter._sServerNameSQL
-            ' The dialog always shows "SmartCounter" as the database name, whatever value is
-            ' stored. On OK that text is saved as _sDatabaseNameSQL.
-            frm.swftxtDatabaseName.Text = "SmartCounter"
+            ' The dialog shows the stored database name, or "SmartCounter" when none is stored.
+            ' On OK that text is saved as _sDatabaseNameSQL.
+            frm.swftxtDatabaseName.Text = If(_clCounter._sDatabaseNameSQL <> "", _clCounter._sDatabaseNameSQL, "SmartCounter")
             frm.swftxtUserSQL.Text = _clCounter._sUserSQL
             frm.swftxtPassWordSQL.Text = _clCounter._sPassWordSQL
             frm.swftbPathLogsSQL.Text = _clCounter._sPathLogsSQL

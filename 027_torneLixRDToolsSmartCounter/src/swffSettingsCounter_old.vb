@@ -246,9 +246,9 @@ Friend Class swffSettingsCounter_old
                 End Select
 
                 clFormOptions.swftxtServerName.Text = _clCounter._sServerNameSQL
-                ' The database name box always starts as "SmartCounter", and on OK its text is what
-                ' gets saved.
-                clFormOptions.swftxtDatabaseName.Text = "SmartCounter"
+                ' The database name box shows the stored name, or "SmartCounter" when none is
+                ' stored, and on OK its text is what gets saved.
+                clFormOptions.swftxtDatabaseName.Text = If(_clCounter._sDatabaseNameSQL <> "", _clCounter._sDatabaseNameSQL, "SmartCounter")
                 clFormOptions.swftxtUserSQL.Text = _clCounter._sUserSQL
                 clFormOptions.swftxtPassWordSQL.Text = _clCounter._sPassWordSQL
                 clFormOptions.swftbPathLogsSQL.Text = _clCounter._sPathLogsSQL

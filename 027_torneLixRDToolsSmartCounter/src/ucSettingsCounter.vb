@@ -315,9 +315,9 @@ Public Class ucSettingsCounter
             End Select
 
             swff.swftxtServerName.Text = _clCounter._sServerNameSQL
-            ' The database name box always starts as "SmartCounter", whatever is stored. On OK,
-            ' the box's value is saved.
-            swff.swftxtDatabaseName.Text = "SmartCounter"
+            ' The database name box shows the stored name, or "SmartCounter" when none is stored.
+            ' On OK, the box's value is saved.
+            swff.swftxtDatabaseName.Text = If(_clCounter._sDatabaseNameSQL <> "", _clCounter._sDatabaseNameSQL, "SmartCounter")
             swff.swftxtUserSQL.Text = _clCounter._sUserSQL
             swff.swftxtPassWordSQL.Text = _clCounter._sPassWordSQL
             swff.swftbPathLogsSQL.Text = _clCounter._sPathLogsSQL

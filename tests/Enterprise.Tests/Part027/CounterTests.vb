@@ -218,6 +218,27 @@ Namespace Part027
             End Using
         End Sub
 
+        <Fact>
+        Public Sub Options_KeepTheStoredSqlDatabaseName()
+            Dim stStored = Counters._sDatabaseNameSQL, stShown As String = Nothing
+            Counters._sDatabaseNameSQL = "Counters2024"
+            Try
+                Using settings As New ucSettingsCounter, closer As New Timer With {.Interval = 200}
+                    AddHandler closer.Tick, Sub()
+                                                For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Name = "swffOptions").ToList()
+                                                    stShown = f.Controls.Find("swftxtDatabaseName", True).Single().Text
+                                                    f.Close()
+                                                Next
+                                            End Sub
+                    closer.Start()
+                    settings.Process_swfbOptions(Library, Counters)
+                End Using
+            Finally
+                Counters._sDatabaseNameSQL = stStored
+            End Try
+            Assert.Equal("Counters2024", stShown)
+        End Sub
+
     End Class
 
 End Namespace
