@@ -34,8 +34,7 @@ Public Class swffSettingsCounter
     ''' form is shown.
     ''' </summary>
     Private Sub UcSettingsCounter1_Load(sender As Object, e As System.EventArgs) Handles ucSettingsCounter.Load
-        ucSettingsCounter.LoadData()
-        ucSettingsCounter.ucSettingsCounter_Load()
+        If ucSettingsCounter.LoadData() Then ucSettingsCounter.ucSettingsCounter_Load()
         ucSettingsCounter.Traduction()
 
     End Sub
@@ -55,8 +54,7 @@ Public Class swffSettingsCounter
         Me.Text = clLightLib.Traduction2("swffSettingsCounter.swffSettingsCounter.Text", "", "", "", "", "", "")
 
         ucSettingsCounter.SetLanguage(clLightLib.Language)
-        ucSettingsCounter.LoadData()
-        ucSettingsCounter.ucSettingsCounter_Load()
+        If ucSettingsCounter.LoadData() Then ucSettingsCounter.ucSettingsCounter_Load()
         ucSettingsCounter.Traduction()
 
     End Sub

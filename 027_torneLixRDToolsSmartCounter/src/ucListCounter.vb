@@ -157,8 +157,7 @@ Public Class ucListCounter
             Dim stSel = swfcbCounterSelect.Text
             swFormSetting.Traduction(_lightLib)
             swFormSetting.CounterSelect = stSel
-            swFormSetting.LoadData(_lightLib, _edmvaut, Nothing, "", "")
-            If swFormSetting.ShowDialog(ParentForm) = System.Windows.Forms.DialogResult.OK Then
+            If swFormSetting.LoadData(_lightLib, _edmvaut, Nothing, "", "") AndAlso swFormSetting.ShowDialog(ParentForm) = System.Windows.Forms.DialogResult.OK Then
                 ' The True argument fetches SQL and web counters on this thread, so the new list exists
                 ' before the selection is restored.
                 LoadData(_edmvaut, True)
