@@ -318,8 +318,8 @@ Friend Class swffOptions
 
     End Sub
     ''' <summary>
-    ''' The counter instance from GetInstance is pointed at the chosen XML file before GetAllCounter
-    ''' reads from it. It stays in XML mode on that file afterwards.
+    ''' The counter instance from GetInstance is pointed at the chosen XML file while GetAllCounter
+    ''' reads from it, and then back at its own format and file.
     ''' </summary>
     Private Sub MigrateCounterToSQL(FormatExport As ClCounters.enmFormatOptions)
         OpenFileDialog.InitialDirectory = IO.Path.GetDirectoryName(swftxtPathCounters.Text)
@@ -331,6 +331,7 @@ Friend Class swffOptions
             Dim FilePath = OpenFileDialog.FileName
             'on charge les compteurs du fichier
             Dim myCounter = ClCounters.GetInstance(Nothing, False)
+            Dim enFormatStored = myCounter._enFormatSmartCounter, stPathStored = myCounter._PathXmlCounter
             myCounter._enFormatSmartCounter = ClCounters.enmFormatOptions.XML
             myCounter._PathXmlCounter = FilePath
             'on libère
@@ -346,6 +347,8 @@ Friend Class swffOptions
             Try
                 'on charge les compteurs
                 newListCounter = myCounter.GetAllCounter
+                myCounter._enFormatSmartCounter = enFormatStored
+                myCounter._PathXmlCounter = stPathStored
                 ' A Nothing list shows no message at all. An empty list shows msg036.
                 If newListCounter IsNot Nothing Then
                     If newListCounter.Count > 0 Then
