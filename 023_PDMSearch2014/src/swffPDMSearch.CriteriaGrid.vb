@@ -320,12 +320,12 @@ Partial Public Class swffPDMSearch
             Dim iIndex As Integer = 0
             If oNode.Text.Contains("+") Then
                 stQuery &= "intersect select Documentid from XRefs" & vbTab & "where xrefDocument in ("
-                stQuery &= BuildLess(oNode.FirstNode, iIndex, eSys)
+                stQuery &= BuildLess(oNode.FirstNode, iIndex)
             End If
 
             If oNode.Text.Contains("-") Then
                 stQuery &= "intersect select xrefDocument from XRefs where Documentid in ("
-                stQuery &= BuildMore(oNode.Parent, iIndex, eSys)
+                stQuery &= BuildMore(oNode.Parent, iIndex)
             End If
 
             For iIndex = 0 To iIndex

@@ -11,7 +11,7 @@ Partial Public Class swffPDMSearch
 
 #Region "Gestion Arborescence"
 
-    Private Function BuildMore(ByVal Node As TreeNode, ByRef i As Integer, ByVal eSys As eSysCrit) As String
+    Private Function BuildMore(ByVal Node As TreeNode, ByRef i As Integer) As String
 
         BuildMore = ""
         Dim buildSQL As String = ""
@@ -64,7 +64,7 @@ Partial Public Class swffPDMSearch
 
             If Not Node.Parent Is Nothing Then
                 Dim iLevels As Integer = i
-                Dim stParentSQL As String = BuildMore(Node.Parent, i, eSys)
+                Dim stParentSQL As String = BuildMore(Node.Parent, i)
 
                 'Node.Parent.Text.Contains("-") signifie moins 
                 If stParentSQL = "" Then

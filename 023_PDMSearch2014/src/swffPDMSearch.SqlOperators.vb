@@ -285,7 +285,7 @@ Partial Public Class swffPDMSearch
     ''' incremented once for every level with a path, so i counts the levels that produced a
     ''' fragment. A system criterion is built from the name in its row.
     ''' </summary>
-    Private Function BuildLess(Node As TreeNode, ByRef i As Integer, ByVal esys As eSysCrit) As String
+    Private Function BuildLess(Node As TreeNode, ByRef i As Integer) As String
 
         Dim stReq As String = ""
         Dim lstCrits As New Generic.List(Of String)
@@ -354,7 +354,7 @@ Partial Public Class swffPDMSearch
             ' that adds nothing opens no "(".
             If Node.FirstNode IsNot Nothing Then
                 Dim iLevels As Integer = i
-                Dim stChildReq As String = BuildLess(Node.FirstNode, i, esys)
+                Dim stChildReq As String = BuildLess(Node.FirstNode, i)
 
                 ' A "+" in the child's label follows references downward (documents referenced by
                 ' the inner set). Otherwise it goes upward (documents that reference the inner
