@@ -92,9 +92,6 @@ Partial Public Class ProcessPDMReport
                 Else
                     VarValueID = "NOT FOUND" & ";" & "NOT FOUND"
                     myPDMStandard.myCAD_WriteInLog("PDMReport: variable '" & VarTested & "' introuvable dans 'BuildAndExecuteVariableValueQuery'")
-                    If (_PDMReportResults.lstResult_VariableValue Is Nothing) Then _PDMReportResults.lstResult_VariableValue = New List(Of List(Of String))
-                    _PDMReportResults.lstResult_VariableValue.Add(lstKeyRes)
-                    Exit Sub
                 End If
             Else
                 VarValueID = VarTested & ";" & ""
@@ -149,7 +146,8 @@ Partial Public Class ProcessPDMReport
 
             End If
 
-            ExecuteQuery(oConnection, stConnectionSQL, myPDMStandard, stQuery, lstKeyRes)
+            ' A variable that is not in the vault runs no query: its key line is added alone.
+            If Tableau(1) <> "NOT FOUND" Then ExecuteQuery(oConnection, stConnectionSQL, myPDMStandard, stQuery, lstKeyRes)
 
 
             ' Each call appends one list whose first entry is its key line.
@@ -384,8 +382,9 @@ Partial Public Class ProcessPDMReport
             ' below.
             If Convert.ToInt32(Query.lstParam.Last) = 1 Then MoreRecentOnly = True
 
-            ' Source state counts only when it is neither empty nor the placeholder label.
-            If Not Query.lstParam(1) = String.Empty AndAlso Not Query.lstParam(1) = myPDMStandard.mcmyCAD.Traduction2("PDMReport.msg215") Then WithSource = True
+            ' Source state counts only outside most-recent-only mode, and when it is neither empty nor
+            ' the placeholder label.
+            If Not MoreRecentOnly AndAlso Not Query.lstParam(1) = String.Empty AndAlso Not Query.lstParam(1) = myPDMStandard.mcmyCAD.Traduction2("PDMReport.msg215") Then WithSource = True
 
             ' One query runs per user, and all rows collect in the same lstKeyRes, so the key line
             ' stays the only header. The row filters below rerun on earlier users' rows each pass.
@@ -424,7 +423,7 @@ Partial Public Class ProcessPDMReport
                     ' State_Name is a prefix of State_Name_Source and State_Name_Dest, so only one
                     ' branch may run. Replacing State_Name in the with-source file would corrupt
                     ' both longer markers.
-                    If Not WithSource OrElse MoreRecentOnly Then
+                    If Not WithSource Then
                         stQuery = stQuery.Replace("State_Name", Query.lstParam(2).Replace("'", "''"))
                     Else
                         stQuery = stQuery.Replace("State_Name_Source", Query.lstParam(1).Replace("'", "''"))
@@ -458,7 +457,7 @@ Partial Public Class ProcessPDMReport
                     stQuery = stQuery.Replace("Enter_the_date_Begin", dtBegin.ToString("dd/MM/yyyy"))
                     stQuery = stQuery.Replace("Enter_the_date_End", dtEnd.ToString("dd/MM/yyyy"))
 
-                    If Not WithSource OrElse MoreRecentOnly Then
+                    If Not WithSource Then
                         stQuery = stQuery.Replace("State_Name", Query.lstParam(2).Replace("'", "''"))
                     Else
                         stQuery = stQuery.Replace("State_Name_Source", Query.lstParam(1).Replace("'", "''"))
