@@ -1711,8 +1711,6 @@ Public Class clTypeCounter
 
                         End If
 
-                        If stValueState = "" Then stValueState = oCounter.ValueCounterVirtual(stAutoName)
-
                         If BlCheckEndValue = True AndAlso stValueState = oCounter.EndCounter Then
                             blIsToEnd = True
                             If blPreview = True Then
