@@ -9,7 +9,7 @@ Public Class ToolWindow
     Dim PathToTools As String
     Public Sub New(_Path As String)
         MyBase.New()
-        Dim clientChecked As Boolean = False
+        Dim hasClient As Boolean = False
         Try
 
             ' This call is required by the designer.
@@ -22,12 +22,8 @@ Public Class ToolWindow
             PathToTools = _Path
             ' This runs even when the file no longer exists, so the uninstall controls depend on
             ' the registration, not on the file. If it or an earlier step throws, both controls
-            ' are hidden.
-            If RG_GLOBAL.Functions.GetClient(PathToTools).Count = 0 Then
-                UninstallButton.Visibility = Visibility.Hidden
-                Image2.Visibility = Visibility.Hidden
-            End If
-            clientChecked = True
+            ' are hidden below.
+            hasClient = RG_GLOBAL.Functions.GetClient(PathToTools).Count > 0
             If File.Exists(_Path) Then
                 ' ExtractAssociatedIcon and the version lookup need an existing file. For a
                 ' missing file the icon, title and property list stay empty.
@@ -40,11 +36,11 @@ Public Class ToolWindow
             End If
         Catch ex As Exception
             RG_GLOBAL.Library.WriteLog(ex.ToString, LightLibrary.LogLevel.Info)
-            If Not clientChecked AndAlso UninstallButton IsNot Nothing AndAlso Image2 IsNot Nothing Then
-                UninstallButton.Visibility = Visibility.Hidden
-                Image2.Visibility = Visibility.Hidden
-            End If
         End Try
+        If Not hasClient AndAlso UninstallButton IsNot Nothing AndAlso Image2 IsNot Nothing Then
+            UninstallButton.Visibility = Visibility.Hidden
+            Image2.Visibility = Visibility.Hidden
+        End If
     End Sub
     Private Sub ToolWindow_Loaded(sender As Object, e As RoutedEventArgs) Handles Me.Loaded
         Try
