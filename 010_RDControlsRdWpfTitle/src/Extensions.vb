@@ -43,10 +43,7 @@ Friend Module Extensions
     ''' <remarks></remarks>
     <System.Runtime.CompilerServices.Extension()> _
     Public Sub LoadRtf(_rtb As System.Windows.Controls.RichTextBox, _fileStream As System.IO.UnmanagedMemoryStream)
-        If _fileStream IsNot Nothing Then
-            Dim Range As New System.Windows.Documents.TextRange(_rtb.Document.ContentStart, _rtb.Document.ContentEnd)
-            Range.Load(_fileStream, System.Windows.DataFormats.Rtf)
-        End If
+        LoadRtf(_rtb, DirectCast(_fileStream, System.IO.Stream))
     End Sub
     ''' <summary>
     ''' Load stream in RichTextBox
