@@ -219,8 +219,9 @@ Namespace Talsaro.ePDMCore.Library
             End Try
 
             ' Returning Nothing would let the formatter load any type itself: the type is loaded
-            ' here by its names as stored, and refused unless stored settings can hold it.
-            If typeToDeserialize Is Nothing Then typeToDeserialize = Type.GetType(String.Format("{0}, {1}", firstTypeName, firstAssemblyName))
+            ' here by its name as stored and its assembly's simple name, as the formatter's simple
+            ' style loads it, and refused unless stored settings can hold it.
+            If typeToDeserialize Is Nothing Then typeToDeserialize = Type.GetType(String.Format("{0}, {1}", firstTypeName, New Reflection.AssemblyName(firstAssemblyName).Name))
             If Not IsSettingsType(typeToDeserialize) Then Throw New SerializationException("Type not allowed in stored settings: " & firstTypeName & ", " & firstAssemblyName)
             Return typeToDeserialize
         End Function
