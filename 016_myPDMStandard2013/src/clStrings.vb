@@ -126,24 +126,14 @@ Public Class clStrings
                 stEgality = stEgality.ToUpper
             End If
 
-            Dim stCond As String = stEgality.Replace("*", "")
             Dim blEgality As Boolean = False
 
             Dim stCount As Integer = String.Compare(stValue, stEgality)
             If stEgality.Contains("*") Then
                 If stEgality = "*" Then
                     blEgality = True
-                ElseIf stEgality.StartsWith("*") And stEgality.EndsWith("*") Then
-                    blEgality = Regex.IsMatch(stValue, "^" & Regex.Escape(stEgality).Replace("\*", ".*") & "$", RegexOptions.Singleline)
-                ElseIf stEgality.StartsWith("*") Then
-                    blEgality = stValue.EndsWith(stCond)
-                ElseIf stEgality.EndsWith("*") Then
-                    blEgality = stValue.StartsWith(stCond)
                 Else
-                    Dim Tb As String() = stEgality.Split("*"c)
-                    If CBool(Tb.Length >= 2) Then
-                        blEgality = Regex.IsMatch(stValue, "^" & Regex.Escape(stEgality).Replace("\*", ".*") & "$", RegexOptions.Singleline)
-                    End If
+                    blEgality = Regex.IsMatch(stValue, "^" & Regex.Escape(stEgality).Replace("\*", ".*") & "$", RegexOptions.Singleline)
                 End If
             Else
                 blEgality = CBool(stValue = stEgality)
@@ -210,15 +200,7 @@ Public Class clStrings
                         Case 44, 46, 13, 59 ' , . Entrée ;
                             stCur = Replace(stCur, stChar, stSeparateurDecimal)
                         Case Else
-                            If i = 1 And Not WithOperator Then
-                                stCur = Replace(stCur, stChar, "")
-                            End If
-                            If i > 1 And i < Len(obTextBox.Text) And Not WithOperator Then
-                                stCur = Replace(stCur, stChar, "")
-                            End If
-                            If i = Len(obTextBox.Text) And Not WithOperator Then
-                                stCur = Replace(stCur, stChar, "")
-                            End If
+                            If Not WithOperator Then stCur = Replace(stCur, stChar, "")
                     End Select
                 End If
             Next i
