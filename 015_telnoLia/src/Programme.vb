@@ -706,7 +706,7 @@ Module Programme
                 Dim line As String = sr.ReadLine
                 If myCADstandard.mcIO.IsCorrectPathName(line) = True Then
                     If isFolderFilter = System.IO.Directory.Exists(line) Then
-                        If System.IO.Directory.Exists(line) Then
+                        If isFolderFilter Then
                             Dim clInfoFile As InfoFile = New InfoFile
                             clInfoFile.stFileName = line
                             clInfoFile.FileStatus = InfoFile.eFileStatus.Ok

@@ -49,7 +49,6 @@ Partial Public Class SelectFilesAndFolders
     Public Sub ChangeFilter(ByVal withPart As Boolean, ByVal withAssembly As Boolean, ByVal WithDrawing As Boolean, ByVal withFolder As Boolean, ByVal Other As Boolean, Optional ByVal otherFilter As String = "txt;doc;docx;xls;xlsx;pdf")
 
         Dim e As New EventArgs_FilterChange()
-        Dim FiTy As New frmType(Me)
 
         e.WithPart = withPart
         e.WithAssembly = withAssembly
@@ -69,20 +68,17 @@ Partial Public Class SelectFilesAndFolders
 
         ' Only folder mode refreshes the list right away. It also turns off the file picker.
         If e.WithFolder Then
-            FiTy.swfrbFolders.Enabled = True
             swfbPathFiles.Enabled = False
             swfbPathFolder.Enabled = True
 
             mEnableProgressFolders = True
             RefrechListFolder(swflvFiles)
         Else
-            FiTy.swfrbFolders.Enabled = True
             swfbPathFiles.Enabled = True
 
             mEnableProgressFolders = False
         End If
         InitialyseSelectTypeFiles()
-        FiTy.Dispose()
 
         RaiseEvent mcFilterChanged(Me, e)
     End Sub
