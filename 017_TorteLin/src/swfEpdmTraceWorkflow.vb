@@ -713,11 +713,9 @@ Friend Class swfEpdmTraceWorkflow
 
 
         If needFitImage Then
-            ' Shows the most recently added file.
-            _LastSelectedFileIndex = ListView1.Items.Count - 1
+            ' Shows the most recently added file: selecting it draws its workflow.
             ListView1.SelectedItems.Clear()
-            ListView1.Items(_LastSelectedFileIndex).Selected = True
-            ShowWorkFlow(_LastSelectedFileIndex)
+            ListView1.Items(ListView1.Items.Count - 1).Selected = True
         End If
     End Sub
 
