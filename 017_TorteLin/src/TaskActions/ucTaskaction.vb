@@ -1349,9 +1349,7 @@ Friend Class ucTaskaction
                     If rtcmTaskConfigMng.LoadConfigurationFromConfigString(stConfigData) Then
                         ' Charge les actions d'une tache
                         For Each clActSelectedAction As TaskActionsConfigData.clAction In rtcmTaskConfigMng.Configuration.lstClActions
-                            If clActSelectedAction.Type <> TaskActionsConfigData.enmTypeAction.CheckIn And clActSelectedAction.Type <> TaskActionsConfigData.enmTypeAction.Checkout Then
-                                AddNewAction(clActSelectedAction)
-                            End If
+                            AddNewAction(clActSelectedAction)
                         Next
                     Else
                         ' Si pas reussi, verifie sur un des outils
@@ -1368,9 +1366,7 @@ Friend Class ucTaskaction
                                     Dim rtcmTask As New TaskActionsConfigurationManagement(Of TaskActionsConfigData)
                                     If rtcmTask.LoadConfigurationFromConfigString(generalOptions.Configuration.PDMTaskActions_Options) Then
                                         For Each clActSelectedAction As TaskActionsConfigData.clAction In rtcmTask.Configuration.lstClActions
-                                            If clActSelectedAction.Type <> TaskActionsConfigData.enmTypeAction.CheckIn And clActSelectedAction.Type <> TaskActionsConfigData.enmTypeAction.Checkout Then
-                                                AddNewAction(clActSelectedAction)
-                                            End If
+                                            AddNewAction(clActSelectedAction)
                                         Next
                                     End If
                                 Case Else
@@ -1394,8 +1390,14 @@ Friend Class ucTaskaction
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The page keeps its own check-out and check-in actions, so those of a loaded favourite are
+    ''' left out.
+    ''' </summary>
     Private Sub AddNewAction(ByVal newaction As TaskActionsConfigData.clAction)
         Select Case newaction.Type
+            Case TaskActionsConfigData.enmTypeAction.CheckIn, TaskActionsConfigData.enmTypeAction.Checkout
+                Exit Sub
             Case TaskActionsConfigData.enmTypeAction.Rename
                 If tsbRename.Enabled Then
                     tsbRename.Enabled = False
