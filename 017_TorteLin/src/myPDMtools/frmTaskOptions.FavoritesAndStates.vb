@@ -373,9 +373,9 @@ Partial Friend Class frmTaskOptions
                     ' three-character parse above.
                     stEnd = Format(i, "00#")
 
-                    ' Rows up to the count kept in Tag already exist, so only higher numbers are
-                    ' created.
-                    If CInt(swfnudNumberProperties.Tag) < i Then
+                    ' Rows up to the highest number found above already exist, so only higher
+                    ' numbers are created.
+                    If nbMax < i Then
 
 
                         Dim swflViewerLigne As New Label
@@ -410,7 +410,6 @@ Partial Friend Class frmTaskOptions
                         Viewer_swfuccName.mcShowSysVar = True
                         Viewer_swfuccName.loadData(oVault, rtcmTaskConfigMng.Configuration.General_Language)
                         Viewer_swfuccName.Visible = True
-                        swfnudNumberProperties.Tag = i
 
                     End If
                 Next
