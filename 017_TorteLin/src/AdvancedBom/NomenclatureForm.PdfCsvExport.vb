@@ -179,9 +179,7 @@ Partial Friend Class NomenclatureForm
         Try
             oListModels = GetSelectedePdmFiles()
             If oListModels.Count = 0 Then
-                Me.Panel1.Enabled = True
-                Me.ToolStrip1.Enabled = True
-                Exit Sub
+                Exit Try
             End If
             Dim astrPath = Replace(Options_myPDMtools.Configuration.AdvancedBOM_ExportDefautFolderPDF, "|I#absolutedirectory|", _riedmGlobalVault.RootFolderPath)
             Dim oFolderSelect As FolderSelect.FolderSelectDialog
