@@ -85,6 +85,8 @@ Public Class UcPdmPropertiesCardSetupPage
             'LoadPdmPropertiesCardData
             Dim mydictionaryFile As New Dictionary(Of Integer, String)
             Dim mydictionaryFolder As New Dictionary(Of Integer, String)
+            ' Set when the card list can't be read from SQL: the lists then hold the saved cards only.
+            Dim blSqlFailed As Boolean = False
 
             'Load SQL option
             If Not String.IsNullOrEmpty(_rtcmTaskConfigMng.Configuration.General_UserSQL) And Not String.IsNullOrEmpty(_rtcmTaskConfigMng.Configuration.General_SQLPassWord) Then
@@ -112,8 +114,8 @@ Public Class UcPdmPropertiesCardSetupPage
                             Using mySqlReader = mySqlCommand.ExecuteReader()
                                 While mySqlReader.Read()
                                     If mySqlReader.GetInt32(1) = 0 Then
-                                        ' A repeated CardID makes Add throw. The inner Catch then
-                                        ' binds both combos to the saved cards only.
+                                        ' A repeated CardID makes Add throw. Both combos then get
+                                        ' the saved cards only, as without SQL.
                                         mydictionaryFile.Add(mySqlReader.GetInt32(0), mySqlReader.GetString(2))
                                     Else
                                         mydictionaryFolder.Add(mySqlReader.GetInt32(0), mySqlReader.GetString(2))
@@ -139,16 +141,7 @@ Public Class UcPdmPropertiesCardSetupPage
                     _myPdmStandard.myCAD_WriteErrInLog(ex, Err, Nothing)
                     mydictionaryFile.Clear()
                     mydictionaryFolder.Clear()
-                    mydictionaryFile.Add(_rtcmTaskConfigMng.Configuration.PDMPropertiesCard_FileCard, _rtcmTaskConfigMng.Configuration.PDMPropertiesCard_FileCardName)
-                    mydictionaryFolder.Add(_rtcmTaskConfigMng.Configuration.PDMPropertiesCard_FolderCard, _rtcmTaskConfigMng.Configuration.PDMPropertiesCard_FolderCardName)
-
-                    ComboBox_DataCard_FileCard.DataSource = New BindingSource(mydictionaryFile, Nothing)
-                    ComboBox_DataCard_FileCard.DisplayMember = "Value"
-                    ComboBox_DataCard_FileCard.ValueMember = "Key"
-
-                    ComboBox_DataCard_FolderCard.DataSource = New BindingSource(mydictionaryFolder, Nothing)
-                    ComboBox_DataCard_FolderCard.DisplayMember = "Value"
-                    ComboBox_DataCard_FolderCard.ValueMember = "Key"
+                    blSqlFailed = True
                 Finally
                     cn.Dispose()
                 End Try
@@ -182,7 +175,7 @@ Public Class UcPdmPropertiesCardSetupPage
             Next
 
             'Load card list
-            If Not String.IsNullOrEmpty(_rtcmTaskConfigMng.Configuration.General_UserSQL) And Not String.IsNullOrEmpty(_rtcmTaskConfigMng.Configuration.General_SQLPassWord) Then
+            If Not String.IsNullOrEmpty(_rtcmTaskConfigMng.Configuration.General_UserSQL) And Not String.IsNullOrEmpty(_rtcmTaskConfigMng.Configuration.General_SQLPassWord) And Not blSqlFailed Then
                 'Select data card type for file and folder from list
                 ComboBox_DataCard_FileCard.SelectedValue = _rtcmTaskConfigMng.Configuration.PDMPropertiesCard_FileCard
                 ComboBox_DataCard_FolderCard.SelectedValue = _rtcmTaskConfigMng.Configuration.PDMPropertiesCard_FolderCard
