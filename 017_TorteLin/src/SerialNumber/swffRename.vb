@@ -403,9 +403,8 @@ Friend Class swffRename
                     listDrw.AddRange(GetDrawDocument(edmVault, fileinser))
                 Next
 
-                ' A drawing that references several gathered files is kept once.
-                listDrw = listDrw.Distinct().ToList()
-
+                ' A drawing that references several gathered files, or is gathered itself, is kept
+                ' once.
                 listGlobal = listGlobal.Union(listDrw).ToList()
             Else
                 listGlobal = objFinalList
