@@ -451,7 +451,8 @@ Partial Class ucTaskProperties
                 ' A node is copied when it is highlighted or is the selected node, in the order
                 ' GetAllNodes returns them.
                 If l_Node.BackColor = SystemColors.Highlight Or l_Node Is l_SelectedNode Then
-                    If Not l_CopiedNodes.Contains(l_Node) AndAlso (l_Node.Parent Is Nothing OrElse Not l_CopiedNodes.Contains(l_Node.Parent)) Then
+                    ' A node whose parent is copied already comes with its parent's clone.
+                    If Not l_CopiedNodes.Contains(l_Node.Parent) Then
                         ' TreeNode.Clone copies the node with its child nodes, so copying a group
                         ' carries its properties with it.
                         l_ListParentNode.Add(CType(listNodes(i).Clone, TreeNode))
