@@ -225,7 +225,7 @@ Namespace Part003
             Dim view As DocBundle.Mock.MainMock = Nothing
             Dim service = Editor(vault, root, fileId, view)
             service.AddSection("Plans", 0)
-            service.AddSection("Notes", 0)
+            service.AddSection("Notes", SectionOf(service, "Plans").Id)
             service.AddFiles({Path.Combine(docs.LocalPath, "A.pdf")}, SectionOf(service, "Plans").Id)
             ' Kept without its documents.
             service.AddDocumentsToSavedFavorite = False
@@ -242,32 +242,13 @@ Namespace Part003
             otherView.Favorite = "Standard"
             other.LoadFavorite()
             Assert.Equal({"Plans", "Notes"}, other.Context.Data.Sections.Where(Function(s) Not s.IsGenerated).Select(Function(s) s.Name))
+            ' The sub-section stays under its section, which has a new id.
+            Assert.Equal(SectionOf(other, "Plans").Id, SectionOf(other, "Notes").ParentSectionId)
             Assert.Empty(other.Context.Data.Documents)
             ' Loading is for an empty bundle only.
             Assert.Equal(DocBundleErrorCode.PARAMS_EXIST, Assert.Throws(Of DocBundleException)(Sub() other.LoadFavorite()).Code)
             other.DeleteFavorite("Standard")
             Assert.Empty(other.LoadAllFavorites(vault))
-        End Sub
-
-        <Fact>
-        Public Sub AFavouritesSubSectionStaysUnderItsSectionInTheNewBundle()
-            Dim vault = Vault016.NewVault()
-            Dim fileId As Integer
-            Dim root = Bundle003.NewBundle(vault, fileId)
-            Dim service = Editor(vault, root, fileId)
-            service.AddSection("Plans", 0)
-            service.AddSection("Details", SectionOf(service, "Plans").Id)
-            service.SaveFavorite("Nested", False)
-            Dim wizard As New DocBundle.Mock.SettingsMock With {.EdmVault = vault, .EdmFolderId = root.ID}
-            wizard.LoadPresenter()
-            wizard.BundleName = "Other"
-            wizard.RaiseValidateCmd(True)
-            Dim otherView As DocBundle.Mock.MainMock = Nothing
-            Dim other = Editor(vault, root, wizard.EdmFileId, otherView)
-            otherView.Favorite = "Nested"
-            other.LoadFavorite()
-            Assert.Equal({"Plans", "Details"}, other.Context.Data.Sections.Where(Function(s) Not s.IsGenerated).Select(Function(s) s.Name))
-            Assert.Equal(SectionOf(other, "Plans").Id, SectionOf(other, "Details").ParentSectionId)
         End Sub
 
         <Fact>
