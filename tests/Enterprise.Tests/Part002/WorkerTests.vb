@@ -23,15 +23,6 @@ Namespace Part002
             target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(target, value)
         End Sub
 
-        ''' <summary>Adds the given elements to a section of the vault's data file.</summary>
-        Private Shared Sub AddData(ByVal r As Run002, ByVal section As String, ParamArray items() As XElement)
-            Dim data = Path.Combine(r.Vault.RootFolderPath, "vault.pdm.xml")
-            Dim x = XDocument.Load(data)
-            If x.Root.Element(section) Is Nothing Then x.Root.Add(New XElement(section))
-            x.Root.Element(section).Add(items)
-            x.Save(data)
-        End Sub
-
         <Fact>
         Public Sub FoldersAreCopiedIntoTheVaultWithTheirFilesPastTheFiltersAndACopiedFileIsSkippedOnResume()
             Dim r As New Run002()
@@ -100,7 +91,7 @@ Namespace Part002
         <Fact>
         Public Sub ASheetRowIsWrittenToTheCardOfEveryConfigurationAndAnUnknownColumnIsReported()
             Dim r As New Run002()
-            AddData(r, "variables", <variable id="901" name="Description" type="1"/>, <variable id="902" name="Made" type="4"/>)
+            Part016.Vault016.AddData(r.Vault, "variables", <variable id="901" name="Description" type="1"/>, <variable id="902" name="Made" type="4"/>)
             Dim f = Part016.Vault016.AddFile(r.Vault, "plate.txt")
             Dim import As New clImport(r.Std, Nothing, r.Vault, Nothing, "", "", Nothing, Stopwatch.StartNew())
             import.clSettings = New clSettingsImport With {.TypeConfiguration = clDeclare.ConfigurationType.eAllConfig, .lstColNameDate = New List(Of String) From {"Made"}}
@@ -142,7 +133,7 @@ Namespace Part002
             Dim model = root.AddFolder(0, "Model")
             Dim target = root.AddFolder(0, "Job")
             Dim user = CType(r.Vault, IEdmUserMgr5).GetLoggedInUser()
-            AddData(r, "permissions", <permission owner=<%= user.ID %> folder=<%= model.ID %> rights="5"/>)
+            Part016.Vault016.AddData(r.Vault, "permissions", <permission owner=<%= user.ID %> folder=<%= model.ID %> rights="5"/>)
             Dim import As New clImport(r.Std, Nothing, r.Vault, Nothing, "", "", Nothing, Stopwatch.StartNew())
             Dim row As New clDeclare.stPairValues With {.Key = target.LocalPath, .stPermission = model.LocalPath}
             Dim args() As Object = {New List(Of IEdmUserGroup5), New List(Of IEdmUser5) From {user}, row, ""}
@@ -159,7 +150,7 @@ Namespace Part002
         <Fact>
         Public Sub AFolderTemplateNamedOnTheRowCreatesItsFoldersAndAnUnknownOneIsReported()
             Dim r As New Run002()
-            AddData(r, "templates", <template name="Project"><folder path="Drawings"/><folder path="Parts"/></template>)
+            Part016.Vault016.AddData(r.Vault, "templates", <template name="Project"><folder path="Drawings"/><folder path="Parts"/></template>)
             Dim import As New clImport(r.Std, Nothing, r.Vault, Nothing, "", "", Nothing, Stopwatch.StartNew())
             Dim job = CType(r.Vault.RootFolder, IEdmFolder5).AddFolder(0, "P100")
             Dim args() As Object = {job, "Project", ""}

@@ -23,6 +23,15 @@ Namespace Part016
             edmFile.UnlockFile(0, "added")
             Return New ePDMFile(vault, edmFile, root)
         End Function
+
+        ''' <summary>Adds the given elements to a section of the vault's data file.</summary>
+        Sub AddData(ByVal vault As EdmVault5, ByVal section As String, ParamArray items() As XElement)
+            Dim data = Path.Combine(vault.RootFolderPath, "vault.pdm.xml")
+            Dim x = XDocument.Load(data)
+            If x.Root.Element(section) Is Nothing Then x.Root.Add(New XElement(section))
+            x.Root.Element(section).Add(items)
+            x.Save(data)
+        End Sub
     End Module
 
     Public Class VaultTests

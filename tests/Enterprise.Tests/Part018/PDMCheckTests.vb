@@ -87,10 +87,7 @@ Namespace Part018
         <Fact>
         Public Sub AddingAColumnAgainListsEachVaultVariableOnce()
             Dim vault = Part016.Vault016.NewVault()
-            Dim data = IO.Path.Combine(vault.RootFolderPath, "vault.pdm.xml")
-            Dim x = XDocument.Load(data)
-            x.Root.Element("variables").Add(<variable id="901" name="Description" type="1"/>, <variable id="902" name="Number" type="1"/>)
-            x.Save(data)
+            Part016.Vault016.AddData(vault, "variables", <variable id="901" name="Description" type="1"/>, <variable id="902" name="Number" type="1"/>)
             Using host As New Form
                 Dim page As New cuControlPDMCheck With {.Dock = DockStyle.Fill}
                 host.Controls.Add(page)

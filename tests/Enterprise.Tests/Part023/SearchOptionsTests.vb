@@ -50,11 +50,7 @@ Namespace Part023
         <Fact>
         Public Sub TheColumnChoiceListsEachVaultVariableOnceHoweverOftenItIsOpened()
             Dim vault = Part016.Vault016.NewVault()
-            Dim data = IO.Path.Combine(vault.RootFolderPath, "vault.pdm.xml")
-            Dim x = XDocument.Load(data)
-            If x.Root.Element("variables") Is Nothing Then x.Root.Add(New XElement("variables"))
-            x.Root.Element("variables").Add(<variable id="901" name="Description" type="1"/>, <variable id="902" name="Weight" type="3"/>)
-            x.Save(data)
+            Part016.Vault016.AddData(vault, "variables", <variable id="901" name="Description" type="1"/>, <variable id="902" name="Weight" type="3"/>)
             Dim page = Part022.Report022.NewControl(Of cuControlPDMSearch)()
             page.loadData(vault, New myPDMtools_SaveLoadOptions(Of TaskConfigData), Part022.Report022.Std())
             Dim addColumn = CType(page.Controls.Find("swftsIco", True)(0), ToolStrip).Items("PDMSearch_swftsAddColumn")
