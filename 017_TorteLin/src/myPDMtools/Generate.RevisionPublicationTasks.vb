@@ -370,6 +370,10 @@ Namespace myPDMtools
                 End If
 
             Catch ex As Exception
+                myPDMStandardDocPublication.myCAD_WriteInLog("Error in processTaskDocPublication")
+                myPDMStandardDocPublication.myCAD_WriteErrInLog(ex, Err)
+                riedmtiTaskInstance.SetValEx("myPDMtools-myLog", myPDMStandardDocPublication.GetLogString)
+                riedmtiTaskInstance.SetStatus(EdmTaskStatus.EdmTaskStat_DoneFailed, -1, myPDMStandardDocPublication.mcmyCAD.Traduction2("myPDMtools.msg010"), Nothing, myPDMStandardDocPublication.GetLogString.Replace(vbNewLine, "<BR>"))
             Finally
                 If myPDMStandardDocPublication IsNot Nothing Then
                     myPDMStandardDocPublication.Close()
