@@ -92,7 +92,9 @@ Public Class Editor
         Return Drawing.Color.Black
       End If
 
-      Return ColorService.ConvertToColor(domdocument.queryCommandValue("ForeColor").ToString)
+      Dim fcolor As Object = domdocument.queryCommandValue("ForeColor")
+      If fcolor Is Nothing OrElse TypeOf (fcolor) Is DBNull Then Return Drawing.Color.Black
+      Return ColorService.ConvertToColor(fcolor.ToString)
     End Get
     Set(value As Drawing.Color)
       ' Formats the colour as #RRGGBB and drops alpha. R=255, G=128, B=0 gives "#FF8000".
@@ -106,7 +108,9 @@ Public Class Editor
         Return Drawing.Color.White
       End If
 
-      Return ColorService.ConvertToColor(domdocument.queryCommandValue("BackColor").ToString)
+      Dim bcolor As Object = domdocument.queryCommandValue("BackColor")
+      If bcolor Is Nothing OrElse TypeOf (bcolor) Is DBNull Then Return Drawing.Color.White
+      Return ColorService.ConvertToColor(bcolor.ToString)
     End Get
     Set(value As Drawing.Color)
       Dim color As String = String.Format("#{0:X2}{1:X2}{2:X2}", value.R, value.G, value.B)

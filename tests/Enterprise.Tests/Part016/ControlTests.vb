@@ -348,6 +348,28 @@ Namespace Part016
             End Using
         End Sub
 
+        <Fact>
+        Public Sub TheColourOfASelectionOfSeveralColoursReadsAsTheDefault()
+            Using ed As New Editor
+                ' The document answers no single colour (null) for such a selection.
+                SetField(GetType(Editor), ed, "domdocument", New MixedColourDocument)
+                Assert.Equal(Drawing.Color.Black, ed.EditorForeColor)
+            End Using
+        End Sub
+
+        Private Class MixedColourDocument
+            Implements mshtml.IHTMLDocument2
+            Public Function queryCommandValue(cmdID As String) As Object Implements mshtml.IHTMLDocument2.queryCommandValue
+                Return DBNull.Value
+            End Function
+            Public Function queryCommandState(cmdID As String) As Boolean Implements mshtml.IHTMLDocument2.queryCommandState
+                Return False
+            End Function
+            Public ReadOnly Property readyState As String = "complete" Implements mshtml.IHTMLDocument2.readyState
+            Public Property designMode As String Implements mshtml.IHTMLDocument2.designMode
+            Public ReadOnly Property selection As mshtml.IHTMLSelectionObject Implements mshtml.IHTMLDocument2.selection
+        End Class
+
     End Class
 
 End Namespace
