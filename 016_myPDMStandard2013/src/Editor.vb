@@ -270,7 +270,7 @@ Public Class Editor
           ' The offset 6 is the length of href=". For <a href="x.com">go</a>, num1 is 3 + 6 = 9
           ' and num2 is 14, so the substring is "x.com".
           Dim num1 As Integer = (txtRange.htmlText.IndexOf("href=""") + 6)
-          Dim num2 As Integer = txtRange.htmlText.IndexOf(""">" & txtRange.text)
+          Dim num2 As Integer = txtRange.htmlText.IndexOf(""">", num1)
           href = txtRange.htmlText.Substring(num1, num2 - num1)
         End If
 
