@@ -989,7 +989,7 @@ Partial Public Class clInfo
                 ' Registry versions are tried from newest to oldest, and the first key found wins.
                 ' If properties.txt is missing in that folder, the startup folder copy is returned
                 ' instead.
-                For version As Integer = 2013 To 2003 Step -1
+                For version As Integer = Now.Year + 1 To 2003 Step -1
                     If myPDMStandard.mcRegister.KeyExist(False, "Software\SolidWorks\SolidWorks " & version) Then
                         PropFilePath = Path.Combine(myPDMStandard.mcRegister.GetValue(False, "Software\SolidWorks\SolidWorks " & version & "\ExtReferences", "Custom Property Folders"), "properties.txt")
                         Exit For

@@ -131,6 +131,21 @@ Namespace Part014
             Assert.False(info.isValideFile("C:\a\notes.txt"))
         End Sub
 
+        <Fact>
+        Public Sub ThePropertyListOfANewerCadVersionIsFound()
+            Dim folder = Part016.Std016.NewFolder()
+            File.WriteAllText(Path.Combine(folder, "properties.txt"), "Material")
+            Dim key = "Software\SolidWorks\SolidWorks 2020"
+            Try
+                Using k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(key & "\ExtReferences")
+                    k.SetValue("Custom Property Folders", folder)
+                End Using
+                Assert.Equal(Path.Combine(folder, "properties.txt"), Viewer014.Info().GetPropertiesPathName())
+            Finally
+                Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(key)
+            End Try
+        End Sub
+
     End Class
 
 End Namespace
