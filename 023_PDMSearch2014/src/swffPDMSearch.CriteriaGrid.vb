@@ -318,14 +318,15 @@ Partial Public Class swffPDMSearch
             Next
 
             Dim iIndex As Integer = 0
+            ' A level with no path adds nothing, and no "in (" is opened for it.
             If oNode.Text.Contains("+") Then
-                stQuery &= "intersect select Documentid from XRefs" & vbTab & "where xrefDocument in ("
-                stQuery &= BuildLess(oNode.FirstNode, iIndex)
+                Dim stLessReq As String = BuildLess(oNode.FirstNode, iIndex)
+                If stLessReq <> "" Then stQuery &= "intersect select Documentid from XRefs" & vbTab & "where xrefDocument in (" & stLessReq
             End If
 
             If oNode.Text.Contains("-") Then
-                stQuery &= "intersect select xrefDocument from XRefs where Documentid in ("
-                stQuery &= BuildMore(oNode.Parent, iIndex)
+                Dim stMoreReq As String = BuildMore(oNode.Parent, iIndex)
+                If stMoreReq <> "" Then stQuery &= "intersect select xrefDocument from XRefs where Documentid in (" & stMoreReq
             End If
 
             For iIndex = 0 To iIndex
