@@ -180,5 +180,25 @@ Namespace Part003
             Assert.Contains("Plans/All/B.PDF", zipText)
         End Sub
 
+        <Fact>
+        Public Sub AnImageLargerThanThePageIsScaledToFitItsWidthAndHeight()
+            ' Each image is only a little longer one way than the other.
+            For Each size In {New Drawing.Size(1000, 800), New Drawing.Size(800, 900)}
+                Dim png = Path.Combine(Std016.NewFolder(), "photo.png"), pdf = png & ".pdf"
+                Using bmp As New Drawing.Bitmap(size.Width, size.Height)
+                    bmp.Save(png, Drawing.Imaging.ImageFormat.Png)
+                End Using
+                Assert.True(DocBundle._Shared.PDF_mgr.ConvertImagetoPDF(png, pdf, ""))
+                Dim page = PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).Pages(0)
+                ' The image's matrix (width 0 0 height x y) stands before the operator that draws it.
+                Dim ops = PdfSharp.Pdf.Content.ContentReader.ReadContent(page).OfType(Of PdfSharp.Pdf.Content.Objects.COperator)().ToList()
+                Dim draw = ops.FindIndex(Function(o) o.OpCode.Name = "Do")
+                Dim cm = ops.Take(draw).Last(Function(o) o.OpCode.Name = "cm").Operands.Select(Function(v) Math.Abs(CDbl(CObj(v).Value))).ToArray()
+                ' 10 points of margin on each side.
+                Assert.InRange(cm(0), 1, page.Width.Point - 20)
+                Assert.InRange(cm(3), 1, page.Height.Point - 20)
+            Next
+        End Sub
+
     End Class
 End Namespace

@@ -1066,15 +1066,15 @@ Namespace Tools.Pdf
                     If img.Width > img.Height Then
                         Dim tAR As Double = (g.ClientSize.Width \ g.ClientSize.Height)
                         Dim pAR As Double = (bmp.Width / bmp.Height)
-                        Dim factor As Double = bmp.Width / g.ClientSize.Width
+                        Dim factor As Double = Math.Max(bmp.Width / g.ClientSize.Width, bmp.Height / g.ClientSize.Height)
                         Dim myHeight As Integer = CInt(bmp.Height / factor)
-                        g.DrawImage(bmp, 0, 0, g.ClientSize.Width, myHeight)
+                        g.DrawImage(bmp, 0, 0, CInt(bmp.Width / factor), myHeight)
                     Else
                         Dim tAR As Double = (g.ClientSize.Height \ g.ClientSize.Width)
                         Dim pAR As Double = (bmp.Height / bmp.Width)
-                        Dim factor As Double = bmp.Height / g.ClientSize.Height
+                        Dim factor As Double = Math.Max(bmp.Height / g.ClientSize.Height, bmp.Width / g.ClientSize.Width)
                         Dim myWidth As Integer = CInt(bmp.Width / factor)
-                        g.DrawImage(bmp, 0, 0, myWidth, g.ClientSize.Height)
+                        g.DrawImage(bmp, 0, 0, myWidth, CInt(bmp.Height / factor))
                     End If
 
                 Else
