@@ -45,10 +45,10 @@ Partial Public Class GenerateDoc
                             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg041-3") & stPartialName)
                         End If
                         ' An empty partial name would match every file through Contains. The scan
-                        ' is skipped and True is returned without copying.
+                        ' is skipped and the new file is copied over the final path.
                         If stPartialName = "" Then
                             myPDMStandard.myCAD_WriteInLog(myPDMStandard.mcmyCAD.Traduction2("DocPublication.msg044-4"))
-                            Return True
+                            Return CopyFilePDF(sFinalPath, stmpFinalPdfComputedFullPath)
                         End If
 
                         Dim stFiles As String() = Directory.GetFiles(Path.GetDirectoryName(sFinalPath))

@@ -294,6 +294,27 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub APdfIsPublishedOutsideTheVaultWhenOldVersionsAreDeletedByAnEmptyCommonName()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim part = Pub005.AddFile(vault, Part013.Cad013.Part())
+            Dim outDir = "pub005-" & Guid.NewGuid().ToString("N")
+            Dim settings = Pub005.Options(Sub(c)
+                                              c.blGenerateSW = True
+                                              c.lstExportPath = New List(Of DocPublicationTaskConfigData.SettingsExportPath) From {
+                                                  New DocPublicationTaskConfigData.SettingsExportPath With {
+                                                      .Path_Directory = outDir,
+                                                      .OverWriteOldVersion = DocPublicationTaskConfigData.enmReplaceType.Delete,
+                                                      .Move_CommonName = ""}}
+                                          End Sub)
+            Dim engine = Pub005.NewEngine(vault, settings)
+            engine.TaskAction = True
+            engine.DoWork(New List(Of ePDMFile) From {part}, "", New EdmTaskInstance(vault, "Publish"), Nothing)
+            Dim written = Directory.GetFiles(outDir).Select(Function(f) Path.GetFileName(f)).ToArray()
+            Directory.Delete(outDir, True)
+            Assert.Equal({"bracket.PDF"}, written)
+        End Sub
+
+        <Fact>
         Public Sub AWordDocumentIsExportedToPdf()
             Dim files = Pub005.ConvertAndList(Pub005.Docx("note.docx"), "note.pdf", Pub005.Options(Sub(c) c.blGenerateOffice = True))
             Assert.Equal({"note.PDF"}, files)
