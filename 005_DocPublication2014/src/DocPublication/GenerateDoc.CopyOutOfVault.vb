@@ -92,6 +92,8 @@ Partial Public Class GenerateDoc
                             Return False
                         End If
                     End If
+                    ' Recorded in lower case so that the scans for the next files of this run leave it.
+                    lsFileAdd.Add(sFinalPath.ToLower())
                     'supprimer ancien pdf 
                     DeleteLocalFile(sFinalPath)
                     Return CopyFilePDF(sFinalPath, stmpFinalPdfComputedFullPath)

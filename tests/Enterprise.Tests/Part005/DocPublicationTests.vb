@@ -315,6 +315,33 @@ Namespace Part005
         End Sub
 
         <Fact>
+        Public Sub OutsideTheVaultTheSecondSheetsPdfDeletesOnlyOldVersionsAndNotTheFirstSheetsNewOne()
+            Dim vault = Part016.Vault016.NewVault()
+            Dim drawing = Pub005.AddFile(vault, Pub005.Dwg())
+            Dim name = Path.GetFileNameWithoutExtension(drawing.File.Name)
+            Dim outDir = "pub005-" & Guid.NewGuid().ToString("N")
+            Directory.CreateDirectory(outDir)
+            ' An old version; the common name is the drawing's name, as by default.
+            IO.File.WriteAllText(Path.Combine(outDir, name & "-old.PDF"), "")
+            Dim settings = Pub005.Options(Sub(c)
+                                              c.blGenerateDrafsight = True
+                                              c.PDF_DWG_ToolsConvert = DocPublicationTaskConfigData.ConvertDWGType.AutoCAD
+                                              c.SeparateSheet = True
+                                              c.PDF_Drafsight_NoExportModel = True
+                                              c.lstExportPath = New List(Of DocPublicationTaskConfigData.SettingsExportPath) From {
+                                                  New DocPublicationTaskConfigData.SettingsExportPath With {
+                                                      .Path_Directory = outDir,
+                                                      .OverWriteOldVersion = DocPublicationTaskConfigData.enmReplaceType.Delete}}
+                                          End Sub)
+            Dim engine = Pub005.NewEngine(vault, settings)
+            engine.TaskAction = True
+            engine.DoWork(New List(Of ePDMFile) From {drawing}, "", New EdmTaskInstance(vault, "Publish"), Nothing)
+            Dim written = Directory.GetFiles(outDir).Select(Function(f) Path.GetFileName(f).Replace(name, "plan")).OrderBy(Function(f) f).ToArray()
+            Directory.Delete(outDir, True)
+            Assert.Equal({"plan-01.PDF", "plan-02.PDF"}, written)
+        End Sub
+
+        <Fact>
         Public Sub AWordDocumentIsExportedToPdf()
             Dim files = Pub005.ConvertAndList(Pub005.Docx("note.docx"), "note.pdf", Pub005.Options(Sub(c) c.blGenerateOffice = True))
             Assert.Equal({"note.PDF"}, files)
